@@ -1,0 +1,16 @@
+Public Class cls_W2AnlagenBild
+
+    Public Id As Integer = -1
+
+    Public Bezeichnung As String = ""
+
+    ''' <summary>
+    ''' The picture is held as text, with ContentType beside it, empty by default.
+    ''' </summary>
+    Public Bild As String = ""
+
+    Public fkAnlage As String = ""
+
+    Public ContentType As String = ""
+
+End Class

@@ -1,0 +1,62 @@
+''' <summary>
+''' One measurement kind: the name in Art plus the type names for slots 01 to 50, with the same
+''' field names as MesswertTyp01 to MesswertTyp50 in cls_W2Messdaten. Every slot defaults to an
+''' empty string. An unused slot is therefore indistinguishable from one explicitly set to empty.
+''' </summary>
+Public Class cls_W2MessdatenArten
+    ''' <summary>
+    ''' Id stays -1 until a value is assigned.
+    ''' </summary>
+    Public Id As Integer = -1
+    Public Art As String = ""
+    Public MesswertTyp01 As String = ""
+    Public MesswertTyp02 As String = ""
+    Public MesswertTyp03 As String = ""
+    Public MesswertTyp04 As String = ""
+    Public MesswertTyp05 As String = ""
+    Public MesswertTyp06 As String = ""
+    Public MesswertTyp07 As String = ""
+    Public MesswertTyp08 As String = ""
+    Public MesswertTyp09 As String = ""
+    Public MesswertTyp10 As String = ""
+    Public MesswertTyp11 As String = ""
+    Public MesswertTyp12 As String = ""
+    Public MesswertTyp13 As String = ""
+    Public MesswertTyp14 As String = ""
+    Public MesswertTyp15 As String = ""
+    Public MesswertTyp16 As String = ""
+    Public MesswertTyp17 As String = ""
+    Public MesswertTyp18 As String = ""
+    Public MesswertTyp19 As String = ""
+    Public MesswertTyp20 As String = ""
+    Public MesswertTyp21 As String = ""
+    Public MesswertTyp22 As String = ""
+    Public MesswertTyp23 As String = ""
+    Public MesswertTyp24 As String = ""
+    Public MesswertTyp25 As String = ""
+    Public MesswertTyp26 As String = ""
+    Public MesswertTyp27 As String = ""
+    Public MesswertTyp28 As String = ""
+    Public MesswertTyp29 As String = ""
+    Public MesswertTyp30 As String = ""
+    Public MesswertTyp31 As String = ""
+    Public MesswertTyp32 As String = ""
+    Public MesswertTyp33 As String = ""
+    Public MesswertTyp34 As String = ""
+    Public MesswertTyp35 As String = ""
+    Public MesswertTyp36 As String = ""
+    Public MesswertTyp37 As String = ""
+    Public MesswertTyp38 As String = ""
+    Public MesswertTyp39 As String = ""
+    Public MesswertTyp40 As String = ""
+    Public MesswertTyp41 As String = ""
+    Public MesswertTyp42 As String = ""
+    Public MesswertTyp43 As String = ""
+    Public MesswertTyp44 As String = ""
+    Public MesswertTyp45 As String = ""
+    Public MesswertTyp46 As String = ""
+    Public MesswertTyp47 As String = ""
+    Public MesswertTyp48 As String = ""
+    Public MesswertTyp49 As String = ""
+    Public MesswertTyp50 As String = ""
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmAuftragsbearbeitung
+    Inherits bnMOBForm.bnMOBForm
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmAuftragsbearbeitung
+    Inherits ALVEDOR.MOB.bnMOBForm.bnMOBForm
+
+    Friend WithEvents but_Schliessen As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents UiTab1 As Janus.Windows.UI.Tab.UITab
+    Friend WithEvents UiTabPage1 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiTabPage2 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiTabPage3 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiTabPage4 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents UiTabPage5 As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents lbl_Montagebericht As Label
+    Friend WithEvents lbl_AuszufArbeitenHeader As Label
+    Friend WithEvents lbl_AdressHeader As Label
+    Friend WithEvents lbl_AuftragsdatenHeader As Label
+    Friend WithEvents lbl_Betreff As Label
+    Friend WithEvents lbl_MontageauftragsnummerHeader As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label9 As Label
+    Friend WithEvents lbl_TerminHeader As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Grid_Material As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Grid_Arbeitszeit As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents but_Mat_Bearbeiten As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_Mat_Neu As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents UiCommandManager1 As Janus.Windows.UI.CommandBars.UICommandManager
+    Friend WithEvents BottomRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents LeftRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents RightRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents TopRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents Cont_Neu_Mat As Janus.Windows.UI.CommandBars.UIContextMenu
+    Friend WithEvents Cont_Bearb_Mat As Janus.Windows.UI.CommandBars.UIContextMenu
+    Friend WithEvents Neu_Mat_AusKatalog As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Neu_Mat_Manuell As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Neu_Mat_AusKatalog1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Neu_Mat_Manuell1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Bea_Mat_Löschen As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Bea_Mat_Löschen1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents lbl_Monteur As Label
+    Friend WithEvents lbl_Termin As Label
+    Friend WithEvents lbl_Vorgang As Label
+    Friend WithEvents lbl_Montageauftragsnummer As Label
+    Friend WithEvents lbl_Datum As Label
+    Friend WithEvents but_Azt_Bearbeiten As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_Azt_Neu As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_Kopfdaten_next As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_materialverbrauch_next As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_materialverbrauch_prev As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_arbeitszeit_prev As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_arbeitszeit_next As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_sonstiges_prev As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_sonstiges_next As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_abschluss_prev As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents lbl_Adresse As Label
+    Friend WithEvents but_Abschluss_Abschliessen As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmProjektdetails
+    Inherits ALVEDOR.MOB.bnMOBForm.bnMOBForm
+
+    Friend WithEvents BM_Ausblenden As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Separator9 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents BM_Ausblenden1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents lbl_ProjektInfos123 As System.Windows.Forms.Label
+    Friend WithEvents CtrlProjektBegleitkalkulationZeit1 As bribeLix.ctrlProjektBegleitkalkulationZeit
+    Friend WithEvents QRCode_Projektnummer As C1.Win.C1BarCode.C1QRCode
+    Friend WithEvents tab_Baustellenlager As System.Windows.Forms.TabPage
+    Friend WithEvents Ctrl_Baustellenlager1 As bribeLix.ctrl_Baustellenlager
+    Friend WithEvents tab_Pinnwand As System.Windows.Forms.TabPage
+    Friend WithEvents Ctrl_Pinnwand1 As bribeLix.ctrl_Pinnwand
+    Friend WithEvents but_ProjektAktualisieren As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_ProjektOnline As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents OnlineProjekt As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents OnlineAdrLiefer As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents UiCommand1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents OnlineArchiv As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents OnlineBestellungen As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents ContMen_Online As Janus.Windows.UI.CommandBars.UIContextMenu
+    Friend WithEvents OnlineProjekt1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Separator10 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents OnlineAdrLiefer1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents OnlineAdrRech1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Separator11 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents OnlineArchiv1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Separator12 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents OnlineBestellungen1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents OnlineGeräte As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Separator13 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents OnlineGeräte1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents but_AufmassHistoryReset As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents cb_AufträgeAnzeigefilter As System.Windows.Forms.ComboBox
+    Friend WithEvents OnlineAktivitäten As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents OnlineAktivitäten1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents TabProjektstand_Aufmasse As System.Windows.Forms.TabPage
+    Friend WithEvents CtrlProjektBegleitkalkulationAufmassÜbersicht1 As bribeLix.ctrlProjektBegleitkalkulationAufmassÜbersicht
+    Friend WithEvents TabControl_Lieferungen As System.Windows.Forms.TabControl
+    Friend WithEvents tab_Lieferungen_Verbuchen As System.Windows.Forms.TabPage
+    Friend WithEvents tab_Lieferungen_Uebersicht As System.Windows.Forms.TabPage
+    Friend WithEvents Panel_Bedarfsmeldungen As System.Windows.Forms.Panel
+    Friend WithEvents pb_Bedarfsmeldungen As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl_Bedarfsmeldungen As System.Windows.Forms.Label
+    Friend WithEvents lbl_Bedarfsmeldungen_Header2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_BedarfsmeldungenValue As System.Windows.Forms.Label
+    Friend WithEvents Panel_MobService As System.Windows.Forms.Panel
+    Friend WithEvents pb_MobService As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl_MobService As System.Windows.Forms.Label
+    Friend WithEvents lbl_MobService_Header2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_MobServiceValue As System.Windows.Forms.Label
+    Friend WithEvents Panel_Tagesberichte As System.Windows.Forms.Panel
+    Friend WithEvents pb_Tagesberichte As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl_Tagesberichte As System.Windows.Forms.Label
+    Friend WithEvents lbl_Tagesberichte_Header2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_TagesberichteValue As System.Windows.Forms.Label
+End Class

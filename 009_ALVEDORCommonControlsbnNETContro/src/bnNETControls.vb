@@ -1,0 +1,3 @@
+Imports System.Runtime.InteropServices
+
+<Assembly: ComVisible(False)>

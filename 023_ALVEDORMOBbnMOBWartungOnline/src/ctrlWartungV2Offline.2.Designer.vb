@@ -1,0 +1,62 @@
+Partial Class ctrlWartungV2Offline
+    Inherits System.Windows.Forms.UserControl
+
+
+    Friend WithEvents but_Aktualisieren As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents Tab_Wartung As Janus.Windows.UI.Tab.UITab
+    Friend WithEvents TabPage_Anlagedaten As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents TabPage_Auftragshistorie As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents TabPage_Messdaten As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents TabPage_Geraetedaten As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents TabPage_Adressen As Janus.Windows.UI.Tab.UITabPage
+    Friend WithEvents lbl_AnlagenArt As System.Windows.Forms.Label
+    Friend WithEvents lbl_AnlagenSelekt As System.Windows.Forms.Label
+    Friend WithEvents lbl_AnlagenNr As System.Windows.Forms.Label
+    Friend WithEvents tb_AnlagenArt As System.Windows.Forms.TextBox
+    Friend WithEvents tb_AnlagenSelekt As System.Windows.Forms.TextBox
+    Friend WithEvents tb_AnlagenNr As System.Windows.Forms.TextBox
+    Friend WithEvents tb_AnlagenBezeichnung As System.Windows.Forms.TextBox
+    Friend WithEvents tb_AnlagenBemerkungen As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_AnlagenBemerkungen As System.Windows.Forms.Label
+    Friend WithEvents Grid_Auftragshistorie As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents lbl_Gerätedaten_Ebene As System.Windows.Forms.Label
+    Friend WithEvents tb_Gerätedaten_EbeneBeschr As System.Windows.Forms.TextBox
+    Friend WithEvents cb_Gerätedaten_Ebene As System.Windows.Forms.ComboBox
+    Friend WithEvents pb_PanelTab As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel_Adressframe As System.Windows.Forms.Panel
+    Friend WithEvents ll_AdrAnlage As System.Windows.Forms.LinkLabel
+    Friend WithEvents ll_AdrHausverwaltung As System.Windows.Forms.LinkLabel
+    Friend WithEvents ll_AdrMieter As System.Windows.Forms.LinkLabel
+    Friend WithEvents ll_AdrEigentuemer As System.Windows.Forms.LinkLabel
+    Friend WithEvents ll_AdrRechnung As System.Windows.Forms.LinkLabel
+    Friend WithEvents ll_AdrPächter As System.Windows.Forms.LinkLabel
+    Friend WithEvents ll_AdrHausmeister As System.Windows.Forms.LinkLabel
+    Friend WithEvents FlowPanel_Adressen As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents but_Aktionen As bnMOBButtons.bnMOBButton
+    Friend WithEvents UiCommandManager1 As Janus.Windows.UI.CommandBars.UICommandManager
+    Friend WithEvents BottomRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents Messdaten_NeueZeile As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Messdaten_ZeileLoeschen As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents LeftRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents RightRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents TopRebar1 As Janus.Windows.UI.CommandBars.UIRebar
+    Friend WithEvents Cont_Messdaten As Janus.Windows.UI.CommandBars.UIContextMenu
+    Friend WithEvents Gerätedaten_NeueZeile As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Cont_Gerätedaten As Janus.Windows.UI.CommandBars.UIContextMenu
+    Friend WithEvents Gerätedaten_ZeileLoeschen As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Gerätedaten_NeueZeile1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Gerätedaten_ZeileLoeschen1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Messdaten_NeueZeile1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Messdaten_ZeileLoeschen1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Gerätedaten_Rueckgaengig As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Separator1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Gerätedaten_Rueckgaengig1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Messdaten_Rueckgaengig As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Separator2 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Messdaten_Rueckgaengig1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Anlagedaten_Anlagentausch As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents Cont_Anlagedaten As Janus.Windows.UI.CommandBars.UIContextMenu
+    Friend WithEvents Anlagedaten_Anlagentausch1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents tb_AnlagenVertragsstatus As Windows.Forms.TextBox
+    Friend WithEvents lbl_AnlagenVertragsstatus As Windows.Forms.Label
+End Class

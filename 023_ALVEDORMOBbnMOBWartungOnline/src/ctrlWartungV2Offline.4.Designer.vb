@@ -1,0 +1,62 @@
+Partial Class ctrlWartungV2Offline
+  Inherits System.Windows.Forms.UserControl
+
+  Friend WithEvents Label19 As System.Windows.Forms.Label
+  Friend WithEvents Label20 As System.Windows.Forms.Label
+  Friend WithEvents Label21 As System.Windows.Forms.Label
+  Friend WithEvents tb_Betreff As System.Windows.Forms.TextBox
+  Friend WithEvents tb_Auftraggeber As System.Windows.Forms.TextBox
+  Friend WithEvents tb_Vorgang As System.Windows.Forms.TextBox
+  Friend WithEvents tb_Montageauftragsnummer As System.Windows.Forms.TextBox
+  Friend WithEvents tab_Ausführung As System.Windows.Forms.TabPage
+  Friend WithEvents Label22 As System.Windows.Forms.Label
+  Friend WithEvents tb_AusgefArbeiten As System.Windows.Forms.TextBox
+  Friend WithEvents tab_Folgeauftrag As System.Windows.Forms.TabPage
+  Friend WithEvents ni_PlanStundenFolgeauftrag As System.Windows.Forms.NumericUpDown
+  Friend WithEvents tb_Bemerkung_Folgeauftrag As System.Windows.Forms.TextBox
+  Friend WithEvents lbl_BemerkungFolgeauftrag As System.Windows.Forms.Label
+  Friend WithEvents lbl_PlanStunden_Text As System.Windows.Forms.Label
+  Friend WithEvents tb_Sonst_ErledigtZusatz As System.Windows.Forms.TextBox
+  Friend WithEvents rb_Sonst_ErledigtNein As System.Windows.Forms.RadioButton
+  Friend WithEvents rb_Sonst_ErledigtJa As System.Windows.Forms.RadioButton
+  Friend WithEvents tab_Termin As System.Windows.Forms.TabPage
+  Friend WithEvents tb_TerminTeilnehmer As System.Windows.Forms.TextBox
+  Friend WithEvents cb_TerminStatus As System.Windows.Forms.ComboBox
+  Friend WithEvents lbl_Terminstatus As System.Windows.Forms.Label
+  Friend WithEvents Label23 As System.Windows.Forms.Label
+  Friend WithEvents Label24 As System.Windows.Forms.Label
+  Friend WithEvents lbl_Terminbeschr As System.Windows.Forms.Label
+  Friend WithEvents lbl_Termintext As System.Windows.Forms.Label
+  Friend WithEvents tb_Terminbeschreibung As System.Windows.Forms.TextBox
+  Friend WithEvents tb_Termintext As System.Windows.Forms.TextBox
+  Friend WithEvents cb_TerminVereinbart As System.Windows.Forms.CheckBox
+  Friend WithEvents lbl_Termin As System.Windows.Forms.Label
+  Friend WithEvents tab_Bemerkung As System.Windows.Forms.TabPage
+  Friend WithEvents Label25 As System.Windows.Forms.Label
+  Friend WithEvents tb_Bemerkung As System.Windows.Forms.TextBox
+  Friend WithEvents tab_Online As System.Windows.Forms.TabPage
+  Friend WithEvents llbl_OnlineMontageauftrag As System.Windows.Forms.LinkLabel
+  Friend WithEvents llbl_OnlineAnlage As System.Windows.Forms.LinkLabel
+  Friend WithEvents llbl_OnlineAdresse As System.Windows.Forms.LinkLabel
+  Friend WithEvents llbl_OnlineVorgang As System.Windows.Forms.LinkLabel
+  Friend WithEvents cal_TerminvereinbarungBis As Janus.Windows.CalendarCombo.CalendarCombo
+  Friend WithEvents cal_Terminvereinbarung As Janus.Windows.CalendarCombo.CalendarCombo
+  Friend WithEvents gb_AnlagenzusatzinfoAktionen As System.Windows.Forms.GroupBox
+  Friend WithEvents lbl_Anlagenzusatzinfo As System.Windows.Forms.Label
+  Friend WithEvents llbl_AnlagenzusatzinfoLink As System.Windows.Forms.LinkLabel
+  Friend WithEvents but_AddEbene As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents but_Messdaten_Vorlagen As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents cb_Messdaten_Vorlagen As System.Windows.Forms.ComboBox
+  Friend WithEvents lbl_Messdaten_Vorlagen01 As System.Windows.Forms.Label
+  Friend WithEvents lbl_Messdaten_Vorlagen02 As System.Windows.Forms.Label
+  Friend WithEvents but_EditAnlagenRufname As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents but_EditAnlagenBemerkungen As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents but_EditEinsatzinfos As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents tb_EinsatzinfosBei As System.Windows.Forms.TextBox
+  Friend WithEvents but_AnlagenOrt As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents but_AnlagenAnsprechzeiten As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents but_AnlagenZuBeachten As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents but_AnlagenSchluesselnummer As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents but_AnlagenZugangTechnik As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+
+End Class

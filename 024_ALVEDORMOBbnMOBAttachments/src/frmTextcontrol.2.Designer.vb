@@ -1,0 +1,52 @@
+Partial Class frmTextcontrol
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel_Body As System.Windows.Forms.Panel
+    Friend WithEvents tb_Body As TXTextControl.TextControl
+    Friend WithEvents RulerBar1 As TXTextControl.RulerBar
+    Friend WithEvents StatusBar1 As TXTextControl.StatusBar
+    Friend WithEvents ButtonBar1 As TXTextControl.ButtonBar
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents but_Uebernehmen As Janus.Windows.EditControls.UIButton
+    Friend WithEvents but_Verwerfen As Janus.Windows.EditControls.UIButton
+    Private WithEvents mnuFile As ToolStripMenuItem
+    Private WithEvents mnuFile_Export As ToolStripMenuItem
+    Private WithEvents menuItem6 As ToolStripSeparator
+    Private WithEvents mnuFile_PageSetup As ToolStripMenuItem
+    Private WithEvents mnuFile_PrintPreview As ToolStripMenuItem
+    Private WithEvents mnuFile_Print As ToolStripMenuItem
+    Private WithEvents mnuEdit As ToolStripMenuItem
+    Private WithEvents mnuEdit_Undo As ToolStripMenuItem
+    Private WithEvents mnuEdit_Redo As ToolStripMenuItem
+    Private WithEvents menuItem4 As ToolStripSeparator
+    Private WithEvents mnuEdit_Cut As ToolStripMenuItem
+    Private WithEvents mnuEdit_Copy As ToolStripMenuItem
+    Private WithEvents mnuEdit_Paste As ToolStripMenuItem
+    Private WithEvents menuItem9 As ToolStripSeparator
+    Private WithEvents mnuEdit_Delete As ToolStripMenuItem
+    Private WithEvents mnuEdit_SelectAll As ToolStripMenuItem
+    Private WithEvents menuItem13 As ToolStripSeparator
+    Private WithEvents mnuEdit_Find As ToolStripMenuItem
+    Private WithEvents mnuEdit_Replace As ToolStripMenuItem
+    Private WithEvents mnuView As ToolStripMenuItem
+    Private WithEvents mnuView_PageLayout As ToolStripMenuItem
+    Private WithEvents mnuView_Normal As ToolStripMenuItem
+    Private WithEvents menuItem8 As ToolStripSeparator
+    Private WithEvents mnuHeadersAndFooters As ToolStripMenuItem
+    Private WithEvents menuItem12 As ToolStripSeparator
+    Private WithEvents mnuView_ButtonBar As ToolStripMenuItem
+    Private WithEvents mnuView_StatusBar As ToolStripMenuItem
+    Private WithEvents mnuView_HorizontalRuler As ToolStripMenuItem
+    Private WithEvents menuItem19 As ToolStripSeparator
+    Private WithEvents mnuView_Zoom As ToolStripMenuItem
+    Private WithEvents mnuView_Zoom_25 As ToolStripMenuItem
+    Private WithEvents mnuView_Zoom_50 As ToolStripMenuItem
+    Private WithEvents mnuView_Zoom_75 As ToolStripMenuItem
+    Private WithEvents mnuView_Zoom_100 As ToolStripMenuItem
+    Private WithEvents mnuView_Zoom_150 As ToolStripMenuItem
+    Private WithEvents mnuView_Zoom_200 As ToolStripMenuItem
+    Private WithEvents mnuView_Zoom_300 As ToolStripMenuItem
+    Private WithEvents mnuInsert As ToolStripMenuItem
+    Private WithEvents mnuInsert_File As ToolStripMenuItem
+    Private WithEvents menuItem3 As ToolStripSeparator
+End Class
