@@ -78,7 +78,7 @@ Public Class clsBnMOBSplash
         End While
 
         If Not oSplashScreen Is Nothing Then
-            While Not oSplashScreen.Visible
+            While Not (oSplashScreen.Visible AndAlso oSplashScreen.IsHandleCreated)
                 If bClosing Then Return
             End While
             ' Stored in a field because a ThreadStart delegate takes no arguments; the

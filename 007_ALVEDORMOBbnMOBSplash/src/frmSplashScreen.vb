@@ -43,6 +43,25 @@ Partial Friend Class frmSplashScreen
         tmrProgress.Stop()
     End Sub
 
+    ''' <summary>
+    ''' Laufbalken unten im Fenster: ein blauer Block pendelt in einem weißen Rahmen zwischen den
+    ''' Rändern hin und her, zwei Pixel je Tick.
+    ''' </summary>
+    Private Sub tmrProgress_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        m_rProgress = New Rectangle(nProgressDist, Me.ClientSize.Height - nBottomDist - 12, Me.ClientSize.Width - 2 * nProgressDist, 12)
+        Dim nBlock As Integer = m_rProgress.Width \ 5
+        If nDirection = enuDirection.forward Then m_nPos += 2 Else m_nPos -= 2
+        If m_nPos >= m_rProgress.Width - nBlock - 2 Then nDirection = enuDirection.backward
+        If m_nPos <= 2 Then nDirection = enuDirection.forward
+
+        Using oGraphics As Graphics = Me.CreateGraphics, oWhite As New SolidBrush(oColorWhite), oBlue As New SolidBrush(oColorBlue), oPen As New Pen(oColorBlue, nBorderWidth)
+            oGraphics.SmoothingMode = SmoothingMode.AntiAlias
+            oGraphics.FillPath(oWhite, GetRoundedRect(m_rProgress, 3, False))
+            oGraphics.DrawPath(oPen, GetRoundedRect(m_rProgress, 3, False))
+            oGraphics.FillPath(oBlue, GetRoundedRect(New Rectangle(m_rProgress.X + m_nPos, m_rProgress.Y + 2, nBlock, m_rProgress.Height - 4), 2, True))
+        End Using
+    End Sub
+
     Private Sub lblClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblClose.Click
         ' Clicking the 234 by 34 area at (34, 9) closes the window and raises Closing.
         Me.Close()

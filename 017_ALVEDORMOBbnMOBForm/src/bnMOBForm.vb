@@ -16,6 +16,21 @@ Public Class bnMOBForm
         None = -1
         ProgressBar = 0
         SpinningProgress = 1
+        ' Weitere Namen, unter denen die Aufrufer dieselben Modi setzen (kein Aufrufer setzt Werte
+        ' des Balkens, darum zeigen alle "läuft"-Namen den drehenden Fortschritt).
+        Nichts = None : Off = None : Hidden = None : Ausgeblendet = None : Unsichtbar = None : Inaktiv = None
+        HideProgress = None : NoProgress = None : eNoStatus = None : klKeinStatus = None : LadeBalken_Aus = None
+        StatusStopped = None : progressfinished = None : enuProgressDone = None : Finished = None : Ende = None
+        [Stop] = None : hide = None : Void = None : Unbekannt = None : OK = None : Cancel = None
+        Fehler = None : Fehle = None : Err = None : failed = None : done_bad = None : ErrorStep = None : ClearFehler = None
+        Start = SpinningProgress : init = SpinningProgress : Running = SpinningProgress : Active = SpinningProgress
+        Aktiv = SpinningProgress : Life = SpinningProgress : Current = SpinningProgress : Visible = SpinningProgress
+        InProgress = SpinningProgress : enuProgressInUse = SpinningProgress : Bearbeiten = SpinningProgress
+        Abgleich = SpinningProgress : isChecking = SpinningProgress : Undefined = SpinningProgress : Schall = SpinningProgress
+        Animate = SpinningProgress : GearsAnimated = SpinningProgress : Fortschritt = SpinningProgress
+        Marquee = SpinningProgress : eProgressBarMarquee = SpinningProgress : LadeBalken_Marquee = SpinningProgress
+        infinite = SpinningProgress : UnendlicherBalken = SpinningProgress : IndeterminateProgress = SpinningProgress
+        progressindeterminate = SpinningProgress : StatusStartIndeterminated = SpinningProgress : klVollbalken = SpinningProgress
     End Enum
 
     ''' <summary>
@@ -162,7 +177,7 @@ Public Class bnMOBForm
         Try
             ' Copies whatever is on screen at that spot, including windows covering the form; on
             ' failure the exception is swallowed and the blank bitmap is returned.
-            g.CopyFromScreen(p.X, p.Y, 0, 0, Me.ClientSize, CopyPixelOperation.SourcePaint)
+            g.CopyFromScreen(p.X, p.Y, 0, 0, Me.ClientSize, CopyPixelOperation.SourceCopy)
         Catch
 
         End Try

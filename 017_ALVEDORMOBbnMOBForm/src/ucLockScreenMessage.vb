@@ -15,20 +15,65 @@ Partial Friend Class ucLockScreenMessage
 
     Private m_nStatusProgress As enuStatusProgress = enuStatusProgress.None
 
-    Private Sub SpinningFensterSchließen()
+    ''' <summary>
+    ''' Randloses Fenster mit ctrl_SpinningProgress über der Meldung. Es läuft mit eigener
+    ''' Nachrichtenschleife in einem eigenen Thread, damit es sich weiter dreht, während der
+    ''' UI-Thread des Formulars arbeitet. Zugriffe von hier aus gehen über Invoke/BeginInvoke.
+    ''' </summary>
+    Private m_oSpinningFenster As Form
+    Private Const nSpinningGröße As Integer = 48
 
+    Private Sub SpinningFensterSchließen()
+        If m_oSpinningFenster Is Nothing Then Exit Sub
+        Dim oErgebnis As IAsyncResult = Schließen()
+        ' Wartet, bis das Fenster in seinem Thread geschlossen ist, bevor es vergessen wird.
+        If oErgebnis IsNot Nothing Then oErgebnis.AsyncWaitHandle.WaitOne(2000)
+        m_oSpinningFenster = Nothing
     End Sub
 
     Private Function Schließen() As IAsyncResult
-
+        If m_oSpinningFenster.InvokeRequired Then
+            Return m_oSpinningFenster.BeginInvoke(New CloseDelegate(AddressOf Schließen))
+        End If
+        ' Im Thread des Fensters: Close beendet dessen Application.Run und damit den Thread.
+        m_oSpinningFenster.Close()
+        Return Nothing
     End Function
 
     Private Sub SpinnigFensterZeigen()
-
+        If m_oSpinningFenster IsNot Nothing Then Exit Sub
+        Dim pOrt As Point = SpinningPosition()
+        Dim oBereit As New System.Threading.ManualResetEvent(False)
+        Dim oThread As New System.Threading.Thread(New System.Threading.ThreadStart(
+            Sub()
+                Dim f As New Form With {.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None, .ShowInTaskbar = False,
+                    .StartPosition = FormStartPosition.Manual, .Location = pOrt, .BackColor = Me.BackColor,
+                    .Size = New Size(nSpinningGröße, nSpinningGröße)}
+                f.Controls.Add(New ctrl_SpinningProgress With {.Dock = DockStyle.Fill})
+                AddHandler f.Load, Sub() oBereit.Set()
+                m_oSpinningFenster = f
+                Application.Run(f)
+            End Sub))
+        oThread.IsBackground = True
+        oThread.SetApartmentState(System.Threading.ApartmentState.STA)
+        oThread.Start()
+        ' Erst wenn das Fenster sein Handle hat, gehen BeginInvoke und Schließen.
+        oBereit.WaitOne()
+        GanzOben(True)
     End Sub
 
-    Private Sub PositioniereSpinnigProgress()
+    ''' <summary>
+    ''' Bildschirmpunkt für das Spinning-Fenster: waagerecht mittig, im freien Bereich über dem Text.
+    ''' </summary>
+    Private Function SpinningPosition() As Point
+        Return PunktZuBildschirm(New Point((Me.ClientSize.Width - nSpinningGröße) \ 2, Math.Max(0, (lblProgressStatus.Top - nSpinningGröße) \ 2)))
+    End Function
 
+    Private Sub PositioniereSpinnigProgress()
+        Dim f As Form = m_oSpinningFenster
+        If f Is Nothing Then Exit Sub
+        Dim pOrt As Point = SpinningPosition()
+        f.BeginInvoke(New MethodInvoker(Sub() f.Location = pOrt))
     End Sub
 
     Private Function PunktZuBildschirm(p As Point) As Point
@@ -42,7 +87,13 @@ Partial Friend Class ucLockScreenMessage
     End Function
 
     Private Sub GanzOben(yn As Boolean)
-
+        Dim f As Form = m_oSpinningFenster
+        If f Is Nothing Then Exit Sub
+        If f.InvokeRequired Then
+            f.BeginInvoke(New TopMostDelegate(AddressOf GanzOben), yn)
+        Else
+            f.TopMost = yn
+        End If
     End Sub
 
     Public Property bnStatusProgress() As enuStatusProgress
@@ -69,6 +120,7 @@ Partial Friend Class ucLockScreenMessage
                 Case enuStatusProgress.ProgressBar
                     bnStatusProgressBar.Visible = True
                 Case enuStatusProgress.SpinningProgress
+                    If Me.Visible Then SpinnigFensterZeigen()
             End Select
         End Set
     End Property
@@ -150,6 +202,9 @@ Partial Friend Class ucLockScreenMessage
         If f IsNot Nothing Then
             f.KeyPreview = True
             AddHandler f.LocationChanged, AddressOf ucLockScreenMessage_LocationChanged
+            ' Das Spinning-Fenster bleibt nur über den anderen Fenstern, solange das Formular aktiv ist.
+            AddHandler f.Activated, Sub() GanzOben(True)
+            AddHandler f.Deactivate, Sub() GanzOben(False)
             _parentFormGeladen = True
         End If
     End Sub
@@ -177,7 +232,15 @@ Partial Friend Class ucLockScreenMessage
 
     Private Sub ucLockScreenMessage_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Me.Visible And bnStatusProgress = enuStatusProgress.SpinningProgress Then
+            SpinnigFensterZeigen()
+        Else
+            SpinningFensterSchließen()
         End If
+    End Sub
+
+    Private Sub ucLockScreenMessage_HandleDestroyed(sender As Object, e As EventArgs) Handles Me.HandleDestroyed
+        ' Schließt das Spinning-Fenster auch, wenn das Formular mitten im Fortschritt geschlossen wird.
+        SpinningFensterSchließen()
     End Sub
 
     Private Sub ucLockScreenMessage_DoubleClick(sender As Object, e As EventArgs) Handles Me.DoubleClick
