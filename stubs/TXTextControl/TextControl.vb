@@ -1,0 +1,270 @@
+' Stand-in for TX Text Control's TXTextControl.TextControl (vendor assembly that can't be had):
+' a RichTextBox that edits plain and rich text, raises Changed, and loads/saves what it holds as
+' RTF, plain text, HTML (as plain text) and PDF (text lines). Word (.docx/.doc) and the internal
+' format are saved as RTF content; a .docx file is read as its paragraphs' text.
+Imports System.ComponentModel
+Imports System.Drawing.Printing
+Imports System.IO
+Imports System.IO.Compression
+Imports System.Text
+Imports System.Text.RegularExpressions
+
+Public Class TextControl
+    Inherits RichTextBox
+
+    ''' <summary>Raised whenever the text changes.</summary>
+    Public Event Changed As EventHandler
+
+    Private _statusBar As StatusBar
+    Private _zoom As Integer = 100
+
+    Public Sub New()
+        AcceptsTab = True
+        HideSelection = False
+    End Sub
+
+    <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
+    Public ReadOnly Property PageMargins As New PageMargins
+
+    Public Property ButtonBar As ButtonBar
+    Public Property RulerBar As RulerBar
+
+    ''' <summary>The status bar shows the caret's line and column.</summary>
+    Public Property StatusBar As StatusBar
+        Get
+            Return _statusBar
+        End Get
+        Set(value As StatusBar)
+            _statusBar = value
+            ZeigeStatus()
+        End Set
+    End Property
+
+    ''' <summary>Zoom in percent.</summary>
+    Public Shadows Property ZoomFactor As Integer
+        Get
+            Return _zoom
+        End Get
+        Set(value As Integer)
+            MyBase.ZoomFactor = value / 100.0F
+            _zoom = value
+        End Set
+    End Property
+
+    Protected Overrides Sub OnTextChanged(e As EventArgs)
+        MyBase.OnTextChanged(e)
+        RaiseEvent Changed(Me, EventArgs.Empty)
+    End Sub
+
+    Protected Overrides Sub OnSelectionChanged(e As EventArgs)
+        MyBase.OnSelectionChanged(e)
+        ZeigeStatus()
+    End Sub
+
+    Private Sub ZeigeStatus()
+        If _statusBar Is Nothing Then Return
+        Dim zeile As Integer = GetLineFromCharIndex(SelectionStart)
+        Dim spalte As Integer = SelectionStart - GetFirstCharIndexFromLine(zeile)
+        _statusBar.Text = "Zeile " & (zeile + 1) & ", Spalte " & (spalte + 1)
+    End Sub
+
+#Region "Laden und Speichern"
+
+    Public Overloads Sub Load(ByVal path As String, ByVal streamType As StreamType)
+        Load(File.ReadAllBytes(path), streamType)
+    End Sub
+
+    Public Overloads Sub Load(ByVal data As Byte(), ByVal streamType As StreamType)
+        Select Case streamType
+            Case StreamType.PlainText
+                Text = AlsText(data)
+            Case StreamType.HTMLFormat
+                Dim html As String = Regex.Replace(AlsText(data), "<(br|/p|/div|/h\d|/li|/tr)\b[^>]*>", vbLf, RegexOptions.IgnoreCase)
+                html = Regex.Replace(html, "<(script|style)\b.*?</\1>|<[^>]*>", "", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+                Text = Net.WebUtility.HtmlDecode(html).Trim()
+            Case StreamType.WordprocessingML, StreamType.MSWord
+                If data.Length > 1 AndAlso data(0) = AscW("P"c) AndAlso data(1) = AscW("K"c) Then
+                    Text = DocxText(data)
+                Else
+                    LadeRtfOderText(data)
+                End If
+            Case Else
+                LadeRtfOderText(data)
+        End Select
+        Modified = False
+    End Sub
+
+    Public Overloads Sub Save(ByVal path As String, ByVal streamType As StreamType)
+        Dim data As Byte() = Nothing
+        Save(data, streamType)
+        File.WriteAllBytes(path, data)
+    End Sub
+
+    Public Overloads Sub Save(ByRef data As Byte(), ByVal streamType As StreamType)
+        Select Case streamType
+            Case StreamType.PlainText
+                data = Encoding.UTF8.GetPreamble().Concat(Encoding.UTF8.GetBytes(Text.Replace(vbLf, vbCrLf))).ToArray()
+            Case StreamType.HTMLFormat
+                Dim html As String = "<html><head><meta charset=""utf-8""></head><body><pre>" & Net.WebUtility.HtmlEncode(Text) & "</pre></body></html>"
+                data = Encoding.UTF8.GetBytes(html)
+            Case StreamType.AdobePDF
+                data = PdfTextWriter.ErzeugePdf(Lines)
+            Case Else
+                data = Encoding.GetEncoding(1252).GetBytes(Rtf)
+        End Select
+        Modified = False
+    End Sub
+
+    Private Sub LadeRtfOderText(ByVal data As Byte())
+        Dim s As String = Encoding.GetEncoding(1252).GetString(data)
+        If s.TrimStart().StartsWith("{\rtf", StringComparison.Ordinal) Then
+            Rtf = s
+        Else
+            Text = AlsText(data)
+        End If
+    End Sub
+
+    ''' <summary>UTF-8 (with or without BOM) where the bytes are valid UTF-8, else Windows-1252.</summary>
+    Private Shared Function AlsText(ByVal data As Byte()) As String
+        Try
+            Dim s As String = New UTF8Encoding(False, True).GetString(data)
+            Return s.TrimStart(ChrW(&HFEFF))
+        Catch ex As DecoderFallbackException
+            Return Encoding.GetEncoding(1252).GetString(data)
+        End Try
+    End Function
+
+    ''' <summary>The paragraphs' text of a .docx package (word/document.xml).</summary>
+    Private Shared Function DocxText(ByVal data As Byte()) As String
+        Using zip As New ZipArchive(New MemoryStream(data), ZipArchiveMode.Read)
+            Dim eintrag As ZipArchiveEntry = zip.GetEntry("word/document.xml")
+            If eintrag Is Nothing Then Throw New InvalidDataException("Kein Word-Dokument.")
+            Using s As Stream = eintrag.Open()
+                Dim doc As XDocument = XDocument.Load(s)
+                Dim w As XNamespace = "http://schemas.openxmlformats.org/wordprocessingml/2006/main"
+                Dim absaetze = doc.Descendants(w + "p").Select(Function(p) String.Concat(p.Descendants(w + "t").Select(Function(t) t.Value)))
+                Return String.Join(vbLf, absaetze)
+            End Using
+        End Using
+    End Function
+
+#End Region
+
+#Region "Drucken, Suchen"
+
+    ''' <summary>Prints the text after the print dialog.</summary>
+    Public Sub Print(ByVal docName As String)
+        Using doc As PrintDocument = Druckdokument(docName), dlg As New PrintDialog
+            dlg.Document = doc
+            If dlg.ShowDialog(FindForm()) = DialogResult.OK Then doc.Print()
+        End Using
+    End Sub
+
+    Public Sub PrintPreview(ByVal docName As String)
+        Using doc As PrintDocument = Druckdokument(docName), dlg As New PrintPreviewDialog
+            dlg.Document = doc
+            dlg.ShowDialog(FindForm())
+        End Using
+    End Sub
+
+    ''' <summary>The text's lines with the control's font, page margins in 1/100 inch.</summary>
+    Private Function Druckdokument(ByVal docName As String) As PrintDocument
+        Dim doc As New PrintDocument With {.DocumentName = docName}
+        doc.DefaultPageSettings.Margins = New Margins(CInt(PageMargins.Left), CInt(PageMargins.Right), CInt(PageMargins.Top), CInt(PageMargins.Bottom))
+        Dim zeile As Integer = 0
+        AddHandler doc.BeginPrint, Sub() zeile = 0
+        AddHandler doc.PrintPage,
+            Sub(sender As Object, e As PrintPageEventArgs)
+                Dim y As Single = e.MarginBounds.Top
+                Dim hoehe As Single = Font.GetHeight(e.Graphics)
+                While zeile < Lines.Length AndAlso y + hoehe <= e.MarginBounds.Bottom
+                    e.Graphics.DrawString(Lines(zeile), Font, Brushes.Black, e.MarginBounds.Left, y)
+                    y += hoehe
+                    zeile += 1
+                End While
+                e.HasMorePages = zeile < Lines.Length
+            End Sub
+        Return doc
+    End Function
+
+    ''' <summary>Asks for a text and selects its next occurrence after the caret.</summary>
+    Public Overloads Sub Find()
+        Dim suche As String = InputBox("Suchen nach:", "Suchen", SelectedText)
+        If suche = "" Then Return
+        If Find(suche, SelectionStart + SelectionLength, FindFlags.None) < 0 Then
+            MessageBox.Show("'" & suche & "' wurde nicht gefunden.", "Suchen")
+        End If
+    End Sub
+
+    ''' <summary>Selects the next occurrence of text from start; -1 where there is none.</summary>
+    Public Overloads Function Find(ByVal text As String, ByVal start As Integer, ByVal flags As FindFlags) As Integer
+        Dim optionen As RichTextBoxFinds = RichTextBoxFinds.None
+        If flags.HasFlag(FindFlags.MatchCase) Then optionen = optionen Or RichTextBoxFinds.MatchCase
+        If flags.HasFlag(FindFlags.WholeWord) Then optionen = optionen Or RichTextBoxFinds.WholeWord
+        If flags.HasFlag(FindFlags.Up) Then
+            Return MyBase.Find(text, 0, Math.Max(start, 0), optionen Or RichTextBoxFinds.Reverse)
+        End If
+        If start >= TextLength Then Return -1
+        Return MyBase.Find(text, start, optionen)
+    End Function
+
+    ''' <summary>Asks for a text and its replacement and replaces every occurrence.</summary>
+    Public Sub Replace()
+        Dim suche As String = InputBox("Suchen nach:", "Ersetzen", SelectedText)
+        If suche = "" Then Return
+        Dim ersatz As String = InputBox("Ersetzen durch:", "Ersetzen")
+        Dim anzahl As Integer = 0
+        Dim pos As Integer = MyBase.Find(suche, 0, RichTextBoxFinds.None)
+        While pos >= 0
+            SelectedText = ersatz
+            anzahl += 1
+            pos = If(pos + ersatz.Length >= TextLength, -1, MyBase.Find(suche, pos + ersatz.Length, RichTextBoxFinds.None))
+        End While
+        MessageBox.Show(anzahl & " Ersetzung(en).", "Ersetzen")
+    End Sub
+
+#End Region
+
+End Class
+
+''' <summary>Page margins (1/100 inch).</summary>
+<TypeConverter(GetType(ExpandableObjectConverter))>
+Public Class PageMargins
+    Public Property Top As Double
+    Public Property Bottom As Double
+    Public Property Left As Double
+    Public Property Right As Double
+End Class
+
+''' <summary>A header or footer of the document (the stand-in shows none).</summary>
+Public Class HeaderFooter
+    Public Sub New(ByVal type As HeaderFooterType)
+        Me.Type = type
+    End Sub
+    Public ReadOnly Property Type As HeaderFooterType
+End Class
+
+Public Enum HeaderFooterType
+    Header
+    Footer
+    FirstPageHeader
+    FirstPageFooter
+End Enum
+
+Public Enum StreamType
+    PlainText
+    RichTextFormat
+    HTMLFormat
+    InternalFormat
+    MSWord
+    WordprocessingML
+    AdobePDF
+End Enum
+
+<Flags>
+Public Enum FindFlags
+    None = 0
+    Up = 1
+    MatchCase = 2
+    WholeWord = 4
+End Enum
