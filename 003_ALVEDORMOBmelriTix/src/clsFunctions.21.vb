@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 Imports System.Web
 Imports System
-Imports System.Convert
 Imports System.Data.OleDb
 
 Imports System.Globalization.CultureInfo

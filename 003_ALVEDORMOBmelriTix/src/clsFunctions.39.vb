@@ -161,6 +161,7 @@ Partial Public Class clsFunctions
         Dim ds As New DataSet
         Dim da As OleDbDataAdapter
         Dim sql As String = "SELECT TOP 1 WartungsGeraete.* FROM WartungsGeraete"
+        Dim wzlog As String = ""
         Try
             cnWmt.Open()
             Using cn = cnWmt

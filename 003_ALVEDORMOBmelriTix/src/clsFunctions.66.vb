@@ -14,9 +14,9 @@ Partial Public Class clsFunctions
     ''' property read would throw a NullReferenceException. The device, level and group casts also
     ''' read their argument at once, so no element in those collections may be Nothing.
     ''' </summary>
-    Public Shared Function CastMOBWartungsanlage(ByVal objMobWartungsanlage As velvoro.mob.MobW2Anlage) As clsX2MOBFunctions.cls_W2Anlage
+    Public Shared Function CastMOBWartungsanlage(ByVal objMobWartungsanlage As velvoro.mob.MobW2Anlage) As cls_W2Anlage
 
-        Dim objWartungsanlage As New bnMOBBasis.clsX2MOBFunctions.cls_W2Anlage
+        Dim objWartungsanlage As New bnMOBBasis.cls_W2Anlage
 
         ' With Option Strict Off, a property pair of differing types still compiles and is
         ' converted at run time. A value that does not convert throws InvalidCastException at that
@@ -111,7 +111,7 @@ Partial Public Class clsFunctions
         ' site object holds it.
         If objMobWartungsanlage.WartAuftragItemsContainer IsNot Nothing Then
             If objMobWartungsanlage.WartAuftragItemsContainer.ItemsContainer IsNot Nothing Then
-                objWartungsanlage.W2Aufträge = New List(Of bnMOBBasis.clsX2MOBFunctions.cls_Regieauftrag)
+                objWartungsanlage.W2Aufträge = New List(Of bnMOBBasis.cls_Regieauftrag)
                 ' Each order goes through CastMOBRegieauftrag. The list is assigned fresh above,
                 ' so the result holds exactly the service's orders in their source order.
                 For Each objitem As velvoro.mob.MobRegieAuftrag In objMobWartungsanlage.WartAuftragItemsContainer.ItemsContainer
@@ -124,43 +124,43 @@ Partial Public Class clsFunctions
         ' source order and are neither filtered nor de-duplicated. The same holds for the levels,
         ' groups, measurements, contracts, address links and logbook below.
         If objMobWartungsanlage.WartGeräte IsNot Nothing Then
-            objWartungsanlage.W2Geräte = New List(Of bnMOBBasis.clsX2MOBFunctions.cls_W2Geraet)
+            objWartungsanlage.W2Geräte = New List(Of bnMOBBasis.cls_W2Geraet)
             For Each objitem As velvoro.mob.MobW2Geraet In objMobWartungsanlage.WartGeräte
                 objWartungsanlage.W2Geräte.Add(CastMOBWartungGerät(objitem))
             Next
         End If
         If objMobWartungsanlage.WartGeräteEbenen IsNot Nothing Then
-            objWartungsanlage.W2GeräteEbenen = New List(Of bnMOBBasis.clsX2MOBFunctions.cls_W2GeraeteEbene)
+            objWartungsanlage.W2GeräteEbenen = New List(Of bnMOBBasis.cls_W2GeraeteEbene)
             For Each objitem As velvoro.mob.MobW2GeraeteEbene In objMobWartungsanlage.WartGeräteEbenen
                 objWartungsanlage.W2GeräteEbenen.Add(CastMOBWartungGeräteEbene(objitem))
             Next
         End If
         If objMobWartungsanlage.WartGeräteGruppen IsNot Nothing Then
-            objWartungsanlage.W2GeräteGruppen = New List(Of bnMOBBasis.clsX2MOBFunctions.cls_W2GeraeteGruppe)
+            objWartungsanlage.W2GeräteGruppen = New List(Of bnMOBBasis.cls_W2GeraeteGruppe)
             For Each objitem As velvoro.mob.MobW2GeraeteGruppe In objMobWartungsanlage.WartGeräteGruppen
                 objWartungsanlage.W2GeräteGruppen.Add(CastMOBWartungGeräteGruppe(objitem))
             Next
         End If
         If objMobWartungsanlage.WartMessdaten IsNot Nothing Then
-            objWartungsanlage.W2Messdaten = New List(Of clsX2MOBFunctions.cls_W2Messdaten)
+            objWartungsanlage.W2Messdaten = New List(Of cls_W2Messdaten)
             For Each objitem As velvoro.mob.MobW2Messdaten In objMobWartungsanlage.WartMessdaten
                 objWartungsanlage.W2Messdaten.Add(CastMOBWartungMessdaten(objitem))
             Next
         End If
         If objMobWartungsanlage.WartVerträge IsNot Nothing Then
-            objWartungsanlage.W2Verträge = New List(Of bnMOBBasis.clsX2MOBFunctions.cls_W2Vertrag)
+            objWartungsanlage.W2Verträge = New List(Of bnMOBBasis.cls_W2Vertrag)
             For Each objitem As velvoro.mob.MobW2Vertrag In objMobWartungsanlage.WartVerträge
                 objWartungsanlage.W2Verträge.Add(CastMOBWartungVertrag(objitem))
             Next
         End If
         If objMobWartungsanlage.WartAdresszuordnungen IsNot Nothing Then
-            objWartungsanlage.W2Adresszuordnungen = New List(Of bnMOBBasis.clsX2MOBFunctions.cls_W2Adresszuordnungen)
+            objWartungsanlage.W2Adresszuordnungen = New List(Of bnMOBBasis.cls_W2Adresszuordnungen)
             For Each objitem As velvoro.mob.MobW2Adresszuordnungen In objMobWartungsanlage.WartAdresszuordnungen
                 objWartungsanlage.W2Adresszuordnungen.Add(CastMOBWartungAdresszuordnung(objitem))
             Next
         End If
         If objMobWartungsanlage.WartLogbuch IsNot Nothing Then
-            objWartungsanlage.W2Logbuch = New List(Of bnMOBBasis.clsX2MOBFunctions.cls_W2Logbuch)
+            objWartungsanlage.W2Logbuch = New List(Of bnMOBBasis.cls_W2Logbuch)
             For Each objitem As velvoro.mob.MobW2Logbuch In objMobWartungsanlage.WartLogbuch
                 objWartungsanlage.W2Logbuch.Add(CastMOBWartungLogbuch(objitem))
             Next
@@ -183,11 +183,11 @@ Partial Public Class clsFunctions
     ''' Service-to-app direction of the device mapping. It must stay field for field in step with
     ''' the overload below, or a field added to only one of them is dropped on a round trip.
     ''' </summary>
-    Public Shared Function CastMOBWartungGerät(ByVal objMobWartungGerät As velvoro.mob.MobW2Geraet) As clsX2MOBFunctions.cls_W2Geraet
+    Public Shared Function CastMOBWartungGerät(ByVal objMobWartungGerät As velvoro.mob.MobW2Geraet) As cls_W2Geraet
 
         ' Every device built from service data is tagged with origin Bestand_Hauptsystem, whatever
         ' the service sent.
-        Dim objWartungGerät As New bnMOBBasis.clsX2MOBFunctions.cls_W2Geraet(bnMOBBasis.clsX2MOBFunctions.cls_W2Geraet.eHerkunftstyp.Bestand_Hauptsystem)
+        Dim objWartungGerät As New bnMOBBasis.cls_W2Geraet(bnMOBBasis.cls_W2Geraet.eHerkunftstyp.Bestand_Hauptsystem)
 
         objWartungGerät.Baujahr = objMobWartungGerät.Baujahr
         objWartungGerät.Bauteil = objMobWartungGerät.Bauteil
@@ -273,7 +273,7 @@ Partial Public Class clsFunctions
     ''' App-to-service direction of the device mapping. It builds a new service object on each call
     ''' and copies the same fields as the overload above, so the two lists must change together.
     ''' </summary>
-    Public Shared Function CastMOBWartungGerät(ByVal objMobWartungGerät As clsX2MOBFunctions.cls_W2Geraet) As velvoro.mob.MobW2Geraet
+    Public Shared Function CastMOBWartungGerät(ByVal objMobWartungGerät As cls_W2Geraet) As velvoro.mob.MobW2Geraet
 
         ' The service object gets no origin type, so the eHerkunftstyp an app device carries is
         ' not passed on. A device sent and read back comes in again as Bestand_Hauptsystem.
@@ -359,10 +359,10 @@ Partial Public Class clsFunctions
     ''' Level mapping from service to app. A level carries only Bezeichnung, fkAnlagenNr and Id. The
     ''' Id must arrive unchanged, since devices and groups refer to it through fkEbeneId.
     ''' </summary>
-    Public Shared Function CastMOBWartungGeräteEbene(ByVal objMobWartungGeräteebene As velvoro.mob.MobW2GeraeteEbene) As clsX2MOBFunctions.cls_W2GeraeteEbene
+    Public Shared Function CastMOBWartungGeräteEbene(ByVal objMobWartungGeräteebene As velvoro.mob.MobW2GeraeteEbene) As cls_W2GeraeteEbene
 
         ' As with devices, every level from the service is tagged Bestand_Hauptsystem.
-        Dim objWartungGeräteebene As New bnMOBBasis.clsX2MOBFunctions.cls_W2GeraeteEbene(bnMOBBasis.clsX2MOBFunctions.cls_W2GeraeteEbene.eHerkunftstyp.Bestand_Hauptsystem)
+        Dim objWartungGeräteebene As New bnMOBBasis.cls_W2GeraeteEbene(bnMOBBasis.cls_W2GeraeteEbene.eHerkunftstyp.Bestand_Hauptsystem)
 
         objWartungGeräteebene.Bezeichnung = objMobWartungGeräteebene.Bezeichnung
         objWartungGeräteebene.fkAnlagenNr = objMobWartungGeräteebene.fkAnlagenNr
@@ -376,7 +376,7 @@ Partial Public Class clsFunctions
     ''' Reverse of the level mapping. The origin tag is not carried over, and the three fields must
     ''' match the overload above.
     ''' </summary>
-    Public Shared Function CastMOBWartungGeräteEbene(ByVal objMobWartungGeräteebene As clsX2MOBFunctions.cls_W2GeraeteEbene) As velvoro.mob.MobW2GeraeteEbene
+    Public Shared Function CastMOBWartungGeräteEbene(ByVal objMobWartungGeräteebene As cls_W2GeraeteEbene) As velvoro.mob.MobW2GeraeteEbene
 
         Dim objWartungGeräteebene As New velvoro.mob.MobW2GeraeteEbene
 
@@ -393,10 +393,10 @@ Partial Public Class clsFunctions
     ''' the site. Both are copied as they stand, so the group stays linked only if the level and
     ''' site keep the same keys.
     ''' </summary>
-    Public Shared Function CastMOBWartungGeräteGruppe(ByVal objMobWartungGerätegruppe As velvoro.mob.MobW2GeraeteGruppe) As clsX2MOBFunctions.cls_W2GeraeteGruppe
+    Public Shared Function CastMOBWartungGeräteGruppe(ByVal objMobWartungGerätegruppe As velvoro.mob.MobW2GeraeteGruppe) As cls_W2GeraeteGruppe
 
         ' Groups from the service are tagged Bestand_Hauptsystem, the same as devices and levels.
-        Dim objWartungGerätegruppe As New bnMOBBasis.clsX2MOBFunctions.cls_W2GeraeteGruppe(bnMOBBasis.clsX2MOBFunctions.cls_W2GeraeteGruppe.eHerkunftstyp.Bestand_Hauptsystem)
+        Dim objWartungGerätegruppe As New bnMOBBasis.cls_W2GeraeteGruppe(bnMOBBasis.cls_W2GeraeteGruppe.eHerkunftstyp.Bestand_Hauptsystem)
 
         objWartungGerätegruppe.Bezeichnung = objMobWartungGerätegruppe.Bezeichnung
         objWartungGerätegruppe.fkAnlagenNr = objMobWartungGerätegruppe.fkAnlagenNr
@@ -411,7 +411,7 @@ Partial Public Class clsFunctions
     ''' Reverse of the group mapping. It drops the origin tag and must keep the same four fields as
     ''' the overload above.
     ''' </summary>
-    Public Shared Function CastMOBWartungGeräteGruppe(ByVal objMobWartungGerätegruppe As clsX2MOBFunctions.cls_W2GeraeteGruppe) As velvoro.mob.MobW2GeraeteGruppe
+    Public Shared Function CastMOBWartungGeräteGruppe(ByVal objMobWartungGerätegruppe As cls_W2GeraeteGruppe) As velvoro.mob.MobW2GeraeteGruppe
 
         Dim objWartungGerätegruppe As New velvoro.mob.MobW2GeraeteGruppe
 

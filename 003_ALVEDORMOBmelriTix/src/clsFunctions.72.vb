@@ -48,6 +48,20 @@ Partial Public Class clsFunctions
 		frmLagerMaterialausgabe = 21
 		frmLagerMaterialrückgabe = 22
 
+		' Namen, unter denen die anderen Teile dieselben Fenster öffnen
+		frmMontageAuftragNeu = frmAuftragNeu
+		frmMontageAuftrag = frmAuftragsbearbeitung
+		frmAuftragsuebersicht = frmAuftragsübersicht
+		frmAuftragsliste = frmAuftragsübersicht
+		AuftragsuebersichtOnline = frmAuftragsübersicht
+		ProjektHistorie = frmAuftragsübersicht
+		frmBMbearbeiten = frmBMbearbeitung
+		BedarfsmeldungBearbeiten = frmBMbearbeitung
+		Bedarfsmeldungen = frmBMübersicht
+		frmProjektuebersicht = frmProjektübersicht
+		ProjektDetails = frmProjektdetails
+		ProjektdetailsMontage = frmProjektdetails
+
 	End Enum
 
 	Public Enum bnMOBDatenbank
@@ -114,6 +128,52 @@ Partial Public Class clsFunctions
 
 		_999xa_MonteurUnterschriftGeleistet = 27
 		_999ya_MonteurUnterschriftGeloescht = 28
+
+		' Namen, unter denen die anderen Teile dieselben Log-Arten schreiben
+		AuftragNeuAngelegt = _000b_Angelegt
+		Anlegen = _000b_Angelegt
+		Status = _000a_Übertragen
+		ABGLEICH_AUSWIEDERVORLAGE = _000a_Übertragen
+		AuftragArbeit_Beginn = _100a_Begonnen
+		azt_start = _100a_Begonnen
+		AuftragArbeit_Fortsetzen = _100b_WeiterNachPause
+		azt_restart = _100b_WeiterNachPause
+		AuftragAZ2Start = _102a_Begonnen
+		AuftragAZ2ReStart = _102b_WeiterNachPause
+		AuftragArbeit_Pause = _200_Pausiert
+		azt_pause = _200_Pausiert
+		AuftragAZ1Pause = _201_Pausiert
+		AuftragAZ2Pause = _202_Pausiert
+		azt_stop = _300_Beendet
+		ReportAbschlussAufgehoben = _300a_BeendetAbgeschlossenAufgehoben
+		abschlAuftrAufgehoben = _300a_BeendetAbgeschlossenAufgehoben
+		AuftragAZ1Stop = _301_Beendet
+		AuftragAZ2Stop = _302_Beendet
+		ReportAbgeschlossen = _400_Abgeschlossen
+		abschlAuftrAktiviert = _400_Abgeschlossen
+		Anlagenwechsel_Wartungsanlage = _800_WartungsAnlagenBezugGeaendert
+		AuftragEntzug = _999a_ArchiviertWegenEntzug
+		Auftragsentzug = _999a_ArchiviertWegenEntzug
+		AuftragGeloescht = _999b_ArchiviertWegenLoeschung
+		auftragAbgeschlossen = _999c_ArchiviertWegenRueckuebertragung
+		TerminVerschiebungProtokolliert = _999d_TerminVerschiebungHauptsystem
+		BerichtszettelGedruckt = _999v_ArbeitsberichtErzeugtManuell
+		KundenunterschriftErhalten = _999x_KundenUnterschriftGeleistet
+		UnterschriftKundeAufgenommen = _999x_KundenUnterschriftGeleistet
+		KundenUnterschrift_hinzugefuegt = _999x_KundenUnterschriftGeleistet
+		Unterschrift_Kunde_Daten = _999x_KundenUnterschriftGeleistet
+		Montageauftrag_Unterschriftseinholung_Kunde_INK = _999x_KundenUnterschriftGeleistet
+		KundenUnterschriftGeloescht = _999y_KundenUnterschriftGeloescht
+		abschlAuftrKundenschriftGeloescht = _999y_KundenUnterschriftGeloescht
+		Montageauftrag_Unterschriftseinholung_Kunde_INK_entfernt = _999y_KundenUnterschriftGeloescht
+		MonteurunterschriftErhalten = _999xa_MonteurUnterschriftGeleistet
+		UnterschriftMonteurAufgenommen = _999xa_MonteurUnterschriftGeleistet
+		MonteurUnterschrift_hinzugefuegt = _999xa_MonteurUnterschriftGeleistet
+		Unterschrift_Monteur_Daten = _999xa_MonteurUnterschriftGeleistet
+		Montageauftrag_Unterschriftseinholung_Monteur_INK = _999xa_MonteurUnterschriftGeleistet
+		MonteurUnterschriftGeloescht = _999ya_MonteurUnterschriftGeloescht
+		abschlAuftrUnterschriftenGeloescht = _999ya_MonteurUnterschriftGeloescht
+		Montageauftrag_Unterschriftseinholung_Monteur_INK_entfernt = _999ya_MonteurUnterschriftGeloescht
 	End Enum
 
 

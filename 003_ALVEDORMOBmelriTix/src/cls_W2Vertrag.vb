@@ -3,6 +3,24 @@
 ''' be converted when moving between these classes.
 ''' </summary>
 Public Class cls_W2Vertrag
+    ''' <summary>Vertragsstatus (Nummern wie beim Dienst): 1 angeboten, 3 aktiv, 4 gekündigt, 5 beendet.</summary>
+    Public Enum eStatus
+        Angeboten = 1
+        Aktiv = 3
+        Gekuendigt = 4
+        Beendet = 5
+    End Enum
+
+    ''' <summary>Kondition des Vertrags (Nummer wie beim Dienst); 0 ist der Standard.</summary>
+    Public Enum eKondition
+        Standard = 0
+    End Enum
+
+    ''' <summary>Selektion des Vertrags (Nummer wie beim Dienst); 0 ist keine.</summary>
+    Public Enum eSelekt
+        Keine = 0
+    End Enum
+
     Public Id As Integer = -1
     Public VertragsNr As String = ""
     Public fkAnlagenNr As String = ""

@@ -20,7 +20,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("https://www.mobile-services.example/MobService2.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/MobService2.asmx")>  _
         Public ReadOnly Property melriTix_de_velvoro_mob_MobService() As String
             Get
                 Return CType(Me("melriTix_de_velvoro_mob_MobService"),String)
@@ -30,20 +30,20 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://192.168.0.80:8088/alvedor_dataservice/Service.asmx")>  _
-        Public ReadOnly Property melriTix_de_velvoro_localservice_Service() As String
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/alvedor_dataservice/Service.asmx")>  _
+        Public ReadOnly Property bnMOBBasis_de_velvoro_localservice_Service() As String
             Get
-                Return CType(Me("melriTix_de_velvoro_localservice_Service"),String)
+                Return CType(Me("bnMOBBasis_de_velvoro_localservice_Service"),String)
             End Get
         End Property
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("https://www.mobile-services.example/BuBoService.asmx")>  _
-        Public ReadOnly Property melriTix_de_velvoro_bubo_BuBoService() As String
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/BuBoService.asmx")>  _
+        Public ReadOnly Property bnMOBBasis_de_velvoro_bubo_BuBoService() As String
             Get
-                Return CType(Me("melriTix_de_velvoro_bubo_BuBoService"),String)
+                Return CType(Me("bnMOBBasis_de_velvoro_bubo_BuBoService"),String)
             End Get
         End Property
     End Class
