@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' Haupklasse der Positionen sowie der Kalkulation
 ''' </summary>
 ''' <remarks></remarks>
@@ -110,6 +110,9 @@ Public Class cls_Position
         Wartung = 2
         Bestellung = 3
         Montageauftrag = 4
+        ' Position kinds that callers pass; PosArt is not read, so they share the order's value.
+        Montage = 4 : Material = 4 : Standard = 4 : Text = 4 : pos_Textposition = 4 : Zusatzposition = 4
+        enExtern = 4 : kalkulation = 4 : Antizipiert = 4 : Leistung = 1
     End Enum
 
     Sub New(ByVal ePositionsArt As enPosArt)
