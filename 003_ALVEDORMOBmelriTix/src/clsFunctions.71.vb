@@ -1,4 +1,4 @@
-Partial Public Class clsFunctions
+﻿Partial Public Class clsFunctions
 
     'Dateinamenkonstanten für die MS-Access-Datanbanken
 
@@ -689,7 +689,7 @@ Partial Public Class clsFunctions
         Dim bReturn As Boolean = True
         Try
             Dim sSourceDatabase As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & SourceFilename
-            Dim objJetEngine As Object = Activator.CreateInstance(Type.GetTypeFromProgID("JRO.JetEngine"))
+            Dim objJetEngine As Object = Activator.CreateInstance(Type.GetType("JRO.JetEngine"))
             ' The compacted copy is written next to the source as "<source>.tmp".
             Dim objJetParameters() As Object = New Object() {sSourceDatabase, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & SourceFilename & ".tmp ;Jet OLEDB:Engine Type=5"}
             objJetEngine.[GetType]().InvokeMember("CompactDatabase", Reflection.BindingFlags.InvokeMethod, Nothing, objJetEngine, objJetParameters)
@@ -702,7 +702,7 @@ Partial Public Class clsFunctions
             Dim strNewDBSave As String = SourceFilename & Now.ToString("HHmmss") & ".konv"
             IO.File.Move(SourceFilename, strNewDBSave)
             IO.File.Move(SourceFilename & ".tmp", NewFilename)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(objJetEngine)
+            If System.Runtime.InteropServices.Marshal.IsComObject(objJetEngine) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objJetEngine)
             objJetEngine = Nothing
 
             ' The backup is deleted only once the new file exists. A failed delete is ignored and

@@ -61,7 +61,8 @@
     Public Sub SetInfoText(ByVal sInfoText As String)
 
         ' BeginInvoke needs the form's window handle, so wait until the thread runs and the form
-        ' is visible. bClosing ends the wait if the form closes first.
+        ' is visible with its handle (Mono sets Visible before it creates the handle). bClosing ends
+        ' the wait if the form closes first.
         If bClosing Then Return
         While oThread.ThreadState <> Threading.ThreadState.Running
             If bClosing Then
@@ -69,7 +70,7 @@
             End If
         End While
         If Not oSplashScreen Is Nothing Then
-            While Not oSplashScreen.Visible
+            While Not (oSplashScreen.Visible AndAlso oSplashScreen.IsHandleCreated)
                 If bClosing Then
                     Return
                 End If

@@ -1,0 +1,85 @@
+-- Schema of ARTMOB01A.mdx (was a Jet/Access file), made into an SQLite file by Databases.targets.
+-- Tables and columns as the code uses them; Jet type names (TEXT(n), LONGTEXT = memo, YESNO, DATETIME,
+-- DOUBLE, CURRENCY) so that the OleDb stand-in hands out Jet's types.
+-- Template of a catalogue's article file (PfadA); every catalogue query goes to this file.
+PRAGMA journal_mode=WAL;
+
+CREATE TABLE ARTSATZA (
+  AlternativNr TEXT(255),
+  AltNrKurzel TEXT(255),
+  AnbindNr TEXT(255),
+  Artikelnummer TEXT(255),
+  Bereich TEXT(255),
+  Dimensionstext TEXT(255),
+  EANNr TEXT(255),
+  Hauptwarengruppe TEXT(255),
+  HerstKurzel TEXT(255),
+  HerstNummer TEXT(255),
+  HerstType TEXT(255),
+  IXAlternativNr TEXT(255),
+  IXEAN_Nr TEXT(255),
+  IXHauptwarengruppe TEXT(255),
+  IXHerstNummer TEXT(255),
+  IXHerstType TEXT(255),
+  IXKatalogseite TEXT(255),
+  IXMatchcode TEXT(255),
+  KalkEinheit TEXT(255),
+  KalkUmrFakt TEXT(255),
+  Katalogseite TEXT(255),
+  Kurztext1 TEXT(255),
+  Kurztext2 TEXT(255),
+  LangtextNr TEXT(255),
+  Matchcode TEXT(255),
+  Mengeneinheit TEXT(255),
+  RevKurzel TEXT(255),
+  RevNummer TEXT(255),
+  Schluessel TEXT(255),
+  TextKz TEXT(255),
+  VerpMenge INTEGER,
+  Warengruppe TEXT(255)
+);
+
+CREATE TABLE ARTSATZB (
+  AbhDat DATETIME,
+  AbhNr TEXT(255),
+  AendDatum DATETIME,
+  BruttoPreis DOUBLE,
+  DemontZt DOUBLE,
+  GueltigBrutto DOUBLE,
+  GueltigDatum DATETIME,
+  GueltigNetto DOUBLE,
+  Kostenart INTEGER,
+  LadenVK DOUBLE,
+  LagerMk INTEGER,
+  LoeschDat DATETIME,
+  LoeschMk INTEGER,
+  MontageZt DOUBLE,
+  Mwst INTEGER,
+  NettoPreis CURRENCY,
+  Preiseinheit INTEGER,
+  Preiskennzeichen INTEGER,
+  Pruffeld TEXT(255),
+  Rabatt DOUBLE,
+  Rabattgruppe TEXT(255),
+  RichtPr DOUBLE,
+  Schluessel TEXT(255),
+  SonderPreis TEXT(255),
+  StreckenPr DOUBLE,
+  VAufruf TEXT(255),
+  VkPreis1 DOUBLE,
+  VkPreis2 DOUBLE,
+  VkPreis3 DOUBLE,
+  VkPreisDemontage DOUBLE,
+  VkPreisMontage DOUBLE,
+  VkPreisWerkstatt DOUBLE,
+  VkZubehor DOUBLE,
+  WerkstattZt DOUBLE,
+  ZeitKz INTEGER,
+  ZubehorPreis DOUBLE,
+  ZuschlagSatz TEXT(255)
+);
+
+CREATE TABLE LANGTEXT (
+  Langtext TEXT(255),
+  LangtextNr TEXT(255)
+);

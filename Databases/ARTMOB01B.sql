@@ -1,0 +1,45 @@
+-- Schema of ARTMOB01B.mdx (was a Jet/Access file), made into an SQLite file by Databases.targets.
+-- Tables and columns as the code uses them; Jet type names (TEXT(n), LONGTEXT = memo, YESNO, DATETIME,
+-- DOUBLE, CURRENCY) so that the OleDb stand-in hands out Jet's types.
+-- Template of a catalogue's price file (PfadB); the code only copies it.
+PRAGMA journal_mode=WAL;
+
+CREATE TABLE ARTSATZB (
+  AbhDat DATETIME,
+  AbhNr TEXT(255),
+  AendDatum DATETIME,
+  BruttoPreis DOUBLE,
+  DemontZt DOUBLE,
+  GueltigBrutto DOUBLE,
+  GueltigDatum DATETIME,
+  GueltigNetto DOUBLE,
+  Kostenart INTEGER,
+  LadenVK DOUBLE,
+  LagerMk INTEGER,
+  LoeschDat DATETIME,
+  LoeschMk INTEGER,
+  MontageZt DOUBLE,
+  Mwst INTEGER,
+  NettoPreis CURRENCY,
+  Preiseinheit INTEGER,
+  Preiskennzeichen INTEGER,
+  Pruffeld TEXT(255),
+  Rabatt DOUBLE,
+  Rabattgruppe TEXT(255),
+  RichtPr DOUBLE,
+  Schluessel TEXT(255),
+  SonderPreis TEXT(255),
+  StreckenPr DOUBLE,
+  VAufruf TEXT(255),
+  VkPreis1 DOUBLE,
+  VkPreis2 DOUBLE,
+  VkPreis3 DOUBLE,
+  VkPreisDemontage DOUBLE,
+  VkPreisMontage DOUBLE,
+  VkPreisWerkstatt DOUBLE,
+  VkZubehor DOUBLE,
+  WerkstattZt DOUBLE,
+  ZeitKz INTEGER,
+  ZubehorPreis DOUBLE,
+  ZuschlagSatz TEXT(255)
+);
