@@ -180,10 +180,10 @@ namespace AxSelveVan {
         }
 
         /// <summary>
-        /// After the handlers run, e.continue is copied into the out parameter, so if no handler
+        /// After the handlers run, e.continue is copied into the ref parameter, so if no handler
         /// sets it the device receives false.
         /// </summary>
-        public virtual void OnCheckDialogTerminate(int dialogHandle, int lParam, out bool @continue)
+        public virtual void OnCheckDialogTerminate(int dialogHandle, int lParam, ref bool @continue)
         {
             IPriraVoSignatureDeviceEvents_OnCheckDialogTerminateEvent e = new IPriraVoSignatureDeviceEvents_OnCheckDialogTerminateEvent(dialogHandle, lParam);
             parent.RaiseOnOnCheckDialogTerminate(parent, e);

@@ -86,7 +86,7 @@ Public Class bnNETUnitInput
     ''' </summary>
     Private oUnits As New Dictionary(Of String, T_Unit) ' key ist einheit
 
-    Public Function Init(ByVal sAppPath As String, ByVal sLoginInfo As String, ByVal bEigeneGrundDaten As Boolean) As Boolean
+    Public Function Init(ByVal sAppPath As String, ByVal sLoginInfo As String, ByVal bEigeneGrundDaten As Boolean) As Boolean Implements clsBnNETInit.IBnInit.Init
         Dim sParam As String = ""
         Init = Init(sAppPath, sLoginInfo, bEigeneGrundDaten, sParam)
     End Function
@@ -95,7 +95,7 @@ Public Class bnNETUnitInput
         Return Init(New clsBnNETInit(sAppPath, sLoginInfo, bEigeneGrundDaten, sParam), sParam)
     End Function
 
-    Public Function Init(ByVal oInit As clsBnNETInit) As Boolean
+    Public Function Init(ByVal oInit As clsBnNETInit) As Boolean Implements clsBnNETInit.IBnInit.Init
         Dim sParam As String = ""
         Init = Init(oInit, sParam)
     End Function
@@ -104,7 +104,7 @@ Public Class bnNETUnitInput
     ''' All Init overloads end here. sParam is passed ByRef so clsBnNETInit can hand a value back to
     ''' the caller.
     ''' </summary>
-    Public Function Init(ByVal oInit As clsBnNETInit, ByRef sParam As String) As Boolean
+    Public Function Init(ByVal oInit As clsBnNETInit, ByRef sParam As String) As Boolean Implements clsBnNETInit.IBnInit.Init
         m_oInit = oInit
         m_sParam = sParam
 

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmUnits
-    Inherits ALVEDOR.Basics.Controls.bnNETForm.clsBnNETForm
+    Inherits ALVEDOR.Common.Controls.bnNETForm.clsBnNETForm
 
     'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -28,7 +28,7 @@ Partial Class frmUnits
         Me.txtEinheiten = New System.Windows.Forms.TextBox
         Me.lblNachkommaStellen = New System.Windows.Forms.Label
         Me.C1neNachkommaStellen = New C1.Win.C1Input.C1NumericEdit
-        Me.btnClose = New ALVEDOR.Basics.Controls.bnNETButton.clsBnNETButton
+        Me.btnClose = New ALVEDOR.Common.Controls.bnNETButton.clsBnNETButton
         CType(Me.C1fgEinheiten, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.C1neNachkommaStellen, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -96,11 +96,11 @@ Partial Class frmUnits
         'btnClose
         '
         Me.btnClose.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnClose.Appearance = ALVEDOR.Basics.Controls.bnNETButton.clsBnNETButton.enuAppearance.AppearanceStandard
+        Me.btnClose.Appearance = ALVEDOR.Common.Controls.bnNETButton.clsBnNETButton.enuAppearance.AppearanceStandard
         Me.btnClose.BackColor = System.Drawing.SystemColors.Control
-        Me.btnClose.ixviLinStyle = ALVEDOR.Basics.Controls.bnNETButton.clsBnNETButton.enuIxviLinStyle.WinStyleVista
+        Me.btnClose.ixviLinStyle = ALVEDOR.Common.Controls.bnNETButton.clsBnNETButton.enuIxviLinStyle.WinStyleVista
         Me.btnClose.CausesValidation = False
-        Me.btnClose.ColorSchema = ALVEDOR.Basics.Controls.bnNETButton.clsBnNETButton.enuColorSchema.ColorSchemaStandard
+        Me.btnClose.ColorSchema = ALVEDOR.Common.Controls.bnNETButton.clsBnNETButton.enuColorSchema.ColorSchemaStandard
         Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnClose.Image = CType(resources.GetObject("btnClose.Image"), System.Drawing.Bitmap)
         Me.btnClose.ImageDisabled = CType(resources.GetObject("btnClose.ImageDisabled"), System.Drawing.Bitmap)
@@ -113,7 +113,7 @@ Partial Class frmUnits
         Me.btnClose.MinimumSize = New System.Drawing.Size(113, 29)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(113, 29)
-        Me.btnClose.StandardButton = ALVEDOR.Basics.Controls.bnNETButton.clsBnNETButton.enuStandardButton.StandardButtonClose
+        Me.btnClose.StandardButton = ALVEDOR.Common.Controls.bnNETButton.clsBnNETButton.enuStandardButton.StandardButtonClose
         Me.btnClose.TabIndex = 10
         Me.btnClose.Text = "Schli&eßen"
         Me.btnClose.Value = False
@@ -155,5 +155,5 @@ Partial Class frmUnits
     Friend WithEvents txtEinheiten As System.Windows.Forms.TextBox
     Friend WithEvents lblNachkommaStellen As System.Windows.Forms.Label
     Friend WithEvents C1neNachkommaStellen As C1.Win.C1Input.C1NumericEdit
-    Friend WithEvents btnClose As ALVEDOR.Basics.Controls.bnNETButton.clsBnNETButton
+    Friend WithEvents btnClose As ALVEDOR.Common.Controls.bnNETButton.clsBnNETButton
 End Class

@@ -5,7 +5,7 @@ Imports C1.Win.C1FlexGrid
 ''' stays open between events.
 ''' </summary>
 Friend Class frmUnits
-    Inherits ALVEDOR.Basics.Controls.bnNETForm.clsBnNETForm
+    Inherits ALVEDOR.Common.Controls.bnNETForm.clsBnNETForm
 
     ''' <summary>
     ''' This must be set before the form loads, because Load and both Leave handlers use its

@@ -17,7 +17,7 @@ Public Class clsFilePath
 
     Public Function Init(ByVal sAppPath As String, _
                          ByVal sLoginInfo As String, _
-                         ByVal bEigeneGrundDaten As Boolean) As Boolean
+                         ByVal bEigeneGrundDaten As Boolean) As Boolean Implements ALVEDOR.Common.bnNETBasis.clsBnNETInit.IBnInit.Init
 
         Return Init(sAppPath, sLoginInfo, bEigeneGrundDaten, "")
 
@@ -26,7 +26,7 @@ Public Class clsFilePath
     Public Function Init(ByVal sAppPath As String, _
                          ByVal sLoginInfo As String, _
                          ByVal bEigeneGrundDaten As Boolean, _
-                         ByRef sParam As String) As Boolean
+                         ByRef sParam As String) As Boolean Implements ALVEDOR.Common.bnNETBasis.clsBnNETInit.IBnInit.Init
 
         ' The caller's sParam goes into the init object first. It is then overwritten by Init
         ' with the ANR/NAME string.
@@ -34,7 +34,7 @@ Public Class clsFilePath
 
     End Function
 
-    Public Function Init(ByVal oInit As clsBnNETInit) As Boolean
+    Public Function Init(ByVal oInit As clsBnNETInit) As Boolean Implements ALVEDOR.Common.bnNETBasis.clsBnNETInit.IBnInit.Init
 
         Return Init(oInit, "")
 
@@ -46,7 +46,7 @@ Public Class clsFilePath
     ''' &amp; last name.
     ''' </summary>
     Public Function Init(ByVal oInit As clsBnNETInit, _
-                         ByRef sParam As String) As Boolean
+                         ByRef sParam As String) As Boolean Implements ALVEDOR.Common.bnNETBasis.clsBnNETInit.IBnInit.Init
 
         m_oInit = oInit
         m_sParam = sParam
@@ -240,17 +240,17 @@ Public Class clsFilePath
 
     ''' <summary>
     ''' This layout must match the file byte for byte. Changing a size or the field order shifts
-    ''' every record.
+    ''' every record. The fields are Public because Mono's FileGet and Len see public fields only.
     ''' </summary>
     Private Structure dbDatenFromFile
         '150-Bytestring – Pfad der Datenbank.
-        <VBFixedString(150)> Friend DbPfad As String
+        <VBFixedString(150)> Public DbPfad As String
         '100-Bytestring (vorerst noch ungenutzt) – zukünftig soll hier der Pfadname zur Datenbank mit lokal gespeicherten Log-In-Daten gespeichert werden.
-        <VBFixedString(100)> Friend dbZugriff As String
+        <VBFixedString(100)> Public dbZugriff As String
         '50-Bytestring (vorerst noch ungenutzt) – für spätere Reserven.
-        <VBFixedString(50)> Friend Reserve As String
+        <VBFixedString(50)> Public Reserve As String
         '1-Bytestring (vorerst noch ungenutzt) – "N" bedeutet, dass dieser Datensatz bereits bei der Einführung von BauNetz2002 (MK) ausgetauscht wurde.
-        <VBFixedString(1)> Friend newMK As String
+        <VBFixedString(1)> Public newMK As String
     End Structure
 
 End Class

@@ -9,17 +9,20 @@ Partial Public Class clsBnNETButton
         Blau
         OlivGrün
         Silber
+        ColorSchemaStandard = System
     End Enum
 
     Public Enum enuAppearance As Long
         Normal
         StateButton
         DropDownButton
+        AppearanceStandard = Normal
     End Enum
 
     Public Enum enuIxviLinStyle
         ALVEDOR
         Solteria
+        WinStyleVista = ALVEDOR
     End Enum
 
     Private Enum enuStates
@@ -59,6 +62,7 @@ Partial Public Class clsBnNETButton
         TapiRund
         TapiRundBig
         HalbeBreite
+        StandardButtonClose = Schließen
     End Enum
 
 #End Region

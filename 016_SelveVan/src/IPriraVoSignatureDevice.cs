@@ -12,12 +12,46 @@ namespace SelveVan
     public interface IPriraVoSignatureDevice
     {
         /// <summary>
+        /// The control's properties, which AxPriraVoSignatureDevice reads and writes.
+        /// </summary>
+        [DispId(1)] bool Visible { get; set; }
+        [DispId(2)] bool AutoScroll { get; set; }
+        [DispId(3)] bool AutoSize { get; set; }
+        [DispId(4)] TxActiveFormBorderStyle AxBorderStyle { get; set; }
+        [DispId(-518)] string Caption { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(-501)] [ComAliasName("stdole.OLE_COLOR")] uint Color { get; set; }
+        [DispId(5)] bool KeyPreview { get; set; }
+        [DispId(6)] int PixelsPerInch { get; set; }
+        [DispId(7)] TxPrintScale PrintScale { get; set; }
+        [DispId(8)] bool Scaled { get; set; }
+        [DispId(9)] bool Active { get; }
+        [DispId(10)] bool DropTarget { get; set; }
+        [DispId(11)] string HelpFile { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(12)] bool DoubleBuffered { get; set; }
+        [DispId(13)] bool AlignDisabled { get; }
+        [DispId(14)] int VisibleDockClientCount { get; }
+        [DispId(-514)] bool Enabled { get; set; }
+        [DispId(15)] short Cursor { get; set; }
+        [DispId(16)] TxHelpType HelpType { get; set; }
+        [DispId(17)] string HelpKeyword { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+        [DispId(39)] bool DrawRectangle { get; set; }
+        [DispId(40)] bool DrawHand { get; set; }
+        [DispId(46)] bool SensorIsTouched { get; }
+        [DispId(0xdb)] string Padsettings { [return: MarshalAs(UnmanagedType.BStr)] get; }
+        [DispId(0xdc)] string FirstPad { [return: MarshalAs(UnmanagedType.BStr)] get; }
+        [DispId(0xdd)] string NextPad { [return: MarshalAs(UnmanagedType.BStr)] get; }
+        [DispId(0xde)] string Biodata { [return: MarshalAs(UnmanagedType.BStr)] get; }
+        [DispId(0xdf)] string UID_DialogVariableValue { [return: MarshalAs(UnmanagedType.BStr)] get; }
+        [DispId(0xe0)] int UID_DialogVariableID { get; }
+        [DispId(0xe1)] int UID_StateVariableID { get; }
+        [DispId(0xe2)] int UID_StateID { get; }
+        /// <summary>
         /// DispId -512 is the standard stock Font property. The three members below share it
         /// because they are the property get, put and put-by-reference accessors of one property.
         /// </summary>
         [DispId(-512)]
         [return: MarshalAs(UnmanagedType.Interface), ComAliasName("stdole.IFontDisp")]
-        stdole.IFontDisp get_Font();
+        stdole.IFontDisp Font { get; }
         /// <summary>
         /// The value-assignment accessor passes the font interface by value.
         /// </summary>

@@ -1,0 +1,3 @@
+' CheckSQL and clsBnRecordset are Friend; the example program and the tests reach them from outside.
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("bnNETBeispiel")>
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("bribeLix.Tests")>
