@@ -39,7 +39,7 @@ Public Class clsWartungOnline
 
 #Region "Methoden - Öffentlich"
 
-    Public Function init(ByRef myObjSettings As ALVEDOR.MOB.melriTix.clsSettings, ByRef myObjConnector As ALVEDOR.MOB.melriTix.clsConnector) As Boolean
+    Public Function init(ByRef myObjSettings As ALVEDOR.MOB.melriTix.clsSettings, ByRef myObjConnector As ALVEDOR.MOB.melriTix.clsConnector) As Boolean Implements ALVEDOR.MOB.melriTix.intMOB.init
 
         Dim bentryfound As Boolean = True
 

@@ -469,9 +469,9 @@ Partial Public Class ctrlWartungOffline
                     ' Montage rows stay read-only in dark green. Any other origin keeps the grid's
                     ' default editing.
                     Select Case aktDaten.Herkunftstyp
-                        Case cls_WartungMessdaten.eHerkunftstyp.Wartung
+                        Case cls_WartungMessdaten.eHerkunftstyp.Bestand_Hauptsystem
                             aktRow.AllowEditing = False
-                        Case cls_WartungMessdaten.eHerkunftstyp.Montage
+                        Case cls_WartungMessdaten.eHerkunftstyp.INSERT_MobMonteur
                             If aktDaten.Montageauftragsnummer = Montageauftragsnummer Then
                                 aktRow.AllowEditing = True
                                 aktRow.StyleNew.ForeColor = Color.Blue
@@ -496,9 +496,9 @@ Partial Public Class ctrlWartungOffline
                     Grid_Messdaten_Bestehende.SetData(i, "Datum", aktDaten.Datum, False)
                     ' Origin is stored as 1 for Wartung and 2 for Montage. Any other origin leaves
                     ' the cell empty.
-                    If aktDaten.Herkunftstyp = cls_WartungMessdaten.eHerkunftstyp.Wartung Then
+                    If aktDaten.Herkunftstyp = cls_WartungMessdaten.eHerkunftstyp.Bestand_Hauptsystem Then
                         Grid_Messdaten_Bestehende.SetData(i, "Herkunft", 1, False)
-                    ElseIf aktDaten.Herkunftstyp = cls_WartungMessdaten.eHerkunftstyp.Montage Then
+                    ElseIf aktDaten.Herkunftstyp = cls_WartungMessdaten.eHerkunftstyp.INSERT_MobMonteur Then
                         Grid_Messdaten_Bestehende.SetData(i, "Herkunft", 2, False)
                     End If
                     Grid_Messdaten_Bestehende.SetData(i, "Montageauftragsnummer", aktDaten.Montageauftragsnummer, False)

@@ -299,13 +299,13 @@ Partial Public Class ctrlWartungOffline
             xRowDat.Height = 1.3 * Grid_Gerätedaten_Bestehende.Rows.DefaultSize
             'header = zellen in zeile übertragen
             Select Case oGer.Herkunftstyp
-                Case cls_WartungGerät.eHerkunftstyp.Anlage
+                Case cls_WartungGerät.eHerkunftstyp.Bestand_Hauptsystem
                     If objSettings.GetRight(clsSettings.BenutzerRecht.WartungOnline_Geraetedaten) < 2 Then
                         xRowDat.AllowEditing = False
                     Else
                         xRowDat.AllowEditing = True
                     End If
-                Case cls_WartungGerät.eHerkunftstyp.Änderung_Insert
+                Case cls_WartungGerät.eHerkunftstyp.INSERT_MobMonteur
                     If oGer.Montageauftragsnummer = Montageauftragsnummer Then
                         xRowDat.AllowEditing = True
                         xRowDat.StyleNew.ForeColor = Color.Blue
@@ -313,7 +313,7 @@ Partial Public Class ctrlWartungOffline
                         xRowDat.AllowEditing = False
                         xRowDat.StyleNew.ForeColor = Color.DarkGreen
                     End If
-                Case cls_WartungGerät.eHerkunftstyp.Änderung_Update
+                Case cls_WartungGerät.eHerkunftstyp.UPDATE_MobMonteur
                     If oGer.Montageauftragsnummer = Montageauftragsnummer Then
                         xRowDat.AllowEditing = True
                         xRowDat.StyleNew.ForeColor = Color.DarkRed
@@ -336,11 +336,11 @@ Partial Public Class ctrlWartungOffline
             Grid_Gerätedaten_Bestehende.SetData(i, "AnlagenNr", oGer.AnlagenNr, False)
             ' The codes are 1 for equipment, 2 for insert and 3 for update. AfterAddRow writes 2
             ' directly, so keep both places in step.
-            If oGer.Herkunftstyp = cls_WartungGerät.eHerkunftstyp.Anlage Then
+            If oGer.Herkunftstyp = cls_WartungGerät.eHerkunftstyp.Bestand_Hauptsystem Then
                 Grid_Gerätedaten_Bestehende.SetData(i, "Herkunft", 1, False)
-            ElseIf oGer.Herkunftstyp = cls_WartungGerät.eHerkunftstyp.Änderung_Insert Then
+            ElseIf oGer.Herkunftstyp = cls_WartungGerät.eHerkunftstyp.INSERT_MobMonteur Then
                 Grid_Gerätedaten_Bestehende.SetData(i, "Herkunft", 2, False)
-            ElseIf oGer.Herkunftstyp = cls_WartungGerät.eHerkunftstyp.Änderung_Update Then
+            ElseIf oGer.Herkunftstyp = cls_WartungGerät.eHerkunftstyp.UPDATE_MobMonteur Then
                 Grid_Gerätedaten_Bestehende.SetData(i, "Herkunft", 3, False)
             End If
 
@@ -370,7 +370,7 @@ Partial Public Class ctrlWartungOffline
                     Dim oEbene As cls_WartungGeräteEbene = myWartungGeräteEbenen_getEbeneNr(iEbene)
                     ' A level number of -1 means no level with this number was found.
                     If oEbene.Ebene > -1 Then
-                        Dim oNeuesGeraet As New cls_WartungGerät(cls_WartungGerät.eHerkunftstyp.Änderung_Insert)
+                        Dim oNeuesGeraet As New cls_WartungGerät(cls_WartungGerät.eHerkunftstyp.INSERT_MobMonteur)
                         oNeuesGeraet.AnlagenNr = myWartungsanlage.AnlagenNr
                         oNeuesGeraet.Ebene = iEbene
                         oNeuesGeraet.SortIndex = myWartungGeräte_getNextSortIndex()

@@ -35,7 +35,7 @@ Partial Public Class ctrlWartungOffline
                         If tmpGE.Ebene > -1 Then
                             If Grid_Gerätedaten_Bestehende.GetData(e.Row, "Herkunft").ToString = "1" Then
                                 'Ausgangs-Gerät suchen
-                                Dim mySrcGerät As cls_WartungGerät = myWartungGeräte_getGerätByIdAndHerkunft(lRowGer, cls_WartungGerät.eHerkunftstyp.eOFFLINE)
+                                Dim mySrcGerät As cls_WartungGerät = myWartungGeräte_getGerätByIdAndHerkunft(lRowGer, cls_WartungGerät.eHerkunftstyp.Bestand_Hauptsystem)
                                 If Not mySrcGerät Is Nothing Then
                                     ' Cell values must be copied into the device before the
                                     ' database call, or the old values would be written.
@@ -77,7 +77,7 @@ Partial Public Class ctrlWartungOffline
                                     MessageBox.Show("Die veränderte Datenzeile kann in den Gerätedaten nicht gefunden werden !")
                                 End If
                             ElseIf Grid_Gerätedaten_Bestehende.GetData(e.Row, "Herkunft").ToString = "2" Then
-                                Dim mySrcGerät As cls_WartungGerät = myWartungGeräte_getGerätByIdAndHerkunft(lRowGer, cls_WartungGerät.eHerkunftstyp.eDIREKT)
+                                Dim mySrcGerät As cls_WartungGerät = myWartungGeräte_getGerätByIdAndHerkunft(lRowGer, cls_WartungGerät.eHerkunftstyp.INSERT_MobMonteur)
                                 If Not mySrcGerät Is Nothing Then
                                     Grid_Gerätedaten_Bestehende_AfterEdit_setGerät(tmpGE, mySrcGerät, e.Row)
                                     If clsFunctions.updateWartGeräteINSERT(myWartungsanlage.AnlagenNr, mySrcGerät) Then
@@ -99,7 +99,7 @@ Partial Public Class ctrlWartungOffline
                                 End If
                             ElseIf Grid_Gerätedaten_Bestehende.GetData(e.Row, "Herkunft").ToString = "3" Then
                                 'Update-Quelle suchen
-                                Dim mySrcGerät As cls_WartungGerät = myWartungGeräte_getGerätByIdAndHerkunft(lRowGer, cls_WartungGerät.eHerkunftstyp.eUPDATE)
+                                Dim mySrcGerät As cls_WartungGerät = myWartungGeräte_getGerätByIdAndHerkunft(lRowGer, cls_WartungGerät.eHerkunftstyp.UPDATE_MobMonteur)
                                 If Not mySrcGerät Is Nothing Then
                                     Grid_Gerätedaten_Bestehende_AfterEdit_setGerät(tmpGE, mySrcGerät, e.Row)
                                     If clsFunctions.updateWartGeräteUPDATE(myWartungsanlage.AnlagenNr, mySrcGerät, objSettings.ALVEDORUserID) Then

@@ -48,7 +48,7 @@ Partial Public Class ctrlWartungOffline
                                             Case "1" 'Aus Anlage. Löschen der Zeile erfolgt via "DELETE" in der Struktur
                                                 Dim tmpID As Integer = -1
                                                 If Integer.TryParse(CStr(Grid_Gerätedaten_Bestehende.GetData(Grid_Gerätedaten_Bestehende.RowSel, "idWartGeraete")), tmpID) Then
-                                                    Dim tmpGerät As cls_WartungGerät = myWartungGeräte_getGerätByIdAndHerkunft(tmpID, cls_WartungGerät.eHerkunftstyp.Anlage)
+                                                    Dim tmpGerät As cls_WartungGerät = myWartungGeräte_getGerätByIdAndHerkunft(tmpID, cls_WartungGerät.eHerkunftstyp.Bestand_Hauptsystem)
                                                     If Not tmpGerät Is Nothing Then
                                                         ' The row is not removed but replaced by a
                                                         ' "|DELETE|" marker stamped with the current order
@@ -105,7 +105,7 @@ Partial Public Class ctrlWartungOffline
                                                 Else
                                                     Dim tmpID As Integer = -1
                                                     If Integer.TryParse(CStr(Grid_Gerätedaten_Bestehende.GetData(Grid_Gerätedaten_Bestehende.RowSel, "idWartGeraete")), tmpID) Then
-                                                        Dim tmpGerät As cls_WartungGerät = myWartungGeräte_getGerätByIdAndHerkunft(tmpID, cls_WartungGerät.eHerkunftstyp.Gezogene_Umbauliste)
+                                                        Dim tmpGerät As cls_WartungGerät = myWartungGeräte_getGerätByIdAndHerkunft(tmpID, cls_WartungGerät.eHerkunftstyp.UPDATE_MobMonteur)
                                                         If Not tmpGerät Is Nothing Then
                                                             tmpGerät.Geraetedaten = "|DELETE|"
                                                             tmpGerät.Montageauftragsnummer = Me.Montageauftragsnummer
@@ -177,7 +177,7 @@ Partial Public Class ctrlWartungOffline
         ' Only the first measurement level is used. The caller checks that at least one level
         ' exists before adding a row.
         Dim tmpMDEbene As cls_WartungMessdatenEbene = myWartungMessdatenEbenen.Item(0)
-        Dim tmpMDaten As New cls_WartungMessdaten(cls_WartungMessdaten.eHerkunftstyp.Original_aus_Montageauftrag)
+        Dim tmpMDaten As New cls_WartungMessdaten(cls_WartungMessdaten.eHerkunftstyp.INSERT_MobMonteur)
         tmpMDaten.AnlagenNr = myWartungsanlage.AnlagenNr
         tmpMDaten.Datum = Date.Today
         tmpMDaten.Montageauftragsnummer = Montageauftragsnummer

@@ -126,7 +126,7 @@ Partial Public Class ctrlWartungV2Offline
                     ' inserted.
                     If Not einfügeArtDaten Is Nothing Then
                         'Jetzt neue Zeile in der Messdatenliste erstellen
-                        Dim neueMessdaten As New cls_W2Messdaten(cls_W2Messdaten.eHerkunftstyp.lokal)
+                        Dim neueMessdaten As New cls_W2Messdaten(cls_W2Messdaten.eHerkunftstyp.INSERT_MobMonteur)
                         ' This GUID becomes the row's WMGuid, the key the delete-row command uses
                         ' to remove exactly this entry.
                         neueMessdaten._INSERTGuid = System.Guid.NewGuid.ToString

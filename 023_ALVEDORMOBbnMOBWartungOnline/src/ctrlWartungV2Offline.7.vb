@@ -8,13 +8,13 @@ Partial Public Class ctrlWartungV2Offline
         Dim selGE As cls_W2GeraeteEbene = getGeräteEbeneSelected()
         ' An id of -1 stands for "nothing selected" when the list is reloaded.
         If selGE Is Nothing Then
-            selGE = New cls_W2GeraeteEbene
+            selGE = New cls_W2GeraeteEbene(cls_W2GeraeteEbene.eHerkunftstyp.Bestand_Hauptsystem)
             selGE.Id = -1
         End If
 
         Dim selGG As cls_W2GeraeteGruppe = getGeräteGruppeSelected()
         If selGG Is Nothing Then
-            selGG = New cls_W2GeraeteGruppe
+            selGG = New cls_W2GeraeteGruppe(cls_W2GeraeteGruppe.eHerkunftstyp.Bestand_Hauptsystem)
             selGG.Id = -1
             selGG.fkEbeneId = selGE.Id
         End If
