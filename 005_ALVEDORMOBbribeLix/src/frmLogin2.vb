@@ -43,7 +43,8 @@ Friend Class frmLogin2
 
         ' Anmeldung gegen den Server prüfen
         If frmEinst.do_EinstAbrufen(tb_Benutzername.Text, _
-                                    tb_Passwort.Text, False, "", False, "") Then
+                                    tb_Passwort.Text, objSettings.OverrideDefaultMobServiceURI, objSettings.MobServiceURI, _
+                                    objSettings.OverrideDefaultMobAutoLoginURI, objSettings.MobAutoLoginURI) Then
 
             ' Login OK
             objSettings = frmEinst.objSettings
