@@ -13,7 +13,7 @@ Public Class clsArtAuswahl
     ''' <summary>
     ''' Always returns True and only stores the two references.
     ''' </summary>
-    Public Function init(ByRef myObjSettings As clsSettings, ByRef myObjConnector As clsConnector) As Boolean
+    Public Function init(ByRef myObjSettings As clsSettings, ByRef myObjConnector As clsConnector) As Boolean Implements intMOB.init
         Dim blnreturn As Boolean = True
 
         objSettings = myObjSettings

@@ -94,7 +94,7 @@ Public Class frmArtLagerbestandsabfrage
                 Dim AnzLaeger As Integer = 0
 
                 If Me.myMobLagerbestandsinfos IsNot Nothing Then
-                    Dim MobLagerQualifikation() As cls_LagerArtikelQuantifikation = Nothing
+                    Dim MobLagerQualifikation() As de.velvoro.mob.cls_LagerArtikelQuantifikation = Nothing
                     For Each mlbi As MOBLagerbestandsinfo In Me.myMobLagerbestandsinfos
                         ' Matching ignores case and adds up every matching entry. For example, two
                         ' places holding 5 and 7.5 give Lagermenge 12.5 and AnzLaeger 2.
@@ -102,7 +102,7 @@ Public Class frmArtLagerbestandsabfrage
                             If mlbi.LagerArtikelBeständeItems IsNot Nothing Then
                                 MobLagerQualifikation = mlbi.LagerArtikelBeständeItems
 
-                                For Each bestand As cls_LagerArtikelQuantifikation In MobLagerQualifikation
+                                For Each bestand As de.velvoro.mob.cls_LagerArtikelQuantifikation In MobLagerQualifikation
                                     Menge += bestand.LagerBestand
                                     AnzLaeger += 1
                                 Next
@@ -154,21 +154,21 @@ Public Class frmArtLagerbestandsabfrage
             Dim AnzLaeger As Integer = 0
 
             If Me.myMobLagerbestandsinfos IsNot Nothing Then
-                Dim MobLagerQualifikation() As cls_LagerArtikelQuantifikation = Nothing
+                Dim MobLagerQualifikation() As de.velvoro.mob.cls_LagerArtikelQuantifikation = Nothing
                 For Each mlbi As MOBLagerbestandsinfo In Me.myMobLagerbestandsinfos
                     If mlbi.ArtikelnummerKey.ToUpper = ArtNr.ToUpper Then
                         MobLagerQualifikation = mlbi.LagerArtikelBeständeItems
 
                         Dim RowIdx As Integer = 1
                         If MobLagerQualifikation IsNot Nothing Then
-                            For Each MobEigenartikelbestand As cls_LagerArtikelQuantifikation In MobLagerQualifikation
+                            For Each MobEigenartikelbestand As de.velvoro.mob.cls_LagerArtikelQuantifikation In MobLagerQualifikation
                                 Dim MyRow As C1.Win.C1FlexGrid.Row = Me.Grid_Lagerorte.Rows.Add()
                                 Menge += MobEigenartikelbestand.LagerBestand
                                 AnzLaeger += 1
 
                                 Me.Grid_Lagerorte.SetData(RowIdx, "Lagermenge", MobEigenartikelbestand.LagerBestand, False)
 
-                                Dim mylagerort As cls_Lagerorte = clsFunctions.getLagerort(MobEigenartikelbestand.LagerortID)
+                                Dim mylagerort As ALVEDOR.MOB.melriTix.cls_Lagerorte = clsFunctions.getLagerort(MobEigenartikelbestand.LagerortID)
                                 Dim MyLagerortsangabe As String = mylagerort.PfadKomplett
                                 Me.Grid_Lagerorte.SetData(RowIdx, "Lagerort", MyLagerortsangabe, False)
 

@@ -14,13 +14,18 @@ Public Class clsTextbausteine
         _05_IntBemerkung
         _06_NeuanlageBetreff
         _07_NeuanlageIntBemerkung
+        TextKontrolle
+        WartungBerichtFreierText
+        ' Namen, unter denen die Aufrufer dieselben Orte nennen
+        Unbekannt = _01_Ohne : ArtikelPositionsText = _02_Textposition : Auftrag_SonstArbeiten_ausgeführte_Arbeiten = _03_AusgefArbeiten
+        Auftrag_SonstArbeiten_Zusatz = _04_ArbeitErledigt : Betreff = _06_NeuanlageBetreff : Bemerkung = _07_NeuanlageIntBemerkung
     End Enum
 
     ''' <summary>
     ''' Always returns True. It must run before showTextbausteine or bringToFront, since they pass
     ''' these fields to the form.
     ''' </summary>
-    Public Function init(ByRef myObjSettings As bnMOBBasis.clsSettings, ByRef myObjConnector As bnMOBBasis.clsConnector) As Boolean
+    Public Function init(ByRef myObjSettings As bnMOBBasis.clsSettings, ByRef myObjConnector As bnMOBBasis.clsConnector) As Boolean Implements ALVEDOR.MOB.melriTix.intMOB.init
         init = True
         objSettings = myObjSettings
         objConnector = myObjConnector

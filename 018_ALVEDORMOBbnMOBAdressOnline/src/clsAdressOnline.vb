@@ -19,6 +19,7 @@ Public Class clsAdressOnline
         EinzelneAdresseUebernehmen = 0
         MehrereAdressenUebernehmen = 1
         NurAnzeigen = 2
+        Normal = EinzelneAdresseUebernehmen
     End Enum
     Private WithEvents myFrmAdressAuswahl As frmAdressAuswahl
     Public Event OnAdresseUebernommen(ByVal e As AdressAuswahlOnlineEventArgs)
@@ -37,7 +38,7 @@ Public Class clsAdressOnline
 
         Return bReturn
     End Function
-    Public Sub initForm(ByRef AufruferForm As bnMOBForm.bnMOBForm) Implements intMOB.initForm
+    Public Sub initForm(ByRef AufruferForm As bnMOBForm.bnMOBForm)
         MeBase = AufruferForm
     End Sub
 

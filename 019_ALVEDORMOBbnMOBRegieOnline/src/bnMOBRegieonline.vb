@@ -45,7 +45,7 @@ Public Class clsRegieOnline
             ' zugriff is passed by reference; its text is appended to the error message below.
             If Not objConnector.testZugriff(zugriff) Then
                 meBase.bnStatusProgress =
-                         bnMOBForm.bnMOBForm.enuStatusProgress.Start
+                         bnMOBForm.bnMOBForm.enuStatusProgress.None
                 System.Windows.Forms.Application.DoEvents()
 
                 MessageBox.Show("Der Zugriff auf den Webservice (via INET) war nicht erfolgreich." & ControlChars.NewLine _
@@ -80,7 +80,7 @@ Public Class clsRegieOnline
                     ' message.
                     loadRegieauftragOnline = False
                     meBase.bnStatusProgress =
-                                         bnMOBForm.bnMOBForm.enuStatusProgress.Start
+                                         bnMOBForm.bnMOBForm.enuStatusProgress.None
                     System.Windows.Forms.Application.DoEvents()
                     Exit Function
                 End If
@@ -88,7 +88,7 @@ Public Class clsRegieOnline
                 If Not clsFunctions.insertRegieauftrag(objNeu) Then
                     loadRegieauftragOnline = False
                     meBase.bnStatusProgress =
-                            bnMOBForm.bnMOBForm.enuStatusProgress.Start
+                            bnMOBForm.bnMOBForm.enuStatusProgress.None
                     System.Windows.Forms.Application.DoEvents()
 
                     MessageBox.Show("Der Regieauftrag konnte lokal nicht gespeichert werden. " _
@@ -101,17 +101,17 @@ Public Class clsRegieOnline
                     Exit Function
                 End If
 
-                ' Progress goes back to Start on every exit path, so the host window never stays
+                ' Progress goes back to None on every exit path, so the host window never stays
                 ' at Running.
                 meBase.bnStatusProgress =
-            bnMOBForm.bnMOBForm.enuStatusProgress.Start
+            bnMOBForm.bnMOBForm.enuStatusProgress.None
                 System.Windows.Forms.Application.DoEvents()
             Catch ex As Exception
                 ' Exceptions from the service call, the conversion or the local insert all end
                 ' here and give False.
                 loadRegieauftragOnline = False
                 meBase.bnStatusProgress =
-            bnMOBForm.bnMOBForm.enuStatusProgress.Start
+            bnMOBForm.bnMOBForm.enuStatusProgress.None
                 System.Windows.Forms.Application.DoEvents()
 
                 MessageBox.Show("Fehler beim Übertragen des Regieauftrages: " & ex.Message,

@@ -1,7 +1,7 @@
 Imports ALVEDOR.MOB.melriTix
 
 Public Class clsBrowser
-    Inherits intMOB
+    Implements intMOB
 
 
     Enum elogintarget
@@ -22,6 +22,8 @@ Public Class clsBrowser
         Bestellungen_ZuVorgang_11 = 14
         Bestellung_Detail_11 = 15
         Aktivitaetenverwaltung_ZuVorgang_12 = 16
+        ' Namen der Aufrufer: Bestellung zur Bestellnummer, Online-Ansicht zu "ART|Nr" (Vorgang, Montageauftrag, Adresse, Anlage)
+        ALVEDORSearchBestellungOrderReadByOrderReadFilial = Bestellung_Detail_11 : Waelogintarget_WAUFTRAG = Archiv_ZuVorgang_11
     End Enum
 
 
@@ -30,7 +32,7 @@ Public Class clsBrowser
 
     Public WithEvents myFrmBrowser As frmBrowser
 
-    Public Function init(ByRef myObjSettings As clsSettings, ByRef myObjConnector As clsConnector) As Boolean
+    Public Function init(ByRef myObjSettings As clsSettings, ByRef myObjConnector As clsConnector) As Boolean Implements intMOB.init
         Dim bMobInit As Boolean = True
 
         objSettings = myObjSettings

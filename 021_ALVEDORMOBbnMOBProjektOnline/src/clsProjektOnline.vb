@@ -30,6 +30,8 @@ Public Class clsProjektOnline
         EinzelnesProjektUebernehmen
         MehrereProjekteUebernehmen
         NurAnzeigen
+        ' Namen, unter denen die Aufrufer die Auswahl eines Projektes aufrufen
+        [Single] = EinzelnesProjektUebernehmen : Auto = EinzelnesProjektUebernehmen : Projekte = EinzelnesProjektUebernehmen : kein_Filter = EinzelnesProjektUebernehmen
     End Enum
 
     Public Event OnProjektUebernommen(e As ProjektAuswahlOnlineEventArgs)

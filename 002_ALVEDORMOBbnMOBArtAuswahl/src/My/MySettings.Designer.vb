@@ -47,7 +47,7 @@ Namespace My
 <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
  Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
  Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl), _
- Global.System.Configuration.DefaultSettingValueAttribute("https://webservice.vendor.example/oci/OCI_Request_7/AnwenderIndividuelleAuskuenfte.asmx")> _
+ Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/oci/OCI_Request_7/AnwenderIndividuelleAuskuenfte.asmx")> _
 Public ReadOnly Property bnMOBArtAuswahl_ws_AnwenderIndividuelleAuskuenfte() As String
     Get
         Return CType(Me("bnMOBArtAuswahl_ws_AnwenderIndividuelleAuskuenfte"),String)
@@ -57,7 +57,7 @@ End Property
 <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
  Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
  Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl), _
- Global.System.Configuration.DefaultSettingValueAttribute("https://webservice.vendor.example/oci/OCI_Request_7/Service.asmx")> _
+ Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/oci/OCI_Request_7/Service.asmx")> _
 Public ReadOnly Property bnMOBArtAuswahl_wsservice_Service() As String
     Get
         Return CType(Me("bnMOBArtAuswahl_wsservice_Service"),String)
@@ -67,11 +67,24 @@ End Property
 <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
  Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
  Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl), _
- Global.System.Configuration.DefaultSettingValueAttribute("https://shkgh20.shk-connect.de/services/AnwenderIndividuelleAuskuenfte")> _
+ Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8095/services/AnwenderIndividuelleAuskuenfte")> _
 Public ReadOnly Property bnMOBArtAuswahl_wsanwenderindividuelleauskuenfteSHKGH20_anwenderIndividuelleAuskuenfteService() As String
     Get
         Return CType(Me("bnMOBArtAuswahl_wsanwenderindividuelleauskuenfteSHKGH20_anwenderIndividuelleAuskuenfteService"),String)
     End Get
 End Property
     End Class
+    
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Friend Module MySettingsProperty
+        
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
+        Friend ReadOnly Property Settings() As Global.ALVEDOR.MOB.bnMOBArtAuswahl.My.MySettings
+            Get
+                Return Global.ALVEDOR.MOB.bnMOBArtAuswahl.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
