@@ -324,6 +324,10 @@ Public Class cls_WartungGerät
         Bestand_Hauptsystem = 0
         INSERT_MobMonteur = 1
         UPDATE_MobMonteur = 2
+        ' names used by the order's print (frmAuftragsbearbeitung): main system, added / changed in the order
+        AM = Bestand_Hauptsystem
+        Auftrag = INSERT_MobMonteur
+        Auftrag_geändert = UPDATE_MobMonteur
     End Enum
 
     Private _eHerkunftstyp As eHerkunftstyp

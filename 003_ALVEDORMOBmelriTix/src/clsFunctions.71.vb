@@ -1,4 +1,4 @@
-﻿Partial Public Class clsFunctions
+Partial Public Class clsFunctions
 
     'Dateinamenkonstanten für die MS-Access-Datanbanken
 

@@ -94,3 +94,14 @@ Public Enum enuSperrvermerk
     Werbesperre = 1
     Liefersperre = 2
 End Enum
+
+''' <summary>MontageauftragsART, wie sie die Unterschrift der Auftragsbearbeitung abfragt: 0 Montageauftrag.</summary>
+Public Enum enumMontageauftragsTyp
+    Montageauftrag = 0
+End Enum
+
+''' <summary>Art eines Auftrags-Base64-Items einer Unterschrift (wie cls_Base64Item.Base64ItemArt): 1 Kunde, 2 Monteur.</summary>
+Public Enum enumBase64ItemTyp
+    Unt_Kunde = 1
+    Unt_Monteur = 2
+End Enum

@@ -237,6 +237,9 @@ Public Class cls_WartungMessdaten
     Public Enum eHerkunftstyp
         Bestand_Hauptsystem
         INSERT_MobMonteur
+        ' names used by the order's print (frmAuftragsbearbeitung)
+        AM = Bestand_Hauptsystem
+        Auftrag = INSERT_MobMonteur
     End Enum
     ''' <summary>
     ''' Set only by the constructor, so a record's origin cannot change afterwards.

@@ -43,6 +43,27 @@ Public Class cls_Auftrag
     Public anStderfUeberg As Boolean = False
     Public Wiedervorlage As Date
 
+    ''' <summary>
+    ''' MontageauftragsART: 0 Montageauftrag, 3 Tagesbericht (AZ), 4 Aufmass (AU); 1 and 2 print no
+    ''' positions of their own (order of the print branches in frmAuftragsbearbeitung).
+    ''' </summary>
+    Public Enum enumMontageauftragsArt
+        Montage = 0
+        Demontage = 1
+        Kundendienst = 2
+        Tagesbericht = 3
+        Aufmass = 4
+    End Enum
+
+    ''' <summary>
+    ''' State of a measurement sheet: 0 being edited (current file), 1 transferred and kept in the
+    ''' history file (the iHistoryDaten value that selects it).
+    ''' </summary>
+    Public Enum enuAuftragMOBstatus
+        A_Bearbeitung = 0
+        A_bereit = 1
+    End Enum
+
     Public MOBStatus As Integer = 0
     Public MontageauftragsART As Integer = 0
 

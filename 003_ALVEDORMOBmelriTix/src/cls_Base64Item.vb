@@ -1,6 +1,12 @@
 Imports System.Drawing
 
 Public Class cls_Base64Item
+    ''' <summary>Art of an order's Base64 item for the signatures: 1 customer, 2 technician.</summary>
+    Public Enum Base64ItemArt
+        UnterschriftKunde = 1
+        Unterschrift = 2
+    End Enum
+
     Public ID As Integer = -1
     Public fk_MontAuftragID As Integer = -1
     Public Art As Integer = -1

@@ -1,4 +1,4 @@
-﻿''' <summary>
+''' <summary>
 ''' Haupklasse der Positionen sowie der Kalkulation
 ''' </summary>
 ''' <remarks></remarks>

@@ -1,4 +1,4 @@
-﻿''' <summary>
+''' <summary>
 ''' FieldVal always holds text. The five FieldParam fields are typed String, String, Integer,
 ''' Boolean and Decimal.
 ''' </summary>

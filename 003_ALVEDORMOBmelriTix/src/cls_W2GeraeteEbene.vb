@@ -8,6 +8,8 @@ Public Class cls_W2GeraeteEbene
         Bestand_Hauptsystem
         INSERT_MobMonteur
         UPDATE_MobMonteur
+        ' placeholder level before one is picked from the list (frmDruckZusatzdokument)
+        empty = Bestand_Hauptsystem
     End Enum
 
     Private _eHerkunftstyp As eHerkunftstyp

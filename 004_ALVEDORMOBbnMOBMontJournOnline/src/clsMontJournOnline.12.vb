@@ -29,7 +29,7 @@ Partial Public Class clsMontJournOnline
         ' the blocking service call.
         If SilentMode = False Then
             MeBase.bnStatusProgressText = "Fernzugriff - bitte warten"
-            MeBase.bnStatusProgress = bnMOBForm.enuStatusProgress.Marquee
+            MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Marquee
             Application.DoEvents()
         End If
 
@@ -49,7 +49,7 @@ Partial Public Class clsMontJournOnline
             Dim bResult = objConnector.objService.UpdateAuftragMOBKopfdatenV2(objConnector.objAuth, mystatusInfo, clsFunctions.CastMOBAuftrag(oAuftrag), objSettings.ALVEDORUserID)
             If Not bResult Then
                 If Not SilentMode Then
-                    MeBase.bnStatusProgress = bnMOBForm.enuStatusProgress.ClearFehler
+                    MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.ClearFehler
                     Application.DoEvents()
 
                     MessageBox.Show("Fehler beim Update von Aufträgen, bei " & WFM_Auftrag_ID & vbNewLine &
@@ -71,7 +71,7 @@ Partial Public Class clsMontJournOnline
             ' Only this path changes the return value to False.
             AuftragsKopfdatenUpdateV2 = False
             If Not SilentMode Then
-                MeBase.bnStatusProgress = bnMOBForm.enuStatusProgress.ClearFehler
+                MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.ClearFehler
                 Application.DoEvents()
 
                 MessageBox.Show("Fehler beim Update von Aufträgen, bei " & WFM_Auftrag_ID & vbNewLine &
@@ -95,7 +95,7 @@ Partial Public Class clsMontJournOnline
 
         If SilentMode = False Then
             MeBase.bnStatusProgressText = "Fernzugriff - bitte warten"
-            MeBase.bnStatusProgress = bnMOBForm.enuStatusProgress.Marquee
+            MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Marquee
             Application.DoEvents()
         End If
 
@@ -113,7 +113,7 @@ Partial Public Class clsMontJournOnline
             Dim bResult = objConnector.objService.UpdateAuftragMOBKopfdatenBemerkung(objConnector.objAuth, mystatusInfo, clsFunctions.CastMOBAuftrag(oAuftrag), objSettings.ALVEDORUserID)
             If Not bResult Then
                 If Not SilentMode Then
-                    MeBase.bnStatusProgress = bnMOBForm.enuStatusProgress.ClearFehler
+                    MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.ClearFehler
                     Application.DoEvents()
 
                     MessageBox.Show("Fehler beim Update von Aufträgen, bei " & WFM_Auftrag_ID & vbNewLine &
@@ -132,7 +132,7 @@ Partial Public Class clsMontJournOnline
         Catch ex As Exception
             AuftragsKopfdatenUpdateBemerkung = False
             If Not SilentMode Then
-                MeBase.bnStatusProgress = bnMOBForm.enuStatusProgress.ClearFehler
+                MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.ClearFehler
                 Application.DoEvents()
 
                 MessageBox.Show("Fehler beim Update von Aufträgen, bei " & WFM_Auftrag_ID & vbNewLine &

@@ -3,7 +3,7 @@ Imports ALVEDOR.MOB.melriTix.clsFunctions
 Imports ALVEDOR.MOB.melriTix.de.velvoro.mob
 
 Partial Public Class clsMontJournOnline
-	Inherits ALVEDOR.MOB.melriTix.intMOB
+	Implements ALVEDOR.MOB.melriTix.intMOB
 
 #Region "öA - Zeitmeldungen"
 

@@ -441,11 +441,11 @@ Partial Public Class clsMontJournOnline
 
                         objTerminOnline.Art = "F"
                         Select Case oAuftrag.VorgangsArt
-                            ' Maps VorgangsArt to a one-letter type: TAHRH to R, PAHRH to P, TAHWA
+                            ' Maps VorgangsArt to a one-letter type: Regie to R, Projekt to P, Wartung
                             ' to W, and any other value to O.
-                            Case cls_Auftrag.VorgangsArtEnum.TAHRH : objTerminOnline.Typ = "R"
-                            Case cls_Auftrag.VorgangsArtEnum.PAHRH : objTerminOnline.Typ = "P"
-                            Case cls_Auftrag.VorgangsArtEnum.TAHWA : objTerminOnline.Typ = "W"
+                            Case clsFunctions.enuAuftragsArt.Regieauftrag : objTerminOnline.Typ = "R"
+                            Case clsFunctions.enuAuftragsArt.Projekt : objTerminOnline.Typ = "P"
+                            Case clsFunctions.enuAuftragsArt.Wartung : objTerminOnline.Typ = "W"
                             Case Else : objTerminOnline.Typ = "O"
                         End Select
                         objTerminOnline.Status = "1"

@@ -6,7 +6,7 @@ Imports ALVEDOR.MOB.melriTix.clsFunctions
 Imports ALVEDOR.MOB.melriTix.de
 
 Partial Public Class clsMontJournOnline
-    Inherits intMOB
+    Implements intMOB
 
     ''' <summary>
     ''' Uploads every closed order of type iMontageauftragsART, one web service call each. With
@@ -20,8 +20,8 @@ Partial Public Class clsMontJournOnline
         ' Throughout this method, non-silent mode writes to the status bar and calls DoEvents so
         ' the text is painted. Silent mode raises the matching event instead.
         If SilentMode = False Then
-            Me.bnStatusProgressText = "Fernzugriff - bitte warten"
-            Me.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Start
+            MeBase.bnStatusProgressText = "Fernzugriff - bitte warten"
+            MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Start
             System.Windows.Forms.Application.DoEvents()
         End If
 
@@ -53,7 +53,7 @@ Partial Public Class clsMontJournOnline
                 End If
 
                 If SilentMode = False Then
-                    Me.bnStatusProgressText = "Es werden " & myMontAuf.Count.ToString & " Aufträge zurückübertragen."
+                    MeBase.bnStatusProgressText = "Es werden " & myMontAuf.Count.ToString & " Aufträge zurückübertragen."
                     System.Windows.Forms.Application.DoEvents()
                 Else
                     RaiseEvent OnMontJournAbgleichSilentProgress(True, "Es werden " & myMontAuf.Count.ToString & " Aufträge zurückübertragen.", "")
@@ -97,7 +97,7 @@ Partial Public Class clsMontJournOnline
                             'abs rückübertragung nicht zwingend mit arbeitsbericht
                             If myPDFArbeitsbericht = False Then
                                 If SilentMode = False Then
-                                    Me.bnStatusProgressText = "Auftrag '" & myAuftrag.Montageauftragsnummer & "' enthält keinen gedruckten Montagebericht !"
+                                    MeBase.bnStatusProgressText = "Auftrag '" & myAuftrag.Montageauftragsnummer & "' enthält keinen gedruckten Montagebericht !"
                                     System.Windows.Forms.Application.DoEvents()
                                     ' In non-silent mode each skipped order blocks for 2.5
                                     ' seconds.
@@ -482,7 +482,7 @@ Partial Public Class clsMontJournOnline
                             logFileAppendLine("LogDatenaustausch", "Auftragsupload: Upload erfolgreich durchgeführt (mobile ID=" & myAuftrag.ID.ToString & "/Auftragsnummer=" & myAuftrag.Montageauftragsnummer & ")")
 
                             If SilentMode = False Then
-                                Me.bnStatusProgressText = "Rückübertragung des Auftrags '" & myAuftrag.Montageauftragsnummer & "' erfolgreich."
+                                MeBase.bnStatusProgressText = "Rückübertragung des Auftrags '" & myAuftrag.Montageauftragsnummer & "' erfolgreich."
                                 System.Windows.Forms.Application.DoEvents()
                             Else
                                 RaiseEvent OnMontJournAbgleichSilentProgress(True, "Rückübertragung des Auftrags '" & myAuftrag.Montageauftragsnummer & "' erfolgreich.", "")
@@ -509,7 +509,7 @@ Partial Public Class clsMontJournOnline
                     ' transferred. Orders that were rejected or not confirmed are included.
                     logFileAppendLine("LogDatenaustausch", "Auftragsupload: Aufträge erfolgreich zurückübertragen: " & myMontAuf.Count.ToString)
                     If SilentMode = False Then
-                        Me.bnStatusProgressText = myMontAuf.Count.ToString & " Aufträge erfolgreich zurückübertragen"
+                        MeBase.bnStatusProgressText = myMontAuf.Count.ToString & " Aufträge erfolgreich zurückübertragen"
                         System.Windows.Forms.Application.DoEvents()
                     Else
                         RaiseEvent OnMontJournAbgleichSilentProgress(True, myMontAuf.Count.ToString & " Aufträge erfolgreich zurückübertragen", "")
@@ -535,7 +535,7 @@ Partial Public Class clsMontJournOnline
             Else
                 logFileAppendLine("LogDatenaustausch", "Auftragsupload: Keine Aufträge zur Rückübertragung gefunden")
                 If SilentMode = False Then
-                    Me.bnStatusProgressText = "Keine Aufträge zur Rückübertragung gefunden"
+                    MeBase.bnStatusProgressText = "Keine Aufträge zur Rückübertragung gefunden"
                     System.Windows.Forms.Application.DoEvents()
                 Else
                     RaiseEvent OnMontJournAbgleichSilentProgress(True, "Keine Aufträge zur Rückübertragung gefunden", "")
@@ -551,7 +551,7 @@ Partial Public Class clsMontJournOnline
             myResult = False
             logFileAppendLine("LogDatenaustausch", "Auftragsupload: Lokale Exception beim Upload von abgeschlossenen Aufträgen: " & ex.Message)
             If SilentMode = False Then
-                Me.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Cancel
+                MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Cancel
                 System.Windows.Forms.Application.DoEvents()
                 System.Windows.Forms.MessageBox.Show("Fehler beim Upload von abgeschlossenen Aufträgen, bei " & myStep & vbNewLine & ex.Message, "Fehler", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation, System.Windows.Forms.MessageBoxDefaultButton.Button1)
                 ' myTransferLog is not reset per order. If the exception came before step 16, this
@@ -567,7 +567,7 @@ Partial Public Class clsMontJournOnline
         ' This runs on every non-silent exit, successful or not, and ends the progress display
         ' started at the top. After an exception the status is set to Cancel a second time.
         If SilentMode = False Then
-            Me.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Cancel
+            MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Cancel
             System.Windows.Forms.Application.DoEvents()
         End If
 

@@ -8,7 +8,7 @@ Imports System.Web.Services
 
 
 Partial Public Class clsMontJournOnline
-    Inherits ALVEDOR.MOB.melriTix.intMOB
+    Implements ALVEDOR.MOB.melriTix.intMOB
 
 #Region "Webservice"
 
@@ -131,9 +131,8 @@ Partial Public Class clsMontJournOnline
                         ' Attachments are looked up by MobileID, while positions, stock, working
                         ' times and history use Montageauftragsnummer.
                         For Each oBase64 As ALVEDOR.MOB.melriTix.cls_Base64Item In getAuftragBase64Item(oAuftragPAC.myAuftrag.MobileID, -1, oAuftragPAC.myAuftrag.MontageauftragsART, 0)
-                            ' Items of type OnlyImportFile and AuftragSignatur are never sent with
-                            ' the handover.
-                            If Not oBase64.Art = cls_Base64Item.enumBase64Art.OnlyImportFile And Not oBase64.Art = cls_Base64Item.enumBase64Art.AuftragSignatur Then
+                            ' The two signatures (Art 1 and 2) are never sent with the handover.
+                            If Not oBase64.Art = cls_Base64Item.Base64ItemArt.Unterschrift And Not oBase64.Art = cls_Base64Item.Base64ItemArt.UnterschriftKunde Then
 
                                 If Not oAuftragPAC.Base64ItemsContainer Is Nothing Then
                                     Dim count As Integer = oAuftragPAC.Base64ItemsContainer.Length + 1

@@ -43,7 +43,7 @@ Partial Public Class clsMontJournOnline
     ''' <param name="myObjSettings"></param>
     ''' <param name="myObjConnector"></param>
     ''' <returns>Boolean</returns>
-    Public Function init(ByRef myObjSettings As ALVEDOR.MOB.melriTix.clsSettings, ByRef myObjConnector As ALVEDOR.MOB.melriTix.clsConnector) As Boolean
+    Public Function init(ByRef myObjSettings As ALVEDOR.MOB.melriTix.clsSettings, ByRef myObjConnector As ALVEDOR.MOB.melriTix.clsConnector) As Boolean Implements ALVEDOR.MOB.melriTix.intMOB.init
 
         Dim X As Boolean = True
 
@@ -65,7 +65,7 @@ Partial Public Class clsMontJournOnline
 
     ''' <summary>
     ''' Full sync in fixed order: changes, check, date moves, status, upload, optional upload sync,
-    ''' download. It returns False as soon as any step fails.
+    ''' download, material requests (upload, status). It returns False as soon as any step fails.
     ''' </summary>
     Public Function doAuftragsabgleich(ByVal SilentMode As Boolean, _
             ByVal iMontageauftragsART As Integer) As Boolean
@@ -132,6 +132,11 @@ Partial Public Class clsMontJournOnline
         End If
 
         '===============================================
+        ' Zum kompletten Abgleich gehören die Bedarfsmeldungen: erst hochladen, dann Statusabgleich.
+        If X = True Then X = doBedarfsmeldungenUpload(SilentMode)
+        If X = True Then X = doBedarfsmeldungenStatusUpdate(SilentMode)
+
+        '===============================================
         If X = True Then
             lStep = 7
             ' The last-sync timestamp is written only after all steps succeeded.
@@ -156,6 +161,8 @@ Partial Public Class clsMontJournOnline
                                 "Status: " & X.ToString() & " (" & _
                                 "SilentMode=" & SilentMode.ToString() & "/" & _
                                 "Art=" & iMontageauftragsART.ToString() & ")")
+
+        RaiseEvent OnMontJournAbgleichAbgeschlossen(New MontJournOnlineEventArgs())
 
         Return X
 

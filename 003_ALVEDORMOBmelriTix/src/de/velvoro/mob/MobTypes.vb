@@ -143,4 +143,15 @@ Namespace de.velvoro.mob
         AufmassTabellarisch
     End Enum
 
+    ''' <summary>
+    ''' Kalkulationsart (PosKoArt) of a position as far as the order editing compares it: the flat-rate
+    ''' articles of the customer list get no stock booking. The value is not known from the code; it
+    ''' is one that the KoArten the program sets (1, 2, 90) don't use.
+    ''' </summary>
+    <System.SerializableAttribute(),
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.velvoro.de/MobService2")>
+    Public Enum MobPosKalkulationsarten
+        PauschalArtikel_Kundenliste = 95
+    End Enum
+
 End Namespace
