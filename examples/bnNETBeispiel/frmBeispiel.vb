@@ -15,7 +15,7 @@ Public Class frmBeispiel
     Private Const APP_KEY As String = "bnNETBeispiel"
 
     Private WithEvents ctlMonteure As New bnNETMonteurAuswahl With {.Location = New Point(110, 10), .Width = 336}
-    Private WithEvents numMenge As New bnNETNumericInput With {.Location = New Point(110, 50)}
+    Private WithEvents numMenge As New bnNETNumericInput With {.Location = New Point(110, 50), .bnDisplayFormat = bnNETNumericInput.enuDisplayFormat.Numeric}
     Private WithEvents ctlEinheit As New bnNETUnitInput With {.Location = New Point(225, 48)}
     Private WithEvents txtNotiz As New bnNETTextWithButton With {.Location = New Point(110, 85), .Width = 336}
     Private WithEvents ctlStatus As New ctlVorgangsstatus With {.Location = New Point(110, 120)}
