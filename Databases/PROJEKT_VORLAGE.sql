@@ -5,17 +5,33 @@
 PRAGMA journal_mode=WAL;
 
 CREATE TABLE Aufmass (
+  AendDatum DATETIME,
   AufmassKey TEXT(255),
+  BearbeiterAend TEXT(255),
+  BearbeiterErst TEXT(255),
   Blatt INTEGER,
   Ergebnis DOUBLE,
   Erlaeuterung TEXT(255),
   Erläuterungen TEXT(255),
+  ErstDatum DATETIME,
+  Formel TEXT(255),
+  Grunddaten LONGTEXT,
   HeaderMK TEXT(255),
-  LText TEXT(255),
+  Kennung TEXT(255),
+  LText LONGTEXT,
+  Menge DOUBLE,
   Nummer INTEGER,
+  Pos TEXT(255),
+  PosAnzeige TEXT(255),
   PosKey TEXT(255),
   ProjektNr TEXT(255),
+  RechenAnsatz TEXT(255),
+  Summe DOUBLE,
   TextNr TEXT(255),
+  TextNrKey TEXT(255),
+  Titel TEXT(255),
+  UPosition TEXT(255),
+  Zeile TEXT(255),
   ZwBlatt INTEGER
 );
 
@@ -80,8 +96,18 @@ CREATE TABLE BstLagerBuchung (
 );
 
 CREATE TABLE PosMat (
+  ArtNr TEXT(255),
+  Einheit TEXT(255),
+  KoArt INTEGER,
+  Menge DOUBLE,
+  MengeNetto DOUBLE,
+  NettoMat CURRENCY,
+  NettoRohst CURRENCY,
+  PosArt TEXT(255),
   PosKey TEXT(255),
-  ProjNr TEXT(255)
+  PosMatID INTEGER,
+  ProjNr TEXT(255),
+  SatzSZ TEXT(255)
 );
 
 CREATE TABLE Positionen (
@@ -151,6 +177,46 @@ CREATE TABLE Positionen (
   UPosDrucken YESNO
 );
 
+CREATE TABLE Projekt (
+  AbtNr INTEGER,
+  ArchAdr TEXT(255),
+  Auftraggeber TEXT(255),
+  AuftragsNr TEXT(255),
+  AuftragStatus INTEGER,
+  BauHrAdr TEXT(255),
+  Beginn DATETIME,
+  CheckDate DATETIME,
+  CheckOut INTEGER,
+  Daten TEXT(255),
+  doAufmass YESNO,
+  doBstLager YESNO,
+  doPosition YESNO,
+  doPosMat YESNO,
+  eCheck TEXT(255),
+  FertigStellung DATETIME,
+  FestPreis YESNO,
+  FestPreisLohn DOUBLE,
+  FestPreisMaterial DOUBLE,
+  Info1 TEXT(255),
+  Info2 TEXT(255),
+  Info3 TEXT(255),
+  Kategorie TEXT(255),
+  KoArt INTEGER,
+  LohnVorg TEXT(255),
+  MittelLohn TEXT(255),
+  ProjAdr TEXT(255),
+  ProjAnlage DATETIME,
+  ProjBezeichnung TEXT(255),
+  ProjNr TEXT(255),
+  RechAdr TEXT(255),
+  RohstPr TEXT(255),
+  SachBearb TEXT(255),
+  Sperrvermerk TEXT(255),
+  SubProjekt YESNO,
+  VerarbVoreinst TEXT(255),
+  Waehrung TEXT(255)
+);
+
 CREATE TABLE ProjektAdressen (
   ID INTEGER PRIMARY KEY AUTOINCREMENT,
   AdressId INTEGER,
@@ -160,11 +226,21 @@ CREATE TABLE ProjektAdressen (
 );
 
 CREATE TABLE ProjektInfo (
+  Info LONGTEXT,
   InfoType TEXT(255),
+  ProjInfoID TEXT(255),
   ProjNr TEXT(255)
 );
 
 CREATE TABLE ProjektNachtrag (
+  Beauftragt TEXT(255),
+  Bemerkung TEXT(255),
+  Datumbeauftragt DATETIME,
+  DatumErfasst DATETIME,
+  Hinweis LONGTEXT,
   Nachtrag INTEGER,
-  ProjNr TEXT(255)
+  ProjNachtragID TEXT(255),
+  ProjNr TEXT(255),
+  Status INTEGER,
+  UserErfasst TEXT(255)
 );

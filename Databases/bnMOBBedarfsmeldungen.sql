@@ -29,7 +29,7 @@ CREATE TABLE Bedarfsmeldung (
   Liefertermin TEXT(20),
   LieferTerminInfo TEXT(15),
   MOBStatus INTEGER,
-  Nummer INTEGER,
+  Nummer TEXT(255),
   Sachbearbeiter TEXT(255),
   Schreiben TEXT(255),
   Status INTEGER,

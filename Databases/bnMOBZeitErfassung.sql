@@ -79,7 +79,13 @@ CREATE TABLE ZeitErfassung (
   Von DATETIME,
   VorgangsArt INTEGER,
   VorgangsNr TEXT(255),
-  WAnlagenNr TEXT(255)
+  WAnlagenNr TEXT(255),
+  AbwWO INTEGER,
+  BewertLohn CURRENCY,
+  EntfWO DOUBLE,
+  FixBetrag CURRENCY,
+  KM DOUBLE,
+  Lohn CURRENCY
 );
 
 CREATE TABLE ZeitProtokoll (

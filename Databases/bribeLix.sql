@@ -35,7 +35,7 @@ CREATE TABLE Base64Items (
 
 CREATE TABLE GrdFelde (
   GrdInhalt TEXT(255),
-  GrdNummer TEXT(255) PRIMARY KEY
+  GrdNummer TEXT(255) COLLATE NOCASE PRIMARY KEY -- Jet compares text regardless of case; keys are stored upper-cased, looked up as written
 );
 
 CREATE TABLE IxvilinUser (

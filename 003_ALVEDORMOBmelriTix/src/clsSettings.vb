@@ -198,7 +198,7 @@ Public Class clsSettings
     Public KatUeb_Paketgroesse_SQLLAN As Integer = 2500
     Public KatUebertragungManuell As Boolean
     Public KatZugriffsbeschraenkung As String = ""
-    Public LANDataserviceURI As String = "http://127.0.0.1:8095/alvedor_dataservice/Service.asmx"
+    Public LANDataserviceURI As String = "http://127.0.0.1:8095/Service.asmx"
     Public LohnartensplitSettings As Klassen_Objekte.LohnartensplitSettings = New Klassen_Objekte.LohnartensplitSettings
     Public MA_Benutzerauswahl As Integer
     Public MA_Benutzereinschraenkung As String = ""

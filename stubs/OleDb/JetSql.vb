@@ -17,6 +17,8 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly DateValue As New Regex("\bDateValue\s*\(", RegexOptions.IgnoreCase)
         Private ReadOnly LeftFunktion As New Regex("\bLEFT\s*\(([^,()]+),", RegexOptions.IgnoreCase)
         Private ReadOnly Memo As New Regex("\bmemo\b", RegexOptions.IgnoreCase)
+        ' A text type after a column name (not yet followed by a collation)
+        Private ReadOnly TextTyp As New Regex("(?<=[\w\]]\s+)(?>(?:LONGTEXT|TEXT|VARCHAR|CHAR|LONGCHAR|STRING)\b(?:\s*\(\s*\d+\s*\))?)(?!\s*COLLATE\b)", RegexOptions.IgnoreCase)
         Private ReadOnly Zaehler As New Regex("\b(?:AUTOINCREMENT|COUNTER)(?:\s*\(\s*\d+\s*,\s*\d+\s*\))?(\s+CONSTRAINT\s+\w+)?(?:\s+PRIMARY\s+KEY)?", RegexOptions.IgnoreCase)
         Private ReadOnly UpdateTabelle As New Regex("^\s*UPDATE\s+(\[?\w+\]?)\s+SET\b", RegexOptions.IgnoreCase)
         Private ReadOnly Ddl As New Regex("^\s*(CREATE|ALTER)\s+TABLE\b", RegexOptions.IgnoreCase)
@@ -52,6 +54,12 @@ Namespace Global.System.Data.OleDb
                         sText.Append(s(j))
                         j += 1
                     End While
+                    ' Jet reads a text such as Date.ToString ('09.05.2016 13:00:00') into a date by the current
+                    ' culture; it is stored in the form SQLite orders and reads back as a date.
+                    Dim dText As DateTime
+                    If DateTime.TryParseExact(sText.ToString(), "G", CultureInfo.CurrentCulture, DateTimeStyles.None, dText) Then
+                        sText = New StringBuilder(dText.ToString(DatumsFormat, CultureInfo.InvariantCulture))
+                    End If
                     sb.Append("'"c).Append(sText.ToString().Replace("'", "''")).Append("'"c)
                     i = j + 1
                 ElseIf c = "["c Then
@@ -128,6 +136,8 @@ Namespace Global.System.Data.OleDb
             s = LeftFunktion.Replace(s, "substr($1, 1,")
             If Ddl.IsMatch(s) Then
                 s = Memo.Replace(s, "LONGTEXT")
+                ' Jet compares text, and keys on text, regardless of case.
+                s = TextTyp.Replace(s, "$0 COLLATE NOCASE")
                 s = Zaehler.Replace(s, "INTEGER$1 PRIMARY KEY AUTOINCREMENT")
             End If
             Return s

@@ -37,7 +37,18 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Function GetValue(ordinal As Integer) As Object
-            Return JetWert(ordinal, _inner.GetValue(ordinal))
+            Try
+                Return JetWert(ordinal, _inner.GetValue(ordinal))
+            Catch ex As FormatException
+                ' A date column holding text that SQLite's reader refuses (Date.ToString of the current culture,
+                ' German or US order, ''): Jet turns such text into a date when it is stored; '' is Null.
+                Dim d As DateTime
+                Dim sText As String = _inner.GetString(ordinal).Trim()
+                If DateTime.TryParseExact(sText, {"dd.MM.yyyy HH:mm:ss", "dd.MM.yyyy HH:mm", "dd.MM.yyyy", "dd.MM.yy HH:mm", "dd.MM.yy"}, CultureInfo.InvariantCulture, DateTimeStyles.None, d) OrElse
+                   DateTime.TryParse(sText, CultureInfo.CurrentCulture, DateTimeStyles.None, d) OrElse
+                   DateTime.TryParse(sText, CultureInfo.InvariantCulture, DateTimeStyles.None, d) Then Return d
+                Return DBNull.Value
+            End Try
         End Function
 
         Default Public Overrides ReadOnly Property Item(ordinal As Integer) As Object
@@ -110,7 +121,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Overrides Function IsDBNull(ordinal As Integer) As Boolean
-            Return _inner.IsDBNull(ordinal)
+            Return _inner.IsDBNull(ordinal) OrElse GetValue(ordinal) Is DBNull.Value
         End Function
 
         Public Overrides Function Read() As Boolean

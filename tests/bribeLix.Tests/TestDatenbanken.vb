@@ -1,0 +1,61 @@
+Imports ALVEDOR.MOB.melriTix
+
+' Tests that point clsFunctions.Path2App_Data at database files share this collection, so that they
+' never run at the same time (Path2App_Data is Shared).
+<CollectionDefinition("Datenbanken")>
+Public Class DatenbankenCollection
+End Class
+
+Public Module TestDatenbanken
+
+    ''' <summary>Texts of the message boxes that the code showed; each box is closed at once, so no test hangs on one.</summary>
+    Public ReadOnly Meldungen As New Concurrent.ConcurrentQueue(Of String)
+    Private oWaechter As Threading.Thread
+
+    Private Sub MeldungenSchliessen()
+        Dim oFeld = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic)?.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Do
+            Threading.Thread.Sleep(100)
+            Try
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                    If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.Tag Is Nothing Then
+                        f.Tag = "zu"
+                        Meldungen.Enqueue(CStr(oFeld?.GetValue(f)))
+                        f.BeginInvoke(Sub() f.Close())
+                    End If
+                Next
+            Catch ex As InvalidOperationException
+            End Try
+        Loop
+    End Sub
+
+    Private sLetzteKopie As String
+
+    ''' <summary>
+    ''' A fresh copy of the database files that the build made (bin/Debug/App_Data), as Path2App_Data. The copy of
+    ''' the test before is removed (the tests of the collection run one after another).
+    ''' </summary>
+    Public Function NeueDatenbanken() As String
+        Try
+            If sLetzteKopie IsNot Nothing Then IO.Directory.Delete(sLetzteKopie, True)
+        Catch ex As IO.IOException
+        End Try
+        Dim sVorlage As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App_Data")
+        Dim sZiel As String = IO.Path.Combine(IO.Path.GetTempPath(), "bribeLixTest_" & Guid.NewGuid().ToString("N")) & IO.Path.DirectorySeparatorChar
+        IO.Directory.CreateDirectory(sZiel)
+        For Each sDatei As String In IO.Directory.GetFiles(sVorlage)
+            IO.File.Copy(sDatei, sZiel & IO.Path.GetFileName(sDatei))
+        Next
+        clsFunctions.Path2App_Data = sZiel
+        sLetzteKopie = sZiel
+        If oWaechter Is Nothing Then
+            oWaechter = New Threading.Thread(AddressOf MeldungenSchliessen) With {.IsBackground = True}
+            oWaechter.Start()
+        End If
+        Dim sAlt As String = Nothing
+        While Meldungen.TryDequeue(sAlt)
+        End While
+        Return sZiel
+    End Function
+
+End Module
