@@ -49,7 +49,7 @@ Namespace C1.Win.C1FlexGrid
 
         Private Sub InitView()
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.OptimizedDoubleBuffer Or
-                     ControlStyles.ResizeRedraw Or ControlStyles.Selectable Or ControlStyles.StandardDoubleClick, True)
+                     ControlStyles.ResizeRedraw Or ControlStyles.Selectable Or ControlStyles.StandardDoubleClick Or ControlStyles.SupportsTransparentBackColor, True)
             BackColor = SystemColors.Window
             Size = New Size(240, 150)
             Controls.Add(_vScroll)
@@ -997,6 +997,16 @@ Namespace C1.Win.C1FlexGrid
 
         Public Function StartEditing() As Boolean
             Return StartEditing(_row, _col)
+        End Function
+
+        ''' <summary>Opens the editor on a cell as if the key had been typed into it.</summary>
+        Public Function StartEditing(row As Integer, col As Integer, key As Char) As Boolean
+            If Not StartEditing(row, col) Then Return False
+            If _editor IsNot Nothing AndAlso Not TypeOf _editor Is DateTimePicker Then
+                _editor.Text = key.ToString
+                If TypeOf _editor Is TextBoxBase Then CType(_editor, TextBoxBase).SelectionStart = _editor.Text.Length
+            End If
+            Return True
         End Function
 
         ''' <summary>Opens the editor on a cell: BeforeEdit, StartEdit, SetupEditor, then the editor shows.</summary>

@@ -879,6 +879,29 @@ Namespace C1.Win.C1FlexGrid
             LayoutChanged()
         End Sub
 
+        ''' <summary>Sorts the data rows with a comparer of Row objects; Nothing repeats the column sort last set.</summary>
+        Public Sub Sort(comparer As IComparer)
+            If comparer Is Nothing Then
+                For Each c In _cols._list
+                    If c._sort <> SortFlags.None Then Sort(c._sort, c._index) : Return
+                Next
+                Return
+            End If
+            If _editor IsNot Nothing Then FinishEditing(True)
+            Dim fixedRows = _rows._list.Take(_rows.Fixed).ToList
+            Dim dataRows = _rows._list.Skip(_rows.Fixed).Where(Function(r) r IsNot _newRow AndAlso Not r._isNode).ToList
+            Dim keyed = dataRows.Select(Function(r, i) New With {.Row = r, .Pos = i}).ToList
+            keyed.Sort(Function(a, b)
+                           Dim res = comparer.Compare(a.Row, b.Row)
+                           Return If(res <> 0, res, a.Pos.CompareTo(b.Pos))
+                       End Function)
+            Dim all As New List(Of Row)(fixedRows)
+            all.AddRange(keyed.Select(Function(k) k.Row))
+            If _newRow IsNot Nothing AndAlso _rows._list.Contains(_newRow) Then all.Add(_newRow)
+            _rows.Replace(all)
+            LayoutChanged()
+        End Sub
+
         Private Shared Function CompareValues(a As Object, b As Object, ignoreCase As Boolean) As Integer
             Dim na = (a Is Nothing OrElse TypeOf a Is DBNull), nb = (b Is Nothing OrElse TypeOf b Is DBNull)
             If na OrElse nb Then Return If(na, 0, 1) - If(nb, 0, 1)

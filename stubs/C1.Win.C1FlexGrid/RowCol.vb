@@ -768,6 +768,15 @@ Namespace C1.Win.C1FlexGrid
             Return c
         End Function
 
+        ''' <summary>Appends count columns and returns the last one added.</summary>
+        Public Function Add(count As Integer) As Column
+            Dim c As Column = Nothing
+            For i As Integer = 1 To count
+                c = Add()
+            Next
+            Return c
+        End Function
+
         Public Function Insert(index As Integer) As Column
             Dim c As New Column
             c._grid = _grid
