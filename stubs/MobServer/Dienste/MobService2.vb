@@ -266,12 +266,15 @@ Namespace Global.MobServer
         <WebMethod(), SoapDocumentMethod("http://www.mobservice.example/MobService2/GetAufträgeByStatus", RequestNamespace:="http://www.mobservice.example/MobService2", ResponseNamespace:="http://www.mobservice.example/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
         Public Function GetAufträgeByStatus(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal iStatus As Integer, ByVal iMontageauftragsART As Integer, ByVal sParam1 As String) As MobAufträgeContainer
             If Not Angemeldet(AuthCred, oStateInfo) Then Return New MobAufträgeContainer With {.TransferSuccess = False, .TransferMessage = oStateInfo.Message}
-            Return Container(IDs("SELECT MontJournID FROM Auftraege WHERE Hauptmonteur=@p0 AND MOBStatus=@p1 AND MontageauftragsART=@p2 AND Geloescht=0 ORDER BY MontJournID",
-                                 PersNr, iStatus, iMontageauftragsART))
+            ' alle freigegebenen Aufträge mit diesem Status und dieser Art, gleich welchem Monteur sie zuletzt gehörten
+            ' (Status 10: der Arbeitsvorrat, aus dem jeder übernehmen kann)
+            Return Container(IDs("SELECT MontJournID FROM Auftraege WHERE MOBStatus=@p0 AND MontageauftragsART=@p1 AND Geloescht=0 ORDER BY Termin, MontJournID",
+                                 iStatus, iMontageauftragsART))
         End Function
 
         Private Function Bestaetige(ByVal iMontJournID As Integer, ByVal sUser As String, ByVal sEintrag As String, ByVal iVorher As Integer, ByVal iNachher As Integer) As Boolean
-            If Speicher.Ausfuehren("UPDATE Auftraege SET MOBStatus=@p1 WHERE MontJournID=@p0", iMontJournID, iNachher) = 0 Then Return False
+            ' Die Bestätigung nach einer Delegation (-1) holt einen in den Arbeitsvorrat zurückgegebenen Auftrag (10) nicht heraus.
+            If Speicher.Ausfuehren("UPDATE Auftraege SET MOBStatus=CASE WHEN @p1=-1 AND MOBStatus=10 THEN 10 ELSE @p1 END WHERE MontJournID=@p0", iMontJournID, iNachher) = 0 Then Return False
             Log(iMontJournID, sUser, sEintrag, iVorher, iNachher)
             Return True
         End Function
@@ -392,8 +395,11 @@ Namespace Global.MobServer
             Return Speichere(retAuftrag, "Synchronisation", sIxvilinUser)
         End Function
 
-        ''' <summary>Speichert den Auftrag und gibt ihn dem Monteur iPersonalId als neuen Auftrag (MOBStatus -1).</summary>
-        Private Function Delegiere(ByRef oStateInfo As MobStateInfo, ByVal c As MobAuftragContainer, ByVal sUser As String, ByVal iPersonalId As Integer, ByVal sArt As String) As MobAuftragTransferLog
+        ''' <summary>
+        ''' Speichert den Auftrag und gibt ihn dem Monteur iPersonalId als neuen Auftrag (MOBStatus -1); eine Rückgabe
+        ''' in den Arbeitsvorrat (iStatus 10) behält diesen Status, dort kann ihn jeder übernehmen.
+        ''' </summary>
+        Private Function Delegiere(ByRef oStateInfo As MobStateInfo, ByVal c As MobAuftragContainer, ByVal sUser As String, ByVal iPersonalId As Integer, ByVal sArt As String, ByVal iStatus As Integer) As MobAuftragTransferLog
             Dim sName = CStr(Speicher.Wert("SELECT Name FROM Monteure WHERE PersonalNr=@p0", iPersonalId))
             If sName Is Nothing Then
                 Fehler(oStateInfo, "Der Monteur mit der Personalnummer " & iPersonalId & " ist nicht bekannt.")
@@ -402,10 +408,11 @@ Namespace Global.MobServer
             Dim t = Speichere(c, sArt, sUser)
             If t.TransferSuccess Then
                 Dim iVorher = t.MobStatusAktuell
-                Speicher.Ausfuehren("UPDATE Auftraege SET Hauptmonteur=@p1, MOBStatus=-1 WHERE MontJournID=@p0", t.MontJournID, iPersonalId)
+                Dim iNachher = If(iStatus = 10, 10, -1)
+                Speicher.Ausfuehren("UPDATE Auftraege SET Hauptmonteur=@p1, MOBStatus=@p2 WHERE MontJournID=@p0", t.MontJournID, iPersonalId, iNachher)
                 Speicher.Ausfuehren("UPDATE TerminPers SET PersNr=@p1 WHERE fkTerminId=(SELECT TerminId FROM Auftraege WHERE MontJournID=@p0) AND PersArt=0", t.MontJournID, iPersonalId.ToString())
-                Log(t.MontJournID, sUser, "Auftrag delegiert an " & sName & " (" & iPersonalId & ")", iVorher, -1)
-                t.MobStatusAktuell = -1
+                Log(t.MontJournID, sUser, If(iNachher = 10, "Auftrag in den Arbeitsvorrat zurückgegeben, zuletzt bei ", "Auftrag delegiert an ") & sName & " (" & iPersonalId & ")", iVorher, iNachher)
+                t.MobStatusAktuell = iNachher
             End If
             Return t
         End Function
@@ -413,13 +420,13 @@ Namespace Global.MobServer
         <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/DelegiereAuftrag", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
         Public Function DelegiereAuftrag(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal retAuftrag As MobAuftragContainer, ByVal sIxvilinUser As String, ByVal iPersonalId As Integer, ByVal iStatusNachAbschluss As Integer) As MobAuftragTransferLog
             If Not Angemeldet(AuthCred, oStateInfo) Then Return New MobAuftragTransferLog With {.TransferMessage = oStateInfo.Message}
-            Return Delegiere(oStateInfo, retAuftrag, sIxvilinUser, iPersonalId, "Delegation")
+            Return Delegiere(oStateInfo, retAuftrag, sIxvilinUser, iPersonalId, "Delegation", iStatusNachAbschluss)
         End Function
 
         <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/DelegiereAuftragNurOnline", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
         Public Function DelegiereAuftragNurOnline(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal retAuftrag As MobAuftragContainer, ByVal sIxvilinUser As String, ByVal iPersonalId As Integer, ByVal iStatusNachAbschluss As Integer) As MobAuftragTransferLog
             If Not Angemeldet(AuthCred, oStateInfo) Then Return New MobAuftragTransferLog With {.TransferMessage = oStateInfo.Message}
-            Return Delegiere(oStateInfo, retAuftrag, sIxvilinUser, iPersonalId, "Delegation (nur online)")
+            Return Delegiere(oStateInfo, retAuftrag, sIxvilinUser, iPersonalId, "Delegation (nur online)", iStatusNachAbschluss)
         End Function
 
         ' ---------------------------------------------------------------- orders: checks, appointments, header data
@@ -455,8 +462,23 @@ Namespace Global.MobServer
         Public Function CheckAuftragsAenderungen(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal checkMontJournIDs() As Integer) As MobTerminVerschiebungCheckLog
             Dim o As New MobTerminVerschiebungCheckLog With {.TerminIDs = New Integer() {}, .MontJournIDs = New Integer() {}, .MontStrgTerminVerschiebungenMM = New MobTerminVerschiebungMM() {}}
             If Not Angemeldet(AuthCred, oStateInfo) Then Return o
-            ' im Büro geänderte Aufträge (Geaendert=1) des Geräts
-            o.MontJournIDs = IDs("SELECT MontJournID FROM Auftraege WHERE Geaendert=1 AND Geloescht=0 AND MontJournID IN " & Liste(checkMontJournIDs)).ToArray()
+            ' Je Änderung an den Aufträgen des Geräts ein Eintrag: offene Terminverschiebungen, die nach dem Download
+            ' (Bestätigung aus Status -1 im Auftragslog) angelegt wurden (ActionKey aus der Zeile, 0 = Termin verschoben),
+            ' im Büro geänderte Aufträge (Geaendert=1: 1 = Details) und entzogene (gelöscht oder einem anderen Monteur
+            ' zugeteilt: 2). "AutoID + 0": kein Schlüssel beim Laden, die Einträge ohne Zeile haben alle AutoID 0.
+            Dim sIn = Liste(checkMontJournIDs)
+            Const sEntzogen = "(Geloescht=1 OR (@p0>0 AND IFNULL(Hauptmonteur,0)<>@p0))"
+            o.MontStrgTerminVerschiebungenMM = Speicher.Lade(Of MobTerminVerschiebungMM)(
+                "SELECT AutoID + 0 AS AutoID, fkTerminID, fkMontJournID, Hauptmonteur, TerminVonAlt, TerminBisAlt, TerminVonNeu, TerminBisNeu, Beschreibung, Createuser, Createdate, ActionKey " &
+                "FROM TerminVerschiebungen WHERE MMSync=0 AND fkMontJournID IN " & sIn & " AND IFNULL(Createdate > (SELECT MAX(Zeitpunkt) FROM Auftragslog " &
+                "WHERE fk_MontAuftragID=TerminVerschiebungen.fkMontJournID AND LogMOBStatusVorher=-1), 1) UNION ALL " &
+                "SELECT 0, TerminId, MontJournID, Hauptmonteur, Termin, TerminBis, Termin, TerminBis, 'Auftragsdaten im Büro geändert', EditUser, COALESCE(EditDate, CreateDate), 1 " &
+                "FROM Auftraege WHERE Geaendert=1 AND NOT " & sEntzogen & " AND MontJournID IN " & sIn & " UNION ALL " &
+                "SELECT 0, TerminId, MontJournID, Hauptmonteur, Termin, TerminBis, Termin, TerminBis, " &
+                "CASE WHEN Geloescht=1 THEN 'Auftrag im Hauptsystem gelöscht' ELSE 'Auftrag einem anderen Monteur zugeteilt' END, EditUser, " &
+                "(SELECT MAX(Zeitpunkt) FROM Auftragslog WHERE fk_MontAuftragID=Auftraege.MontJournID), 2 " &
+                "FROM Auftraege WHERE " & sEntzogen & " AND MontJournID IN " & sIn, PersNr)
+            o.MontJournIDs = o.MontStrgTerminVerschiebungenMM.Select(Function(v) v.fkMontJournID).Distinct().ToArray()
             Return o
         End Function
 
@@ -466,6 +488,13 @@ Namespace Global.MobServer
             If confirmCheckLogs Is Nothing Then Return True
             For Each i In If(confirmCheckLogs.MontJournIDs, New Integer() {})
                 If Speicher.Ausfuehren("UPDATE Auftraege SET Geaendert=0 WHERE MontJournID=@p0", i) > 0 Then Log(i, sEdituser, "Änderung vom Gerät übernommen", -2, -2)
+            Next
+            ' die quittierten Einträge aus CheckAuftragsAenderungen
+            For Each v In If(confirmCheckLogs.MontStrgTerminVerschiebungenMM, New MobTerminVerschiebungMM() {})
+                If v.AutoID > 0 Then Speicher.Ausfuehren("UPDATE TerminVerschiebungen SET MMSync=1, MMSyncAm=@p1, Edituser=@p2 WHERE AutoID=@p0", v.AutoID, Date.Now, sEdituser)
+                If v.ActionKey = 1 Then Speicher.Ausfuehren("UPDATE Auftraege SET Geaendert=0 WHERE MontJournID=@p0", v.fkMontJournID)
+                Log(v.fkMontJournID, sEdituser, "Änderung (Action-Key " & v.ActionKey & ") vom Gerät " & If(v.MMAenderungAkzeptiert, "übernommen", "abgelehnt") &
+                    If(String.IsNullOrEmpty(v.MMAenderungBemerkung), "", ": " & v.MMAenderungBemerkung), -2, -2)
             Next
             Return True
         End Function

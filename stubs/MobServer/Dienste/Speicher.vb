@@ -118,6 +118,8 @@ Namespace Global.MobServer
                     Dim v = Wandle(r(pi.Name), pi.PropertyType)
                     If v IsNot Nothing Then pi.SetValue(o, v, Nothing)
                 End If
+                ' Text, für die der Speicher keinen Wert hat, geht als "" hinaus (wie das Hauptsystem sie liefert).
+                If pi.PropertyType Is GetType(String) AndAlso pi.GetValue(o, Nothing) Is Nothing Then pi.SetValue(o, "", Nothing)
             Next
         End Sub
 

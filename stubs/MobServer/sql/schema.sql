@@ -76,12 +76,12 @@ CREATE TABLE ProjektPositionen (PosKey TEXT PRIMARY KEY, PosProj TEXT, PosSaNT I
   PosEP REAL, PosGP REAL, PosKoArt INTEGER, PosTitel TEXT, PosNr TEXT, PosUNr TEXT, PosSaKZ TEXT, PosArtNr TEXT, PosEinh TEXT,
   PosText1 TEXT, PosText2 TEXT, PosLText TEXT, PosAZt REAL);
 CREATE TABLE ProjektPosMat (PosMatID INTEGER PRIMARY KEY, PosKey TEXT, ArtNr TEXT, PosArt TEXT, Menge REAL, MengeNetto REAL,
-  NettoMat REAL, KoArt INTEGER, ProjNr TEXT, Einheit TEXT);
+  NettoMat REAL, KoArt INTEGER, ProjNr TEXT, Einheit TEXT, SatzSZ TEXT DEFAULT '');
 CREATE TABLE ProjektNachtraege (ProjNachtragID TEXT PRIMARY KEY, ProjNr TEXT, Nachtrag INTEGER, Status INTEGER, Bemerkung TEXT);
 CREATE TABLE Aufmasse (ID INTEGER PRIMARY KEY, AufmassKey TEXT, ProjektNr TEXT, Nummer INTEGER, Blatt INTEGER, ZwBlatt INTEGER,
   Menge REAL, Ergebnis REAL, ErstDatum DATETIME, AendDatum DATETIME, Summe REAL, PosKey TEXT, Zeile TEXT, PosAnzeige TEXT,
   Titel TEXT, Position TEXT, UPosition TEXT, Erlaeuterung TEXT, RechenAnsatz TEXT, Formel TEXT, Text TEXT, Kennung TEXT,
-  BearbeiterErst TEXT, BearbeiterAend TEXT, fk_MontJournID INTEGER);
+  BearbeiterErst TEXT, BearbeiterAend TEXT, fk_MontJournID INTEGER, HeaderMK TEXT DEFAULT 'A');
 CREATE TABLE BstLagerBelege (ProjektBeleg TEXT PRIMARY KEY, ProjNr TEXT, BelegNr TEXT, BelegBez TEXT, BelegDatum DATETIME,
   LieferantAdr TEXT, Bezeichnung1 TEXT, Herkunft TEXT, Fremdbeleg TEXT, RegieUebergeben BOOLEAN DEFAULT 0, DatumErfasst DATETIME, UserErfasst TEXT);
 CREATE TABLE BstLagerBuchungen (ID INTEGER PRIMARY KEY, ProjektBeleg TEXT, ProjNr TEXT, BelegNr TEXT, Titel TEXT, PosNr TEXT,

@@ -7,8 +7,10 @@ INSERT INTO Benutzer (ID, Login, Passwort, UserID, UserName, UserRights, MemberI
 INSERT INTO Monteure (PersonalNr, Name, AdrKuerzel, Eintritt, Austritt, BenutzerID, PersArtikelNr, mobDeviceID, MobMonteurLager) VALUES
  (101, 'Mustermann, Max', 'MM', '2015-04-01 00:00:00', '2099-12-31 00:00:00', 'MM', 'LOHN-MM', '', 'Fahrzeug MM'),
  (102, 'Beispiel, Erika', 'EB', '2019-09-01 00:00:00', '2099-12-31 00:00:00', 'EB', 'LOHN-EB', '', 'Fahrzeug EB');
-INSERT INTO Lohnarten VALUES (1, 'Normalstunden', 1, 'Lohn', 1.0, 0, 0, 0), (2, 'Überstunden 25 %', 1, 'Lohn', 1.25, 0, 0, 0),
- (3, 'Fahrzeit', 2, 'Fahrt', 1.0, 0, 1, 0), (4, 'Urlaub', 3, 'Abwesenheit', 1.0, 0, 1, 0), (5, 'Krank', 3, 'Abwesenheit', 1.0, 0, 1, 0);
+-- VerarbMerker: 0 hours, 1 amount, 2 hours/day, 3 flat rate, 4 extra-pay hours, 5 reduced-pay hours
+INSERT INTO Lohnarten VALUES (1, 'Normalstunden', 0, 'Stunden', 1.0, 0, 0, 0), (2, 'Überstunden 25 %', 4, 'Mehrlohnstunden', 1.25, 0, 0, 0),
+ (3, 'Fahrzeit', 0, 'Stunden', 1.0, 0, 1, 0), (4, 'Urlaub', 2, 'Stunden/Tag', 1.0, 0, 1, 0), (5, 'Krank', 2, 'Stunden/Tag', 1.0, 0, 1, 0),
+ (6, 'Auslöse', 1, 'Betrag', 1.0, 0, 1, 0);
 INSERT INTO ErlGrp VALUES (10, 'Heizung'), (20, 'Sanitär'), (30, 'Elektro');
 INSERT INTO Feiertage VALUES (1, '01.01.2026', 'Neujahr', '2026-01-01 00:00:00', '2026-01-01 23:59:00', 0),
  (2, '03.04.2026', 'Karfreitag', '2026-04-03 00:00:00', '2026-04-03 23:59:00', 0),
@@ -39,11 +41,14 @@ INSERT INTO Einstellungen (Name, Wert) VALUES
  ('Zeit2Aktiv', '0'), ('Zeit2Bezeichnung', 'Wartezeit'), ('Zeit2Lohnart', '1'),
  ('ZMP_Benutzerauswahl', '1'), ('ZMP_Benutzereinschraenkung', ''), ('ZMP_Einschraenkung', '0'), ('ZMP_EinschraenkungTage', '30'),
  ('ZMV_Benutzerauswahl', '1'), ('ZMV_Einschraenkung', '0'), ('ZMV_EinschraenkungTage', '30'), ('BM_Benutzerauswahl', '1'), ('MA_Benutzerauswahl', '1'),
- ('ZMLAAuswahlErlauben', '1'), ('ZMLAInAuswahl', '1;2;3;4;5'), ('AutoDruckAuchOhneKdUnterschrift', '0'),
+ ('ZMLAAuswahlErlauben', '1'), ('ZMLAInAuswahl', '1;2;3;4;5;6'), ('AutoDruckAuchOhneKdUnterschrift', '0'),
  ('PRO_Benutzerauswahl', '1'), ('PROLV_Benutzerauswahl', '1'), ('PROLV_EPGP', '1'), ('PROLV_ZInfo', '1'), ('PROLV_AZt', '1'), ('PROLV_AZTKorrektur', '1'),
  ('PROTB_Benutzerauswahl', '1'), ('PROAUFM_Benutzerauswahl', '1'), ('PROAUFM_ZusatztextAllgemein', '1'), ('PROAUFM_MultiplikatorAllgemein', '1'),
  ('PSCPauschalartikelliste', 'PA-ANFAHRT;PA-KLEINMAT'), ('BSTLBenutzerfeldCaptions', ''), ('ArbZtLoArtSplit', ''), ('ArbZtPausenautomatik', ''),
- ('WARTBF01', 'Brenner'), ('WARTBF02', 'Kessel');
+ ('WARTBF01', 'Brenner'), ('WARTBF02', 'Kessel'),
+ -- the areas switched on per user above (…_Benutzerauswahl = 1) list their users: one "USER[:list]" per line; MA a ";" list
+ ('BM_Benutzereinschraenkung', 'MM' || char(10) || 'EB'), ('MA_Benutzereinschraenkung', 'MM;EB'), ('PRO_Benutzereinschraenkung', 'MM' || char(10) || 'EB'),
+ ('PROLV_Benutzereinschraenkung', 'MM' || char(10) || 'EB'), ('PROTB_Benutzereinschraenkung', 'MM' || char(10) || 'EB'), ('PROAUFM_Benutzereinschraenkung', 'MM' || char(10) || 'EB');
 -- forms: ItemBase64 = the form file (base64); here small text files
 INSERT INTO Formulare (FormularTyp, Bezeichnung, ItemBase64) VALUES
  ('Montagebericht', 'Montagebericht.lst', 'TW9udGFnZWJlcmljaHQ='),
@@ -100,16 +105,18 @@ INSERT INTO ProjektAdressen (ProjNr, AdrNrGes, Bemerkung) VALUES ('P-2025-001', 
 INSERT INTO ProjektInfos VALUES ('PI-1', 'P-2025-001', 'Hinweis', 'Baustrom am Hausanschluss');
 INSERT INTO ProjektPositionen (PosKey, PosProj, PosSaNT, PosMenge, PosAufmMenge, PosEP, PosGP, PosKoArt, PosTitel, PosNr, PosUNr, PosSaKZ, PosArtNr, PosEinh, PosText1, PosText2, PosLText, PosAZt) VALUES
  ('P-2025-001-01', 'P-2025-001', 0, 0, 0, 0, 0, 0, '01', '', '', 'T', '', '', 'Heizflächen', '', '', 0),
- ('P-2025-001-01-0010', 'P-2025-001', 1, 6, 0, 289, 1734, 2, '01', '0010', '', 'A', 'HK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm', 'Liefern und montieren, inkl. Konsolen', 1.5),
- ('P-2025-001-01-0020', 'P-2025-001', 1, 24, 0, 12.4, 297.6, 2, '01', '0020', '', 'A', 'CU-15', 'm', 'Kupferrohr 15 mm', '', 'verlegen inkl. Formteile', 0.3),
+ ('P-2025-001-01-0010', 'P-2025-001', 1, 6, 0, 289, 1734, 2, '01', '0010', '', 'P', 'HK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm', 'Liefern und montieren, inkl. Konsolen', 1.5),
+ ('P-2025-001-01-0020', 'P-2025-001', 1, 24, 0, 12.4, 297.6, 2, '01', '0020', '', 'P', 'CU-15', 'm', 'Kupferrohr 15 mm', '', 'verlegen inkl. Formteile', 0.3),
  ('P-2025-001-02', 'P-2025-001', 0, 0, 0, 0, 0, 0, '02', '', '', 'T', '', '', 'Wärmeerzeuger', '', '', 0),
- ('P-2025-001-02-0010', 'P-2025-001', 1, 1, 0, 6900, 6900, 2, '02', '0010', '', 'A', 'WP-8KW', 'Stk', 'Luft-Wasser-Wärmepumpe 8 kW', '', 'inkl. Inbetriebnahme', 16);
+ ('P-2025-001-02-0010', 'P-2025-001', 1, 1, 0, 6900, 6900, 2, '02', '0010', '', 'P', 'WP-8KW', 'Stk', 'Luft-Wasser-Wärmepumpe 8 kW', '', 'inkl. Inbetriebnahme', 16);
 INSERT INTO ProjektPosMat (PosKey, ArtNr, PosArt, Menge, MengeNetto, NettoMat, KoArt, ProjNr, Einheit) VALUES
  ('P-2025-001-01-0010', 'HK-22-600', 'A', 6, 6, 178, 2, 'P-2025-001', 'Stk'), ('P-2025-001-01-0010', 'KONS-HK', 'Z', 12, 12, 6.5, 2, 'P-2025-001', 'Stk');
 INSERT INTO ProjektNachtraege VALUES ('PN-1', 'P-2025-001', 1, 0, 'Zusätzlicher Heizkörper Bad');
 INSERT INTO Aufmasse (AufmassKey, ProjektNr, Nummer, Blatt, ZwBlatt, Menge, Ergebnis, ErstDatum, Summe, PosKey, Zeile, PosAnzeige, Titel, Position, Erlaeuterung, RechenAnsatz, Formel, Text, BearbeiterErst) VALUES
  ('A1-1', 'P-2025-001', 1, 1, 0, 1, 12.5, '2026-01-08 00:00:00', 12.5, 'P-2025-001-01-0020', '1', '01.0020', '01', '0020', 'Keller', '12.5', 'a', 'Vorlauf Keller', 'MM'),
  ('A1-2', 'P-2025-001', 1, 1, 0, 2, 6, '2026-01-08 00:00:00', 18.5, 'P-2025-001-01-0020', '2', '01.0020', '01', '0020', 'EG', '3', 'a*m', 'Anbindung HK', 'MM');
+INSERT INTO Aufmasse (AufmassKey, ProjektNr, Nummer, Blatt, ZwBlatt, Menge, Ergebnis, ErstDatum, Summe, PosKey, Zeile, Text, BearbeiterErst, HeaderMK) VALUES
+ ('A1', 'P-2025-001', 1, 0, 0, 0, 0, '2026-01-08 00:00:00', 0, '', '0', 'Aufmass 1 Heizung', 'MM', 'H');
 INSERT INTO BstLagerBelege (ProjektBeleg, ProjNr, BelegNr, BelegBez, BelegDatum, LieferantAdr, Bezeichnung1, Herkunft, DatumErfasst, UserErfasst) VALUES
  ('P-2025-001|LS-900', 'P-2025-001', 'LS-900', 'Lieferschein', '2026-01-07 00:00:00', 'L20001', 'Lieferung Heizkörper', 'Lieferant', '2026-01-07 12:00:00', 'BU');
 INSERT INTO BstLagerBuchungen (ProjektBeleg, ProjNr, BelegNr, Katalog, ArtNr, Kurztext1, Kurztext2, KoArt, MengenEinh, Menge, PreisEH, NettoMatpEH, NettoPreis, Herkunft, DatumBuchung, DatumErfasst, UserErfasst) VALUES
