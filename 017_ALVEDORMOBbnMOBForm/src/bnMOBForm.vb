@@ -170,14 +170,12 @@ Public Class bnMOBForm
         ' Bitmap cannot be created with a zero dimension, for example when minimized, so no image
         ' is returned then.
         If Me.ClientSize.Width = 0 Or Me.ClientSize.Height = 0 Then Return Nothing
-        Dim p As Point = Me.PointToScreen(New Point(Me.ClientRectangle.X, Me.ClientRectangle.Y))
         Dim b As New Bitmap(Me.ClientSize.Width, Me.ClientSize.Height)
-        Dim g As Graphics = Graphics.FromImage(b)
 
         Try
-            ' Copies whatever is on screen at that spot, including windows covering the form; on
-            ' failure the exception is swallowed and the blank bitmap is returned.
-            g.CopyFromScreen(p.X, p.Y, 0, 0, Me.ClientSize, CopyPixelOperation.SourceCopy)
+            ' Draws the form's own client area (Mono's screen copy under X11 can crash the
+            ' process); on failure the exception is swallowed and the blank bitmap is returned.
+            Me.DrawToBitmap(b, New Rectangle(Point.Empty, Me.ClientSize))
         Catch
 
         End Try
