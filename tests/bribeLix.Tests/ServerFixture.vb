@@ -39,8 +39,11 @@ Public Class ServerFixture
         sSite = IO.Path.Combine(IO.Path.GetTempPath(), "MobServerTest_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(IO.Path.Combine(sSite, "bin"))
         IO.Directory.CreateDirectory(IO.Path.Combine(sSite, "App_Data"))
-        For Each sDatei As String In IO.Directory.GetFiles(IO.Path.Combine(sStub, "site"))
-            IO.File.Copy(sDatei, IO.Path.Combine(sSite, IO.Path.GetFileName(sDatei)))
+        Dim sSiteQuelle As String = IO.Path.Combine(sStub, "site")
+        For Each sDatei As String In IO.Directory.GetFiles(sSiteQuelle, "*", IO.SearchOption.AllDirectories)
+            Dim sZiel As String = IO.Path.Combine(sSite, sDatei.Substring(sSiteQuelle.Length + 1))
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(sZiel))
+            IO.File.Copy(sDatei, sZiel)
         Next
         IO.File.Copy(IO.Path.Combine(sAus, "MobServer.dll"), IO.Path.Combine(sSite, "bin", "MobServer.dll"))
         For Each sDatei As String In {"schema.sql", "seed.sql"}

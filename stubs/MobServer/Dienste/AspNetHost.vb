@@ -31,6 +31,7 @@ Namespace Global.MobServer
         Inherits SimpleWorkerRequest
 
         Private ReadOnly sVerb As String
+        Private ReadOnly sPfad As String
         Private ReadOnly sHeaderListe() As String
         Private ReadOnly bBody() As Byte
         Public Status As Integer = 200
@@ -42,12 +43,31 @@ Namespace Global.MobServer
         Public Sub New(ByVal verb As String, ByVal pfad As String, ByVal query As String, ByVal header() As String, ByVal body() As Byte)
             MyBase.New(pfad.TrimStart("/"c), query, Nothing)
             sVerb = verb
+            sPfad = "/" & pfad.TrimStart("/"c)
             sHeaderListe = header
             bBody = If(body, New Byte() {})
         End Sub
 
         Public Overrides Function GetHttpVerbName() As String
             Return sVerb
+        End Function
+
+        ' Der ganze Pfad ist die Datei (SimpleWorkerRequest nähme ab dem ersten "/" den Rest als PathInfo,
+        ' z.B. bei oci/OCI_Request_7/Service.asmx).
+        Public Overrides Function GetUriPath() As String
+            Return sPfad
+        End Function
+
+        Public Overrides Function GetFilePath() As String
+            Return sPfad
+        End Function
+
+        Public Overrides Function GetPathInfo() As String
+            Return ""
+        End Function
+
+        Public Overrides Function GetFilePathTranslated() As String
+            Return IO.Path.Combine(HttpRuntime.AppDomainAppPath, sPfad.TrimStart("/"c).Replace("/"c, IO.Path.DirectorySeparatorChar))
         End Function
 
         Private Function Header(ByVal sName As String) As String

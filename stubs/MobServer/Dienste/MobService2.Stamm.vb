@@ -88,8 +88,8 @@ Namespace Global.MobServer
             a.WartGerätItemsContainer = If(bMitAllenDaten, Speicher.Lade(Of MobWartungGerät)("SELECT * FROM WartungGeraete WHERE AnlagenNr=@p0 ORDER BY SortIndex, idWartGeraete", sAnlagenNr), New MobWartungGerät() {})
             a.WartMessdatenItemsContainer = If(bMitAllenDaten, Speicher.Lade(Of MobWartungMessdaten)("SELECT * FROM WartungMessdaten WHERE AnlagenNr=@p0 ORDER BY Datum DESC", sAnlagenNr), New MobWartungMessdaten() {})
             a.WartAuftragItemsContainer = If(bMitAllenDaten, Speicher.Lade(Of MobWartungAuftrag)("SELECT * FROM Wartungsauftraege WHERE AnlagenNr=@p0 ORDER BY TerminDatum DESC", sAnlagenNr), New MobWartungAuftrag() {})
-            a.WartGeräteEbeneItemsContainer = New MobWartungGeräteEbene() {}
-            a.WartMessdatenEbeneItemsContainer = New MobWartungMessdatenEbene() {}
+            a.WartGeräteEbeneItemsContainer = If(bMitAllenDaten, Speicher.Lade(Of MobWartungGeräteEbene)("SELECT * FROM WartungGridMasken WHERE Name=@p0 AND Kennung='A' ORDER BY Ebene", sAnlagenNr), New MobWartungGeräteEbene() {})
+            a.WartMessdatenEbeneItemsContainer = If(bMitAllenDaten, Speicher.Lade(Of MobWartungMessdatenEbene)("SELECT * FROM WartungGridMasken WHERE Name=@p0 AND Kennung='W' ORDER BY Ebene", sAnlagenNr), New MobWartungMessdatenEbene() {})
             a.WartVertragItemsContainer = New MobWartungsvertrag() {}
             Return a
         End Function
@@ -99,7 +99,9 @@ Namespace Global.MobServer
             Select Case eSuchArt
                 Case SuchArt.ANLAGENNR : lSpalten = {"AnlagenNr"}
                 Case SuchArt.BEZEICHNUNG : lSpalten = {"Bezeichnung"}
-                Case SuchArt.SUCHBEGRIFFANLAGE, SuchArt.AdresseAnlageFELDER : lSpalten = {"AnlagenAdr", "AnlagenOrt"}
+                Case SuchArt.SUCHBEGRIFFANLAGE : lSpalten = {"AnlagenAdr"}
+                Case SuchArt.AdresseAnlageFELDER ' die Felder der Anlagenadresse (Name, Straße, PLZ, Ort)
+                    lSpalten = {"(SELECT IFNULL(Name,'') || ' ' || IFNULL(Strasse,'') || ' ' || IFNULL(PLZ,'') || ' ' || IFNULL(Ort,'') FROM Adressen WHERE AdrNrGes=Wartungsanlagen.AnlagenAdr)"}
                 Case SuchArt.SUCHBEGRIFFRECHNUNG : lSpalten = {"RechnungsAdr"}
                 Case SuchArt.SUCHBEGRIFFEIGENTUEMER : lSpalten = {"EigentuemerAdr"}
                 Case SuchArt.MONTEUR : lSpalten = {"Monteur"}
@@ -359,8 +361,9 @@ Namespace Global.MobServer
         <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/GetLagerbestandinformationen", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
         Public Function GetLagerbestandinformationen(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal lArtikelnummerkeys() As String) As MOBLagerbestandsinfo()
             If Not Angemeldet(AuthCred, oStateInfo) Then Return New MOBLagerbestandsinfo() {}
+            ' Schlüssel = Katalogkürzel (4 Zeichen, "@@@@" für das Lager) & Lagernummer
             Return If(lArtikelnummerkeys, New String() {}).Select(Function(k) New MOBLagerbestandsinfo With {.ArtikelnummerKey = k,
-                .LagerArtikelBeständeItems = Speicher.Lade(Of cls_LagerArtikelQuantifikation)("SELECT * FROM LagerBestaende WHERE LagerNr=@p0 ORDER BY LagerortID", k)}).ToArray()
+                .LagerArtikelBeständeItems = Speicher.Lade(Of cls_LagerArtikelQuantifikation)("SELECT * FROM LagerBestaende WHERE LagerNr=@p0 ORDER BY LagerortID", If(k.Length > 4, k.Substring(4), ""))}).ToArray()
         End Function
 
         <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/GetLagerinventurinfos", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
@@ -381,8 +384,12 @@ Namespace Global.MobServer
         End Function
 
         ''' <summary>Bestand eines Artikels an einem Lagerort (Name oder ID) ändern; legt die Bestandszeile bei Bedarf an.</summary>
+        Private Shared Function Lagerort(ByVal sLager As String) As Object
+            Return Speicher.Wert("SELECT ID FROM Lagerorte WHERE Lagername=@p0 OR CAST(ID AS TEXT)=@p0", sLager)
+        End Function
+
         Private Shared Function Bestand(ByVal sLager As String, ByVal sLagerNr As String, ByVal dMenge As Decimal, ByVal bSetzen As Boolean) As String
-            Dim vOrt = Speicher.Wert("SELECT ID FROM Lagerorte WHERE Lagername=@p0 OR CAST(ID AS TEXT)=@p0", sLager)
+            Dim vOrt = Lagerort(sLager)
             If vOrt Is Nothing Then Return "Lagerort " & sLager & " unbekannt"
             If Speicher.Wert("SELECT LagerNr FROM LagerArtikel WHERE LagerNr=@p0", sLagerNr) Is Nothing Then Return "Artikel " & sLagerNr & " unbekannt"
             Speicher.Ausfuehren("INSERT INTO LagerBestaende (LagerortID, LagerNr, LagerBestand) SELECT @p0, @p1, 0 WHERE NOT EXISTS (SELECT 1 FROM LagerBestaende WHERE LagerortID=@p0 AND LagerNr=@p1)", vOrt, sLagerNr)
@@ -422,17 +429,25 @@ Namespace Global.MobServer
                         Case "BuchungSchwund"
                             sFehler = Bestand(f("Lager"), f("BuchungsNr"), -dMenge, False)
                         Case "UmBuchungHauptlagerNebenlager"
-                            sFehler = Bestand(f("VonLager"), f("BuchungsNr"), -dMenge, False)
+                            ' ohne bekanntes Ziel wird auch nichts abgebucht
+                            If Lagerort(f("AufLager")) Is Nothing Then sFehler = "Lagerort " & f("AufLager") & " unbekannt"
+                            If sFehler = "" Then sFehler = Bestand(f("VonLager"), f("BuchungsNr"), -dMenge, False)
                             If sFehler = "" Then sFehler = Bestand(f("AufLager"), f("BuchungsNr"), dMenge, False)
                         Case "Inventur"
                             sFehler = Bestand(f("Lager"), f("BuchungsNr"), dMenge, True)
                         Case "GeraeteAusgabe"
-                            If Speicher.Ausfuehren("UPDATE GumvGeraete SET AusgMitarbeiter=@p1, AusgLagerort=@p2, AusgOrt=1, AusgDatum=@p3, Edituser=@p4, Editdate=@p3 WHERE Geraetenummer=@p0",
-                                                   f("GeraeteNr"), f("PersNr"), f("VorgangsNr"), Date.Now, f("BenutzerKuerzel")) = 0 Then sFehler = "Gerät " & f("GeraeteNr") & " unbekannt"
+                            ' an den Monteur PersNr: AusgPersNr = seine Nummer, AusgMitarbeiter = sein Kürzel
+                            Dim vKZ = Speicher.Wert("SELECT AdrKuerzel FROM Monteure WHERE CAST(PersonalNr AS TEXT)=@p0", f("PersNr"))
+                            If vKZ Is Nothing Then
+                                sFehler = "Monteur " & f("PersNr") & " unbekannt"
+                            ElseIf Speicher.Ausfuehren("UPDATE GumvGeraete SET AusgPersNr=@p1, AusgMitarbeiter=@p5, AusgLagerort=@p2, AusgOrt=1, AusgDatum=@p3, Edituser=@p4, Editdate=@p3 WHERE Geraetenummer=@p0",
+                                                   f("GeraeteNr"), CInt(f("PersNr")), f("VorgangsNr"), Date.Now, f("BenutzerKuerzel"), vKZ) = 0 Then
+                                sFehler = "Gerät " & f("GeraeteNr") & " unbekannt"
+                            End If
                         Case "GeraeteRueckgabe"
                             Dim iZustand As Integer = 0
                             Integer.TryParse(f("Zustand"), iZustand)
-                            If Speicher.Ausfuehren("UPDATE GumvGeraete SET AusgMitarbeiter='', AusgLagerort=@p1, AusgOrt=0, Zustand=@p2, AusgDatum=@p3, Edituser=@p4, Editdate=@p3 WHERE Geraetenummer=@p0",
+                            If Speicher.Ausfuehren("UPDATE GumvGeraete SET AusgPersNr=0, AusgMitarbeiter='', AusgLagerort=@p1, AusgOrt=0, Zustand=@p2, AusgDatum=@p3, Edituser=@p4, Editdate=@p3 WHERE Geraetenummer=@p0",
                                                    f("GeraeteNr"), f("Ort"), iZustand, Date.Now, f("BenutzerKuerzel")) = 0 Then sFehler = "Gerät " & f("GeraeteNr") & " unbekannt"
                         Case "Protokoll"
                             Continue For
@@ -465,8 +480,20 @@ Namespace Global.MobServer
         <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/GetGumvGeräte", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
         Public Function GetGumvGeräte(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal iAnzTreffer As Integer, ByVal iAbfrageTyp As Integer, ByVal sAbfrageWert As String, ByVal sParam1 As String, ByVal sParam2 As String) As cls_GumvStammdaten()
             If Not Angemeldet(AuthCred, oStateInfo) Then Return New cls_GumvStammdaten() {}
-            Dim sWo = If(iAbfrageTyp = 0, " AND AusgMitarbeiter=@p1", If(iAbfrageTyp = 1, " AND AusgLagerort=@p1", ""))
+            Dim sWo = If(iAbfrageTyp = 0, " AND CAST(AusgPersNr AS TEXT)=@p1", If(iAbfrageTyp = 1, " AND AusgLagerort=@p1", ""))
             Return Speicher.Lade(Of cls_GumvStammdaten)("SELECT * FROM GumvGeraete WHERE Ausgemustert=0" & sWo & " ORDER BY Geraetenummer LIMIT @p0", Anzahl(iAnzTreffer), sAbfrageWert)
+        End Function
+
+        ''' <summary>Suche über alle Geräte: freie Suche in den Texten, exakte Gerätenummer, nur lagernde (nicht ausgegeben, nicht in Reparatur).</summary>
+        <WebMethod(), SoapDocumentMethod("http://www.mobservice.example/MobService2/GetGumvGeräteBySuche", RequestNamespace:="http://www.mobservice.example/MobService2", ResponseNamespace:="http://www.mobservice.example/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
+        Public Function GetGumvGeräteBySuche(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal iAnzTreffer As Integer, ByVal sSuchwertFreieSuche As String, ByVal sSuchwertNummerExakt As String, ByVal bNurLagernd As Boolean, ByVal sParam1 As String, ByVal sParam2 As String) As cls_GumvStammdaten()
+            If Not Angemeldet(AuthCred, oStateInfo) Then Return New cls_GumvStammdaten() {}
+            Dim sWo = If(String.IsNullOrEmpty(sSuchwertNummerExakt), "", " AND Geraetenummer=@p2") &
+                      If(String.IsNullOrEmpty(sSuchwertFreieSuche), "", " AND (Geraetenummer LIKE @p1 OR Geraetename LIKE @p1 OR Kurztext2 LIKE @p1 OR Seriennummer LIKE @p1 " &
+                                                                        "OR Hersteller LIKE @p1 OR Typ LIKE @p1 OR Kategorie LIKE @p1 OR Infotext LIKE @p1)") &
+                      If(bNurLagernd, " AND AusgOrt=0 AND inReparatur=0", "")
+            Return Speicher.Lade(Of cls_GumvStammdaten)("SELECT * FROM GumvGeraete WHERE Ausgemustert=0" & sWo & " ORDER BY Geraetenummer LIMIT @p0",
+                                                        Anzahl(iAnzTreffer), "%" & sSuchwertFreieSuche & "%", sSuchwertNummerExakt)
         End Function
 
         ' ---------------------------------------------------------------- material requests

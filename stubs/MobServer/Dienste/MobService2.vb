@@ -209,7 +209,8 @@ Namespace Global.MobServer
         <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/GetAccountUserInfo", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
         Public Function GetAccountUserInfo(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo) As ICUser()
             If Not Angemeldet(AuthCred, oStateInfo) Then Return New ICUser() {}
-            Return Speicher.Lade(Of ICUser)("SELECT UserID AS BenutzerId, FirmenId AS FK_FirmenId, IstMaster AS IsMasterUser, UserID AS IXVILINUser, " &
+            ' BenutzerId: der Anmeldename (wie BuBoUserAboAktiv.UserName); IXVILINUser: das Kürzel
+            Return Speicher.Lade(Of ICUser)("SELECT Login AS BenutzerId, FirmenId AS FK_FirmenId, IstMaster AS IsMasterUser, UserID AS IXVILINUser, " &
                                             "MOB_MobMonteur, MOB_MobZeitmeldung, MOB_MobBedarfsmeldung, UserRights AS MontStrg_Benutzer, " &
                                             "CAST(PersonalNr AS TEXT) AS MontStrg_Monteure FROM Benutzer WHERE FirmenId=@p0 ORDER BY ID", oBenutzer("FirmenId"))
         End Function

@@ -8,11 +8,12 @@ Imports System.Web.Hosting
 Module Programm
 
     Private oHost As AspNetHost
+    Private sSite As String
 
     Sub Main(ByVal args() As String)
         Dim iPort As Integer = 8095
         If args.Length > 0 Then iPort = CInt(args(0))
-        Dim sSite As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "site")
+        sSite = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "site")
         If args.Length > 1 Then sSite = args(1)
         sSite = IO.Path.GetFullPath(sSite)
 
@@ -40,7 +41,10 @@ Module Programm
             Next
             Dim iStatus As Integer, sStatusText As String = Nothing, sAntwortHeader() As String = Nothing
             Dim sQuery = req.Url.Query.TrimStart("?"c)
-            Dim bAntwort = oHost.Verarbeite(req.HttpMethod, req.Url.AbsolutePath, sQuery, lHeader.ToArray(), ms.ToArray(), iStatus, sStatusText, sAntwortHeader)
+            ' ein Dienst ohne Endung (services/AnwenderIndividuelleAuskuenfte) ist die .asmx gleichen Namens
+            Dim sPfad = req.Url.AbsolutePath
+            If IO.Path.GetExtension(sPfad) = "" AndAlso IO.File.Exists(IO.Path.Combine(sSite, sPfad.Trim("/"c) & ".asmx")) Then sPfad &= ".asmx"
+            Dim bAntwort = oHost.Verarbeite(req.HttpMethod, sPfad, sQuery, lHeader.ToArray(), ms.ToArray(), iStatus, sStatusText, sAntwortHeader)
             Dim res = ctx.Response
             res.StatusCode = iStatus
             For i = 0 To sAntwortHeader.Length - 2 Step 2

@@ -1,5 +1,6 @@
 -- Stand-in for the company server: the schema of its store (SQLite). Column names are the
 -- property names of the proxies' wire types, so rows map onto them by name.
+-- Decimal columns are DOUBLE: Mono.Data.Sqlite reads a column declared REAL as Single (50.12 -> 50.1199989).
 
 -- users (sign-in) = IxvilinUser; PersonalNr links the technician
 CREATE TABLE Benutzer (ID INTEGER PRIMARY KEY, Login TEXT UNIQUE, Passwort TEXT, UserID TEXT, UserName TEXT,
@@ -13,16 +14,16 @@ CREATE TABLE Geraetestatus (Login TEXT PRIMARY KEY, MobDeviceId TEXT, MobAccount
 CREATE TABLE Monteure (PersonalNr INTEGER PRIMARY KEY, Name TEXT, AdrKuerzel TEXT, Eintritt DATETIME, Austritt DATETIME,
   BenutzerID TEXT, PersArtikelNr TEXT, mobDeviceID TEXT, MobMonteurLager TEXT);
 CREATE TABLE Lohnarten (LohnartID INTEGER PRIMARY KEY, Beschriftung TEXT, VerarbMerker INTEGER, VerarbBez TEXT,
-  BewertungsFaktor REAL, FixBetrag REAL, Unproduktiv BOOLEAN, Inaktiv BOOLEAN);
+  BewertungsFaktor DOUBLE, FixBetrag DOUBLE, Unproduktiv BOOLEAN, Inaktiv BOOLEAN);
 CREATE TABLE ErlGrp (AbtNr INTEGER PRIMARY KEY, AbtText TEXT);
 CREATE TABLE Feiertage (ID INTEGER PRIMARY KEY, Datum TEXT, Bezeichnung TEXT, vonUhrzeit DATETIME, bisUhrzeit DATETIME, Art INTEGER);
-CREATE TABLE Regelarbeitszeiten (ID INTEGER PRIMARY KEY, Bezeichnung TEXT, GesArbzt REAL,
-  MonVon1 TEXT, MonBis1 TEXT, MonArbzt REAL, DieVon1 TEXT, DieBis1 TEXT, DieArbzt REAL, MitVon1 TEXT, MitBis1 TEXT, MitArbzt REAL,
-  DonVon1 TEXT, DonBis1 TEXT, DonArbzt REAL, FreVon1 TEXT, FreBis1 TEXT, FreArbzt REAL, SamArbzt REAL, SonArbzt REAL);
+CREATE TABLE Regelarbeitszeiten (ID INTEGER PRIMARY KEY, Bezeichnung TEXT, GesArbzt DOUBLE,
+  MonVon1 TEXT, MonBis1 TEXT, MonArbzt DOUBLE, DieVon1 TEXT, DieBis1 TEXT, DieArbzt DOUBLE, MitVon1 TEXT, MitBis1 TEXT, MitArbzt DOUBLE,
+  DonVon1 TEXT, DonBis1 TEXT, DonArbzt DOUBLE, FreVon1 TEXT, FreBis1 TEXT, FreArbzt DOUBLE, SamArbzt DOUBLE, SonArbzt DOUBLE);
 CREATE TABLE Taetigkeiten (Id INTEGER PRIMARY KEY, Kostenart INTEGER, Bezeichnung TEXT, Lohnarten TEXT, Inaktiv BOOLEAN DEFAULT 0);
 CREATE TABLE Geraete (Geraetenummer TEXT PRIMARY KEY, Geraetename TEXT, Kurztext2 TEXT);
-CREATE TABLE PersonalJahreswerte (iID INTEGER PRIMARY KEY, Jahreszahl INTEGER, PersonalNummer INTEGER, EBUrlaub REAL,
-  EBKrank REAL, EBGleitzeit REAL, UrlaubsAnspruch REAL, UrlaubNeu REAL);
+CREATE TABLE PersonalJahreswerte (iID INTEGER PRIMARY KEY, Jahreszahl INTEGER, PersonalNummer INTEGER, EBUrlaub DOUBLE,
+  EBKrank DOUBLE, EBGleitzeit DOUBLE, UrlaubsAnspruch DOUBLE, UrlaubNeu DOUBLE);
 -- settings of GetMobSettingsAndFormulare (Name = property) and the status texts (Allg*/Acc*)
 CREATE TABLE Einstellungen (Name TEXT PRIMARY KEY, Wert TEXT);
 CREATE TABLE Formulare (ID INTEGER PRIMARY KEY, FormularTyp TEXT, Bezeichnung TEXT, ItemBase64 TEXT);
@@ -30,7 +31,7 @@ CREATE TABLE Formulare (ID INTEGER PRIMARY KEY, FormularTyp TEXT, Bezeichnung TE
 -- addresses
 CREATE TABLE Adressen (AdrNrGes TEXT PRIMARY KEY, AdrNrA TEXT, AdrNrN INTEGER, AdressArt INTEGER, Anrede TEXT, Name TEXT,
   Vorname TEXT, Zusatz TEXT, Strasse TEXT, Ort TEXT, PLZ TEXT, Land TEXT, SperrVermerk INTEGER DEFAULT 0, Hinweis TEXT,
-  InfoText TEXT, Latitude REAL, Longitude REAL, DatumErfasst DATETIME);
+  InfoText TEXT, Latitude DOUBLE, Longitude DOUBLE, DatumErfasst DATETIME);
 CREATE TABLE Kontakte (KontaktId INTEGER PRIMARY KEY, AdrNrGes TEXT, KontaktArt INTEGER, Kontakt TEXT, KontaktName TEXT,
   Bemerkung TEXT, AnsprechpartnerID INTEGER, KontaktArtTyp INTEGER);
 CREATE TABLE Ansprechpartner (AnsprechpartnerID INTEGER PRIMARY KEY, AdrNrGes TEXT, Anrede INTEGER, Nachname TEXT,
@@ -42,12 +43,12 @@ CREATE TABLE Auftraege (MontJournID INTEGER PRIMARY KEY, MobileID INTEGER, Monta
   Vorname TEXT, Zusatz TEXT, Strasse TEXT, PLZ TEXT, Ort TEXT, Kontakt1 TEXT, Kontakt2 TEXT, Kontakt3 TEXT, AuftrGeber TEXT,
   IntBem TEXT, Kategorie TEXT, RegieZuProjekt TEXT, AbtNr INTEGER, WAnlagenNr TEXT, Anlagenart INTEGER, Bemerkung TEXT,
   Status INTEGER, AuftrErledigt INTEGER, AuftrErledigtZusatz TEXT, AuftrAusgefArb TEXT, CreateUser TEXT, CreateDate DATETIME,
-  EditUser TEXT, EditDate DATETIME, MOBStatus INTEGER DEFAULT -1, MontageauftragsART INTEGER DEFAULT 0, PlanStunden REAL,
+  EditUser TEXT, EditDate DATETIME, MOBStatus INTEGER DEFAULT -1, MontageauftragsART INTEGER DEFAULT 0, PlanStunden DOUBLE,
   RechAdrNrGes TEXT, RechName TEXT, RechStrasse TEXT, RechPLZ TEXT, RechOrt TEXT, ExtAuftragsNummer TEXT, Unterzeichner TEXT,
   Hauptmonteur INTEGER, Qualifikation TEXT, TerminISTVon DATETIME, TerminISTBis DATETIME, AmpelKennzeichenMobMonteur BOOLEAN,
   UnterstatusId INTEGER, InfoFuerMonteur TEXT, Geloescht BOOLEAN DEFAULT 0, Geaendert BOOLEAN DEFAULT 0);
-CREATE TABLE Positionen (ID INTEGER PRIMARY KEY, MontJournID INTEGER, PosKey TEXT, PosSaNT INTEGER, PosMenge REAL,
-  PosEP REAL, PosGP REAL, PosKoArt INTEGER, PosProj TEXT, PosTitel TEXT, PosNr TEXT, PosUNr TEXT, PosSaKZ TEXT, PosArtNr TEXT,
+CREATE TABLE Positionen (ID INTEGER PRIMARY KEY, MontJournID INTEGER, PosKey TEXT, PosSaNT INTEGER, PosMenge DOUBLE,
+  PosEP DOUBLE, PosGP DOUBLE, PosKoArt INTEGER, PosProj TEXT, PosTitel TEXT, PosNr TEXT, PosUNr TEXT, PosSaKZ TEXT, PosArtNr TEXT,
   PosEinh TEXT, PosText1 TEXT, PosText2 TEXT, PosLText TEXT, PosDatErfas DATETIME, PosSync TEXT);
 CREATE TABLE Termine (TerminID INTEGER PRIMARY KEY, MontJournID INTEGER, Art TEXT, Typ TEXT, Status TEXT, Kurzbezeichnung TEXT,
   Beschreibung TEXT, Adresse TEXT, TerminVon DATETIME, TerminBis DATETIME, Privat BOOLEAN DEFAULT 0, Createuser TEXT,
@@ -60,7 +61,7 @@ CREATE TABLE TerminVerschiebungen (AutoID INTEGER PRIMARY KEY, fkTerminID INTEGE
 CREATE TABLE Auftragslog (ID INTEGER PRIMARY KEY, fk_MontAuftragID INTEGER, Zeitpunkt DATETIME, Benutzer TEXT, LogEintrag TEXT,
   LogMOBStatusVorher INTEGER, LogMOBStatusNachher INTEGER);
 CREATE TABLE Arbeitszeiten (ID INTEGER PRIMARY KEY, MontJournID INTEGER, Datum DATETIME, PersonalNr INTEGER, Name TEXT,
-  StdBzwAnzahl REAL, Lohnart INTEGER, Bemerkung TEXT, KTR TEXT, KST TEXT, KoArt INTEGER, Von TEXT, Bis TEXT, PosKey TEXT,
+  StdBzwAnzahl DOUBLE, Lohnart INTEGER, Bemerkung TEXT, KTR TEXT, KST TEXT, KoArt INTEGER, Von TEXT, Bis TEXT, PosKey TEXT,
   VorgangsArt INTEGER, VorgangsNr TEXT, WAnlagenNr TEXT, Createuser TEXT, Createdate DATETIME);
 -- everything a device sent back (ReturnAuftrag, SynchAuftrag, DelegiereAuftrag ...), as XML
 CREATE TABLE Rueckmeldungen (ID INTEGER PRIMARY KEY, MontJournID INTEGER, Art TEXT, Benutzer TEXT, Zeitpunkt DATETIME, Xml TEXT);
@@ -72,21 +73,21 @@ CREATE TABLE Projekte (ProjNr TEXT PRIMARY KEY, ProjAnlage DATETIME, ProjBezeich
   doBstLager BOOLEAN DEFAULT 1, doPosMat BOOLEAN DEFAULT 1, Auftraggeber TEXT, Kategorie TEXT, Info1 TEXT);
 CREATE TABLE ProjektAdressen (AdressId INTEGER PRIMARY KEY, ProjNr TEXT, AdrNrGes TEXT, Bemerkung TEXT);
 CREATE TABLE ProjektInfos (ProjInfoID TEXT PRIMARY KEY, ProjNr TEXT, InfoType TEXT, Info TEXT);
-CREATE TABLE ProjektPositionen (PosKey TEXT PRIMARY KEY, PosProj TEXT, PosSaNT INTEGER, PosMenge REAL, PosAufmMenge REAL,
-  PosEP REAL, PosGP REAL, PosKoArt INTEGER, PosTitel TEXT, PosNr TEXT, PosUNr TEXT, PosSaKZ TEXT, PosArtNr TEXT, PosEinh TEXT,
-  PosText1 TEXT, PosText2 TEXT, PosLText TEXT, PosAZt REAL);
-CREATE TABLE ProjektPosMat (PosMatID INTEGER PRIMARY KEY, PosKey TEXT, ArtNr TEXT, PosArt TEXT, Menge REAL, MengeNetto REAL,
-  NettoMat REAL, KoArt INTEGER, ProjNr TEXT, Einheit TEXT, SatzSZ TEXT DEFAULT '');
+CREATE TABLE ProjektPositionen (PosKey TEXT PRIMARY KEY, PosProj TEXT, PosSaNT INTEGER, PosMenge DOUBLE, PosAufmMenge DOUBLE,
+  PosEP DOUBLE, PosGP DOUBLE, PosKoArt INTEGER, PosTitel TEXT, PosNr TEXT, PosUNr TEXT, PosSaKZ TEXT, PosArtNr TEXT, PosEinh TEXT,
+  PosText1 TEXT, PosText2 TEXT, PosLText TEXT, PosAZt DOUBLE);
+CREATE TABLE ProjektPosMat (PosMatID INTEGER PRIMARY KEY, PosKey TEXT, ArtNr TEXT, PosArt TEXT, Menge DOUBLE, MengeNetto DOUBLE,
+  NettoMat DOUBLE, KoArt INTEGER, ProjNr TEXT, Einheit TEXT, SatzSZ TEXT DEFAULT '');
 CREATE TABLE ProjektNachtraege (ProjNachtragID TEXT PRIMARY KEY, ProjNr TEXT, Nachtrag INTEGER, Status INTEGER, Bemerkung TEXT);
 CREATE TABLE Aufmasse (ID INTEGER PRIMARY KEY, AufmassKey TEXT, ProjektNr TEXT, Nummer INTEGER, Blatt INTEGER, ZwBlatt INTEGER,
-  Menge REAL, Ergebnis REAL, ErstDatum DATETIME, AendDatum DATETIME, Summe REAL, PosKey TEXT, Zeile TEXT, PosAnzeige TEXT,
+  Menge DOUBLE, Ergebnis DOUBLE, ErstDatum DATETIME, AendDatum DATETIME, Summe DOUBLE, PosKey TEXT, Zeile TEXT, PosAnzeige TEXT,
   Titel TEXT, Position TEXT, UPosition TEXT, Erlaeuterung TEXT, RechenAnsatz TEXT, Formel TEXT, Text TEXT, Kennung TEXT,
   BearbeiterErst TEXT, BearbeiterAend TEXT, fk_MontJournID INTEGER, HeaderMK TEXT DEFAULT 'A');
 CREATE TABLE BstLagerBelege (ProjektBeleg TEXT PRIMARY KEY, ProjNr TEXT, BelegNr TEXT, BelegBez TEXT, BelegDatum DATETIME,
   LieferantAdr TEXT, Bezeichnung1 TEXT, Herkunft TEXT, Fremdbeleg TEXT, RegieUebergeben BOOLEAN DEFAULT 0, DatumErfasst DATETIME, UserErfasst TEXT);
 CREATE TABLE BstLagerBuchungen (ID INTEGER PRIMARY KEY, ProjektBeleg TEXT, ProjNr TEXT, BelegNr TEXT, Titel TEXT, PosNr TEXT,
-  UPosNr TEXT, PosKey TEXT, Katalog TEXT, ArtNr TEXT, Kurztext1 TEXT, Kurztext2 TEXT, KoArt INTEGER, MengenEinh TEXT, Menge REAL,
-  PreisEH INTEGER, NettoMatpEH REAL, NettoPreis REAL, LagerNr TEXT, Herkunft TEXT, DatumBuchung DATETIME, DatumErfasst DATETIME,
+  UPosNr TEXT, PosKey TEXT, Katalog TEXT, ArtNr TEXT, Kurztext1 TEXT, Kurztext2 TEXT, KoArt INTEGER, MengenEinh TEXT, Menge DOUBLE,
+  PreisEH INTEGER, NettoMatpEH DOUBLE, NettoPreis DOUBLE, LagerNr TEXT, Herkunft TEXT, DatumBuchung DATETIME, DatumErfasst DATETIME,
   UserErfasst TEXT, DatumAenderung DATETIME, UserAenderung TEXT, CheckDate DATETIME);
 
 -- Regie orders
@@ -100,6 +101,9 @@ CREATE TABLE Wartungsanlagen (AnlagenNr TEXT PRIMARY KEY, AnlagenAdr TEXT, Eigen
 CREATE TABLE WartungGeraete (idWartGeraete INTEGER PRIMARY KEY, AnlagenNr TEXT, Geraetedaten TEXT, Bauteil TEXT, Hersteller TEXT,
   Type TEXT, SerienNr TEXT, Baujahr TEXT, ArtikelNummer TEXT, InfoText TEXT, GeraetDrucken BOOLEAN DEFAULT 1, Ebene INTEGER, SortIndex INTEGER);
 CREATE TABLE WartungMessdaten (MDatenKey TEXT PRIMARY KEY, AnlagenNr TEXT, Datum DATETIME, Messdaten TEXT);
+-- grid masks of a V1 plant (Name = AnlagenNr): Kennung 'A' device levels, 'W' measurement levels; SpaltenDef "caption;width;sort;..."
+CREATE TABLE WartungGridMasken (idWartGridMasken INTEGER PRIMARY KEY, Name TEXT, Kennung TEXT, Beschreibung TEXT DEFAULT '', SpaltenDef TEXT DEFAULT '',
+  ZeilenHoehe DOUBLE DEFAULT 20, Ebene INTEGER, EbeneBeschr TEXT DEFAULT '', ErfasstUser TEXT DEFAULT '', ErfasstDatum DATETIME, GeaendertUser TEXT DEFAULT '', GeaendertDatum DATETIME);
 CREATE TABLE Wartungsauftraege (AuftragsNr TEXT PRIMARY KEY, AnlagenNr TEXT, AnlagenArt INTEGER DEFAULT 1, AnlageDatum DATETIME,
   Status TEXT, Betreff TEXT, TerminDatum DATETIME, Monteur TEXT, Auftraggeber TEXT, AbtNr INTEGER, HauptMonteur TEXT,
   GeaendertUser TEXT, GeaendertDatum DATETIME);
@@ -115,9 +119,9 @@ CREATE TABLE W2Messdaten (Id INTEGER PRIMARY KEY, fkAnlagenNr TEXT, Art TEXT, Da
 CREATE TABLE Lagerorte (ID INTEGER PRIMARY KEY, Lagername TEXT, TeilEinheiten BOOLEAN DEFAULT 0, AngelegtAm DATETIME,
   AngelegtDurch TEXT, Besitzer INTEGER, PfadKomplett TEXT);
 CREATE TABLE LagerArtikel (LagerNr TEXT PRIMARY KEY, Kurztext1 TEXT, Kurztext2 TEXT, MengenEH TEXT, KoArt INTEGER,
-  MinBestand REAL, MaxBestand REAL, Infotext TEXT, DPreis REAL, UseSerienNrVerw INTEGER DEFAULT 0, ZustandMK INTEGER DEFAULT 0);
-CREATE TABLE LagerBestaende (ID INTEGER PRIMARY KEY, LagerortID INTEGER, LagerNr TEXT, TE INTEGER DEFAULT 0, LagerBestand REAL,
-  InventurBestand REAL, BewertPreis REAL, DateLastIn DATETIME, DateLastOut DATETIME, InventurDatum DATETIME);
+  MinBestand DOUBLE, MaxBestand DOUBLE, Infotext TEXT, DPreis DOUBLE, UseSerienNrVerw INTEGER DEFAULT 0, ZustandMK INTEGER DEFAULT 0);
+CREATE TABLE LagerBestaende (ID INTEGER PRIMARY KEY, LagerortID INTEGER, LagerNr TEXT, TE INTEGER DEFAULT 0, LagerBestand DOUBLE,
+  InventurBestand DOUBLE, BewertPreis DOUBLE, DateLastIn DATETIME, DateLastOut DATETIME, InventurDatum DATETIME);
 CREATE TABLE Referenzen (Nummer TEXT, LinkId INTEGER, Typ INTEGER);
 CREATE TABLE Buchungsautomat (ID INTEGER PRIMARY KEY, BAXML TEXT, BAErstelltAm DATETIME, BAErstelltVon TEXT, BAHerkunft INTEGER,
   BAVerarbeitungsStatus INTEGER, BAVerarbeitetErfolg BOOLEAN, BAVerarbeitetErfolgHinweis TEXT, BAVerarbeitetErfolgLog TEXT);
@@ -127,13 +131,16 @@ CREATE TABLE Bedarfsmeldungen (BedarfsmeldungID INTEGER PRIMARY KEY, MobileID IN
   ErstelltVon TEXT, ErstelltAm DATETIME, Status INTEGER, VorgangsArt INTEGER, VorgangsNr TEXT, WAnlagenNr TEXT, Liefertermin TEXT,
   AbtNr INTEGER, Herkunft INTEGER, GemeldetAm DATETIME, GemeldetVon TEXT, Kategorie TEXT, Bestaetigt BOOLEAN DEFAULT 0);
 CREATE TABLE Bedarfspositionen (ID INTEGER PRIMARY KEY, fk_IDBedarfsmeldung INTEGER, Katalog TEXT, ArtNr TEXT, Kurztext1 TEXT,
-  Kurztext2 TEXT, EP REAL, EH TEXT, Bedarf REAL, BestMenge REAL, Lagerentnahme REAL, VorgangsArt INTEGER, VorgangsNr TEXT, LVPos TEXT);
+  Kurztext2 TEXT, EP DOUBLE, EH TEXT, Bedarf DOUBLE, BestMenge DOUBLE, Lagerentnahme DOUBLE, VorgangsArt INTEGER, VorgangsNr TEXT, LVPos TEXT);
 
 -- catalogues (list and content as the LAN data service / QueryDBSelectForDataSet read it)
 CREATE TABLE Kataloge (LNr INTEGER PRIMARY KEY, Ordnungszahl INTEGER, DatName TEXT, Pfad TEXT, KatZ TEXT, KatB TEXT, KatAdr TEXT,
-  EditUser TEXT, EditDate DATETIME, OCI INTEGER DEFAULT 0, KatalogGruppe TEXT);
+  EditUser TEXT, EditDate DATETIME, OCI INTEGER DEFAULT 0, KatalogGruppe TEXT, OCIKDNummer TEXT, OCIUSERName TEXT, OCIPasswort TEXT);
+-- wholesaler shop requests (IDS): RequestId, its password, the catalogue (wholesaler) and the basket sent back
+CREATE TABLE IdsAnfragen (RequestId INTEGER PRIMARY KEY, Passwort TEXT, KatalogLNr INTEGER, Kundennummer TEXT, Benutzer TEXT,
+  Suchbegriff TEXT, Erstellt DATETIME, Rueckgabe DATETIME, Warenkorb TEXT);
 CREATE TABLE ARTSATZA (Schluessel TEXT PRIMARY KEY, Bereich TEXT, Artikelnummer TEXT, Kurztext1 TEXT, Kurztext2 TEXT, Einheit TEXT,
-  Preis REAL, PreisEH INTEGER DEFAULT 1, Rabattgruppe TEXT, Warengruppe TEXT, LangtextNr TEXT, EAN TEXT);
+  Preis DOUBLE, PreisEH INTEGER DEFAULT 1, Rabattgruppe TEXT, Warengruppe TEXT, LangtextNr TEXT, EAN TEXT);
 CREATE TABLE ARTSATZB (Schluessel TEXT, Parameter TEXT, Wert TEXT);
 CREATE TABLE LANGTEXT (LangtextNr TEXT PRIMARY KEY, Langtext TEXT);
 CREATE TABLE ArtVerzeichnisStruktur (IDVz INTEGER PRIMARY KEY, ParentID INTEGER, Bezeichnung TEXT, KatalogBezug TEXT);
@@ -150,10 +157,14 @@ CREATE TABLE BuBos (ID TEXT PRIMARY KEY, Firmen_ID TEXT, VorgangsArt INTEGER, Vo
   ErstelltAm DATETIME, ErstelltVon TEXT, ErstelltVonKZ TEXT);
 CREATE TABLE BuBoUserAbos (ID TEXT PRIMARY KEY, fk_BuBoID TEXT, Firmen_ID TEXT, UserName TEXT, UserKZ TEXT, UserNotification INTEGER,
   UserNotificationEmail TEXT, ErstelltAm DATETIME, ErstelltVon TEXT, ErstelltVonKZ TEXT, GeaendertAm DATETIME, GeaendertVon TEXT);
+CREATE TABLE BuBoEintraege (ID TEXT PRIMARY KEY, fk_BuBoID TEXT, Firmen_ID TEXT, Type INTEGER DEFAULT 0, NachrichtenText TEXT,
+  FileName TEXT DEFAULT '', ErstelltAm DATETIME, ErstelltVon TEXT, ErstelltVonKZ TEXT);
 
 -- devices (GUMV)
 CREATE TABLE GumvGruppen (Geraetegruppeid INTEGER PRIMARY KEY, Geraetegruppe TEXT, Rechte TEXT, RechtEffektiv INTEGER DEFAULT 1);
 CREATE TABLE GumvGeraete (Geraetenummer TEXT PRIMARY KEY, Geraetename TEXT, Kurztext2 TEXT, Anschaffungsdatum DATETIME,
   Prueftermin DATETIME, Seriennummer TEXT, Zustand INTEGER, Geraetegruppe INTEGER, Infotext TEXT, AusgOrt INTEGER,
   AusgMitarbeiter TEXT, AusgLagerort TEXT, AusgDatum DATETIME, Hersteller TEXT, Typ TEXT, Kategorie TEXT, Lagerort TEXT,
-  Ausgemustert BOOLEAN DEFAULT 0, Edituser TEXT, Editdate DATETIME);
+  Ausgemustert BOOLEAN DEFAULT 0, Edituser TEXT, Editdate DATETIME, AusgPersNr INTEGER DEFAULT 0, inReparatur BOOLEAN DEFAULT 0,
+  Termin1 DATETIME, Termin2 DATETIME, Termin3 DATETIME, Termin4 DATETIME, Termin5 DATETIME,
+  TerminText1 TEXT, TerminText2 TEXT, TerminText3 TEXT, TerminText4 TEXT, TerminText5 TEXT);

@@ -1,9 +1,10 @@
 -- Stand-in for the company server: a small seed for its store (one firm, two technicians, an office user).
 
+-- UserRights: "Recht=Stufe|..." (clsSettings.BenutzerRecht); MemberIn: the user's group ids "1|2" (GumvGruppen.Rechte)
 INSERT INTO Benutzer (ID, Login, Passwort, UserID, UserName, UserRights, MemberIn, Adresse, PersonalNr, FirmenId, IstMaster, RegelarbeitszeitEigeneID) VALUES
- (1, 'monteur1', 'geheim1', 'MM', 'Max Mustermann', 'MOB', '1;2', 'MM', 101, 'FIRMA1', 0, 1),
- (2, 'monteur2', 'geheim2', 'EB', 'Erika Beispiel', 'MOB', '1', 'EB', 102, 'FIRMA1', 0, 1),
- (3, 'buero', 'buero1', 'BU', 'Bernd Büro', 'ADMIN', '1;2;3', 'BU', NULL, 'FIRMA1', 1, 1);
+ (1, 'monteur1', 'geheim1', 'MM', 'Max Mustermann', 'GUMV_ALLG_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_AN_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=2|bn_MOB_LagerOnline_Eigen=2|bn_MOB_LagerOnline_Andere=1|AufmassLagerBuchung=2|AufmassLagerEntnahmeBearbeiten=2|AufmassLagerInventurBearbeiten=2|AufmassLagerUmbuchungBearbeiten=2|MaJ_Auftraege=2|MaJDelegieren=2|MaJRuecktrans=2|MaJArbeitsVorratLesen=1|DelegierenAllgemein=2|LVBstLabRead=1|LVPosZuordnen=2|WartungOnline_Geraetedaten=2|Wartungen_Messdaten=2|Recht_Adressverwaltung_Rechte_Lesen=1', '1|2', 'MM', 101, 'FIRMA1', 0, 1),
+ (2, 'monteur2', 'geheim2', 'EB', 'Erika Beispiel', 'GUMV_ALLG_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_AN_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=2|bn_MOB_LagerOnline_Eigen=2|AufmassLagerBuchung=2|AufmassLagerEntnahmeBearbeiten=2|MaJ_Auftraege=2|MaJRuecktrans=2|WartungOnline_Geraetedaten=1', '1', 'EB', 102, 'FIRMA1', 0, 1),
+ (3, 'buero', 'buero1', 'BU', 'Bernd Büro', 'GUMV_ALLG_SCHREIBEN=3|GUMV_GERAETE_BESITZ_UMBUCHEN_AN_SCHREIBEN=3|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=3|bn_MOB_LagerOnline_Eigen=3|bn_MOB_LagerOnline_Andere=3|AufmassLagerEntnahmeBearbeitenAndFremd=3|AufmassLagerInventurBearbeitenAndFremd=3|AufmassLagerUmbuchungBearbeitenAndFremd=3|MaJ_Auftraege=3|MaJArbeitsVorratLesen=3|MaJDelegieren=3|DelegierenAllgemein=3|MontageauftragAbgleichTechnikerDelegieren=3', '1|2|3', 'BU', NULL, 'FIRMA1', 1, 1);
 INSERT INTO Monteure (PersonalNr, Name, AdrKuerzel, Eintritt, Austritt, BenutzerID, PersArtikelNr, mobDeviceID, MobMonteurLager) VALUES
  (101, 'Mustermann, Max', 'MM', '2015-04-01 00:00:00', '2099-12-31 00:00:00', 'MM', 'LOHN-MM', '', 'Fahrzeug MM'),
  (102, 'Beispiel, Erika', 'EB', '2019-09-01 00:00:00', '2099-12-31 00:00:00', 'EB', 'LOHN-EB', '', 'Fahrzeug EB');
@@ -127,9 +128,12 @@ INSERT INTO Regieauftraege VALUES ('R-2025-010', '2026-01-04 00:00:00', 'Reparat
 
 INSERT INTO Wartungsanlagen VALUES ('W-1001', 'K10001', 'K10001', 'K10001', 'Gas-Brennwertkessel Verwaltung', 'Heizraum UG', 1, 'Wartungsvertrag jährlich', 'MM', 10, 'Erdgas', 'BU', '2019-05-01 00:00:00');
 INSERT INTO WartungGeraete (AnlagenNr, Geraetedaten, Bauteil, Hersteller, Type, SerienNr, Baujahr, ArtikelNummer, InfoText, Ebene, SortIndex) VALUES
- ('W-1001', '', 'Kessel', 'Vaillant', 'ecoTEC plus 25', 'SN-778899', '2019', 'VC-25', '', 0, 1),
- ('W-1001', '', 'Speicher', 'Vaillant', 'uniSTOR 150', 'SN-112233', '2019', 'VIH-150', '', 0, 2);
-INSERT INTO WartungMessdaten VALUES ('MD-1', 'W-1001', '2025-01-20 09:00:00', 'CO2=9.1;CO=12;Abgasverlust=4.2');
+ ('W-1001', 'Kessel;Vaillant;ecoTEC plus 25;SN-778899;', 'Kessel', 'Vaillant', 'ecoTEC plus 25', 'SN-778899', '2019', 'VC-25', '', 1, 1),
+ ('W-1001', 'Speicher;Vaillant;uniSTOR 150;SN-112233;', 'Speicher', 'Vaillant', 'uniSTOR 150', 'SN-112233', '2019', 'VIH-150', '', 1, 2);
+INSERT INTO WartungMessdaten VALUES ('W-10011', 'W-1001', '2025-01-20 09:00:00', '20.01.2025;9.1;12;4.2;');
+INSERT INTO WartungGridMasken (idWartGridMasken, Name, Kennung, Beschreibung, SpaltenDef, ZeilenHoehe, Ebene, EbeneBeschr, ErfasstUser, GeaendertUser) VALUES
+ (1, 'W-1001', 'A', 'Geräte', 'Bauteil;120;0;Hersteller;100;1;Typ;100;2;Seriennr.;90;3', 20, 1, 'Wärmeerzeuger und Speicher', 'BU', 'BU'),
+ (2, 'W-1001', 'W', 'Abgasmessung', '[Messdatum];80;0;CO2 %;60;1;CO ppm;60;2;Abgasverlust %;60;3', 20, 1, 'Abgasmessung', 'BU', 'BU');
 INSERT INTO Wartungsauftraege (AuftragsNr, AnlagenNr, AnlagenArt, AnlageDatum, Status, Betreff, TerminDatum, Monteur, Auftraggeber, AbtNr, HauptMonteur) VALUES
  ('WA-5001', 'W-1001', 1, '2026-01-02 00:00:00', '1', 'Jährliche Wartung 2026', '2026-01-15 08:00:00', 'MM', 'K10001', 10, '101');
 INSERT INTO W2Anlagen (AnlagenNr, Art, Abteilungsnummer, Bemerkung, Bezeichnung, AdresseEigentuemer, AdresseRechnung, AdresseAnlage, ErfasstDatum, ErfasstUser, InfoText, Monteur) VALUES
@@ -142,10 +146,11 @@ INSERT INTO W2MessdatenArten VALUES (1, 'Trinkwasser', 'Temperatur Vorlauf °C',
 INSERT INTO W2Messdaten (fkAnlagenNr, Art, Datum, Benutzer, Beschreibung, MesswertTyp01, Messwert01, MesswertTyp02, Messwert02, MesswertTyp03, Messwert03) VALUES
  ('W2-2001', 'Trinkwasser', '2025-02-10 10:00:00', 'EB', 'Jahresprüfung', 'Temperatur Vorlauf °C', '62', 'Temperatur Rücklauf °C', '57', 'Probe entnommen', 'ja');
 
+-- Besitzer: the location above (-1 = a main warehouse); PfadKomplett from the main warehouse down
 INSERT INTO Lagerorte (ID, Lagername, TeilEinheiten, AngelegtAm, AngelegtDurch, Besitzer, PfadKomplett) VALUES
- (1, 'Hauptlager', 0, '2018-01-01 00:00:00', 'BU', 0, 'Hauptlager'),
- (2, 'Fahrzeug MM', 0, '2020-01-01 00:00:00', 'BU', 101, 'Hauptlager/Fahrzeuge/Fahrzeug MM'),
- (3, 'Fahrzeug EB', 0, '2020-01-01 00:00:00', 'BU', 102, 'Hauptlager/Fahrzeuge/Fahrzeug EB');
+ (1, 'Hauptlager', 0, '2018-01-01 00:00:00', 'BU', -1, '\Hauptlager\'),
+ (2, 'Fahrzeug MM', 0, '2020-01-01 00:00:00', 'BU', 1, '\Hauptlager\Fahrzeug MM\'),
+ (3, 'Fahrzeug EB', 0, '2020-01-01 00:00:00', 'BU', 1, '\Hauptlager\Fahrzeug EB\');
 INSERT INTO LagerArtikel (LagerNr, Kurztext1, Kurztext2, MengenEH, KoArt, MinBestand, MaxBestand, Infotext, DPreis) VALUES
  ('CU-15', 'Kupferrohr 15 mm', 'Stange 5 m', 'm', 2, 50, 500, '', 6.2),
  ('DICHT-SET', 'Dichtungssatz Brenner', 'Vaillant ecoTEC', 'Stk', 2, 5, 30, '', 14.9),
@@ -156,9 +161,10 @@ INSERT INTO LagerBestaende (LagerortID, LagerNr, LagerBestand, InventurBestand, 
  (2, 'CU-15', 20, 20, 6.2), (2, 'DICHT-SET', 2, 2, 14.9), (3, 'KART-35', 2, 2, 22.5);
 INSERT INTO Referenzen VALUES ('CU-15', 1, 1), ('DICHT-SET', 2, 1), ('KART-35', 3, 1), ('HK-22-600', 4, 1);
 
-INSERT INTO Kataloge (LNr, Ordnungszahl, DatName, Pfad, KatZ, KatB, KatAdr, EditUser, EditDate, OCI, KatalogGruppe) VALUES
- (1, 1, 'GHNORD', 'LAN|127.0.0.1|ARTIKEL||mob|', 'GH', 'Großhandel Nord', 'L20001', 'BU', '2025-12-15 00:00:00', 0, 'Großhandel'),
- (2, 2, 'EIGEN', 'LAN|127.0.0.1|ARTIKEL||mob|', 'EG', 'Eigene Artikel', '', 'BU', '2025-11-01 00:00:00', 0, 'Eigen');
+-- OCI*: the firm's customer login at the wholesaler's shop (IDS)
+INSERT INTO Kataloge (LNr, Ordnungszahl, DatName, Pfad, KatZ, KatB, KatAdr, EditUser, EditDate, OCI, KatalogGruppe, OCIKDNummer, OCIUSERName, OCIPasswort) VALUES
+ (1, 1, 'GHNORD', 'LAN|127.0.0.1|ARTIKEL||mob|', 'GH', 'Großhandel Nord', 'L20001', 'BU', '2025-12-15 00:00:00', 0, 'Großhandel', 'KD-4711', 'handwerk', 'shop1'),
+ (2, 2, 'EIGEN', 'LAN|127.0.0.1|ARTIKEL||mob|', 'EG', 'Eigene Artikel', '', 'BU', '2025-11-01 00:00:00', 0, 'Eigen', '', '', '');
 INSERT INTO ARTSATZA (Schluessel, Bereich, Artikelnummer, Kurztext1, Kurztext2, Einheit, Preis, PreisEH, Rabattgruppe, Warengruppe, LangtextNr, EAN) VALUES
  ('GHHK-22-600', 'GH', 'HK-22-600', 'Flachheizkörper Typ 22', '600 x 1000 mm', 'Stk', 289, 1, 'HK', 'Heizkörper', 'GHHK-22-600', '4000000000011'),
  ('GHCU-15', 'GH', 'CU-15', 'Kupferrohr 15 mm', 'Stange 5 m', 'm', 12.4, 1, 'CU', 'Rohr', 'GHCU-15', '4000000000028'),
@@ -182,9 +188,14 @@ INSERT INTO BuBos VALUES ('6f1a3c2e-0d4b-4b1a-9f00-000000000001', 'FIRMA1', 1, '
 INSERT INTO BuBoUserAbos (ID, fk_BuBoID, Firmen_ID, UserName, UserKZ, UserNotification, ErstelltAm, ErstelltVon, ErstelltVonKZ) VALUES
  ('9a2b4c6d-0000-4000-8000-000000000001', '6f1a3c2e-0d4b-4b1a-9f00-000000000002', 'FIRMA1', 'monteur1', 'MM', 0, '2025-01-02 00:00:00', 'BU', 'BU'),
  ('9a2b4c6d-0000-4000-8000-000000000002', '6f1a3c2e-0d4b-4b1a-9f00-000000000001', 'FIRMA1', 'buero', 'BU', 0, '2025-10-01 00:00:00', 'BU', 'BU');
+INSERT INTO BuBoEintraege (ID, fk_BuBoID, Firmen_ID, Type, NachrichtenText, ErstelltAm, ErstelltVon, ErstelltVonKZ) VALUES
+ ('b1e00000-0000-4000-8000-000000000001', '6f1a3c2e-0d4b-4b1a-9f00-000000000002', 'FIRMA1', 0, 'Betriebsurlaub vom 22.12. bis 02.01.', '2025-12-01 08:00:00', 'buero', 'BU'),
+ ('b1e00000-0000-4000-8000-000000000002', '6f1a3c2e-0d4b-4b1a-9f00-000000000001', 'FIRMA1', 0, 'Heizkörper sind geliefert (LS-900).', '2026-01-07 12:00:00', 'buero', 'BU');
 
-INSERT INTO GumvGruppen VALUES (1, 'Elektrowerkzeuge', '1;2', 1), (2, 'Messgeräte', '2', 1);
-INSERT INTO GumvGeraete (Geraetenummer, Geraetename, Kurztext2, Anschaffungsdatum, Prueftermin, Seriennummer, Zustand, Geraetegruppe, Infotext, AusgOrt, AusgMitarbeiter, AusgLagerort, AusgDatum, Hersteller, Typ, Kategorie, Lagerort) VALUES
- ('G-001', 'Bohrhammer Hilti', 'TE 30', '2021-03-01 00:00:00', '2026-03-01 00:00:00', 'HT-30-4455', 0, 1, '', 1, '101', 'P-2025-001', '2026-01-07 00:00:00', 'Hilti', 'TE 30', 'Werkzeug', 'Hauptlager'),
- ('G-002', 'Abgasmessgerät', 'Testo 330', '2020-06-01 00:00:00', '2026-06-01 00:00:00', 'TS-330-111', 0, 2, 'Kalibrierung jährlich', 0, '', 'Hauptlager', NULL, 'Testo', '330-2', 'Messgerät', 'Hauptlager'),
- ('G-003', 'Pressmaschine', 'Geberit', '2022-01-10 00:00:00', '2026-01-10 00:00:00', 'GB-PR-77', 0, 1, '', 1, '102', '', '2025-12-01 00:00:00', 'Geberit', 'ACO 203', 'Werkzeug', 'Hauptlager');
+-- Rechte: "group id=level|..." against Benutzer.MemberIn
+INSERT INTO GumvGruppen VALUES (1, 'Elektrowerkzeuge', '1=2|2=2', 1), (2, 'Messgeräte', '2=3|3=1', 1);
+-- issued devices: AusgPersNr = the technician, AusgMitarbeiter = his short code
+INSERT INTO GumvGeraete (Geraetenummer, Geraetename, Kurztext2, Anschaffungsdatum, Prueftermin, Seriennummer, Zustand, Geraetegruppe, Infotext, AusgOrt, AusgPersNr, AusgMitarbeiter, AusgLagerort, AusgDatum, Hersteller, Typ, Kategorie, Lagerort, Termin1, TerminText1) VALUES
+ ('G-001', 'Bohrhammer Hilti', 'TE 30', '2021-03-01 00:00:00', '2026-03-01 00:00:00', 'HT-30-4455', 0, 1, '', 1, 101, 'MM', 'P-2025-001', '2026-01-07 00:00:00', 'Hilti', 'TE 30', 'Werkzeug', 'Hauptlager', '2026-02-15 00:00:00', 'UVV-Prüfung'),
+ ('G-002', 'Abgasmessgerät', 'Testo 330', '2020-06-01 00:00:00', '2026-06-01 00:00:00', 'TS-330-111', 0, 2, 'Kalibrierung jährlich', 0, 0, '', 'Hauptlager', NULL, 'Testo', '330-2', 'Messgerät', 'Hauptlager', '2026-05-01 00:00:00', 'Kalibrierung'),
+ ('G-003', 'Pressmaschine', 'Geberit', '2022-01-10 00:00:00', '2026-01-10 00:00:00', 'GB-PR-77', 0, 1, '', 1, 102, 'EB', '', '2025-12-01 00:00:00', 'Geberit', 'ACO 203', 'Werkzeug', 'Hauptlager', NULL, NULL);
