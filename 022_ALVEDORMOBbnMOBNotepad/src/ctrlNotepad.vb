@@ -270,13 +270,13 @@ Public Class ctrlNotepad
                 tb_Dateiname.Text = myText
 
                 If tb_Dateiname.Text <> "" Then
-                    but_Speichern.Enabled = True
+                    but_SpeichernZusatz.Enabled = True
                 Else
-                    but_Speichern.Enabled = False
+                    but_SpeichernZusatz.Enabled = False
                 End If
 
             Else
-                but_Speichern.Enabled = False
+                but_SpeichernZusatz.Enabled = False
             End If
         End If
     End Sub

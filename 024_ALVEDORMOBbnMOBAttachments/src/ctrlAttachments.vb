@@ -212,6 +212,8 @@ Public Class ctrlAttachments
                                     Catch ex As UnauthorizedAccessException
                                         MessageBox.Show("Auf diesen Ordner haben Sie leider keine Schreibrechte !", "Fehlende Schreibrechte", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                                         Exit Sub
+                                    Catch ex As PlatformNotSupportedException
+                                        ' Ohne Windows-Zugriffslisten (Mono) zeigt erst das Schreiben, ob es geht.
                                     End Try
                                     dInfo = Nothing
                                     'start save process for files

@@ -90,7 +90,9 @@ Public Class frmOeffnenUeberwacht
 
                     ' This opens the file with the program associated with its extension. If that
                     ' fails, the Catch below closes the form without any change.
-                    Process.Start(strFilename)
+                    ' Mono öffnet ein Dokument nicht über seine Dateiart (Process.Start wirft "Access denied"), dort tut es xdg-open
+                    ' (mit dem Pfad in Unix-Schreibweise, den das Programm dahinter versteht).
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & strFilename.Replace("\", "/") & """") Else Process.Start(strFilename)
                 Catch ex As Exception
                     MessageBox.Show("Überwachtes Öffnen der Datei führte zu folgendem Fehler: " + vbCrLf + vbCrLf + ex.Message, "Überwachtes Öffnen fehlgeschlagen", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
                     bÄnderungDurchgeführt = False

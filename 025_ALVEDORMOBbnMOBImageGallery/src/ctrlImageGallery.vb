@@ -371,7 +371,7 @@ Public Class ctrlImageGallery
 
         If Not bmp Is Nothing Then
             Dim aktDateiame As String = Date.Now.ToString("ddMMyyyyHHmmss")
-            Dim aktDateiPath As String = Environment.GetEnvironmentVariable("temp") & "\\" & aktDateiame & ".jpg"
+            Dim aktDateiPath As String = IO.Path.Combine(IO.Path.GetTempPath(), aktDateiame & ".jpg")
 
 
             bmp.Save(aktDateiPath, System.Drawing.Imaging.ImageFormat.Jpeg)

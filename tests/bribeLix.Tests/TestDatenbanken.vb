@@ -12,8 +12,14 @@ Public Module TestDatenbanken
     Public ReadOnly Meldungen As New Concurrent.ConcurrentQueue(Of String)
     Private oWaechter As Threading.Thread
 
+    ''' <summary>So many of the next questions (boxes with a "Yes" button) are answered "Yes"; the rest count as "No".</summary>
+    Public JaAntworten As Integer
+
     Private Sub MeldungenSchliessen()
-        Dim oFeld = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic)?.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim oTyp As Type = GetType(MessageBox).GetNestedType("MessageBoxForm", Reflection.BindingFlags.NonPublic)
+        Dim oFeld = oTyp?.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim oKnoepfe = oTyp?.GetField("msgbox_buttons", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim oJa = oTyp?.GetMethod("YesClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         Do
             Threading.Thread.Sleep(100)
             Try
@@ -21,7 +27,13 @@ Public Module TestDatenbanken
                     If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.Tag Is Nothing Then
                         f.Tag = "zu"
                         Meldungen.Enqueue(CStr(oFeld?.GetValue(f)))
-                        f.BeginInvoke(Sub() f.Close())
+                        Dim eKnoepfe = CType(oKnoepfe.GetValue(f), MessageBoxButtons)
+                        If (eKnoepfe = MessageBoxButtons.YesNo OrElse eKnoepfe = MessageBoxButtons.YesNoCancel) AndAlso JaAntworten > 0 Then
+                            JaAntworten -= 1
+                            f.BeginInvoke(Sub() oJa.Invoke(f, {Nothing, EventArgs.Empty}))
+                        Else
+                            f.BeginInvoke(Sub() f.Close())
+                        End If
                     End If
                 Next
             Catch ex As InvalidOperationException
@@ -52,6 +64,7 @@ Public Module TestDatenbanken
             oWaechter = New Threading.Thread(AddressOf MeldungenSchliessen) With {.IsBackground = True}
             oWaechter.Start()
         End If
+        JaAntworten = 0
         Dim sAlt As String = Nothing
         While Meldungen.TryDequeue(sAlt)
         End While

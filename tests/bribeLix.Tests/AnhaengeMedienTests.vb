@@ -1,0 +1,381 @@
+Imports System.Reflection
+Imports ALVEDOR.MOB.melriTix
+Imports ALVEDOR.MOB.bnMOBAttachments
+Imports ALVEDOR.MOB.bnMOBImageGallery
+Imports ALVEDOR.MOB.bnMOBNotepad
+Imports Janus.Windows.UI.CommandBars
+
+' An order's photos, handwritten notes and attachments (issue 9, jobs E6-E8): the controls of parts 022, 024 and
+' 025 hosted in a panel and given the order as frmAuftragsbearbeitung does (Init with settings, connector, order,
+' history flag), on fresh App_Data databases.
+<Collection("Datenbanken")>
+Public Class AnhaengeMedienTests
+    Implements IDisposable
+
+    Private Const BF As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+    Private ReadOnly sPfad As String = NeueDatenbanken()
+    Private ReadOnly sDateien As String = IO.Path.Combine(IO.Path.GetTempPath(), "bribeLixAnhang_" & Guid.NewGuid().ToString("N")) & "/"
+    Private ReadOnly objSettings As New clsSettings With {.ALVEDORUserID = "MO", .Anhang_TempUeberwacht = 1}
+    Private ReadOnly oAuftrag As cls_Auftrag
+    Private ReadOnly oHost As New Form With {.Size = New Size(1000, 700)}
+    ' what the test does with the next window (dialog, editor) that opens modally
+    Private ReadOnly oFenster As New Queue(Of Action(Of Form))
+    Private WithEvents oWache As New Timer With {.Interval = 20}
+    Private oFehler As Exception
+
+    Public Sub New()
+        ' Windows has %temp%; under Mono it is set as there.
+        Environment.SetEnvironmentVariable("temp", IO.Path.GetTempPath().TrimEnd("/"c))
+        IO.Directory.CreateDirectory(sDateien)
+        Assert.True(clsFunctions.insertAuftrag(New cls_Auftrag With {.Montageauftragsnummer = "4711", .Betreff = "Bad", .MontageauftragsART = 2}, 0))
+        oAuftrag = clsFunctions.getAuftrag(clsFunctions.getAuftragMaxID(2, 0), 2, 0)
+        oHost.Show()
+        oWache.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If sPathAlt IsNot Nothing Then Environment.SetEnvironmentVariable("PATH", sPathAlt)
+        oWache.Stop()
+        oHost.Dispose()
+        IO.Directory.Delete(sDateien, True)
+        If oFehler IsNot Nothing Then Throw New Exception("im Fenster", oFehler)
+    End Sub
+
+    Private Sub oWache_Tick(sender As Object, e As EventArgs) Handles oWache.Tick
+        If oFenster.Count = 0 Then Return
+        Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso x.Tag Is Nothing AndAlso x.GetType().Name <> "MessageBoxForm")
+        If f Is Nothing Then Return
+        f.Tag = "Test"
+        Dim a = oFenster.Dequeue()
+        ' a failed check in the window ends it (no hang) and fails the test in Dispose
+        f.BeginInvoke(Sub()
+                          Try
+                              a(f)
+                          Catch ex As Exception
+                              oFehler = ex
+                              f.Close()
+                          End Try
+                      End Sub)
+    End Sub
+
+    Private sPathAlt As String
+
+    ''' <summary>Stand-in for the desktop's "open with" (xdg-open): a script that runs sBefehl ($1 is the file).</summary>
+    Private Sub OeffnenMit(sBefehl As String)
+        IO.File.WriteAllText(sDateien & "xdg-open", "#!/bin/sh" & vbLf & sBefehl & vbLf)
+        Process.Start("chmod", "+x " & sDateien & "xdg-open").WaitForExit()
+        If sPathAlt Is Nothing Then
+            sPathAlt = Environment.GetEnvironmentVariable("PATH")
+            Environment.SetEnvironmentVariable("PATH", sDateien & ":" & sPathAlt)
+        End If
+    End Sub
+
+    Private Function Teil(Of T)(o As Object, sName As String) As T
+        Dim oTyp As Type = o.GetType()
+        While oTyp IsNot Nothing
+            Dim p = oTyp.GetProperty(sName, BF Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return CType(p.GetValue(o), T)
+            Dim fld = oTyp.GetField(sName, BF Or BindingFlags.DeclaredOnly)
+            If fld IsNot Nothing Then Return CType(fld.GetValue(o), T)
+            oTyp = oTyp.BaseType
+        End While
+        Throw New MissingMemberException(sName)
+    End Function
+
+    Private Shared Sub Ereignis(c As Control, sWas As String, Optional x As Integer = 0, Optional y As Integer = 0)
+        Dim m = GetType(Control).GetMethod("On" & sWas, BF)
+        m.Invoke(c, {If(sWas.StartsWith("Mouse"), New MouseEventArgs(MouseButtons.Left, 1, x, y, 0), EventArgs.Empty)})
+    End Sub
+
+    ''' <summary>Opens the Janus context menu and clicks the command with the key.</summary>
+    Private Sub Befehl(oMenu As UIContextMenu, sKey As String)
+        Dim oStrip As ContextMenuStrip = Teil(Of ContextMenuStrip)(oMenu, "Strip")
+        oStrip.Show(oHost, Point.Empty)
+        Dim oItem = oStrip.Items.OfType(Of ToolStripMenuItem).First(Function(i) CType(i.Tag, UICommand).Key = sKey)
+        oStrip.Close()
+        oItem.PerformClick()
+    End Sub
+
+    Private Function Gehostet(Of T As {Control, New})() As T
+        Dim c As New T With {.Dock = DockStyle.Fill}
+        oHost.Controls.Add(c)
+        Return c
+    End Function
+
+    Private Function Items(iArt As Integer) As List(Of cls_Base64Item)
+        Return clsFunctions.getAuftragBase64Item(oAuftrag.ID, iArt, 2, 0)
+    End Function
+
+    Private Shared Function Inhalt(oItem As cls_Base64Item) As String
+        Return Text.Encoding.UTF8.GetString(Convert.FromBase64String(oItem.ItemBase64)).TrimStart(ChrW(&HFEFF))
+    End Function
+
+    ''' <summary>The editor of frmTextcontrol, once the attachment has been loaded into it (on Shown).</summary>
+    Private Shared Function Editor(f As Form) As TextBoxBase
+        Dim tb = CType(f.Controls.Find("tb_Body", True)(0), TextBoxBase)
+        Dim sw = Stopwatch.StartNew()
+        While tb.Text = "" AndAlso sw.ElapsedMilliseconds < 3000
+            Application.DoEvents() : Threading.Thread.Sleep(20)
+        End While
+        Return tb
+    End Function
+
+    Private Shared Function Knopf(f As Form, sName As String) As Button
+        Return CType(f.Controls.Find(sName, True)(0), Button)
+    End Function
+
+    ' E6: opening the photos raises BildAufnahmeStarten; the order window's handler hands the camera's frame back
+    ' (saveBitmapExt). The photo is stored with the order, shown as a thumbnail and, clicked, in the large view.
+    <Fact>
+    Public Sub E6_Foto_AufgenommenUndInDerGalerie()
+        Dim oGalerie = Gehostet(Of ctrlImageGallery)()
+        AddHandler oGalerie.BildAufnahmeStarten, Sub()
+                                                     Dim oKamera As New Intel.Healthcare.Device.Camera
+                                                     oKamera.ReserveDevice()
+                                                     oKamera.CaptureFrame()
+                                                     oGalerie.saveBitmapExt(New Bitmap(oKamera.Frames.Last().Image))
+                                                 End Sub
+        oGalerie.Init(objSettings, Nothing, oAuftrag, 0)
+
+        Dim oFoto As cls_Base64Item = Assert.Single(Items(3))
+        Assert.Equal("jpg", oFoto.ItemEndung)
+        Assert.True(oFoto.ItemGroesse > 0, "Größe der Aufnahme")
+        Dim oVorschau As Control = Assert.Single(Teil(Of FlowLayoutPanel)(oGalerie, "FlowPanel_VorhandeneBilder").Controls.Cast(Of Control))
+        Ereignis(oVorschau.Controls(0), "Click")
+        Dim pbAnzeige = Teil(Of PictureBox)(oGalerie, "pb_Anzeige")
+        Assert.True(pbAnzeige.Visible)
+        Assert.Equal(New Size(640, 480), pbAnzeige.Image.Size)
+        Assert.Equal(IO.Path.GetFileNameWithoutExtension(oFoto.ItemDateiname), Teil(Of TextBox)(oGalerie, "tb_Dateiname").Text)
+        Assert.True(Teil(Of Button)(oGalerie, "but_BildLoeschen").Enabled)
+    End Sub
+
+    ' E7: a stroke drawn with the pen on the sheet is stored as a note (picture and ink); opened again, the note
+    ' brings its stroke back and a further stroke is saved into the same note.
+    <Fact>
+    Public Sub E7_Notiz_GezeichnetUndBehalten()
+        Dim oNotiz = Gehostet(Of ctrlNotepad)()
+        oNotiz.Init(objSettings, Nothing, oAuftrag, 0)
+        Dim pnlBlatt = Teil(Of Panel)(oNotiz, "Panel_NotizContainer")
+        Ereignis(pnlBlatt, "MouseDown", 20, 20) : Ereignis(pnlBlatt, "MouseMove", 60, 40) : Ereignis(pnlBlatt, "MouseMove", 90, 80) : Ereignis(pnlBlatt, "MouseUp", 90, 80)
+        Teil(Of Button)(oNotiz, "but_Speichern").PerformClick()
+        Dim oGespeichert As cls_Base64Item = Assert.Single(Items(4))
+        Assert.Equal("gif", oGespeichert.ItemEndung)
+        oNotiz.DisposeItems() : oNotiz.Dispose()
+
+        oNotiz = Gehostet(Of ctrlNotepad)()
+        oNotiz.Init(objSettings, Nothing, oAuftrag, 0)
+        Ereignis(Assert.Single(Teil(Of FlowLayoutPanel)(oNotiz, "FlowPanel_VorhandeneNotizen").Controls.Cast(Of Control)).Controls(0), "Click")
+        Dim oInk As Microsoft.Ink.Ink = Teil(Of Microsoft.Ink.InkCollector)(oNotiz, "icMain").Ink
+        Assert.Equal({New PointF(20, 20), New PointF(60, 40), New PointF(90, 80)}, Assert.Single(oInk.Strokes).Points)
+        pnlBlatt = Teil(Of Panel)(oNotiz, "Panel_NotizContainer")
+        Ereignis(pnlBlatt, "MouseDown", 10, 90) : Ereignis(pnlBlatt, "MouseUp", 50, 90)
+        Teil(Of Button)(oNotiz, "but_Speichern").PerformClick()
+        Dim oNeu As New Microsoft.Ink.Ink
+        oNeu.Load(Text.Encoding.UTF8.GetBytes(Assert.Single(Items(4)).ItemInkBase64))
+        Assert.Equal(2, oNeu.Strokes.Count)
+        oNotiz.DisposeItems()
+    End Sub
+
+    ' E8: files are attached (file dialog), saved to a folder, renamed, opened monitored (the desktop's program
+    ' for the file changes it, Übernehmen takes the change back) and deleted.
+    <Fact>
+    Public Sub E8_Anhaenge_HinzufuegenSpeichernUmbenennenUeberwachtLoeschen()
+        IO.File.WriteAllText(sDateien & "Bericht.txt", "Zeile eins")
+        IO.File.WriteAllText(sDateien & "Plan.pdf", "%PDF-1.4")
+        OeffnenMit("printf ' und zwei' >> ""$1""")
+        Dim oAnh = Gehostet(Of ctrlAttachments)()
+        oAnh.Init(objSettings, Nothing, oAuftrag, 0)
+        Dim lv = Teil(Of ListView)(oAnh, "ListView_Dateien")
+        Dim contDatei = Teil(Of UIContextMenu)(oAnh, "cont_Datei")
+
+        oFenster.Enqueue(Sub(f)
+                             Dim oDialog As Object = f.GetType().GetField("owner", BF).GetValue(f)
+                             Teil(Of ComboBox)(oDialog, "fileNameComboBox").Text = """" & sDateien & "Bericht.txt"" """ & sDateien & "Plan.pdf"""
+                             Teil(Of Button)(oDialog, "openSaveButton").PerformClick()
+                         End Sub)
+        Befehl(contDatei, "Datei_Hinzufuegen")
+        Assert.Equal({"Bericht.txt", "Plan.pdf"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(s) s))
+        Assert.All(Items(-1), Sub(i) Assert.Equal(5, i.Art))
+
+        Dim sZiel As String = sDateien & "Ablage"
+        IO.Directory.CreateDirectory(sZiel)
+        For Each li As ListViewItem In lv.Items : li.Selected = True : Next
+        oFenster.Enqueue(Sub(f)
+                             Dim oDialog As Object = f.GetType().GetField("owner", BF).GetValue(f)
+                             oDialog.GetType().GetField("selectedPath", BF).SetValue(oDialog, sZiel)
+                             Teil(Of Button)(oDialog, "okButton").PerformClick()
+                         End Sub)
+        Befehl(contDatei, "Datei_Speichern")
+        Assert.Equal("Zeile eins", IO.File.ReadAllText(sZiel & "/Bericht.txt"))
+        Assert.Equal("%PDF-1.4", IO.File.ReadAllText(sZiel & "/Plan.pdf"))
+
+        For Each li As ListViewItem In lv.Items : li.Selected = li.Text = "Bericht.txt" : Next
+        Teil(Of TextBox)(oAnh, "tb_Dateiname").Text = "Tagesbericht"
+        Teil(Of Button)(oAnh, "but_Speichern").PerformClick()
+        Assert.Contains("Tagesbericht.txt", lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+
+        For Each li As ListViewItem In lv.Items : li.Selected = li.Text = "Tagesbericht.txt" : Next
+        oFenster.Enqueue(Sub(f)
+                             Dim butUebernehmen = Knopf(f, "but_Uebernehmen")
+                             Dim sw = Stopwatch.StartNew()
+                             While Not (butUebernehmen.Enabled AndAlso IO.File.ReadAllText(Teil(Of TextBox)(f, "tb_UeberwPfad").Text).EndsWith("zwei")) AndAlso sw.ElapsedMilliseconds < 5000
+                                 Application.DoEvents() : Threading.Thread.Sleep(20)
+                             End While
+                             butUebernehmen.PerformClick()
+                         End Sub)
+        Befehl(contDatei, "Datei_Öffnen")
+        Assert.Equal("Zeile eins und zwei", Inhalt(Items(-1).Single(Function(i) i.ItemDateiname = "Tagesbericht.txt")))
+
+        For Each li As ListViewItem In lv.Items : li.Selected = True : Next
+        Befehl(contDatei, "Datei_Loeschen")
+        Assert.Empty(lv.Items)
+        Assert.Empty(Items(-1))
+        Assert.True(Meldungen.All(Function(s) s.StartsWith("Es wurde(n) 2 Datei(en) erfolgreich abgespeichert.")), String.Join(vbLf, Meldungen))
+    End Sub
+
+    ' E8: a text attachment opened in the internal editor: Übernehmen writes the edited text back; Verwerfen after
+    ' an edit asks first, and the attachment stays as it was. A new text document from "Neu" becomes an attachment.
+    <Fact>
+    Public Sub E8_Textanhang_UebernehmenUndVerwerfen()
+        IO.File.WriteAllText(sDateien & "Notiz.txt", "Anfang")
+        Assert.True(clsFunctions.insertAuftragBase64ItemAddToAttachments(New IO.FileInfo(sDateien & "Notiz.txt"), oAuftrag.ID, "Anhang", 5, "MO", 2, 0))
+        objSettings.Anhang_TXT_Intern = True
+        Dim oAnh = Gehostet(Of ctrlAttachments)()
+        oAnh.Init(objSettings, Nothing, oAuftrag, 0)
+        Dim lv = Teil(Of ListView)(oAnh, "ListView_Dateien")
+        lv.Items(0).Selected = True
+
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             Assert.Equal("Anfang", tb.Text)
+                             tb.Select(tb.TextLength, 0) : tb.SelectedText = " und Ende"
+                             Assert.EndsWith(" *", f.Text)
+                             Knopf(f, "but_Uebernehmen").PerformClick()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Dim oItem As cls_Base64Item = Assert.Single(Items(5))
+        Assert.Equal("Anfang und Ende", Inhalt(oItem))
+        Assert.Equal(oItem.ItemGroesse, CLng(Convert.FromBase64String(oItem.ItemBase64).Length))
+
+        lv.Items(0).Selected = True
+        Dim bOffen As Boolean
+        JaAntworten = 1
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             tb.SelectAll() : tb.SelectedText = "verworfen"
+                             Knopf(f, "but_Verwerfen").PerformClick()
+                             bOffen = f.Visible
+                             If bOffen Then f.Close()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Assert.False(bOffen, "Verwerfen (bestätigt) schließt den Editor")
+        Assert.Equal("Die Änderungen gehen verloren. Wirklich verwerfen?", Assert.Single(Meldungen))
+        Assert.Equal("Anfang und Ende", Inhalt(Assert.Single(Items(5))))
+
+        oFenster.Enqueue(Sub(f)
+                             CType(f.Controls.Find("tb_Body", True)(0), TextBoxBase).Text = "Neues Dokument"
+                             Knopf(f, "but_Uebernehmen").PerformClick()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Neu"), "Neu_TXT")
+        Assert.Equal("Neues Dokument", Inhalt(Items(5).Single(Function(i) i.ID <> oItem.ID AndAlso i.ItemEndung = "txt")))
+        Assert.Equal(2, lv.Items.Count)
+    End Sub
+
+    ' Rules of the detail fields in notes and photos: a new name is cleaned while typing, enables saving of the
+    ' details (the note's own button for it, not the ink's) and is stored with the kept extension.
+    <Fact>
+    Public Sub Regeln_NotizUndFoto_Umbenennen()
+        Dim oNotiz = Gehostet(Of ctrlNotepad)()
+        oNotiz.Init(objSettings, Nothing, oAuftrag, 0)
+        Dim pnlBlatt = Teil(Of Panel)(oNotiz, "Panel_NotizContainer")
+        Ereignis(pnlBlatt, "MouseDown", 5, 5) : Ereignis(pnlBlatt, "MouseUp", 30, 30)
+        Teil(Of Button)(oNotiz, "but_Speichern").PerformClick()
+        Ereignis(Teil(Of FlowLayoutPanel)(oNotiz, "FlowPanel_VorhandeneNotizen").Controls(0).Controls(0), "Click")
+        Dim butZusatz = Teil(Of Button)(oNotiz, "but_SpeichernZusatz")
+        Assert.False(butZusatz.Enabled)
+        Teil(Of TextBox)(oNotiz, "tb_Dateiname").Text = "Skizze: Bad"
+        Assert.Equal("Skizze_ Bad", Teil(Of TextBox)(oNotiz, "tb_Dateiname").Text)
+        Assert.True(butZusatz.Enabled)
+        butZusatz.PerformClick()
+        Assert.Equal("Skizze_ Bad.gif", Assert.Single(Items(4)).ItemDateiname)
+        oNotiz.DisposeItems() : oNotiz.Dispose()
+
+        Dim oGalerie = Gehostet(Of ctrlImageGallery)()
+        AddHandler oGalerie.BildAufnahmeStarten, Sub() oGalerie.saveBitmapExt(New Bitmap(40, 30))
+        oGalerie.Init(objSettings, Nothing, oAuftrag, 0)
+        Ereignis(Teil(Of FlowLayoutPanel)(oGalerie, "FlowPanel_VorhandeneBilder").Controls(0).Controls(0), "Click")
+        Teil(Of TextBox)(oGalerie, "tb_Dateiname").Text = "Küche & Bad"
+        Teil(Of TextBox)(oGalerie, "tb_Beschreibung").Text = "<Wand>"
+        Teil(Of Button)(oGalerie, "but_Speichern").PerformClick()
+        Dim oFoto As cls_Base64Item = Assert.Single(Items(3))
+        Assert.Equal("Küche  Bad.jpg", oFoto.ItemDateiname)
+        Assert.Equal("Wand", oFoto.ItemBeschreibung)
+        Teil(Of Button)(oGalerie, "but_BildLoeschen").PerformClick()
+        Assert.Empty(Items(3))
+        Assert.Empty(Teil(Of FlowLayoutPanel)(oGalerie, "FlowPanel_VorhandeneBilder").Controls)
+    End Sub
+
+    ' Rules of the attachment list: signatures are not listed; only photos, notes and other attachments can be
+    ' deleted (the rest is named in a message); an archived order allows no adding or deleting.
+    <Fact>
+    Public Sub Regeln_Anhaenge_LoeschenNurErlaubteArtenUndNichtImArchiv()
+        For Each iArt As Integer In {1, 3, 5, 6}
+            Assert.True(clsFunctions.insertAuftragBase64Item(New cls_Base64Item With {.fk_MontAuftragID = oAuftrag.ID, .Art = iArt,
+                .ItemBase64 = "QQ==", .ItemDateiname = "Art" & iArt & ".pdf", .ItemEndung = "pdf", .CreateDate = Date.Now}, 2, 0))
+        Next
+        Dim oAnh = Gehostet(Of ctrlAttachments)()
+        oAnh.Init(objSettings, Nothing, oAuftrag, 0)
+        Dim lv = Teil(Of ListView)(oAnh, "ListView_Dateien")
+        Assert.Equal({"Art3.pdf", "Art5.pdf", "Art6.pdf"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(s) s))
+        For Each li As ListViewItem In lv.Items : li.Selected = True : Next
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Loeschen")
+        Assert.Equal({1, 6}, Items(-1).Select(Function(i) i.Art).OrderBy(Function(a) a))
+        Assert.Contains("Art6.pdf", Assert.Single(Meldungen))
+        oAnh.Dispose()
+
+        ' the same order as an archived one
+        Assert.True(clsFunctions.copyAuftragToHistory(oAuftrag.ID, 2))
+        Dim oArchiv As cls_Auftrag = clsFunctions.getAuftrag("4711", 2, 1)
+        oAnh = Gehostet(Of ctrlAttachments)()
+        oAnh.Init(objSettings, Nothing, oArchiv, 1)
+        Assert.False(Teil(Of Button)(oAnh, "but_Neu").Enabled)
+        lv = Teil(Of ListView)(oAnh, "ListView_Dateien")
+        lv.Items(0).Selected = True
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Loeschen")
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Hinzufuegen")
+        Assert.Single(clsFunctions.getAuftragBase64Item(oArchiv.ID, 6, 2, 1))
+        Assert.Equal(2, Meldungen.Where(Function(s) s = "Diese Funktion ist bei historischen Belegen nicht möglich.").Count())
+    End Sub
+
+    ' Rule of monitored opening: taken back unchanged, an attachment keeps its transfer exclusion
+    ' (UebertragungsArt 1); changed, it is sent again (0).
+    <Fact>
+    Public Sub Regeln_UeberwachtOeffnen_UebertragungsartNachInhalt()
+        For Each sName As String In {"gleich.pdf", "anders.pdf"}
+            Assert.True(clsFunctions.insertAuftragBase64Item(New cls_Base64Item With {.fk_MontAuftragID = oAuftrag.ID, .Art = 5,
+                .ItemBase64 = Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("%PDF")), .ItemDateiname = sName, .ItemEndung = "pdf",
+                .CreateDate = Date.Now, .UebertragungsArt = 1}, 2, 0))
+        Next
+        For Each oItem As cls_Base64Item In Items(5)
+            Dim bAendern As Boolean = oItem.ItemDateiname = "anders.pdf"
+            OeffnenMit(If(bAendern, "printf %s -neu >> ""$1""", "true"))
+            Using f As New frmOeffnenUeberwacht
+                f.Init(objSettings, Nothing, oAuftrag, oItem, 2, 0)
+                AddHandler f.Shown, Sub()
+                                        Dim butUebernehmen = Knopf(f, "but_Uebernehmen")
+                                        Dim sw = Stopwatch.StartNew()
+                                        While Not (butUebernehmen.Enabled AndAlso (Not bAendern OrElse IO.File.ReadAllText(Teil(Of TextBox)(f, "tb_UeberwPfad").Text).EndsWith("-neu"))) AndAlso sw.ElapsedMilliseconds < 5000
+                                            Application.DoEvents() : Threading.Thread.Sleep(20)
+                                        End While
+                                        butUebernehmen.PerformClick()
+                                    End Sub
+                f.ShowDialog()
+                Assert.True(f.bÄnderungDurchgeführt)
+            End Using
+        Next
+        Assert.Equal(1, Items(5).Single(Function(i) i.ItemDateiname = "gleich.pdf").UebertragungsArt)
+        Assert.Equal(0, Items(5).Single(Function(i) i.ItemDateiname = "anders.pdf").UebertragungsArt)
+        Assert.Equal("%PDF-neu", Inhalt(Items(5).Single(Function(i) i.ItemDateiname = "anders.pdf")))
+    End Sub
+
+End Class
