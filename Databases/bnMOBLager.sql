@@ -5,8 +5,8 @@ PRAGMA journal_mode=WAL;
 
 CREATE TABLE Referenzen (
   LinkId INTEGER,
-  Nummer INTEGER,
-  Typ TEXT(255)
+  Nummer TEXT(255),
+  Typ INTEGER
 );
 
 CREATE TABLE hptl_Lagerorte (

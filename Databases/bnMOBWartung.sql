@@ -107,7 +107,7 @@ CREATE TABLE WartGeraeteINSERT (
   GeraetDrucken YESNO,
   Geraetedaten TEXT(255),
   Hersteller TEXT(255),
-  idWartGeraete INTEGER,
+  idWartGeraete INTEGER PRIMARY KEY AUTOINCREMENT,
   InfoText TEXT(255),
   Montageauftragsnummer TEXT(255),
   SerienNr TEXT(255),

@@ -11,7 +11,7 @@ CREATE TABLE WartungsAntrittsPrioritaeten (
 );
 
 CREATE TABLE WartungsIntervalle (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   BenutzerFeld1 TEXT(255),
   BenutzerFeld10 TEXT(255),
   BenutzerFeld11 TEXT(255),
@@ -63,14 +63,14 @@ CREATE TABLE WartungsIntervalle (
 );
 
 CREATE TABLE WartungsIntervalleGeraete (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   FkGeraeteID INTEGER,
   FkIntervallID INTEGER,
   Schreiben TEXT(255)
 );
 
 CREATE TABLE WartungsGeraeteEbenenINSERT (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   Bezeichnung TEXT(255),
   FkAnlagenNr TEXT(255),
   Schreiben TEXT(255),
@@ -79,7 +79,7 @@ CREATE TABLE WartungsGeraeteEbenenINSERT (
 );
 
 CREATE TABLE WartungsGeraeteGruppenINSERT (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   Bezeichnung TEXT(255),
   FkAnlagenNr TEXT(255),
   FkEbeneId INTEGER,
@@ -106,7 +106,7 @@ CREATE TABLE WartungsAnlagenUPDATE (
 );
 
 CREATE TABLE WartungsMessdatenArten (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   Art TEXT(255),
   MesswertTyp01 TEXT(255),
   MesswertTyp02 TEXT(255),
@@ -450,7 +450,7 @@ CREATE TABLE WartungsMessdatenINSERT (
 );
 
 CREATE TABLE WartungsMessdaten (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   Art TEXT(255),
   Benutzer TEXT(255),
   Beschreibung TEXT(255),
@@ -732,7 +732,7 @@ CREATE TABLE WartungsGeraeteINSERT (
   Seriennummer TEXT(255),
   Typ TEXT(255),
   Wartungsminuten TEXT(255),
-  WGGuid TEXT(255),
+  WGGuid TEXT(255) PRIMARY KEY,
   WGMontageauftragsnummer TEXT(255)
 );
 
@@ -810,19 +810,19 @@ CREATE TABLE WartungsGeraeteUPDATE (
   Seriennummer TEXT(255),
   Typ TEXT(255),
   Wartungsminuten TEXT(255),
-  WGGuid TEXT(255),
+  WGGuid TEXT(255) PRIMARY KEY,
   WGMontageauftragsnummer TEXT(255)
 );
 
 CREATE TABLE WartungsGeraeteEbenen (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   Bezeichnung TEXT(255),
   FkAnlagenNr TEXT(255),
   Schreiben TEXT(255)
 );
 
 CREATE TABLE WartungsGeraeteGruppen (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   Bezeichnung TEXT(255),
   FkAnlagenNr TEXT(255),
   FkEbeneId INTEGER,
@@ -830,7 +830,7 @@ CREATE TABLE WartungsGeraeteGruppen (
 );
 
 CREATE TABLE WartungsAdresszuordnungen (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   AdrNrGes TEXT(255),
   Anlagenart INTEGER,
   AnlagenNr TEXT(255),
@@ -842,7 +842,7 @@ CREATE TABLE WartungsAdresszuordnungen (
 );
 
 CREATE TABLE WartungsVertraege (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   AbrechnungNachErbrachterLeistung YESNO,
   AbteilungsNr INTEGER,
   Anlagenart INTEGER,
@@ -967,7 +967,7 @@ CREATE TABLE WartungsGeraete (
 );
 
 CREATE TABLE WartungsLogbuch (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   Anlagenart INTEGER,
   Benutzer TEXT(255),
   Beschreibung TEXT(255),
@@ -984,7 +984,7 @@ CREATE TABLE WartungsLogbuch (
 );
 
 CREATE TABLE WartungsLogbuchArten (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER,
   Art TEXT(255),
   Schreiben TEXT(255)
 );

@@ -57,7 +57,7 @@ CREATE TABLE Kataloge (
   Kataloggruppe TEXT(255),
   KatB TEXT(255),
   KatZ TEXT(255),
-  OCI TEXT(255),
+  OCI YESNO,
   OCIBenutzer TEXT(255),
   OCIKdNr TEXT(255),
   OCIKennung TEXT(250),

@@ -23,6 +23,7 @@ Public Class frmArtAuswahl
     Friend WithEvents num_Menge As New NumericUpDown
     Friend WithEvents but_Übernahme As New ALVEDOR.MOB.bnMOBButtons.bnMOBButton
     Friend WithEvents but_Lagerbestand As New ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_IDS As New ALVEDOR.MOB.bnMOBButtons.bnMOBButton
     Friend WithEvents but_Schliessen As New ALVEDOR.MOB.bnMOBButtons.bnMOBButton
 
     Public Event ArtikelAuswahlRückgabe(sender As Object, e As ArtAuswahlEventArgs)
@@ -40,7 +41,8 @@ Public Class frmArtAuswahl
         cb_Katalog.Width = 200
         chk_Kurztext.Text = "Kurztext" : chk_Kurztext.Checked = True : chk_Kurztext.AutoSize = True
         but_Suche.Text = "Suchen"
-        oben.Controls.AddRange(New Control() {tb_Suche, cb_Katalog, chk_Kurztext, but_Suche})
+        but_IDS.Text = "Großhändler (IDS)" : but_IDS.Width = 140 : but_IDS.Enabled = False
+        oben.Controls.AddRange(New Control() {tb_Suche, cb_Katalog, chk_Kurztext, but_Suche, but_IDS})
 
         Dim unten As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 38, .FlowDirection = FlowDirection.RightToLeft}
         but_Schliessen.Text = "Schließen" : but_Schliessen.Width = 110
@@ -133,6 +135,30 @@ Public Class frmArtAuswahl
         If auswahl.ArtikelAuswahl.Count = 0 Then Exit Sub
         Using frm As New frmArtLagerbestandsabfrage(objSettings, objConnector, auswahl)
             frm.ShowDialog(Me)
+        End Using
+    End Sub
+
+    ''' <summary>Der gewählte Katalog ist ein Großhändler mit IDS-Anbindung (OCI).</summary>
+    Private Sub cb_Katalog_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cb_Katalog.SelectedIndexChanged
+        but_IDS.Enabled = clsFunctions.getKatalog(CType(cb_Katalog.SelectedItem, KeyValuePair(Of String, String)).Key).OCI
+    End Sub
+
+    ''' <summary>
+    ''' Warenkorb vom Großhändler des gewählten Katalogs (IDS; der Suchbegriff wird zur Artikelsuche im Shop):
+    ''' die empfangenen Positionen gehen wie eine Auswahl an den Aufrufer.
+    ''' </summary>
+    Private Sub but_IDS_Click(sender As Object, e As EventArgs) Handles but_IDS.Click
+        Dim oKatalog As cls_Katalog = clsFunctions.getKatalog(CType(cb_Katalog.SelectedItem, KeyValuePair(Of String, String)).Key)
+        Dim oArgument As New wsanwenderindividuelleauskuenfte.GetIndividuelleAuskunft With {
+            .UnternehmensID = CInt(Val(oKatalog.OCIKennung)), .Prozesscode = "WKE", .Version = "2.0", .Schnittstellenversion = "2.0"}
+        Using frm As New frmIDSAufruf(objSettings, objConnector, oKatalog)
+            frm.init(New wsanwenderindividuelleauskuenfte.AnwenderIndividuelleAuskuenfte, oArgument, tb_Suche.Text.Trim)
+            frm.ShowDialog(Me)
+            If frm.oArtikelliste IsNot Nothing AndAlso frm.oArtikelliste.Count > 0 Then
+                Dim auswahl As New ArtAuswahlEventArgs
+                auswahl.ArtikelAuswahl.AddRange(frm.oArtikelliste)
+                RaiseEvent ArtikelAuswahlRückgabe(Me, auswahl)
+            End If
         End Using
     End Sub
 

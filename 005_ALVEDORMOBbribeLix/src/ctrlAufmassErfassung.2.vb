@@ -221,8 +221,12 @@ Partial Friend Class ctrlAufmassErfassung
         Call Me.InitialisiereAnzeige_Zusatztexte()
     End Sub
 
+    ''' <summary>
+    ''' Refreshes the line grids from the database, e.g. after lines were imported or changed in
+    ''' another view of the same measurement.
+    ''' </summary>
     Public Sub InitAufmassAktualisiereAnzeige()
-
+        AktualisiereAnzeige_Aufmasszeilen(Nothing)
     End Sub
 
     ''' <summary>

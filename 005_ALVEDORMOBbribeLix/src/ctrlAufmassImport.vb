@@ -416,7 +416,21 @@ Public Class ctrlAufmassImport
             ' A semicolon inside a text would add a field. Erläuterung and Text get "," instead,
             ' RechenAnsatz and TextNr get "i", and Titel and Position are written unchanged.
             sKeyString &= ";" & oAMZ.Erlaeuterung.Replace(";", ",")
-            sKeyString &= ";" & oAMZ.RechenAnsatz.Replace(";", "i")
+            ' The file has no multiplier column: where the result is formula x multiplier, the
+            ' multiplier goes into the formula, so that formula and result still agree on import
+            ' ("Wand: 4*3" x 2 = 24 -> "Wand:(4*3)*2").
+            Dim sAnsatz As String = oAMZ.RechenAnsatz.Replace(";", "i")
+            If oAMZ.Menge <> 1 AndAlso sAnsatz.Trim <> "" Then
+                Dim iNachLabel As Integer = sAnsatz.IndexOf(":") + 1
+                Try
+                    If Math.Abs(New FormulaParser().Parse(sAnsatz.Substring(iNachLabel).Replace(",", "."), 1.0) * oAMZ.Menge - oAMZ.Ergebnis) < 0.000001 Then
+                        sAnsatz = sAnsatz.Substring(0, iNachLabel) & "(" & sAnsatz.Substring(iNachLabel).Trim & ")*" & oAMZ.Menge.ToString
+                    End If
+                Catch ex As Exception
+                    ' a formula the parser can't read is written as it is
+                End Try
+            End If
+            sKeyString &= ";" & sAnsatz
             sKeyString &= ";" & oAMZ.Ergebnis.ToString
             sKeyString &= ";" & oAMZ.Zeile
             sKeyString &= ";" & oAMZ.TextNr.Replace(";", "i")

@@ -24,7 +24,7 @@ Partial Class ctrlAufmassRaumuebersicht
     Private Sub InitializeComponent()
         Me.cb_Erlaeuterung = New System.Windows.Forms.ComboBox()
         Me.lbl_Titelüberschrift = New System.Windows.Forms.Label()
-        Me.but_Aktualisierung = New ALVEDOR.MOB.sysaVikButtons.sysaVikButton()
+        Me.but_Aktualisierung = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
         Me.ctrl_LV = New ALVEDOR.MOB.bribeLix.ctrl_Leistungsverzeichnis()
         Me.cb_Fragment = New System.Windows.Forms.LinkLabel()
         Me.SuspendLayout()
@@ -99,7 +99,7 @@ Partial Class ctrlAufmassRaumuebersicht
     End Sub
     Friend WithEvents cb_Erlaeuterung As System.Windows.Forms.ComboBox
     Friend WithEvents lbl_Titelüberschrift As System.Windows.Forms.Label
-    Friend WithEvents but_Aktualisierung As sysaVikButtons.sysaVikButton
+    Friend WithEvents but_Aktualisierung As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
     Friend WithEvents ctrl_LV As ctrl_Leistungsverzeichnis
     Friend WithEvents cb_Fragment As LinkLabel
 End Class

@@ -1,15 +1,15 @@
 Imports System.Windows.Forms
-Imports ALVEDOR.MOB.sysaVikBasis
-Imports ALVEDOR.MOB.sysaVikForm
-Imports ALVEDOR.MOB.sysaVikButtons
-Imports ALVEDOR.MOB.sysaVikImageGallery
+Imports ALVEDOR.MOB.melriTix
+Imports ALVEDOR.MOB.bnMOBForm
+Imports ALVEDOR.MOB.bnMOBButtons
+Imports ALVEDOR.MOB.bnMOBImageGallery
 Imports Janus.Windows.GridEX
 
 Public Class ctrlAufmassRaumuebersicht
 
     Private objSettings As clsSettings
     Private objConnector As clsConnector
-    Private meBase As sysaVikForm.sysaVikForm = Nothing
+    Private meBase As bnMOBForm.bnMOBForm = Nothing
     Private oProjekt As cls_Projekt = Nothing
     Private oPositionen As cls_Positionen = Nothing
     Private dicPositionen As Dictionary(Of String, cls_Position) = Nothing
@@ -19,7 +19,7 @@ Public Class ctrlAufmassRaumuebersicht
     Private lErläuterungen As List(Of String) = Nothing
     Private bFragmentfilterAktiv As Boolean = False
 
-    Public Sub InitConnector(ByRef myObjSettings As clsSettings, ByRef myObjConnector As clsConnector, ByRef oMeBase As sysaVikForm.sysaVikForm)
+    Public Sub InitConnector(ByRef myObjSettings As clsSettings, ByRef myObjConnector As clsConnector, ByRef oMeBase As bnMOBForm.bnMOBForm)
         objSettings = myObjSettings
         objConnector = myObjConnector
         meBase = oMeBase

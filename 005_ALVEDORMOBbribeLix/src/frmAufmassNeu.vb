@@ -218,4 +218,38 @@ Public Class frmAufmassNeu
     Private Sub but_Abbrechen_Click(sender As Object, e As EventArgs) Handles but_Abbrechen.Click
         Me.Close()
     End Sub
+
+    ' Projektsuche (Teil 021): das gewählte Projekt wird übernommen und die Anzeige neu aufgebaut.
+    Private WithEvents objProjektauswahl As ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline = Nothing
+
+    Private Sub but_ProjektRecherche_Click(sender As Object, e As EventArgs) Handles but_ProjektRecherche.Click
+        If objProjektauswahl Is Nothing Then
+            objProjektauswahl = New ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline
+            objProjektauswahl.init(objSettings, objConnector)
+        End If
+        objProjektauswahl.ShowProjektAuswahl(ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline.Auswahlmodus.kein_Filter, True)
+    End Sub
+
+    Private Sub objProjektauswahl_OnProjektUebernommen(e As ALVEDOR.MOB.bnMOBProjektOnline.ProjektAuswahlOnlineEventArgs) Handles objProjektauswahl.OnProjektUebernommen
+        Dim oProjekt As bnMOBBasis.cls_Projekt = getProjekt(e.ProjNr)
+        If oProjekt Is Nothing Then Exit Sub
+        myProjekt = oProjekt
+        AktualisiereAnzeige()
+        but_ProjektAnzeigeLeeren.Enabled = True
+        but_Anlegen.Enabled = True
+    End Sub
+
+    Private Sub but_ProjektAnzeigeLeeren_Click(sender As Object, e As EventArgs) Handles but_ProjektAnzeigeLeeren.Click
+        ' Ohne Projekt kann kein Aufmass angelegt werden, bis über die Suche ein neues gewählt ist.
+        myProjekt = Nothing
+        tb_VorgangsNr.Text = ""
+        tb_AbtNr.Text = ""
+        tb_Sachbearbeiter.Text = ""
+        but_Anlegen.Enabled = False
+        but_ProjektRecherche.Enabled = True
+    End Sub
+
+    Private Sub frmAufmassNeu_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If objProjektauswahl IsNot Nothing Then objProjektauswahl.DisposeItems()
+    End Sub
 End Class

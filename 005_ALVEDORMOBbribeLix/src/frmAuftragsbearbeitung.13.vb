@@ -25,7 +25,7 @@ Imports ALVEDOR.MOB.bnMOBAdressOnline
 Imports ALVEDOR.MOB.bnMOBNotepad.bnMOBNotepad
 
 Partial Public Class frmAuftragsbearbeitung
-    Inherits bnMOBForm
+    Inherits bnMOBForm.bnMOBForm
 
     ' History 05.03.2013 - Auftragsdaten für History
     Private bTabAbschlussInitialisiert As Boolean

@@ -36,14 +36,6 @@ Partial Public Class frmAuftragsbearbeitung
 
 #End Region
 
-    Dim myAuftrag As bnMOBBasis.cls_Auftrag
-    Dim iHistoryDaten As Integer
-
-    Dim myPositionen As bnMOBBasis.cls_Positionen
-
-    Dim _formularManager As _00_Klassen_Allgemein.FormularManager
-
-    Friend WithEvents ll_DruckAuftrag As evrilix.ListLabel25.ListLabel
 #End Region
 
 #Region "Properties"
@@ -54,8 +46,6 @@ Partial Public Class frmAuftragsbearbeitung
 #End Region
 
 #Region "Tagesbericht"
-
-    Dim _myTagesbericht As _00_Klassen_Allgemein.Tagesbericht
 
     Private Sub InitTagesbericht()
         ' Tagesbericht initialisieren

@@ -677,13 +677,13 @@ Partial Public Class frmAuftragsbearbeitung
 
                 '' Prüfung Auftragsstatus (abgeschl.) und Prüfung des fehlenden PDFs
                 If myAuftrag.MOBStatus = 400 Then
-                    Dim clIsSignedPDFPresent As List(Of cls_Auftrag_Base64Item)
+                    Dim clIsSignedPDFPresent As List(Of cls_Base64Item)
                     clIsSignedPDFPresent = clsFunctions.getAuftragBase64Item(myAuftrag.ID, 6, myAuftrag.MontageauftragsART, iHistoryDaten)
 
                     '' Auftrag bereits abgeschlossen und nicht nur mehr gespeichert, SignPDF fehlt
                     If clIsSignedPDFPresent.Count = 0 Then
 
-                        Dim liDruckSteine102 As List(Of cls_Baustein) = clsFunctions.getBase64Item(102, "", False)
+                        Dim liDruckSteine102 As List(Of cls_Base64Item) = clsFunctions.getBase64Item(102, "", False)
 
                         If liDruckSteine102.Count > 0 Then
 

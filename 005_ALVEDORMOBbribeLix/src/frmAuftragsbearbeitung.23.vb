@@ -520,7 +520,7 @@ Partial Public Class frmAuftragsbearbeitung
     ''' prepends. Example: "42", 5, False gives "   42". A string already at or over Length is
     ''' returned unchanged, not cut.
     ''' </summary>
-    Private Function StringLeerAuffüllen(ByVal sString As String, ByVal Length As String, ByVal Linksbündig As Boolean) As String
+    Private Function StringLeerAuffüllen(ByVal sString As String, ByVal Length As String, Optional ByVal Linksbündig As Boolean = True) As String
         While sString.Length < Length
             If Linksbündig = True Then
                 sString = sString & " "

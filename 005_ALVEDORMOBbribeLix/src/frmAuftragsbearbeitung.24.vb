@@ -117,14 +117,14 @@ Partial Public Class frmAuftragsbearbeitung
             ' "ask" shows a Yes/No prompt with Yes as the default button, "yes" adjusts without
             ' asking, and "no" leaves the appointment unchanged.
             Select Case objSettings.AllgTerminDurchAZtAktionAnpassen
-                Case bnMOBBasis.clsSettings.AllgTerminDurchAZtAktionAnpassen.ask
+                Case bnMOBBasis.clsSettings.enumAllgTerminDurchAZtAktionAnpassen.ask
                     If MessageBox.Show("Der Termin-Anfangszeitpunkt kann nun mit dem Beginn der Arbeitszeit gleichgesetzt werden. Wollen Sie dies nun dürchführen ?", "Termin anpassen ?",
                             MessageBoxButtons.YesNo, MessageBoxIcon.Question,
                             MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                         bTermin_eigen_update = True
                     End If
-                Case bnMOBBasis.clsSettings.AllgTerminDurchAZtAktionAnpassen.no
-                Case bnMOBBasis.clsSettings.AllgTerminDurchAZtAktionAnpassen.yes
+                Case bnMOBBasis.clsSettings.enumAllgTerminDurchAZtAktionAnpassen.no
+                Case bnMOBBasis.clsSettings.enumAllgTerminDurchAZtAktionAnpassen.yes
                     bTermin_eigen_update = True
             End Select
 
@@ -196,14 +196,14 @@ Partial Public Class frmAuftragsbearbeitung
         bTerminAnpassen = False
 
         Select Case objSettings.AllgTerminDurchAZtAktionAnpassen
-            Case bnMOBBasis.clsSettings.AllgTerminDurchAZtAktionAnpassen.ask
+            Case bnMOBBasis.clsSettings.enumAllgTerminDurchAZtAktionAnpassen.ask
                 If MessageBox.Show("Der Termin-Status kann ebenfalls auf 'unterbrochen' gesetzt werden. Wollen Sie dies nun dürchführen ?", "Termin anpassen ?",
                         MessageBoxButtons.YesNo, MessageBoxIcon.Question,
                         MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                     bTerminAnpassen = True
                 End If
-            Case bnMOBBasis.clsSettings.AllgTerminDurchAZtAktionAnpassen.no
-            Case bnMOBBasis.clsSettings.AllgTerminDurchAZtAktionAnpassen.yes
+            Case bnMOBBasis.clsSettings.enumAllgTerminDurchAZtAktionAnpassen.no
+            Case bnMOBBasis.clsSettings.enumAllgTerminDurchAZtAktionAnpassen.yes
                 bTerminAnpassen = True
         End Select
 
@@ -250,14 +250,14 @@ Partial Public Class frmAuftragsbearbeitung
         bTerminAnpassen = False
 
         Select Case objSettings.AllgTerminDurchAZtAktionAnpassen
-            Case bnMOBBasis.clsSettings.AllgTerminDurchAZtAktionAnpassen.ask
+            Case bnMOBBasis.clsSettings.enumAllgTerminDurchAZtAktionAnpassen.ask
                 If MessageBox.Show("Der Termin-Endzeitpunkt kann nun mit dem Ende der Arbeitszeit gleichgesetzt werden. Wollen Sie dies nun dürchführen ?", "Termin anpassen ?",
                         MessageBoxButtons.YesNo, MessageBoxIcon.Question,
                         MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                     bTerminAnpassen = True
                 End If
-            Case bnMOBBasis.clsSettings.AllgTerminDurchAZtAktionAnpassen.no
-            Case bnMOBBasis.clsSettings.AllgTerminDurchAZtAktionAnpassen.yes
+            Case bnMOBBasis.clsSettings.enumAllgTerminDurchAZtAktionAnpassen.no
+            Case bnMOBBasis.clsSettings.enumAllgTerminDurchAZtAktionAnpassen.yes
                 bTerminAnpassen = True
         End Select
 

@@ -2,7 +2,6 @@ Imports ALVEDOR.MOB.melriTix
 Imports System.IO.File
 Imports System.Drawing.Color
 Imports System.Math
-Imports c1 = C1.Win.C1FlexGrid
 
 Partial Public Class frmAuftragsbearbeitung
     Inherits bnMOBForm.bnMOBForm

@@ -9,7 +9,7 @@ Partial Public Class frmAuftragsbearbeitung
     Inherits bnMOBForm.bnMOBForm
 
     Dim bTabBerichtInitialisiert As Boolean
-    Dim myPosTitelAktuell As String
+    Dim myPosTitelAktuell As String = ""
 
     Friend WithEvents tb_Bericht_Regiearbeiten As TextBox
     Friend WithEvents lbl_Aktion_Zusatzpersonal As System.Windows.Forms.Label

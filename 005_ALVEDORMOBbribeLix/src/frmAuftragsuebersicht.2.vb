@@ -77,7 +77,7 @@ Partial Public Class frmAuftragsuebersicht
                 ' labels keep their designer text.
                 Try
                     Dim myString As String = "auch für Zusatzpersonal (+ " & objSettings.PersonalZusätzlich.Count.ToString & "): "
-                    Dim tempmonteur As clsMonteur
+                    Dim tempmonteur As cls_Monteur
                     Dim index As Int32 = 0
 
                     ' The loop variable is Int32, so each entry is passed to getMonteur as an

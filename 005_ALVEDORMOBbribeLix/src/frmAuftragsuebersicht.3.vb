@@ -275,7 +275,9 @@ Partial Public Class frmAuftragsuebersicht
     Private Sub but_BemerkungSpeichern_Click(sender As System.Object, e As System.EventArgs) Handles but_BemerkungSpeichern.Click
         If Me.Grid_LokalAufträge.RowSel > 0 Then
             Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1FlexGrid).GetData(CType(Me.Grid_LokalAufträge, C1FlexGrid).RowSel, "ID").ToString)
-            If clsFunctions.updateAuftragBemerkung(idauftrag, Me.tb_Bemerkung.Text, Me.iMontageauftragsART, Me.iHistoryDaten) Then
+            Dim sBemerkung As String = Me.tb_Bemerkung.Text
+            If Not BemerkungOnlineUebernehmen(idauftrag, sBemerkung) Then Exit Sub
+            If clsFunctions.updateAuftragBemerkung(idauftrag, sBemerkung, Me.iMontageauftragsART, Me.iHistoryDaten) Then
                 iIDAuftragMarkierung = idauftrag
                 AktualisiereLokaleAufträge()
             End If

@@ -245,7 +245,7 @@ Partial Public Class frmKatalogspflege
            Dim strSourceConn As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & MDBFilename
            ' JRO is bound late through its ProgID, so it must be registered on the machine. The
            ' Jet 4.0 OLE DB provider is only available in 32-bit processes.
-           Dim objJetEng As Object = Activator.CreateInstance(Type.GetTypeFromProgID("JRO.JetEngine"))
+           Dim objJetEng As Object = Activator.CreateInstance(Type.GetType("JRO.JetEngine"))
            ' Engine Type=5 writes the compacted copy in Jet 4.0 format.
            Dim args() As Object = New Object() {strSourceConn, "Provider=Microsoft.Jet.OLEDB.4.0;" & _
                "Data Source=" & MDBFilename & ".tmp ;" & "Jet OLEDB:Engine Type=5"}
@@ -256,7 +256,7 @@ Partial Public Class frmKatalogspflege
            ' compacted copy.
            System.IO.File.Move(MDBFilename, bakMDB)
            System.IO.File.Move(MDBFilename & ".tmp", MDBFilename)
-           System.Runtime.InteropServices.Marshal.ReleaseComObject(objJetEng)
+           If System.Runtime.InteropServices.Marshal.IsComObject(objJetEng) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objJetEng)
            objJetEng = Nothing
            If System.IO.File.Exists(MDBFilename) Then
                If objSettings.ALVEDORFirmenID.ToUpper <> "MUSTERFIRMA3" Then

@@ -37,6 +37,7 @@ Public Class frmKatalogswizard : Inherits bnMOBForm.bnMOBForm
 
     Private Sub SetAustauschwege()
         coboExportmodus.Items.Add("Dateisystem")
+        coboExportmodus.Items.Add("FTP-Server")
         coboImportmodus.Items.Add("Dateisystem")
 
         ' Setting SelectedIndex raises ZielQuelleChanged, which sets _austauschweg before any
@@ -59,7 +60,7 @@ Public Class frmKatalogswizard : Inherits bnMOBForm.bnMOBForm
         fgImportdateien.DataSource = _austauschdateien
 
         ' Cols finds columns by name, so these names must match the bound property names exactly.
-        fgImportdateien.Cols("Größe").Visible = False
+        fgImportdateien.Cols("Grösse").Visible = False
         fgImportdateien.Cols("Typ").Visible = False
 
         tbImportInfo.Text = _katalogswizardManager.GetImportInfo(importPfad)

@@ -10,14 +10,14 @@ Public Class frmLagerClient
     Private objSettings As clsSettings
     Private objConnector As clsConnector
 
-    Private lLagerArtikelQualifikation As cls_LagerArtikelQualifikation()
-    Private lLagerOrte As cls_Lagerorte()
+    Private lLagerArtikelQualifikation As de.velvoro.mob.cls_LagerArtikelQualifikation()
+    Private lLagerOrte As de.velvoro.mob.cls_Lagerorte()
     ''' <summary>
     ''' Location ID to full path for every location, filled once by loadLagerorte.
     ''' </summary>
     Private lLagerOrteDic As Generic.SortedDictionary(Of Integer, String)
 
-    Private _lLagerOrteHauptläger As List(Of cls_Lagerorte)
+    Private _lLagerOrteHauptläger As List(Of de.velvoro.mob.cls_Lagerorte)
     ''' <summary>
     ''' Main warehouse ID to a list of itself and all its descendant location IDs, built on demand
     ''' by but_Suche_Click.
@@ -216,7 +216,7 @@ Public Class frmLagerClient
     ''' itself. Each level scans the whole lLagerOrte array.
     ''' </summary>
     Private Sub addLagerortEinschränkung(iLOID As Integer, iLOIDHauptlager As Integer)
-        For Each oLO As cls_Lagerorte In lLagerOrte
+        For Each oLO As de.velvoro.mob.cls_Lagerorte In lLagerOrte
             If oLO.Besitzer = iLOID Then
                 _lLagerOrteHauptlagerUnterorte(iLOIDHauptlager).Add(oLO.ID)
                 addLagerortEinschränkung(oLO.ID, iLOIDHauptlager)
@@ -252,12 +252,12 @@ Public Class frmLagerClient
                 iLagerortIDs = Nothing
             Else
                 ' Hauptlager-Unterorte ermitteln (oder erstellen)
-                Dim oHauptlager As cls_Lagerorte = Nothing
+                Dim oHauptlager As de.velvoro.mob.cls_Lagerorte = Nothing
                 ' The main warehouse is found by its display name, and the first entry with that
                 ' name wins. With no match, iLagerortIDs stays Nothing and the search runs over
                 ' all warehouses.
                 If Not _lLagerOrteHauptläger Is Nothing Then
-                    For Each oLO As cls_Lagerorte In _lLagerOrteHauptläger
+                    For Each oLO As de.velvoro.mob.cls_Lagerorte In _lLagerOrteHauptläger
                         If oLO.Lagername = cb_LagerauswahlSuche.SelectedItem.ToString Then
                             oHauptlager = oLO
                             Exit For
@@ -1270,7 +1270,7 @@ Public Class frmLagerClient
         Dim objState As New MobStateInfo
         objState.state = True
 
-        _lLagerOrteHauptläger = New List(Of cls_Lagerorte)
+        _lLagerOrteHauptläger = New List(Of de.velvoro.mob.cls_Lagerorte)
         lLagerOrteDic = New Generic.SortedDictionary(Of Integer, String)
 
         bnStatusProgressText = "Verbindungsaufbau - bitte warten"
@@ -1302,7 +1302,7 @@ Public Class frmLagerClient
             ' A Nothing result leaves only the placeholders in the combos.
             If Not lLagerOrte Is Nothing Then
 
-                For Each oLO As cls_Lagerorte In lLagerOrte
+                For Each oLO As de.velvoro.mob.cls_Lagerorte In lLagerOrte
                     ' Besitzer -1 marks a main warehouse. Only these go into the three combos, in
                     ' the same order, while every location goes into lLagerOrteDic with its full
                     ' path.

@@ -82,6 +82,76 @@ Public Class frmMainForm
         Select Case eForm
             Case clsFunctions.bribeLixForms.frmEinstellungen
                 oForm = New frmEinstellungen(objSettings, objConnector)
+            Case clsFunctions.bribeLixForms.frmProjektdetails
+                oForm = New frmProjektdetails(objSettings, objConnector, sParam2, sParam1)
+            Case clsFunctions.bribeLixForms.frmProjektübersicht
+                ' Projektsuche online (Teil 021): das gewählte Projekt wird vollständig in <ProjNr>.mdb
+                ' geladen und seine Projektakte geöffnet.
+                Dim oProjektsuche As New ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline
+                oProjektsuche.init(objSettings, objConnector)
+                AddHandler oProjektsuche.OnProjektUebernommen,
+                    Sub(ev As ALVEDOR.MOB.bnMOBProjektOnline.ProjektAuswahlOnlineEventArgs)
+                        If oProjektsuche.loadProjektOnlineExtended(ev.ProjNr, False, Me) Then OpenMdiForm(clsFunctions.bribeLixForms.frmProjektdetails, "PROJEKTUEB=TRUE", ev.ProjNr, -1, -1)
+                    End Sub
+                oProjektsuche.ShowProjektAuswahl(ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline.Auswahlmodus.Projekte, True)
+                oProjektsuche.DisposeItems()
+                Exit Sub
+            Case clsFunctions.bribeLixForms.frmLagerAllgClient
+                ' Lager: erst die Wahl zwischen Lager-Client und Inventur
+                Using oAuswahl As New frmLagerAuswahlFunktion
+                    oAuswahl.ShowDialog(Me)
+                    If oAuswahl.myAuswahl = frmLagerAuswahlFunktion.Lageranwendung.AllgClient Then oForm = New frmLagerClient(objSettings, objConnector)
+                    If oAuswahl.myAuswahl = frmLagerAuswahlFunktion.Lageranwendung.Inventur Then OpenMdiForm(clsFunctions.bribeLixForms.frmLagerInventur, sParam1, sParam2, iID1, iID2)
+                End Using
+                If oForm Is Nothing Then Exit Sub
+            Case clsFunctions.bribeLixForms.frmLagerKFZUmbuchung, clsFunctions.bribeLixForms.frmLagerMaterialausgabe, clsFunctions.bribeLixForms.frmLagerMaterialrückgabe
+                oForm = New frmLagerClient(objSettings, objConnector)
+            Case clsFunctions.bribeLixForms.frmLagerInventur
+                oForm = New frmLagerInventur(objSettings, objConnector, True)
+            Case clsFunctions.bribeLixForms.frmGeraeteverwaltung
+                oForm = New frmGumv(objSettings, objConnector, True)
+            Case clsFunctions.bribeLixForms.frmKatalogspflege
+                oForm = New frmKatalogspflege(objSettings, objConnector)
+            Case clsFunctions.bribeLixForms.frmTextbausteine
+                oForm = New frmTextbausteinpflege(objSettings, objConnector)
+            Case clsFunctions.bribeLixForms.frmArtikelkatalog
+                ' Artikelsuche im Suchindex der Kataloge (Teil 002)
+                oForm = New ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl(objSettings, objConnector, True)
+            Case clsFunctions.bribeLixForms.frmBrowser
+                ' Online-Portal (Teil 020), angemeldet auf den Kalender des Benutzers
+                Dim oBrowser As New ALVEDOR.MOB.bnMOBBrowser.clsBrowser
+                oBrowser.init(objSettings, objConnector)
+                oBrowser.openAndNavigateModal(ALVEDOR.MOB.bnMOBBrowser.clsBrowser.elogintarget.Terminverwaltung_Benutzerkalender_04, "")
+                oBrowser.Dispose()
+                Exit Sub
+            Case clsFunctions.bribeLixForms.frmPinÜbersicht
+                oForm = New frmPinÜbersicht(objSettings, objConnector)
+            Case clsFunctions.bribeLixForms.frmAuftragsübersicht
+                ' iID1: der zu markierende Auftrag
+                oForm = New frmAuftragsuebersicht(objSettings, objConnector, iID1)
+            Case clsFunctions.bribeLixForms.frmAuftragNeu
+                oForm = New frmAuftragNeu(objSettings, objConnector, sParam1)
+            Case clsFunctions.bribeLixForms.frmAuftragsbearbeitung
+                ' iID1: Auftrags-ID, iID2: MontageauftragsART (-1 = Montageauftrag), sParam2 "HISTORYDATEN=TRUE": aus der Historie
+                oForm = New frmAuftragsbearbeitung(objSettings, objConnector, iID1, sParam1, iID2, If(sParam2.ToUpper.Contains("HISTORYDATEN=TRUE"), 1, 0))
+            Case clsFunctions.bribeLixForms.frmBMNeu
+                oForm = New frmBMNeu(objSettings, objConnector, sParam1)
+            Case clsFunctions.bribeLixForms.frmBMbearbeitung
+                oForm = New frmBMbearbeitung(objSettings, objConnector, iID1, sParam1, True)
+            Case clsFunctions.bribeLixForms.frmBMübersicht
+                ' Übersicht der Bedarfsmeldungen: auswählen, dann die gewählte bearbeiten
+                Using oAuswahl As New frmBMAuswahl(objSettings, objConnector, iID1)
+                    oAuswahl.ShowDialog(Me)
+                    If oAuswahl.myBedarfsMeldungWurdeÜbernommen AndAlso oAuswahl.myObjBedarfsMeldung IsNot Nothing Then
+                        OpenMdiForm(clsFunctions.bribeLixForms.frmBMbearbeitung, sParam1, "", oAuswahl.myObjBedarfsMeldung.ID, -1)
+                    End If
+                End Using
+                Exit Sub
+            Case clsFunctions.bribeLixForms.frmZeitmeldungPersoenlich
+                oForm = New frmZeitmeldung(objSettings, objConnector, eAufrufart.Personenbezogen)
+            Case clsFunctions.bribeLixForms.frmZeitmeldungVorgangsbezogen
+                ' sParam2: VorgangsNr, iID1: VorgangsArt (ohne Angabe wählt der Nutzer den Vorgang im Fenster)
+                oForm = New frmZeitmeldung(objSettings, objConnector, eAufrufart.Vorgangsbezogen, If(iID1 >= 0, iID1, CInt(eVorgangsart.PROJEKT)), sParam2)
         End Select
 
         If oForm Is Nothing Then
@@ -117,10 +187,10 @@ Public Class frmMainForm
     Private Sub ErstelleMenue()
         Dim oGruppe As ToolStripMenuItem = MenueGruppe("Aufträge")
         MenueEintrag(oGruppe, "Auftragsübersicht", clsFunctions.bribeLixForms.frmAuftragsübersicht)
-        MenueEintrag(oGruppe, "Neuer Auftrag", clsFunctions.bribeLixForms.frmAuftragNeu)
+        MenueEintrag(oGruppe, "Neuer Auftrag", clsFunctions.bribeLixForms.frmAuftragNeu, "AUFTRBEARB=TRUE")
         oGruppe = MenueGruppe("Bedarfsmeldungen")
         MenueEintrag(oGruppe, "Übersicht", clsFunctions.bribeLixForms.frmBMübersicht)
-        MenueEintrag(oGruppe, "Neue Bedarfsmeldung", clsFunctions.bribeLixForms.frmBMNeu)
+        MenueEintrag(oGruppe, "Neue Bedarfsmeldung", clsFunctions.bribeLixForms.frmBMNeu, "AUFTRBEARB=TRUE")
         oGruppe = MenueGruppe("Zeitmeldungen")
         MenueEintrag(oGruppe, "Persönlich", clsFunctions.bribeLixForms.frmZeitmeldungPersoenlich)
         MenueEintrag(oGruppe, "Vorgangsbezogen", clsFunctions.bribeLixForms.frmZeitmeldungVorgangsbezogen)
@@ -140,6 +210,8 @@ Public Class frmMainForm
         MenueEintrag(oGruppe, "Textbausteine", clsFunctions.bribeLixForms.frmTextbausteine)
         MenueEintrag(oGruppe, "Portal", clsFunctions.bribeLixForms.frmBrowser)
         MenueEintrag(oGruppe, "Einstellungen", clsFunctions.bribeLixForms.frmEinstellungen)
+        oGruppe.DropDownItems.Add("Support", Nothing, Sub() ZeigeMdiForm(New frmSupport(objSettings, objConnector)))
+        oGruppe.DropDownItems.Add("Webservice-Test", Nothing, Sub() ZeigeMdiForm(New frmTest(objSettings)))
     End Sub
 
     Private Function MenueGruppe(ByVal sText As String) As ToolStripMenuItem
@@ -148,15 +220,17 @@ Public Class frmMainForm
         Return oGruppe
     End Function
 
-    Private Sub MenueEintrag(ByVal oGruppe As ToolStripMenuItem, ByVal sText As String, ByVal eForm As clsFunctions.bribeLixForms)
+    ''' <summary>sParam1: z. B. "AUFTRBEARB=TRUE", das neu angelegte Element danach bearbeiten.</summary>
+    Private Sub MenueEintrag(ByVal oGruppe As ToolStripMenuItem, ByVal sText As String, ByVal eForm As clsFunctions.bribeLixForms, Optional ByVal sParam1 As String = "")
         Dim oEintrag As New ToolStripMenuItem(sText)
-        oEintrag.Tag = eForm
+        oEintrag.Tag = New Object() {eForm, sParam1}
         AddHandler oEintrag.Click, AddressOf mnu_Fenster_Click
         oGruppe.DropDownItems.Add(oEintrag)
     End Sub
 
     Private Sub mnu_Fenster_Click(sender As Object, e As EventArgs)
-        OpenMdiForm(CType(CType(sender, ToolStripMenuItem).Tag, clsFunctions.bribeLixForms), "", "", -1, -1)
+        Dim oTag() As Object = CType(CType(sender, ToolStripMenuItem).Tag, Object())
+        OpenMdiForm(CType(oTag(0), clsFunctions.bribeLixForms), CStr(oTag(1)), "", -1, -1)
     End Sub
 
     Private Sub mnu_Uebersicht_Click(sender As Object, e As EventArgs) Handles mnu_Uebersicht.Click

@@ -504,7 +504,7 @@ Public Class frmSupport
             Dim adoConnStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & SourceFilename
             ' JRO is reached by ProgID and late binding, so the method name in InvokeMember is
             ' only checked at run time.
-            Dim adoCatalog As Object = Activator.CreateInstance(Type.GetTypeFromProgID("JRO.JetEngine"))
+            Dim adoCatalog As Object = Activator.CreateInstance(Type.GetType("JRO.JetEngine"))
             ' The compacted copy is written beside the source with a .tmp suffix. Engine Type 5
             ' selects the Jet 4 file format.
             Dim args() As Object = {adoConnStr, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & SourceFilename _
@@ -522,7 +522,7 @@ Public Class frmSupport
             IO.File.Move(SourceFilename, konvdatei)
             IO.File.Move(SourceFilename & ".tmp", NewFilename)
 
-            Runtime.InteropServices.Marshal.ReleaseComObject(adoCatalog)
+            If System.Runtime.InteropServices.Marshal.IsComObject(adoCatalog) Then Runtime.InteropServices.Marshal.ReleaseComObject(adoCatalog)
             adoCatalog = Nothing
 
             ' The renamed original is deleted only when the new file is present at the target

@@ -106,6 +106,9 @@ Public Class clsRegieOnline
                 meBase.bnStatusProgress =
             bnMOBForm.bnMOBForm.enuStatusProgress.None
                 System.Windows.Forms.Application.DoEvents()
+
+                ' der Regieauftrag liegt jetzt lokal vor
+                RaiseEvent OnRegieauftragUebernommen(New RegieAuswahlOnlineEventArgs(objNeu.ProjNr))
             Catch ex As Exception
                 ' Exceptions from the service call, the conversion or the local insert all end
                 ' here and give False.

@@ -63,12 +63,12 @@ Public Class frmBrowser
     End Sub
 
     Private Sub frmBrowser_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        ' Runs only if a non-empty link was passed. Process.Start hands it to the shell's default
-        ' handler, and this form then closes without showing a page.
+        ' Runs only if a non-empty link was passed. The system browser gets it, and this form then
+        ' closes without showing a page.
         If bBnAppNutzung = True And sBnAppURL <> "" Then
             ' Processes pending window messages before and after starting the external process.
             Application.DoEvents()
-            System.Diagnostics.Process.Start(sBnAppURL)
+            modSystembrowser.Oeffnen(sBnAppURL)
             Application.DoEvents()
             Me.Close()
         End If

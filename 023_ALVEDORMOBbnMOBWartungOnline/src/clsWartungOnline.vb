@@ -597,6 +597,8 @@ Public Class clsWartungOnline
         EinzelneWAnlageUebernehmen
         MehrereWAnlagenUebernehmen
         NurAnzeigen
+        ' Namen, unter denen die Aufrufer (bribeLix) die Auswahl einer Anlage aufrufen
+        [Single] = EinzelneWAnlageUebernehmen : Normal = EinzelneWAnlageUebernehmen : Wartungsanlagen = EinzelneWAnlageUebernehmen
     End Enum
 
     ''' <summary>

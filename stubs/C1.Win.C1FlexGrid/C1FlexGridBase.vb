@@ -628,7 +628,12 @@ Namespace C1.Win.C1FlexGrid
 
 #Region "Rows and columns changed"
         Friend Sub RowsChanged()
-            If _newRow IsNot Nothing AndAlso _newRow._grid Is Me AndAlso _rows._list.Count > 0 AndAlso _rows._list(_rows._list.Count - 1) IsNot _newRow Then
+            If _allowAddNew AndAlso _newRow IsNot Nothing AndAlso Not _rows._list.Contains(_newRow) Then
+                ' clearing the rows keeps the template row of AllowAddNew
+                _newRow._data.Clear() : _newRow._grid = Me
+                _rows._list.Add(_newRow)
+                _rows.Renumber()
+            ElseIf _newRow IsNot Nothing AndAlso _newRow._grid Is Me AndAlso _rows._list.Count > 0 AndAlso _rows._list(_rows._list.Count - 1) IsNot _newRow Then
                 ' the template row of AllowAddNew stays last
                 _rows._list.Remove(_newRow)
                 _rows._list.Add(_newRow)

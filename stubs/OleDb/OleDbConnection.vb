@@ -13,6 +13,11 @@ Namespace Global.System.Data.OleDb
         Friend Inner As SqliteConnection
         Friend ReadOnly Leser As New List(Of OleDbDataReader)
 
+        ' Jet compares text regardless of case, umlauts included; SQLite's own NOCASE folds ASCII only.
+        Shared Sub New()
+            SqliteFunction.RegisterFunction(GetType(JetNocase))
+        End Sub
+
         Public Sub New()
         End Sub
 
@@ -124,6 +129,20 @@ Namespace Global.System.Data.OleDb
                 Next
             End If
             Return IO.Path.GetFullPath(sPfad)
+        End Function
+
+    End Class
+
+    ''' <summary>
+    ''' The collation NOCASE of every text column (Databases.targets, JetSql), replaced on each connection: folds all
+    ''' letters to lower case, so ASCII text keeps SQLite's own order and the indexes that sqlite3 built stay valid.
+    ''' </summary>
+    <SqliteFunction(Name:="NOCASE", FuncType:=FunctionType.Collation)>
+    Friend Class JetNocase
+        Inherits SqliteFunction
+
+        Public Overrides Function Compare(param1 As String, param2 As String) As Integer
+            Return String.CompareOrdinal(param1.ToLowerInvariant(), param2.ToLowerInvariant())
         End Function
 
     End Class

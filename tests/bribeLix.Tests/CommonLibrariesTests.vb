@@ -117,6 +117,11 @@ Public Class CommonLibrariesTests
             Next
         End While
         oSplash.CloseSplashScreen()
+        ' the splash thread ends before the next test shows windows (Mono's X11 driver crashes otherwise)
+        While Application.OpenForms.Cast(Of Form).Any(Function(x) x.GetType().Name = "frmSplashScreen") AndAlso DateTime.Now < dtEnde.AddSeconds(10)
+            Threading.Thread.Sleep(50)
+        End While
+        Threading.Thread.Sleep(500)
         Assert.Equal("Datenbank wird geöffnet", sText)
     End Sub
 

@@ -12,7 +12,7 @@ Public Module TestDatenbanken
     Public ReadOnly Meldungen As New Concurrent.ConcurrentQueue(Of String)
     Private oWaechter As Threading.Thread
 
-    ''' <summary>So many of the next questions (boxes with a "Yes" button) are answered "Yes"; the rest count as "No".</summary>
+    ''' <summary>So many of the next questions (boxes with a "Yes" button, or OK/Cancel) are answered "Yes" (OK); the rest count as "No" (Cancel).</summary>
     Public JaAntworten As Integer
 
     Private Sub MeldungenSchliessen()
@@ -20,6 +20,7 @@ Public Module TestDatenbanken
         Dim oFeld = oTyp?.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         Dim oKnoepfe = oTyp?.GetField("msgbox_buttons", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         Dim oJa = oTyp?.GetMethod("YesClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim oOk = oTyp?.GetMethod("OkClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         Do
             Threading.Thread.Sleep(100)
             Try
@@ -28,9 +29,10 @@ Public Module TestDatenbanken
                         f.Tag = "zu"
                         Meldungen.Enqueue(CStr(oFeld?.GetValue(f)))
                         Dim eKnoepfe = CType(oKnoepfe.GetValue(f), MessageBoxButtons)
-                        If (eKnoepfe = MessageBoxButtons.YesNo OrElse eKnoepfe = MessageBoxButtons.YesNoCancel) AndAlso JaAntworten > 0 Then
+                        If (eKnoepfe = MessageBoxButtons.YesNo OrElse eKnoepfe = MessageBoxButtons.YesNoCancel OrElse eKnoepfe = MessageBoxButtons.OKCancel) AndAlso JaAntworten > 0 Then
                             JaAntworten -= 1
-                            f.BeginInvoke(Sub() oJa.Invoke(f, {Nothing, EventArgs.Empty}))
+                            Dim oKnopf = If(eKnoepfe = MessageBoxButtons.OKCancel, oOk, oJa)
+                            f.BeginInvoke(Sub() oKnopf.Invoke(f, {Nothing, EventArgs.Empty}))
                         Else
                             f.BeginInvoke(Sub() f.Close())
                         End If

@@ -26,13 +26,14 @@ Namespace wsanwenderindividuelleauskuenfte
     Public Delegate Sub GetIndividuelleAuskunftCompletedEventHandler(ByVal sender As Object, ByVal e As GetIndividuelleAuskunftCompletedEventArgs)
 
     ' Request and process of this service are those of the same service under
-    ' wsanwenderindividuelleauskuenfteSHKGH20 (same XML namespace).
-    <System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://service.shk-connect.de")>
+    ' wsanwenderindividuelleauskuenfteSHKGH20; a type name of their own keeps the serializer from
+    ' seeing two types under one XML name (the elements and their unqualified fields stay the same).
+    <System.Xml.Serialization.XmlTypeAttribute("GetIndividuelleAuskunftKWP", [Namespace]:="http://service.shk-connect.de")>
     Public Class GetIndividuelleAuskunft
         Inherits wsanwenderindividuelleauskuenfteSHKGH20.GetIndividuelleAuskunft
     End Class
 
-    <System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://service.shk-connect.de")>
+    <System.Xml.Serialization.XmlTypeAttribute("ProzessKWP", [Namespace]:="http://service.shk-connect.de")>
     Public Class Prozess
         Inherits wsanwenderindividuelleauskuenfteSHKGH20.Prozess
     End Class

@@ -628,7 +628,7 @@ Namespace wsanwenderindividuelleauskuenfte
         ''' omits the wrapper, and Nothing entries are skipped because items are not nullable.
         ''' </summary>
         <System.Xml.Serialization.XmlArrayAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified),  _
-         System.Xml.Serialization.XmlArrayItemAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=false)>  _
+         System.Xml.Serialization.XmlArrayItemAttribute("Prozess", Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=false)>  _
         Public Property Prozessliste() As Prozess()
             Get
                 Return Me.prozesslisteField

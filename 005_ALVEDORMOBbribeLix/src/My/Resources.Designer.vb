@@ -69,9 +69,9 @@ Namespace My.Resources
             End Get
         End Property
 
-        Friend ReadOnly Property cam() As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property cam() As Global.System.IO.UnmanagedMemoryStream
             Get
-                Return CType(ResourceManager.GetObject("cam"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetStream("cam")
             End Get
         End Property
 
@@ -612,6 +612,20 @@ Namespace My.Resources
         Friend ReadOnly Property Fehler_beim_Konvertieren_der_Pausenzeitentabelle() As String
             Get
                 Return ResourceManager.GetString("Fehler_beim_Konvertieren_der_Pausenzeitentabelle")
+            End Get
+        End Property
+
+        ''' <summary>Formular (List &amp; Label-Projekt) des Materialabholscheins, leerer Platzhalter.</summary>
+        Friend ReadOnly Property MobMont_Materialabaholschein_01() As Byte()
+            Get
+                Return CType(ResourceManager.GetObject("MobMont_Materialabaholschein_01"), Byte())
+            End Get
+        End Property
+
+        ''' <summary>Treiber-Zeichenfolge des PriraVo-Unterschriftenpads (leer für den Stand-in).</summary>
+        Friend ReadOnly Property alvedor() As String
+            Get
+                Return ResourceManager.GetString("alvedor")
             End Get
         End Property
 

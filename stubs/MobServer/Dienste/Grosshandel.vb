@@ -148,8 +148,8 @@ Namespace Global.MobServer
             RequestId = Speicher.Einfuegen("IdsAnfragen", Nothing, "Passwort", RequestPassword, "KatalogLNr", k("LNr"), "Kundennummer", shaKdNr,
                                            "Benutzer", sUser, "Suchbegriff", sSuchbegriff, "Erstellt", Date.Now)
             iMillisecPolling = 10000
-            Dim lArtikel = Speicher.Tabelle("SELECT * FROM ARTSATZA WHERE Bereich=@p0 AND (@p1='' OR Artikelnummer LIKE @p2 OR Kurztext1 LIKE @p2 OR Kurztext2 LIKE @p2 OR EAN=@p1) " &
-                                            "ORDER BY Artikelnummer", k("KatZ"), If(sSuchbegriff, ""), "%" & sSuchbegriff & "%")
+            Dim lArtikel = Speicher.Tabelle("SELECT a.*, b.BruttoPreis FROM ARTSATZA a LEFT JOIN ARTSATZB b ON b.Schluessel=a.Schluessel WHERE a.Bereich=@p0 AND (@p1='' OR a.Artikelnummer LIKE @p2 OR a.Kurztext1 LIKE @p2 OR a.Kurztext2 LIKE @p2 OR a.EANNr=@p1) " &
+                                            "ORDER BY a.Artikelnummer", k("KatZ"), If(sSuchbegriff, ""), "%" & sSuchbegriff & "%")
             Dim sb As New Text.StringBuilder
             sb.Append("<html><head><meta charset=""utf-8""><title>").Append(Grosshandel.Html(CStr(k("KatB")))).Append(" - Shop</title></head><body>")
             sb.Append("<h2>").Append(Grosshandel.Html(CStr(k("KatB")))).Append("</h2><p>Kunde ").Append(Grosshandel.Html(shaKdNr)).Append(", Anfrage ").Append(RequestId)
@@ -160,7 +160,7 @@ Namespace Global.MobServer
             sb.Append("<table border=""1""><tr><th>Artikel</th><th>Text</th><th>Einheit</th><th>Preis</th><th>Menge</th></tr>")
             For Each r As DataRow In lArtikel.Rows
                 sb.Append("<tr><td>").Append(Grosshandel.Html(r("Artikelnummer").ToString())).Append("</td><td>").Append(Grosshandel.Html(r("Kurztext1").ToString() & " " & r("Kurztext2").ToString()))
-                sb.Append("</td><td>").Append(Grosshandel.Html(r("Einheit").ToString())).Append("</td><td>").Append(CDec(r("Preis")).ToString("0.00"))
+                sb.Append("</td><td>").Append(Grosshandel.Html(r("Mengeneinheit").ToString())).Append("</td><td>").Append(CDec(r("BruttoPreis")).ToString("0.00"))
                 sb.Append("</td><td><input name=""m_").Append(Grosshandel.Html(r("Artikelnummer").ToString())).Append(""" value=""0"" size=""5""></td></tr>")
             Next
             sb.Append("</table><p><input type=""submit"" value=""Warenkorb übertragen""></p></form></body></html>")
@@ -220,12 +220,12 @@ Namespace Global.MobServer
             For Each sFeld In req.Form.AllKeys.Where(Function(s) s IsNot Nothing AndAlso s.StartsWith("m_"))
                 Dim dMenge As Decimal
                 If Not Decimal.TryParse(req.Form(sFeld).Replace(",", "."), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.InvariantCulture, dMenge) OrElse dMenge <= 0 Then Continue For
-                Dim a = Speicher.Tabelle("SELECT a.*, l.Langtext FROM ARTSATZA a LEFT JOIN LANGTEXT l ON l.LangtextNr=a.LangtextNr WHERE a.Bereich=@p0 AND a.Artikelnummer=@p1",
+                Dim a = Speicher.Tabelle("SELECT a.*, b.BruttoPreis, b.Preiseinheit, l.Langtext FROM ARTSATZA a JOIN ARTSATZB b ON b.Schluessel=a.Schluessel LEFT JOIN LANGTEXT l ON l.LangtextNr=a.Bereich || 'T' || a.LangtextNr WHERE a.Bereich=@p0 AND a.Artikelnummer=@p1",
                                          dt.Rows(0)("KatZ"), sFeld.Substring(2))
                 If a.Rows.Count = 0 Then Continue For
                 Dim r = a.Rows(0)
-                Dim dPreis = CDec(r("Preis")), dBasis = Math.Max(1D, CDec(r("PreisEH")))
-                Dim sEinheit = r("Einheit").ToString()
+                Dim dPreis = CDec(r("BruttoPreis")), dBasis = Math.Max(1D, CDec(r("Preiseinheit")))
+                Dim sEinheit = r("Mengeneinheit").ToString()
                 Select Case sEinheit.ToLowerInvariant()
                     Case "stk", "stck" : sEinheit = "PCE"
                     Case "m" : sEinheit = "MTR"

@@ -132,13 +132,13 @@ Namespace Global.MobServer
             If Not Angemeldet(AuthCred, oStateInfo) Then Return Nothing
             Dim a = Wartungsanlage(sAnlagenNr, bMitAllenDaten)
             If a Is Nothing Then Fehler(oStateInfo, "Die Anlage " & sAnlagenNr & " ist nicht bekannt.")
-            Return a
+            Return If(a, New MobWartungsanlage()) ' unbekannt: eine Anlage ohne Nummer (so erkennt der Client "nicht gefunden")
         End Function
 
         <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/GetWartungsauftrag", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
         Public Function GetWartungsauftrag(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal sAuftragsNr As String) As MobWartungAuftrag
             If Not Angemeldet(AuthCred, oStateInfo) Then Return Nothing
-            Return Speicher.LadeEins(Of MobWartungAuftrag)("SELECT * FROM Wartungsauftraege WHERE AuftragsNr=@p0", sAuftragsNr)
+            Return If(Speicher.LadeEins(Of MobWartungAuftrag)("SELECT * FROM Wartungsauftraege WHERE AuftragsNr=@p0", sAuftragsNr), New MobWartungAuftrag()) ' unbekannt: ohne Nummer
         End Function
 
         Private Function NeuerAnlagenBezug(ByRef oStateInfo As MobStateInfo, ByVal sAuftragsNr As String, ByVal sNewAnlagenNr As String, ByVal iArt As Integer, ByVal sUser As String, ByVal sTabelle As String) As Boolean
@@ -163,14 +163,14 @@ Namespace Global.MobServer
             a.WartGeräte = If(bMitAllenDaten, Speicher.Lade(Of MobW2Geraet)("SELECT * FROM W2Geraete WHERE AnlagenNr=@p0 ORDER BY GeraeteId", sAnlagenNr), New MobW2Geraet() {})
             a.WartMessdaten = If(bMitAllenDaten, Speicher.Lade(Of MobW2Messdaten)("SELECT * FROM W2Messdaten WHERE fkAnlagenNr=@p0 ORDER BY Datum DESC", sAnlagenNr), New MobW2Messdaten() {})
             a.WartAllgMessdatenArten = Speicher.Lade(Of MobW2MessdatenArten)("SELECT * FROM W2MessdatenArten ORDER BY Id")
-            a.WartGeräteEbenen = New MobW2GeraeteEbene() {}
-            a.WartGeräteGruppen = New MobW2GeraeteGruppe() {}
+            a.WartGeräteEbenen = Speicher.Lade(Of MobW2GeraeteEbene)("SELECT * FROM W2GeraeteEbenen WHERE fkAnlagenNr=@p0 ORDER BY Id", sAnlagenNr)
+            a.WartGeräteGruppen = Speicher.Lade(Of MobW2GeraeteGruppe)("SELECT * FROM W2GeraeteGruppen WHERE fkAnlagenNr=@p0 ORDER BY Id", sAnlagenNr)
             a.WartVerträge = New MobW2Vertrag() {}
             a.WartAdresszuordnungen = New MobW2Adresszuordnungen() {}
-            a.WartLogbuch = New MobW2Logbuch() {}
-            a.WartIntervalle = New MobW2Intervall() {}
-            a.WartIntervalleGeraete = New MobW2IntervalleGeraete() {}
-            a.WartAllgLogbuchArten = New MobW2LogbuchArt() {}
+            a.WartLogbuch = If(bMitAllenDaten, Speicher.Lade(Of MobW2Logbuch)("SELECT * FROM W2Logbuch WHERE fkAnlagenNr=@p0 ORDER BY Datum DESC", sAnlagenNr), New MobW2Logbuch() {})
+            a.WartIntervalle = If(bMitAllenDaten, Speicher.Lade(Of MobW2Intervall)("SELECT * FROM W2Intervalle WHERE fkAnlagenNr=@p0 ORDER BY Id", sAnlagenNr), New MobW2Intervall() {})
+            a.WartIntervalleGeraete = If(bMitAllenDaten, Speicher.Lade(Of MobW2IntervalleGeraete)("SELECT * FROM W2IntervalleGeraete WHERE fkIntervallId IN (SELECT Id FROM W2Intervalle WHERE fkAnlagenNr=@p0) ORDER BY Id", sAnlagenNr), New MobW2IntervalleGeraete() {})
+            a.WartAllgLogbuchArten = Speicher.Lade(Of MobW2LogbuchArt)("SELECT * FROM W2LogbuchArten ORDER BY Id")
             a.WartAllgAntrittsPrioritaeten = New MobW2AntrittsPrioritaet() {}
             Return a
         End Function
@@ -211,7 +211,7 @@ Namespace Global.MobServer
             If Not Angemeldet(AuthCred, oStateInfo) Then Return Nothing
             Dim a = W2Anlage(sAnlagenNr, bMitAllenDaten)
             If a Is Nothing Then Fehler(oStateInfo, "Die Anlage " & sAnlagenNr & " ist nicht bekannt.")
-            Return a
+            Return If(a, New MobW2Anlage()) ' unbekannt: eine Anlage ohne Nummer
         End Function
 
         <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/UpdateW2AuftragAnlagenBezug", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>

@@ -359,9 +359,30 @@ Namespace Global.MobServer
                 Speicher.Einfuegen("W2Messdaten", m, "Id", Nothing)
                 t._07_EingefuegteWartMessdatenINSERTs += 1
             Next
+            ' neue Ebenen/Gruppen des Geräts (negative Ids) bekommen Ids des Servers; neue Geräte zeigen dann auf diese
+            Dim dEbenen As New Dictionary(Of Integer, Integer), dGruppen As New Dictionary(Of Integer, Integer)
+            For Each oEb In If(c.W2GeraeteEbenenINSERTs, New MobW2GeraeteEbene() {})
+                dEbenen(oEb.Id) = Speicher.Einfuegen("W2GeraeteEbenen", oEb, "Id", Nothing, "fkAnlagenNr", a.WAnlagenNr)
+            Next
+            For Each oGr In If(c.W2GeraeteGruppenINSERTs, New MobW2GeraeteGruppe() {})
+                dGruppen(oGr.Id) = Speicher.Einfuegen("W2GeraeteGruppen", oGr, "Id", Nothing, "fkAnlagenNr", a.WAnlagenNr,
+                                                      "fkEbeneId", If(dEbenen.ContainsKey(oGr.fkEbeneId), dEbenen(oGr.fkEbeneId), oGr.fkEbeneId))
+            Next
             For Each g In If(c.W2GeraeteINSERTs, New MobW2Geraet() {})
-                Speicher.Einfuegen("W2Geraete", g, "GeraeteId", Nothing, "AnlagenNr", a.WAnlagenNr)
+                Speicher.Einfuegen("W2Geraete", g, "GeraeteId", Nothing, "AnlagenNr", a.WAnlagenNr,
+                                   "fkEbeneId", If(dEbenen.ContainsKey(g.fkEbeneId), dEbenen(g.fkEbeneId), g.fkEbeneId),
+                                   "fkGruppeId", If(dGruppen.ContainsKey(g.fkGruppeId), dGruppen(g.fkGruppeId), g.fkGruppeId))
                 t._08_EingefuegteWartGeraeteINSERTs += 1
+            Next
+            ' geänderte Felder der Anlage (Rufname, Einsatzinfos, ...): gespeichert und, wo die Anlage das Feld führt, übernommen
+            Dim lAnlagenFelder = Speicher.Tabelle("PRAGMA table_info(W2Anlagen)").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("name"))).ToList()
+            For Each u In If(c.W2AnlagenUPDATEs, New MobW2AnlagenUpdate() {})
+                Speicher.Ausfuehren("DELETE FROM W2AnlagenUpdates WHERE GUID=@p0", u.GUID)
+                Speicher.Einfuegen("W2AnlagenUpdates", u)
+                Dim sFeld = lAnlagenFelder.FirstOrDefault(Function(s) String.Equals(s, u.FieldName, StringComparison.OrdinalIgnoreCase))
+                If sFeld IsNot Nothing Then
+                    Speicher.Ausfuehren("UPDATE W2Anlagen SET " & sFeld & "=@p1, GeaendertUser=@p2, GeaendertDatum=@p3 WHERE AnlagenNr=@p0", u.AnlagenNr, u.FieldVal, u.GeaendertVon, u.GeaendertAm)
+                End If
             Next
             For Each g In If(c.W2GeraeteUPDATEs, New MobW2Geraet() {})
                 t._09_EingefuegteWartGeraeteUPDATEs += Speicher.Aktualisiere("W2Geraete", g, "GeraeteId", g.GeraeteId, "AnlagenNr")

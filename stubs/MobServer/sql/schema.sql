@@ -108,7 +108,22 @@ CREATE TABLE Wartungsauftraege (AuftragsNr TEXT PRIMARY KEY, AnlagenNr TEXT, Anl
   Status TEXT, Betreff TEXT, TerminDatum DATETIME, Monteur TEXT, Auftraggeber TEXT, AbtNr INTEGER, HauptMonteur TEXT,
   GeaendertUser TEXT, GeaendertDatum DATETIME);
 CREATE TABLE W2Anlagen (AnlagenNr TEXT PRIMARY KEY, Art INTEGER DEFAULT 0, Abteilungsnummer INTEGER, Bemerkung TEXT, Bezeichnung TEXT,
-  AdresseEigentuemer TEXT, AdresseRechnung TEXT, AdresseAnlage TEXT, ErfasstDatum DATETIME, ErfasstUser TEXT, InfoText TEXT, Monteur TEXT);
+  AdresseEigentuemer TEXT, AdresseRechnung TEXT, AdresseAnlage TEXT, ErfasstDatum DATETIME, ErfasstUser TEXT, InfoText TEXT, Monteur TEXT,
+  Rufname TEXT DEFAULT '', AnlagenOrt TEXT DEFAULT '', fkGruppenanlage TEXT DEFAULT '', NaechsterEinsatzInfos TEXT DEFAULT '',
+  NaechsterEinsatzAusfuehrenBei INTEGER DEFAULT -1, Zusatzartikel TEXT DEFAULT '', GeaendertUser TEXT, GeaendertDatum DATETIME);
+-- V2 plant details: device levels and groups, logbook and its kinds, maintenance intervals and their devices,
+-- plant field changes sent by devices (W2AnlagenUPDATEs of an order)
+CREATE TABLE W2GeraeteEbenen (Id INTEGER PRIMARY KEY, fkAnlagenNr TEXT, Bezeichnung TEXT);
+CREATE TABLE W2GeraeteGruppen (Id INTEGER PRIMARY KEY, fkAnlagenNr TEXT, fkEbeneId INTEGER, Bezeichnung TEXT);
+CREATE TABLE W2LogbuchArten (Id INTEGER PRIMARY KEY, Art TEXT);
+CREATE TABLE W2Logbuch (Id INTEGER PRIMARY KEY, fkAnlagenNr TEXT, Anlagenart INTEGER, fkLogbuchArt INTEGER, Datum DATETIME, Benutzer TEXT,
+  Beschreibung TEXT, Herkunft TEXT DEFAULT '', HerkunftId TEXT DEFAULT '', ErfasstUser TEXT, ErfasstDatum DATETIME);
+CREATE TABLE W2Intervalle (Id INTEGER PRIMARY KEY, fkAnlagenNr TEXT, fkVertragsId INTEGER DEFAULT 0, MonatKW INTEGER, WartungsJahr INTEGER,
+  Interval INTEGER, IntervallArt INTEGER, InfoText TEXT, Selekt TEXT DEFAULT '', fkGruppeId INTEGER DEFAULT -1, fkEbeneId INTEGER DEFAULT -1,
+  Kategorie TEXT, HauptMonteur TEXT, PlanStunden REAL, Qualifikation TEXT DEFAULT '', NaechsteWartungFaelligAm DATETIME, InfoFuerMonteur TEXT DEFAULT '');
+CREATE TABLE W2IntervalleGeraete (Id INTEGER PRIMARY KEY, fkIntervallId INTEGER, fkGeraeteId INTEGER);
+CREATE TABLE W2AnlagenUpdates (GUID TEXT PRIMARY KEY, AnlagenNr TEXT, Montageauftragsnummer TEXT, FieldId INTEGER, FieldName TEXT, FieldVal TEXT,
+  FieldParam1 TEXT, FieldParam2 TEXT, FieldParam3 INTEGER, FieldParam4 BOOLEAN, FieldParam5 REAL, GeaendertVon TEXT, GeaendertAm DATETIME);
 CREATE TABLE W2Geraete (GeraeteId INTEGER PRIMARY KEY, AnlagenNr TEXT, Bauteil TEXT, fkGruppeId INTEGER, fkEbeneId INTEGER,
   Hersteller TEXT, Typ TEXT, Leistung TEXT, Baujahr INTEGER, Seriennummer TEXT, Drucken BOOLEAN DEFAULT 1, Info TEXT, Menge INTEGER DEFAULT 1);
 CREATE TABLE W2MessdatenArten (Id INTEGER PRIMARY KEY, Art TEXT, MesswertTyp01 TEXT, MesswertTyp02 TEXT, MesswertTyp03 TEXT);
@@ -135,13 +150,17 @@ CREATE TABLE Bedarfspositionen (ID INTEGER PRIMARY KEY, fk_IDBedarfsmeldung INTE
 
 -- catalogues (list and content as the LAN data service / QueryDBSelectForDataSet read it)
 CREATE TABLE Kataloge (LNr INTEGER PRIMARY KEY, Ordnungszahl INTEGER, DatName TEXT, Pfad TEXT, KatZ TEXT, KatB TEXT, KatAdr TEXT,
-  EditUser TEXT, EditDate DATETIME, OCI INTEGER DEFAULT 0, KatalogGruppe TEXT, OCIKDNummer TEXT, OCIUSERName TEXT, OCIPasswort TEXT);
+  EditUser TEXT, EditDate DATETIME, OCI INTEGER DEFAULT 0, KatalogGruppe TEXT, OCIKDNummer TEXT, OCIUSERName TEXT, OCIPasswort TEXT,
+  OCIKennung TEXT);
 -- wholesaler shop requests (IDS): RequestId, its password, the catalogue (wholesaler) and the basket sent back
 CREATE TABLE IdsAnfragen (RequestId INTEGER PRIMARY KEY, Passwort TEXT, KatalogLNr INTEGER, Kundennummer TEXT, Benutzer TEXT,
   Suchbegriff TEXT, Erstellt DATETIME, Rueckgabe DATETIME, Warenkorb TEXT);
-CREATE TABLE ARTSATZA (Schluessel TEXT PRIMARY KEY, Bereich TEXT, Artikelnummer TEXT, Kurztext1 TEXT, Kurztext2 TEXT, Einheit TEXT,
-  Preis DOUBLE, PreisEH INTEGER DEFAULT 1, Rabattgruppe TEXT, Warengruppe TEXT, LangtextNr TEXT, EAN TEXT);
-CREATE TABLE ARTSATZB (Schluessel TEXT, Parameter TEXT, Wert TEXT);
+-- as the device's article file (Databases/ARTMOB01A.sql): ARTSATZA the article, ARTSATZB its prices (one row per
+-- article, joined by Schluessel), LANGTEXT keyed <KatZ>T<ARTSATZA.LangtextNr>
+CREATE TABLE ARTSATZA (Schluessel TEXT PRIMARY KEY, Bereich TEXT, Artikelnummer TEXT, Kurztext1 TEXT, Kurztext2 TEXT, Mengeneinheit TEXT,
+  Warengruppe TEXT, LangtextNr TEXT, EANNr TEXT);
+CREATE TABLE ARTSATZB (Schluessel TEXT PRIMARY KEY, NettoPreis DOUBLE, BruttoPreis DOUBLE, Preiseinheit INTEGER DEFAULT 1, Kostenart INTEGER,
+  Mwst INTEGER, Rabattgruppe TEXT);
 CREATE TABLE LANGTEXT (LangtextNr TEXT PRIMARY KEY, Langtext TEXT);
 CREATE TABLE ArtVerzeichnisStruktur (IDVz INTEGER PRIMARY KEY, ParentID INTEGER, Bezeichnung TEXT, KatalogBezug TEXT);
 CREATE TABLE ArtVerzeichnisDetails (IDDetails INTEGER PRIMARY KEY, fkIDVz INTEGER, Bezugsnummer TEXT, BezugsArt INTEGER, BezugsKatalog TEXT, Beschreibung TEXT);

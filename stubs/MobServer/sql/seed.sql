@@ -121,8 +121,8 @@ INSERT INTO Aufmasse (AufmassKey, ProjektNr, Nummer, Blatt, ZwBlatt, Menge, Erge
 INSERT INTO BstLagerBelege (ProjektBeleg, ProjNr, BelegNr, BelegBez, BelegDatum, LieferantAdr, Bezeichnung1, Herkunft, DatumErfasst, UserErfasst) VALUES
  ('P-2025-001|LS-900', 'P-2025-001', 'LS-900', 'Lieferschein', '2026-01-07 00:00:00', 'L20001', 'Lieferung Heizkörper', 'Lieferant', '2026-01-07 12:00:00', 'BU');
 INSERT INTO BstLagerBuchungen (ProjektBeleg, ProjNr, BelegNr, Katalog, ArtNr, Kurztext1, Kurztext2, KoArt, MengenEinh, Menge, PreisEH, NettoMatpEH, NettoPreis, Herkunft, DatumBuchung, DatumErfasst, UserErfasst) VALUES
- ('P-2025-001|LS-900', 'P-2025-001', 'LS-900', 'GH', 'HK-22-600', 'Flachheizkörper Typ 22', '600 x 1000 mm', 2, 'Stk', 6, 1, 178, 1068, 'Lieferant', '2026-01-07 00:00:00', '2026-01-07 12:00:00', 'BU'),
- ('P-2025-001|LS-900', 'P-2025-001', 'LS-900', 'GH', 'CU-15', 'Kupferrohr 15 mm', '', 2, 'm', 50, 1, 6.2, 310, 'Lieferant', '2026-01-07 00:00:00', '2026-01-07 12:00:00', 'BU');
+ ('P-2025-001|LS-900', 'P-2025-001', 'LS-900', 'GHND', 'HK-22-600', 'Flachheizkörper Typ 22', '600 x 1000 mm', 2, 'Stk', 6, 1, 178, 1068, 'Lieferant', '2026-01-07 00:00:00', '2026-01-07 12:00:00', 'BU'),
+ ('P-2025-001|LS-900', 'P-2025-001', 'LS-900', 'GHND', 'CU-15', 'Kupferrohr 15 mm', '', 2, 'm', 50, 1, 6.2, 310, 'Lieferant', '2026-01-07 00:00:00', '2026-01-07 12:00:00', 'BU');
 
 INSERT INTO Regieauftraege VALUES ('R-2025-010', '2026-01-04 00:00:00', 'Reparatur Wasserhahn Whg 3', 'K10003', 'K10003', '1', 20, 'P-2025-002', '', 'BU', 'Wohnbau AG', 'Regie', 1, 'BU', '2026-01-04 11:00:00');
 
@@ -140,8 +140,17 @@ INSERT INTO W2Anlagen (AnlagenNr, Art, Abteilungsnummer, Bemerkung, Bezeichnung,
  ('W2-2001', 2, 20, '', 'Trinkwasseranlage Am Markt 3', 'K10003', 'K10003', 'K10003', '2022-02-01 00:00:00', 'BU', 'Legionellenprüfung jährlich', 'EB'),
  ('W2-2002', 2, 10, '', 'Wärmepumpe EFH Schmidt', 'K10002', 'K10002', 'K10002', '2026-01-02 00:00:00', 'BU', '', 'MM');
 INSERT INTO W2Geraete (AnlagenNr, Bauteil, fkGruppeId, fkEbeneId, Hersteller, Typ, Leistung, Baujahr, Seriennummer, Info) VALUES
- ('W2-2001', 'Frischwasserstation', 0, 0, 'Viessmann', 'Vitotrans 353', '48 kW', 2021, 'VT-3531', ''),
- ('W2-2001', 'Zirkulationspumpe', 0, 0, 'Grundfos', 'Comfort 15-14', '', 2021, 'GF-1514', '');
+ ('W2-2001', 'Frischwasserstation', 1, 1, 'Viessmann', 'Vitotrans 353', '48 kW', 2021, 'VT-3531', ''),
+ ('W2-2001', 'Zirkulationspumpe', 1, 1, 'Grundfos', 'Comfort 15-14', '', 2021, 'GF-1514', '');
+UPDATE W2Anlagen SET Rufname='TW Am Markt', AnlagenOrt='Keller, Technikraum 2', NaechsterEinsatzInfos='Probe am Zapfhahn Whg 3' WHERE AnlagenNr='W2-2001';
+INSERT INTO W2GeraeteEbenen VALUES (1, 'W2-2001', 'Technikzentrale Keller');
+INSERT INTO W2GeraeteGruppen VALUES (1, 'W2-2001', 1, 'Trinkwassererwärmung');
+INSERT INTO W2LogbuchArten VALUES (1, 'Prüfung'), (2, 'Störung'), (3, 'Hinweis');
+INSERT INTO W2Logbuch (fkAnlagenNr, Anlagenart, fkLogbuchArt, Datum, Benutzer, Beschreibung, ErfasstUser, ErfasstDatum) VALUES
+ ('W2-2001', 2, 1, '2025-02-10 10:00:00', 'EB', 'Legionellenprüfung ohne Befund', 'EB', '2025-02-10 12:00:00');
+INSERT INTO W2Intervalle (Id, fkAnlagenNr, MonatKW, WartungsJahr, Interval, IntervallArt, InfoText, fkGruppeId, fkEbeneId, Kategorie, HauptMonteur, PlanStunden, NaechsteWartungFaelligAm, InfoFuerMonteur) VALUES
+ (1, 'W2-2001', 2, 2026, 12, 1, 'Jährliche Trinkwasserprüfung', 1, 1, 'Wartung', '102', 2, '2026-02-01 00:00:00', 'Probe am Zapfhahn Whg 3');
+INSERT INTO W2IntervalleGeraete VALUES (1, 1, 1), (2, 1, 2);
 INSERT INTO W2MessdatenArten VALUES (1, 'Trinkwasser', 'Temperatur Vorlauf °C', 'Temperatur Rücklauf °C', 'Probe entnommen'), (2, 'Abgas', 'CO2 %', 'CO ppm', 'Abgasverlust %');
 INSERT INTO W2Messdaten (fkAnlagenNr, Art, Datum, Benutzer, Beschreibung, MesswertTyp01, Messwert01, MesswertTyp02, Messwert02, MesswertTyp03, Messwert03) VALUES
  ('W2-2001', 'Trinkwasser', '2025-02-10 10:00:00', 'EB', 'Jahresprüfung', 'Temperatur Vorlauf °C', '62', 'Temperatur Rücklauf °C', '57', 'Probe entnommen', 'ja');
@@ -159,23 +168,26 @@ INSERT INTO LagerArtikel (LagerNr, Kurztext1, Kurztext2, MengenEH, KoArt, MinBes
 INSERT INTO LagerBestaende (LagerortID, LagerNr, LagerBestand, InventurBestand, BewertPreis) VALUES
  (1, 'CU-15', 320, 320, 6.2), (1, 'DICHT-SET', 12, 12, 14.9), (1, 'KART-35', 8, 8, 22.5), (1, 'HK-22-600', 4, 4, 178),
  (2, 'CU-15', 20, 20, 6.2), (2, 'DICHT-SET', 2, 2, 14.9), (3, 'KART-35', 2, 2, 22.5);
-INSERT INTO Referenzen VALUES ('CU-15', 1, 1), ('DICHT-SET', 2, 1), ('KART-35', 3, 1), ('HK-22-600', 4, 1);
+-- Nummer: catalogue code (4 characters, '@@@@' = stock) + article number; one LinkId joins a stock article to its catalogue articles
+INSERT INTO Referenzen VALUES ('@@@@CU-15', 1, 1), ('GHNDCU-15', 1, 1), ('@@@@DICHT-SET', 2, 1), ('@@@@KART-35', 3, 1), ('@@@@HK-22-600', 4, 1), ('GHNDHK-22-600', 4, 1);
 
--- OCI*: the firm's customer login at the wholesaler's shop (IDS)
-INSERT INTO Kataloge (LNr, Ordnungszahl, DatName, Pfad, KatZ, KatB, KatAdr, EditUser, EditDate, OCI, KatalogGruppe, OCIKDNummer, OCIUSERName, OCIPasswort) VALUES
- (1, 1, 'GHNORD', 'LAN|127.0.0.1|ARTIKEL||mob|', 'GH', 'Großhandel Nord', 'L20001', 'BU', '2025-12-15 00:00:00', 0, 'Großhandel', 'KD-4711', 'handwerk', 'shop1'),
- (2, 2, 'EIGEN', 'LAN|127.0.0.1|ARTIKEL||mob|', 'EG', 'Eigene Artikel', '', 'BU', '2025-11-01 00:00:00', 0, 'Eigen', '', '', '');
-INSERT INTO ARTSATZA (Schluessel, Bereich, Artikelnummer, Kurztext1, Kurztext2, Einheit, Preis, PreisEH, Rabattgruppe, Warengruppe, LangtextNr, EAN) VALUES
- ('GHHK-22-600', 'GH', 'HK-22-600', 'Flachheizkörper Typ 22', '600 x 1000 mm', 'Stk', 289, 1, 'HK', 'Heizkörper', 'GHHK-22-600', '4000000000011'),
- ('GHCU-15', 'GH', 'CU-15', 'Kupferrohr 15 mm', 'Stange 5 m', 'm', 12.4, 1, 'CU', 'Rohr', 'GHCU-15', '4000000000028'),
- ('GHKONS-HK', 'GH', 'KONS-HK', 'Konsole Heizkörper', 'Bohrkonsole', 'Stk', 9.9, 1, 'HK', 'Heizkörper', '', ''),
- ('EGPA-ANFAHRT', 'EG', 'PA-ANFAHRT', 'Anfahrtspauschale', '', 'Pausch', 39, 1, '', 'Pauschalen', '', ''),
- ('EGPA-KLEINMAT', 'EG', 'PA-KLEINMAT', 'Kleinmaterial', '', 'Pausch', 12, 1, '', 'Pauschalen', '', '');
-INSERT INTO ARTSATZB VALUES ('GHHK-22-600', 'Bauhöhe', '600'), ('GHHK-22-600', 'Baulänge', '1000');
-INSERT INTO LANGTEXT VALUES ('GHHK-22-600', 'Flachheizkörper Typ 22, 600 x 1000 mm, mit Befestigungsset, weiß RAL 9016.'),
- ('GHCU-15', 'Kupferrohr 15 x 1 mm, halbhart, DVGW, Stange 5 m.');
-INSERT INTO ArtVerzeichnisStruktur VALUES (1, 0, 'Heizung', 'GH'), (2, 1, 'Heizkörper', 'GH'), (3, 0, 'Pauschalen', 'EG');
-INSERT INTO ArtVerzeichnisDetails VALUES (1, 2, 'HK-22-600', 1, 'GH', 'Flachheizkörper Typ 22'), (2, 2, 'KONS-HK', 1, 'GH', 'Konsole'), (3, 3, 'PA-ANFAHRT', 1, 'EG', 'Anfahrt');
+-- OCI*: the firm's customer login at the wholesaler's shop (IDS); OCIKennung: the wholesaler's id there (UnternehmensID = LNr)
+INSERT INTO Kataloge (LNr, Ordnungszahl, DatName, Pfad, KatZ, KatB, KatAdr, EditUser, EditDate, OCI, KatalogGruppe, OCIKDNummer, OCIUSERName, OCIPasswort, OCIKennung) VALUES
+ (1, 1, 'GHNORD', 'LAN|127.0.0.1|ARTIKEL||mob|', 'GHND', 'Großhandel Nord', 'L20001', 'BU', '2025-12-15 00:00:00', 1, 'Großhandel', 'KD-4711', 'handwerk', 'shop1', '1'),
+ (2, 2, 'EIGEN', 'LAN|127.0.0.1|ARTIKEL||mob|', 'EIGN', 'Eigene Artikel', '', 'BU', '2025-11-01 00:00:00', 0, 'Eigen', '', '', '', '');
+INSERT INTO ARTSATZA (Schluessel, Bereich, Artikelnummer, Kurztext1, Kurztext2, Mengeneinheit, Warengruppe, LangtextNr, EANNr) VALUES
+ ('GHNDHK-22-600', 'GHND', 'HK-22-600', 'Flachheizkörper Typ 22', '600 x 1000 mm', 'Stk', 'Heizkörper', 'HK-22-600', '4000000000011'),
+ ('GHNDCU-15', 'GHND', 'CU-15', 'Kupferrohr 15 mm', 'Stange 5 m', 'm', 'Rohr', 'CU-15', '4000000000028'),
+ ('GHNDKONS-HK', 'GHND', 'KONS-HK', 'Konsole Heizkörper', 'Bohrkonsole', 'Stk', 'Heizkörper', '', ''),
+ ('EIGNPA-ANFAHRT', 'EIGN', 'PA-ANFAHRT', 'Anfahrtspauschale', '', 'Pausch', 'Pauschalen', '', ''),
+ ('EIGNPA-KLEINMAT', 'EIGN', 'PA-KLEINMAT', 'Kleinmaterial', '', 'Pausch', 'Pauschalen', '', '');
+INSERT INTO ARTSATZB (Schluessel, NettoPreis, BruttoPreis, Preiseinheit, Kostenart, Mwst, Rabattgruppe) VALUES
+ ('GHNDHK-22-600', 178, 289, 1, 2, 19, 'HK'), ('GHNDCU-15', 6.2, 12.4, 1, 2, 19, 'CU'), ('GHNDKONS-HK', 6.5, 9.9, 1, 2, 19, 'HK'),
+ ('EIGNPA-ANFAHRT', 39, 39, 1, 90, 19, ''), ('EIGNPA-KLEINMAT', 12, 12, 1, 90, 19, '');
+INSERT INTO LANGTEXT VALUES ('GHNDTHK-22-600', 'Flachheizkörper Typ 22, 600 x 1000 mm, mit Befestigungsset, weiß RAL 9016.'),
+ ('GHNDTCU-15', 'Kupferrohr 15 x 1 mm, halbhart, DVGW, Stange 5 m.');
+INSERT INTO ArtVerzeichnisStruktur VALUES (1, 0, 'Heizung', 'GHND'), (2, 1, 'Heizkörper', 'GHND'), (3, 0, 'Pauschalen', 'EIGN');
+INSERT INTO ArtVerzeichnisDetails VALUES (1, 2, 'HK-22-600', 1, 'GHND', 'Flachheizkörper Typ 22'), (2, 2, 'KONS-HK', 1, 'GHND', 'Konsole'), (3, 3, 'PA-ANFAHRT', 1, 'EIGN', 'Anfahrt');
 
 INSERT INTO KategorienVerzeichnisStrukturTextbausteine VALUES (1, 0, 'ALLG', 'ALLG', 'Allgemein', NULL), (2, 1, 'WART', 'ALLG.WART', 'Wartung', NULL);
 INSERT INTO Textbausteine VALUES

@@ -1,8 +1,8 @@
 Imports ALVEDOR.MOB.bribeLix
-Namespace Global.ALVEDOR.VELSANIA.bribeLix
+Namespace Global.ALVEDOR.MOB.bribeLix
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmGumv
-	Inherits ALVEDOR.VELSANIA.bnVELSANIAForm.bnVELSANIAForm
+	Inherits ALVEDOR.MOB.bnMOBForm.bnMOBForm
 #Region "Windows Form Designer generated code "
 	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
 		Try
@@ -29,10 +29,10 @@ Partial Class frmGumv
       Me.llbl_Gruppenauswahl = New System.Windows.Forms.LinkLabel()
       Me.lbl_Hinweise = New System.Windows.Forms.Label()
       Me.Panel1 = New System.Windows.Forms.Panel()
-      Me.but_Suche = New ALVEDOR.VELSANIA.bnVELSANIAButtons.bnVELSANIAButton()
-      Me.but_Aktionen = New ALVEDOR.VELSANIA.bnVELSANIAButtons.bnVELSANIAButton()
-      Me.but_Details = New ALVEDOR.VELSANIA.bnVELSANIAButtons.bnVELSANIAButton()
-      Me.but_Schliessen = New ALVEDOR.VELSANIA.bnVELSANIAButtons.bnVELSANIAButton()
+      Me.but_Suche = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
+      Me.but_Aktionen = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
+      Me.but_Details = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
+      Me.but_Schliessen = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
       Me.Tab_Details.SuspendLayout()
       Me.TabPage_Geräte.SuspendLayout()
       CType(Me.Grid_Geräte, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -272,7 +272,7 @@ Partial Class frmGumv
       Me.ResumeLayout(False)
 
   End Sub
-  Friend WithEvents but_Schliessen As ALVEDOR.VELSANIA.bnVELSANIAButtons.bnVELSANIAButton
+  Friend WithEvents but_Schliessen As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
   Friend WithEvents Tab_Details As System.Windows.Forms.TabControl
   Friend WithEvents TabPage_Geräte As System.Windows.Forms.TabPage
 	Friend WithEvents Grid_Geräte As C1.Win.C1FlexGrid.C1FlexGrid
@@ -281,9 +281,9 @@ Partial Class frmGumv
 	Friend WithEvents Grid_Prüfungen As C1.Win.C1FlexGrid.C1FlexGrid
 	Friend WithEvents llbl_Gruppenauswahl As System.Windows.Forms.LinkLabel
 	Friend WithEvents lbl_Hinweise As System.Windows.Forms.Label
-  Friend WithEvents but_Details As ALVEDOR.VELSANIA.bnVELSANIAButtons.bnVELSANIAButton
-  Friend WithEvents but_Aktionen As ALVEDOR.VELSANIA.bnVELSANIAButtons.bnVELSANIAButton
-  Friend WithEvents but_Suche As ALVEDOR.VELSANIA.bnVELSANIAButtons.bnVELSANIAButton
+  Friend WithEvents but_Details As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents but_Aktionen As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+  Friend WithEvents but_Suche As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
   Friend WithEvents Panel1 As Panel
 #End Region
 End Class

@@ -1,7 +1,7 @@
 Imports ALVEDOR.MOB.bribeLix
-Imports ALVEDOR.VELSANIA.bnVELSANIABasis
+Imports ALVEDOR.MOB.melriTix
 
-Namespace Global.ALVEDOR.VELSANIA.bribeLix
+Namespace Global.ALVEDOR.MOB.bribeLix
 ''' <summary>
 ''' Lists devices and their due inspections, filtered by group selection and by the effective right
 ''' the current user holds on each group.
@@ -18,22 +18,22 @@ Public Class frmGumv
   ''' group's Rechte string.
   ''' </summary>
   Private _lUserMemberIn As Collections.Generic.List(Of Integer) = Nothing
-  Private GumvGerätedaten As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvStammdaten() = Nothing, GumvGerätegruppen As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvGeraetegruppen() = Nothing
+  Private GumvGerätedaten As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvStammdaten() = Nothing, GumvGerätegruppen As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvGeraetegruppen() = Nothing
   ''' <summary>
   ''' Keyed by Geraetenummer; a duplicate number from the service makes Add throw, which ends up in
   ''' the Catch of loadGumvDaten.
   ''' </summary>
-  Private _lGeräteAlle As Collections.Generic.SortedDictionary(Of String, ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvStammdaten) = Nothing
+  Private _lGeräteAlle As Collections.Generic.SortedDictionary(Of String, ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvStammdaten) = Nothing
   ''' <summary>
   ''' Ids of the groups that own at least one loaded device.
   ''' </summary>
   Private _lGeräteDistinctGruppen As Collections.Generic.List(Of Integer) = Nothing
-  Private _lGruppenAlle As Collections.Generic.SortedDictionary(Of Integer, ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvGeraetegruppen) = Nothing
+  Private _lGruppenAlle As Collections.Generic.SortedDictionary(Of Integer, ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvGeraetegruppen) = Nothing
   ''' <summary>
   ''' Subset of _lGruppenAlle limited to groups in _lGeräteDistinctGruppen; only these can appear in
   ''' the group grid.
   ''' </summary>
-  Private _lGruppenAktive As Collections.Generic.SortedDictionary(Of Integer, ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvGeraetegruppen) = Nothing
+  Private _lGruppenAktive As Collections.Generic.SortedDictionary(Of Integer, ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvGeraetegruppen) = Nothing
   ''' <summary>
   ''' Ids of the groups ticked in Grid_Gruppen; both other grids show only devices whose group is in
   ''' this list.
@@ -50,7 +50,7 @@ Public Class frmGumv
     Friend PrüfungsSachbearbeiter As String = ""
     Friend PrüfungsIntervall As Integer = -1
     Friend PrüfungsHerkunft As Integer = -1
-    Friend GumvGerät As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvStammdaten = Nothing
+    Friend GumvGerät As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvStammdaten = Nothing
   End Class
   Private _lGerätePrüfungen As Collections.Generic.List(Of GumvPrüfung) = Nothing
 
@@ -135,7 +135,7 @@ Public Class frmGumv
   ''' cope with the collections being Nothing.
   ''' </summary>
   Private Sub loadGumvDaten()
-    Dim myPingerState As New ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.VelsaniaStateInfo
+    Dim myPingerState As New ALVEDOR.MOB.melriTix.de.velvoro.mob.MobStateInfo
     ' The service can clear state; a cleared state is treated the same as a missing result.
     myPingerState.state = True
     bnStatusProgressText = "Verbindungsaufbau - bitte warten"
@@ -156,6 +156,8 @@ Public Class frmGumv
 
     Try
       bnStatusProgressText = "Initialisiere Gerätedaten"
+      ' Beim Neuladen nach einer Aktion auch Gruppen und Gerätelisten neu aufbauen
+      GumvGerätegruppen = Nothing
     Application.DoEvents()
     objConnector.objService.Timeout = objSettings.Timeout_Geräteabruf
     GumvGerätedaten = objConnector.objService.GetGumvGeräte(objConnector.objAuth, myPingerState, 999,iAufrufArt,sAufrufVorgang, "", "")
@@ -170,9 +172,9 @@ Public Class frmGumv
         Application.DoEvents()
         If (GumvGerätegruppen IsNot Nothing ) And myPingerState.state Then
           _lGeräteDistinctGruppen = New Generic.List(Of Integer)
-          _lGeräteAlle = New Generic.SortedDictionary(Of String, ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvStammdaten)
+          _lGeräteAlle = New Generic.SortedDictionary(Of String, ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvStammdaten)
           _lGerätePrüfungen = New System.Collections.Generic.List(Of GumvPrüfung)
-          For Each myGerätedaten As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvStammdaten In GumvGerätedaten
+          For Each myGerätedaten As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvStammdaten In GumvGerätedaten
             If Not _lGeräteDistinctGruppen.Contains(myGerätedaten.Geraetegruppe) Then
               _lGeräteDistinctGruppen.Add(myGerätedaten.Geraetegruppe)
             End If
@@ -185,12 +187,12 @@ Public Class frmGumv
 
 
           'alle Gruppen und aktive Gruppen summieren
-          _lGruppenAlle = New Generic.SortedDictionary(Of Integer, ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvGeraetegruppen)
-          _lGruppenAktive = New Generic.SortedDictionary(Of Integer, ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvGeraetegruppen)
+          _lGruppenAlle = New Generic.SortedDictionary(Of Integer, ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvGeraetegruppen)
+          _lGruppenAktive = New Generic.SortedDictionary(Of Integer, ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvGeraetegruppen)
           ' RechtEffektiv becomes -1 when Rechte is empty, 0 when no entry names one of the user's
           ' ids, and otherwise the highest matching value. For example, "12=1|7=2|99=3" with
           ' member ids 12 and 7 gives 2.
-          For Each myGerätegruppe As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvGeraetegruppen In GumvGerätegruppen
+          For Each myGerätegruppe As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvGeraetegruppen In GumvGerätegruppen
             Dim sUserMemberRights As String = myGerätegruppe.Rechte
             myGerätegruppe.RechtEffektiv = -1
             If sUserMemberRights <> "" Then
@@ -251,7 +253,7 @@ Public Class frmGumv
   ''' Collects dates from unset (MinValue) up to six months ahead of today, so overdue dates of any
   ''' age are included.
   ''' </summary>
-  Private Sub setGumvPrüfung(ByRef myGerät As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvStammdaten)
+  Private Sub setGumvPrüfung(ByRef myGerät As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvStammdaten)
     Dim myFälligkeitsdatum_Max As DateTime = DateTime.Today.AddMonths(6)
 
     'allgemeiner Termin
@@ -412,6 +414,7 @@ Public Class frmGumv
           ' the status text is visible, and the UI thread is blocked for the 10 seconds.
           Threading.Thread.Sleep(10000)
           loadGumvDaten()
+          aktualisiereGruppenGrid() : aktualisiereGeräteGrid() : aktualisierePrüfungenGrid()
         End If
       End Using
     End If
@@ -432,6 +435,7 @@ Public Class frmGumv
           Application.DoEvents()
           Threading.Thread.Sleep(10000)
           loadGumvDaten()
+          aktualisiereGruppenGrid() : aktualisiereGeräteGrid() : aktualisierePrüfungenGrid()
         End If
       End Using
     End If
@@ -448,6 +452,7 @@ Public Class frmGumv
         Application.DoEvents()
         Threading.Thread.Sleep(10000)
         loadGumvDaten()
+        aktualisiereGruppenGrid() : aktualisiereGeräteGrid() : aktualisierePrüfungenGrid()
       End If
     End Using
   End Sub
@@ -462,7 +467,7 @@ Public Class frmGumv
 
     Dim i As Integer = 0
     If _lGruppenAktive IsNot Nothing Then
-      For Each myGruppe As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvGeraetegruppen In _lGruppenAktive.Values
+      For Each myGruppe As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvGeraetegruppen In _lGruppenAktive.Values
         If myGruppe.RechtEffektiv <> 0 Then
           Dim r As C1.Win.C1FlexGrid.Row = Grid_Gruppen.Rows.Add()
           ' 1.5 × 19 = 28.5, which CType rounds to 28.
@@ -500,8 +505,8 @@ Public Class frmGumv
 
     Dim iRow As Integer = 1
     If _lGeräteAlle IsNot Nothing Then
-      For Each myGerät As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvStammdaten In _lGeräteAlle.Values
-        Dim myGruppe As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvGeraetegruppen = _lGruppenAlle.Item(myGerät.Geraetegruppe)
+      For Each myGerät As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvStammdaten In _lGeräteAlle.Values
+        Dim myGruppe As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvGeraetegruppen = _lGruppenAlle.Item(myGerät.Geraetegruppe)
         If (myGruppe.RechtEffektiv <> 0) And _lGruppenAusgewähltInGrid.Contains(myGerät.Geraetegruppe) Then
           Dim r As C1.Win.C1FlexGrid.Row = Grid_Geräte.Rows.Add()
           ' 1.8 × 19 = 34.2, which rounds to 34, leaving room for the two-line Bezeichnung.
@@ -576,8 +581,8 @@ Public Class frmGumv
     Dim iRow As Integer = 1
     If _lGerätePrüfungen IsNot Nothing Then
       For Each myPrüfung As GumvPrüfung In _lGerätePrüfungen
-        Dim myGerät As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvStammdaten = myPrüfung.GumvGerät
-        Dim myGruppe As ALVEDOR.VELSANIA.bnVELSANIABasis.de.velvoro.velsania.cls_GumvGeraetegruppen = _lGruppenAlle.Item(myGerät.Geraetegruppe)
+        Dim myGerät As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvStammdaten = myPrüfung.GumvGerät
+        Dim myGruppe As ALVEDOR.MOB.melriTix.de.velvoro.mob.cls_GumvGeraetegruppen = _lGruppenAlle.Item(myGerät.Geraetegruppe)
         If (myGruppe.RechtEffektiv <> 0) And _lGruppenAusgewähltInGrid.Contains(myGerät.Geraetegruppe) Then
           'Alle Prüfungen in den nächsten x-Monaten
           Dim r As C1.Win.C1FlexGrid.Row = Grid_Prüfungen.Rows.Add()

@@ -132,6 +132,7 @@ Public Class ArbeitszeitManager
         Return New Arbeitszeit With {
             .Von = args.ArbeitszeitVon,
             .Bis = args.ArbeitszeitBis,
+            .StdBzwAnzahl = CDec(args.ArbeitszeitBis.Subtract(args.ArbeitszeitVon).TotalMinutes / 60),
             .PersonalNr = monteur.PersonalNr,
             .Name = monteur.Name,
             .Datum = args.ArbeitszeitVon.Date,

@@ -1,0 +1,348 @@
+Imports ALVEDOR.MOB.melriTix
+Imports ALVEDOR.MOB.bribeLix
+Imports System.Reflection
+
+' Issues 10 and 11: measurements (A1-A5) and the project file (P1-P5), through the program's own
+' windows and controls on fresh local databases and the server stand-in (seed: project P-2025-001
+' with titles 01/02, positions 01.0010 heaters, 01.0020 copper pipe (24 m offered), 02.0010 heat pump,
+' a booked measurement no. 1 on 01.0020 and a delivery note LS-900 in the site stock).
+' Message boxes are closed by TestDatenbanken's watcher (a question then counts as "No").
+<Collection("Datenbanken")>
+Public Class AufmassProjektTests
+    Implements IClassFixture(Of ServerFixture)
+
+    Private Const PNR As String = "P-2025-001"
+    Private Const POS_ROHR As String = "P-2025-001-01-0020"
+    Private ReadOnly oServer As ServerFixture
+    Private ReadOnly oSettings As clsSettings
+    Private ReadOnly oCon As clsConnector
+    Private Shared ReadOnly oAsm As Assembly = GetType(frmMainForm).Assembly
+
+    Public Sub New(ByVal oServer As ServerFixture)
+        Me.oServer = oServer
+        oServer.NeuerSpeicher()
+        NeueDatenbanken()
+        oSettings = oServer.Einstellungen("monteur1", "geheim1")
+        oSettings.ALVEDORUserID = "MM"
+        oSettings.ALVEDORUserRights = "enuProjektaufmassStatistik=1"
+        oCon = oServer.Connector("monteur1", "geheim1")
+    End Sub
+
+    Private Shared Function Rufe(ByVal o As Object, ByVal sMethode As String, ParamArray args() As Object) As Object
+        Dim t0 As Type = o.GetType()
+        While t0 IsNot Nothing
+            For Each m In t0.GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+                If m.Name = sMethode AndAlso m.GetParameters().Length = args.Length Then Return m.Invoke(o, args)
+            Next
+            t0 = t0.BaseType
+        End While
+        Throw New MissingMethodException(o.GetType().Name, sMethode)
+    End Function
+
+    Private Shared Function Feld(Of T)(ByVal o As Object, ByVal sName As String) As T
+        Dim t0 As Type = o.GetType()
+        While t0 IsNot Nothing
+            Dim p = t0.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return CType(p.GetValue(o), T)
+            Dim f = t0.GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return CType(f.GetValue(o), T)
+            t0 = t0.BaseType
+        End While
+        Throw New MissingMemberException(o.GetType().Name, sName)
+    End Function
+
+    ''' <summary>
+    ''' P5 as the main window's project search does it: the header (what frmProjektAuswahl stores),
+    ''' then the whole project into &lt;ProjNr&gt;.mdb.
+    ''' </summary>
+    Private Function ProjektHolen() As Boolean
+        Dim p As New ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline
+        p.init(oSettings, oCon)
+        Dim f As New ALVEDOR.MOB.bnMOBForm.bnMOBForm
+        Return p.loadProjektOnline(PNR, True, f) AndAlso p.loadProjektOnlineExtended(PNR, False, f)
+    End Function
+
+    ''' <summary>
+    ''' Waits until the project file's background count (tiles) has finished, as a user sees it
+    ''' finish; the test then goes on with the window alone.
+    ''' </summary>
+    Private Shared Sub WarteAufZaehler(ByVal f As frmProjektdetails)
+        Dim bgw = Feld(Of System.ComponentModel.BackgroundWorker)(f, "bgw_frmUebersicht_AktAnzeige")
+        Dim t As Date = Now.AddSeconds(30)
+        While bgw.IsBusy AndAlso Now < t
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>A5: a new measurement for the project through frmAufmassNeu; returns the sheet.</summary>
+    Private Function NeuesAufmass() As cls_Auftrag
+        Using f As New frmAufmassNeu(oSettings, oCon, "", clsFunctions.getProjekt(PNR))
+            Rufe(f, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+            Return clsFunctions.getAuftrag(f.iNewAufmassID, 4, 0)
+        End Using
+    End Function
+
+    Private Shared Function Zeilen(ByVal oAufmass As cls_Auftrag) As List(Of cls_ProjektAufmass)
+        Return clsFunctions.getAuftragAufmasse(oAufmass.ID, 4, 0).oAufmasszeilen.FindAll(Function(z) z.HeaderMK = "A")
+    End Function
+
+    ''' <summary>The tablet capture as the order window hosts it, with all positions shown.</summary>
+    Private Function Erfassung(ByVal oAufmass As cls_Auftrag, ByRef oHost As Form) As Object
+        Dim c As Control = CType(Activator.CreateInstance(oAsm.GetType("ALVEDOR.MOB.bribeLix.ctrlAufmassErfassung"), True), Control)
+        oHost = New ALVEDOR.MOB.bnMOBForm.bnMOBForm With {.Width = 1200, .Height = 900}
+        oHost.Controls.Add(c)
+        c.Dock = DockStyle.Fill
+        oHost.Show()
+        Rufe(c, "InitConnector", oSettings, oCon)
+        Rufe(c, "InitAufmass", oAufmass, 0)
+        Feld(Of ComboBox)(c, "cb_Titel").SelectedIndex = 1
+        Return c
+    End Function
+
+    ''' <summary>Records one line on a position: formula and multiplier, "Übernahme" as the button does.</summary>
+    Private Shared Sub Erfasse(ByVal c As Object, ByVal sPosKey As String, ByVal sAnsatz As String, ByVal dMulti As Decimal)
+        Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Positionen")
+        For r As Integer = 1 To g.Rows.Count - 1
+            If CStr(g.GetData(r, "PosKey")) = sPosKey Then g.Select(r, 1)
+        Next
+        Feld(Of TextBox)(c, "tb_Rechenansatz").Text = sAnsatz
+        Feld(Of NumericUpDown)(c, "num_Multiplikator").Value = dMulti
+        Rufe(c, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+    End Sub
+
+    ' P5: the project found on the server lands in its own database with header, LV, addenda,
+    ' booked measurements and site stock.
+    <Fact>
+    Public Sub P5_Projekt_vom_Server_in_Projektdatenbank()
+        Assert.True(ProjektHolen())
+        Assert.Equal("Neubau EFH Schmidt - Heizung", clsFunctions.getProjekt(PNR).ProjBezeichnung)
+        Assert.Equal(5, clsFunctions.getProjektPositionen(PNR, -1).oPositionen.Count)
+        Assert.Single(clsFunctions.getProjektNachträge(PNR))
+        Assert.Equal(2, clsFunctions.getProjektBstLagerBuchungUndBeleg(PNR).Count)
+        Assert.NotNull(clsFunctions.getProjektAustauschinfo(PNR))
+    End Sub
+
+    ' P1: the project file as the main window opens it: every tab loads, the addenda list and the
+    ' list of the project's measurements show what is there.
+    <Fact>
+    Public Sub P1_Projektakte_Reiter_und_Aufmassliste()
+        Assert.True(ProjektHolen())
+        Dim oAufmass As cls_Auftrag = NeuesAufmass()
+        Using f As New frmProjektdetails(oSettings, oCon, PNR, "")
+            f.Show()
+            WarteAufZaehler(f)
+            Dim tc = Feld(Of TabControl)(f, "TabControl_Projektdetails")
+            For Each tp As TabPage In tc.TabPages
+                tc.SelectedTab = tp
+                WarteAufZaehler(f)
+            Next
+            Assert.Equal("1", CStr(Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Nachträge").GetData(1, "Nachtrag")))
+            tc.SelectedTab = Feld(Of TabPage)(f, "tab_Aktionen")
+            Feld(Of TabControl)(f, "TabControl_Aktionen").SelectedTab = Feld(Of TabPage)(f, "TabAktion_Aufmasse")
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_LokalAufmasse")
+            Assert.Equal(2, g.Rows.Count)
+            Assert.Equal(oAufmass.ID, CInt(g.GetData(1, "ID")))
+            Assert.Equal(2, CInt(g.GetData(1, "AufmassNr")))
+            ' "already transferred" lists the history file, which holds none
+            Feld(Of ComboBox)(f, "cb_AufmassAnzeigefilter").SelectedIndex = 1
+            Assert.Equal(1, g.Rows.Count)
+        End Using
+    End Sub
+
+    ' P2: the bill of quantities (in the LV position picker that hosts it) lists a title's positions;
+    ' the position search finds by text and the position info sums the measured quantity (booked
+    ' 12.5 + 6).
+    <Fact>
+    Public Sub P2_Leistungsverzeichnis_Suche_und_Positionsinfo()
+        Assert.True(ProjektHolen())
+        Using f As New frmProjektLVPositionsauswahl(oSettings, oCon, "", PNR)
+            Dim lv As Object = Feld(Of Object)(f, "Ctrl_Leistungsverzeichnis1")
+            Feld(Of ComboBox)(lv, "cb_Titel").SelectedIndex = 1
+            Assert.True(Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(lv, "Grid_Positionen").Rows.Count > 3)
+        End Using
+        Using s As New frmProjektLVPositionssuche(oSettings, oCon, "", clsFunctions.getProjekt(PNR))
+            Assert.Equal(1, CInt(Rufe(s, "Suche", "Kupfer")))
+        End Using
+        Dim oPos = clsFunctions.getProjektPositionen(PNR, -1)
+        Using i As New frmProjektPositionsInfo(oSettings, oCon, "", clsFunctions.getProjekt(PNR), oPos, oPos.getPositionByKey(POS_ROHR), False, "", False)
+            Assert.Equal(18.5D, CDec(Rufe(i, "AktualisiereAnzeige")))
+        End Using
+    End Sub
+
+    ' P3: the project state compares measured work per position: booked on the server plus the
+    ' lines being recorded on this device (the project file's "Aufmasse" tab of its state page).
+    <Fact>
+    Public Sub P3_Projektstand_Aufmassuebersicht()
+        Assert.True(ProjektHolen())
+        Dim oHost As Form = Nothing
+        Erfasse(Erfassung(NeuesAufmass(), oHost), POS_ROHR, "2*2,5", 1D)
+        oHost.Close()
+        Dim c As Control = CType(Activator.CreateInstance(oAsm.GetType("ALVEDOR.MOB.bribeLix.ctrlProjektBegleitkalkulationAufmassÜbersicht"), True), Control)
+        Rufe(c, "InitConnector", oSettings, oCon)
+        Rufe(c, "InitProjekt", clsFunctions.getProjekt(PNR), clsFunctions.getProjektAustauschinfo(PNR))
+        Rufe(c, "aktualisiereAufmassÜbersicht")
+        Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "grid_Positionen")
+        Dim r As Integer = g.FindRow(POS_ROHR, 1, 0, True, True, False)
+        Assert.True(r > 0)
+        Assert.Equal(18.5D, CDec(g.GetData(r, "Gebucht")))
+        Assert.Equal(5D, CDec(g.GetData(r, "Bearbeitung")))
+        Assert.Equal(0.5D, CDec(g.GetData(r, "Rest")))
+    End Sub
+
+    ' P4: a site-stock booking is assigned to the LV position the assistant proposes (same article)
+    ' on the server, as ctrl_Baustellenlager sends it; the reloaded project shows the assignment.
+    <Fact>
+    Public Sub P4_Baustellenlager_Buchung_einer_Position_zuordnen()
+        Assert.True(ProjektHolen())
+        Dim lBuchungen = clsFunctions.getProjektBstLagerBuchungUndBeleg(PNR)
+        Dim oBuchung = lBuchungen.Find(Function(b) b.oBuchung.ArtNr = "HK-22-600")
+        Dim oPos = clsFunctions.getProjektPositionen(PNR, -1)
+        Using d As New frmProjektBstLagerPosZuordnung(oSettings, oCon, oBuchung, clsFunctions.getProjekt(PNR), lBuchungen, oPos)
+            d.SetLabels()
+            Assert.True(d.DoAnalyseAutomatic() > 0)
+            Rufe(d, "but_Zuordnen_Click", Nothing, EventArgs.Empty)
+            Assert.True(d.bPosSelected)
+            Assert.Equal("P-2025-001-01-0010", d.PosSelected.PosKey)
+            Dim oStatus As New de.velvoro.mob.MobStateInfo With {.state = True, .Message = ""}
+            Assert.True(oCon.objService.UpdateBstLagerBuchungWithPosNr(oCon.objAuth, oStatus, clsFunctions.CastMOBBstLagerBelegBuchung(oBuchung.oBuchung), clsFunctions.CastMOBPosition(d.PosSelected), oSettings.ALVEDORUserID, "", ""))
+        End Using
+        Assert.True(ProjektHolen())
+        Assert.Equal("P-2025-001-01-0010", clsFunctions.getProjektBstLagerBuchungUndBeleg(PNR).Find(Function(b) b.oBuchung.ArtNr = "HK-22-600").oBuchung.PosKey)
+    End Sub
+
+    ' A1: a line from a formula times multiplier, then edited, then deleted.
+    <Fact>
+    Public Sub A1_Zeile_erfassen_bearbeiten_loeschen()
+        Assert.True(ProjektHolen())
+        Dim oAufmass As cls_Auftrag = NeuesAufmass()
+        Dim oHost As Form = Nothing
+        Dim c As Object = Erfassung(oAufmass, oHost)
+        Erfasse(c, POS_ROHR, "Wand: 2,5*3", 2D)
+        Dim z = Assert.Single(Zeilen(oAufmass))
+        Assert.Equal(15.0, z.Ergebnis)
+        Assert.Equal("Wand:2,5*3", z.RechenAnsatz)
+
+        Dim gz = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Zeilen")
+        gz.Select(gz.FindRow(z.ID.ToString, 0, gz.Cols("ID").Index, True, True, False), 1)
+        Rufe(c, "but_ZeileBearbeiten_Click", Nothing, EventArgs.Empty)
+        Feld(Of TextBox)(c, "tb_Rechenansatz").Text = "4*3"
+        Rufe(c, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+        z = Assert.Single(Zeilen(oAufmass))
+        Assert.Equal(24.0, z.Ergebnis)
+
+        gz.Select(gz.FindRow(z.ID.ToString, 0, gz.Cols("ID").Index, True, True, False), 1)
+        Rufe(c, "but_ZeileLöschen_Click", Nothing, EventArgs.Empty)
+        oHost.Close()
+        Assert.Empty(Zeilen(oAufmass))
+    End Sub
+
+    ' A2: an explanation added in its dialog is offered in the capture and stored with the line; the
+    ' keypad with the formula editor writes the formula.
+    <Fact>
+    Public Sub A2_Erlaeuterung_und_Tastatur()
+        Assert.True(ProjektHolen())
+        Dim oAufmass As cls_Auftrag = NeuesAufmass()
+        Using k As New frmAufmassErläuterungenKonfig With {.Erläuterungen = New List(Of cls_ProjektAufmassErläuterung), .iAufmassNr = 2, .sProjNr = PNR}
+            Feld(Of TextBox)(k, "tb_Erlaeuterung").Text = "Bad OG"
+            Rufe(k, "but_Aufnahme_Click", Nothing, EventArgs.Empty)
+            ' as the capture's handler stores the dialog's list
+            clsFunctions.setGrdFeld("AE-" & PNR, CStr(Rufe(New clsSettingsManager, "SerializeAufmassErlaeuterungen", k.Erläuterungen)))
+        End Using
+        Dim oHost As Form = Nothing
+        Dim c As Object = Erfassung(oAufmass, oHost)
+        Dim ge = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Erlaeuterungen")
+        Dim iSpalte As Integer = -1
+        For s As Integer = 0 To ge.Cols.Count - 1
+            If CStr(ge.GetData(0, s)) = "Bad OG" Then iSpalte = s
+        Next
+        Assert.True(iSpalte > 1)
+        ge.Select(0, iSpalte)
+
+        Rufe(c, "but_Formel_Click", Nothing, EventArgs.Empty)
+        Dim oTastatur As Form = Feld(Of Form)(c, "oEingabehilfe")
+        For Each sTaste In {"but_2", "but_Komma", "but_5", "but_Enter", "but_3"}
+            Rufe(oTastatur, sTaste & "_Click", Nothing, EventArgs.Empty)
+        Next
+        Dim sAnsatz As String = Feld(Of TextBox)(c, "tb_Rechenansatz").Text
+        Assert.Equal("2,5*3", sAnsatz.Replace(" ", ""))
+        Erfasse(c, POS_ROHR, sAnsatz, 1D)
+        oHost.Close()
+        Dim z = Assert.Single(Zeilen(oAufmass))
+        Assert.Equal("Bad OG", z.Erlaeuterung)
+        Assert.Equal(7.5, z.Ergebnis)
+    End Sub
+
+    ' A3: CSV exported and imported again; a line with a multiplier passes the import's check of
+    ' formula against result.
+    <Fact>
+    Public Sub A3_CSV_Export_und_Reimport()
+        Assert.True(ProjektHolen())
+        Dim oAufmass As cls_Auftrag = NeuesAufmass()
+        Dim oHost As Form = Nothing
+        Erfasse(Erfassung(oAufmass, oHost), POS_ROHR, "Wand: 4*3", 2D)
+        oHost.Close()
+        Dim sOrdner As String = IO.Path.Combine(IO.Path.GetTempPath(), "AufmassCSV_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(sOrdner)
+        Using ci As New ctrlAufmassImport
+            ci.InitConnector(oSettings, oCon)
+            ci.InitAufmass(oAufmass, 0)
+            Feld(Of TextBox)(ci, "tb_CSVExportPath").Text = sOrdner
+            Rufe(ci, "but_CSVExportStart_Click", Nothing, EventArgs.Empty)
+            Dim sDatei As String = Assert.Single(IO.Directory.GetFiles(sOrdner, "*.csv"))
+            Using rd As New Microsoft.VisualBasic.FileIO.TextFieldParser(sDatei)
+                rd.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
+                rd.SetDelimiters(";")
+                Rufe(ci, "doCSVVerarbeitung", rd)
+            End Using
+            Assert.Equal("", Feld(Of TextBox)(ci, "tb_CSVImportValidierungsdetails").Text.Trim)
+            Rufe(ci, "but_CSVImportStart_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim l = Zeilen(oAufmass)
+        Assert.Equal(2, l.Count)
+        Assert.All(l, Sub(z) Assert.Equal(24.0, z.Ergebnis))
+    End Sub
+
+    ' A4: the table view and the room overview show the recorded lines and their explanations.
+    <Fact>
+    Public Sub A4_Tabelle_und_Raumuebersicht()
+        Assert.True(ProjektHolen())
+        Dim oAufmass As cls_Auftrag = NeuesAufmass()
+        Dim oHost As Form = Nothing
+        Erfasse(Erfassung(oAufmass, oHost), POS_ROHR, "1,5*2", 1D)
+        oHost.Controls.Clear()
+        Dim t As Control = CType(Activator.CreateInstance(oAsm.GetType("ALVEDOR.MOB.bribeLix.ctrlAufmassTabelle"), True), Control)
+        Rufe(t, "InitConnector", oSettings, oCon)
+        Rufe(t, "InitAufmass", oAufmass, 0)
+        Rufe(t, "InitAufmassAktualisiereAnzeige")
+        Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(t, "Grid_Aufmass")
+        Assert.Equal(2, g.Rows.Count)
+        Assert.Equal("01.0020", CStr(g.GetData(1, "Position")))
+        Assert.Equal(3.0, CDbl(g.GetData(1, "Ergebnis")))
+
+        Dim r As New ctrlAufmassRaumuebersicht
+        oHost.Controls.Add(r)
+        r.InitConnector(oSettings, oCon, CType(oHost, ALVEDOR.MOB.bnMOBForm.bnMOBForm))
+        r.InitVorbereitungen(oAufmass, 0)
+        Dim cb = Feld(Of ComboBox)(r, "cb_Erlaeuterung")
+        Assert.Contains("Keller", cb.Items.Cast(Of Object).Select(Function(o) o.ToString))
+        cb.SelectedIndex = 1
+        Assert.True(Feld(Of Control)(r, "ctrl_LV").Enabled)
+        oHost.Close()
+    End Sub
+
+    ' A5: a new measurement takes the next free number after the booked one and gets its header
+    ' and first sheet.
+    <Fact>
+    Public Sub A5_Neues_Aufmass_fuer_Projekt()
+        Assert.True(ProjektHolen())
+        Dim oAufmass As cls_Auftrag = NeuesAufmass()
+        Assert.Equal(2.0, oAufmass.PlanStunden)
+        Assert.Equal(PNR, oAufmass.VorgangsNr)
+        Dim lKopf = clsFunctions.getAuftragAufmasse(oAufmass.ID, 4, 0).oAufmasszeilen.FindAll(Function(z) z.HeaderMK = "H")
+        Assert.Equal({0, 1}, lKopf.Select(Function(z) z.Blatt).OrderBy(Function(b) b).ToArray())
+        ' the next one after it
+        Assert.Equal(3.0, NeuesAufmass().PlanStunden)
+    End Sub
+
+End Class

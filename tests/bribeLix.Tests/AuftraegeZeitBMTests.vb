@@ -1,0 +1,464 @@
+Imports ALVEDOR.MOB.melriTix
+Imports ALVEDOR.MOB.bribeLix
+Imports System.Reflection
+
+' Issues 6, 7, 13, 14: start and sign-in (S1/S2), order overview (O), material requests (B1) and time
+' reports (Z), through the program's own windows on fresh local databases and the server stand-in
+' (seed: monteur1/geheim1 = PersonalNr 101 with MA-1001 and MA-1002). Message boxes are closed by
+' TestDatenbanken's watcher (a question counts as "No" unless JaAntworten asks for "Yes").
+<Collection("Datenbanken")>
+Public Class AuftraegeZeitBMTests
+    Implements IClassFixture(Of ServerFixture)
+
+    Private ReadOnly oServer As ServerFixture
+
+    Public Sub New(ByVal oServer As ServerFixture)
+        Me.oServer = oServer
+        oServer.NeuerSpeicher()
+        NeueDatenbanken()
+    End Sub
+
+    Private Shared ReadOnly oAsm As Assembly = GetType(frmMainForm).Assembly
+
+    ''' <summary>Ruft eine (private) Methode eines Fensters auf, wie sein Ereignis es täte.</summary>
+    Private Shared Sub Rufe(ByVal o As Object, ByVal sMethode As String, ParamArray args() As Object)
+        o.GetType().GetMethod(sMethode, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
+    End Sub
+
+    Private Shared Function Feld(Of T)(ByVal o As Object, ByVal sName As String) As T
+        Dim t0 As Type = o.GetType()
+        While t0 IsNot Nothing
+            Dim f = t0.GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+            If f IsNot Nothing Then Return CType(f.GetValue(o), T)
+            Dim p = t0.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return CType(p.GetValue(o), T)
+            t0 = t0.BaseType
+        End While
+        Throw New MissingMemberException(o.GetType().Name, sName)
+    End Function
+
+    ''' <summary>
+    ''' Handelt in einem Fenster des Typs sTyp, sobald es offen ist (auch in seiner ShowDialog-Schleife), wie der
+    ''' Nutzer es täte; bleibt es danach offen, wird es geschlossen, damit kein Test hängt.
+    ''' </summary>
+    Private Shared Sub BeiFenster(ByVal sTyp As String, ByVal Aktion As Action(Of Form))
+        Dim oTimer As New Windows.Forms.Timer With {.Interval = 100}
+        Dim dtEnde As DateTime = DateTime.Now.AddSeconds(60)
+        AddHandler oTimer.Tick, Sub()
+                                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = sTyp AndAlso x.Visible)
+                                    If f Is Nothing AndAlso DateTime.Now < dtEnde Then Return
+                                    oTimer.Dispose()
+                                    If f Is Nothing Then Return
+                                    Try
+                                        Aktion(f)
+                                    Finally
+                                        If f.Visible Then f.Close()
+                                    End Try
+                                End Sub
+        oTimer.Start()
+    End Sub
+
+    ''' <summary>Meldet monteur1 über frmLogin an (wie Sub Main) und gibt die geholten Einstellungen zurück.</summary>
+    Private Function Anmelden(ByVal sPasswort As String, ByRef oLogin As Form) As clsSettings
+        Dim oSettings As clsSettings = oServer.Einstellungen("monteur1", "")
+        Dim oCon As New clsConnector(oSettings)
+        oLogin = CType(Activator.CreateInstance(oAsm.GetType("ALVEDOR.MOB.bribeLix.frmLogin"), oSettings, oCon), Form)
+        Feld(Of TextBox)(oLogin, "tb_Benutzername").Text = "monteur1"
+        Feld(Of TextBox)(oLogin, "tb_Passwort").Text = sPasswort
+        Rufe(oLogin, "but_OK_Click", Nothing, EventArgs.Empty)
+        Return Feld(Of clsSettings)(oLogin, "objSettings")
+    End Function
+
+    Private Function Angemeldet() As clsSettings
+        Dim oLogin As Form = Nothing
+        Dim oSettings As clsSettings = Anmelden("geheim1", oLogin)
+        Assert.True(Feld(Of Boolean)(oLogin, "bLoginOK"))
+        ' Rückfragen (Termin anpassen) stellt der Test nicht
+        oSettings.AllgTerminDurchAZtAktionAnpassen = 0
+        Return oSettings
+    End Function
+
+    ' S2: a good password signs in and stores the master data; a wrong one is refused and the field cleared.
+    <Fact>
+    Public Sub Anmeldung_speichertGrunddaten_falschesPasswortWirdAbgewiesen()
+        Dim oLogin As Form = Nothing
+        Dim oSettings As clsSettings = Anmelden("geheim1", oLogin)
+        Assert.True(Feld(Of Boolean)(oLogin, "bLoginOK"))
+        Assert.Equal(101, oSettings.ALVEDORMonteurPersonalNr)
+        Assert.NotEmpty(clsFunctions.getLohnarten())
+        Assert.Equal("Normalstunden", clsFunctions.getLohnarten().First(Function(l) l.LohnartID = 1).Beschriftung)
+
+        Anmelden("falsch", oLogin)
+        Assert.False(Feld(Of Boolean)(oLogin, "bLoginOK"))
+        Assert.Equal("", Feld(Of TextBox)(oLogin, "tb_Passwort").Text)
+    End Sub
+
+    ' S1/S4: the settings the sign-in fetched are saved to Einstellungen.xml and read back the same.
+    <Fact>
+    Public Sub Einstellungen_werdenGespeichertUndGeladen()
+        Dim oSettings As clsSettings = Angemeldet()
+        oSettings.Zeit1Bezeichnung = "Fahrt-Test"
+        Dim oManager As New clsSettingsManager
+        Assert.True(oManager.SaveSettings(oSettings))
+        Dim oGeladen As clsSettings = oManager.LoadSettings()
+        Assert.Equal("Fahrt-Test", oGeladen.Zeit1Bezeichnung)
+        Assert.Equal(oSettings.MobServiceURI, oGeladen.MobServiceURI)
+        Assert.Equal(101, oGeladen.ALVEDORMonteurPersonalNr)
+    End Sub
+
+    ' S1/S3: the main window opens the asked window as an MDI child, once per key.
+    <Fact>
+    Public Sub OpenMdiForm_oeffnetDasFenster()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oMain As New frmMainForm
+            oMain.Init(oSettings, New clsConnector(oSettings))
+            oMain.Show()
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmZeitmeldungPersoenlich, "", "", -1, -1)
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmZeitmeldungPersoenlich, "", "", -1, -1)
+            Assert.Single(oMain.MdiChildren.OfType(Of frmZeitmeldung))
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmAuftragsübersicht, "", "", -1, -1)
+            Assert.Single(oMain.MdiChildren.OfType(Of frmAuftragsuebersicht))
+            oMain.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Holt die Aufträge des Monteurs wie der Abgleich des Hauptfensters (Teil 004).</summary>
+    Private Sub AuftraegeHolen(ByVal oSettings As clsSettings, ByVal oForm As ALVEDOR.MOB.bnMOBForm.bnMOBForm)
+        Dim oJou As New ALVEDOR.MOB.bnMOBMontJournOnline.clsMontJournOnline
+        Assert.True(oJou.init(oSettings, New clsConnector(oSettings)))
+        oJou.initForm(oForm)
+        Assert.True(oJou.doNurAuftragsDownload(True, 0))
+    End Sub
+
+    ' S1/S6: Sub Main shows the splash while it starts, closes it and shows the sign-in; cancelling ends the program.
+    <Fact>
+    Public Sub Programmstart_SplashDannAnmeldung()
+        Dim Splash = Function() Application.OpenForms.Cast(Of Form).Any(Function(x) x.GetType().Name = "frmSplashScreen")
+        Dim bAnmeldung As Boolean, bSplashBeiAnmeldung As Boolean = True
+        BeiFenster("frmLogin", Sub(f)
+                                   bAnmeldung = True
+                                   bSplashBeiAnmeldung = Splash()
+                               End Sub)
+        oAsm.GetType("ALVEDOR.MOB.bribeLix.modMain").GetMethod("Main").Invoke(Nothing, Nothing)
+        Assert.True(bAnmeldung)
+        Assert.False(bSplashBeiAnmeldung)
+        Assert.False(Splash())
+    End Sub
+
+    ' S5: the dashboard shows a head-office message until it is confirmed in the version window, which shows
+    ' the version the server offers.
+    <Fact>
+    Public Sub Dashboard_NachrichtDerZentrale_bisZurBestaetigung()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+        End Using
+        clsFunctions.setGrdFeld("AccBenachrichtigung", "Bitte Lager prüfen")
+        clsFunctions.setGrdFeld("AccBenachrichtigungB", Date.Now.AddDays(1).ToString)
+        Using oDash As New frmUebersicht(oSettings, New clsConnector(oSettings))
+            oDash.Show()
+            Dim oHinweis = Feld(Of Label)(oDash, "lbl_Versionskontrolle")
+            Rufe(oDash, "aktualisiereVersionskontrolle")
+            Assert.Equal("Nachricht von Zentrale: Bitte Lager prüfen", oHinweis.Text)
+            Dim sServerVersion As String = Nothing
+            BeiFenster("frmVersionskontrolle", Sub(f)
+                                                     sServerVersion = Feld(Of TextBox)(f, "tb_VersionServer").Text
+                                                     Rufe(f, "but_NachrichtBestätigen_Click", Nothing, EventArgs.Empty)
+                                                 End Sub)
+            Rufe(oDash, "lbl_Versionskontrolle_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("1.0.0", sServerVersion)
+            Rufe(oDash, "aktualisiereVersionskontrolle")
+            Assert.DoesNotContain("Nachricht", oHinweis.Text)
+            Dim oAnzeige = Feld(Of ComponentModel.BackgroundWorker)(oDash, "bgw_frmUebersicht_AktAnzeige")
+            While oAnzeige.IsBusy
+                Application.DoEvents()
+            End While
+        End Using
+    End Sub
+
+    ' O1/O3: the overview lists the downloaded orders, filters them, shows the details and runs the work timer.
+    <Fact>
+    Public Sub Auftragsuebersicht_listetFiltertUndStartetArbeit()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            AuftraegeHolen(oSettings, oUeb)
+            oUeb.Show()
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
+            Dim Nummern = Function() Enumerable.Range(1, oGrid.Rows.Count - 1).Select(Function(r) CStr(oGrid.GetData(r, "Auftragsnummer"))).ToList
+            Assert.Equal({"MA-1001", "MA-1002"}, Nummern().OrderBy(Function(s) s))
+            Assert.Equal("MA-1001", Feld(Of TextBox)(oUeb, "tb_Montageauftragsnummer").Text)
+            Assert.Equal("Müller Haustechnik GmbH", Feld(Of TextBox)(oUeb, "tb_Name").Text)
+
+            ' Suchtext filtert die Liste
+            Feld(Of TextBox)(oUeb, "tb_Anzeigefilter").Text = "Schmidt"
+            Rufe(oUeb, "AktualisiereLokaleAufträge")
+            Assert.Equal({"MA-1002"}, Nummern())
+
+            ' Arbeit beginnen und beenden: Status 100, dann 300, mit Arbeitszeit des Monteurs
+            Rufe(oUeb, "but_ArbeitBeginnen_Click", Nothing, EventArgs.Empty)
+            Dim iID As Integer = CInt(oGrid.GetData(oGrid.RowSel, "ID"))
+            Assert.Equal(100, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+            Assert.False(Feld(Of Control)(oUeb, "but_ArbeitBeginnen").Enabled)
+            Rufe(oUeb, "but_ArbeitBeenden_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(300, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+            Assert.Single(clsFunctions.getAuftragAZten(iID, 0, 0), Function(a) a.PersonalNr = 101)
+        End Using
+    End Sub
+
+    ' O3: the custom timer 1 starts only from a state it may start from and logs with the timer's name.
+    <Fact>
+    Public Sub Auftragsuebersicht_Zeit1_Start()
+        Dim oSettings As clsSettings = Angemeldet()
+        oSettings.Zeit1Aktiv = 1
+        oSettings.Zeit1Bezeichnung = "Fahrt"
+        oSettings.Zeit1Start = "Start"
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            AuftraegeHolen(oSettings, oUeb)
+            oUeb.Show()
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
+            Dim iID As Integer = CInt(oGrid.GetData(oGrid.RowSel, "ID"))
+            Rufe(oUeb, "but_AktionInd1Start_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(101, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+            Assert.Contains(clsFunctions.getAuftragLog(iID, 0, 0), Function(l) l.LogEintrag = "Fahrt Start")
+            ' läuft schon: ein zweiter Start schreibt nichts
+            Dim iLogs As Integer = clsFunctions.getAuftragLog(iID, 0, 0).Count
+            Rufe(oUeb, "but_AktionInd1Start_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(iLogs, clsFunctions.getAuftragLog(iID, 0, 0).Count)
+        End Using
+    End Sub
+
+    ' O6: an order worked on and closed in the overview goes back to the server with the overview's sync
+    ' (status 500 there, with its work time) and leaves the device.
+    <Fact>
+    Public Sub Abgleich_uebertraegtAbgeschlossenenAuftrag()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim iMontJournID As Integer
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            oUeb.Show()
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
+            Dim iID As Integer = CInt(oGrid.GetData(oGrid.RowSel, "ID"))
+            iMontJournID = clsFunctions.getAuftrag(iID, 0, 0).MontJournID
+            Rufe(oUeb, "but_ArbeitBeginnen_Click", Nothing, EventArgs.Empty)
+            Rufe(oUeb, "but_ArbeitBeenden_Click", Nothing, EventArgs.Empty)
+            JaAntworten = 1
+            Rufe(oUeb, "but_AuftragAbschliessen_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(400, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+            Assert.Null(clsFunctions.getAuftrag(iID, 0, 0))
+        End Using
+        Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+        Dim oStatus As New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}
+        Dim c = Assert.Single(oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, iMontJournID).MobAuftragContainerItemsContainer)
+        Assert.Equal(500, c.myAuftrag.MOBStatus)
+        Assert.Single(c.ArbeitszeitenItemsContainer)
+    End Sub
+
+    ' O5: a manual order takes its address from the server's address search and its plant from the server's
+    ' plant search (which brings the plant's address along).
+    <Fact>
+    Public Sub NeuerAuftrag_mitAdresseUndAnlageVomServer()
+        Dim oSettings As clsSettings = Angemeldet()
+        oSettings.ALVEDORUserRights &= "|Recht_Wartung_Rechte_Lesen=1" ' das Seed gibt monteur1 kein Leserecht auf Anlagen
+        Using oNeu As New frmAuftragNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            BeiFenster("frmAdressAuswahl", Sub(f)
+                                                 Feld(Of TextBox)(f, "tb_Suche").Text = "Müller"
+                                                 Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
+                                                 Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Adressauswahl").Select(1, 1)
+                                                 Rufe(f, "but_Uebernahme_Click", Nothing, EventArgs.Empty)
+                                             End Sub)
+            Rufe(oNeu, "but_AdressRecherche_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Müller Haustechnik GmbH", Feld(Of TextBox)(oNeu, "tb_Name").Text)
+            BeiFenster("frmWartungV2Auswahl", Sub(f)
+                                                    Feld(Of TextBox)(f, "tb_Suche").Text = "W2-2002"
+                                                    Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
+                                                    Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Anlagenauswahl").Select(1, 1)
+                                                    Rufe(f, "but_Uebernahme_Click", Nothing, EventArgs.Empty)
+                                                End Sub)
+            Rufe(oNeu, "but_WartungRecherche_Click", Nothing, EventArgs.Empty)
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Wärmepumpe prüfen"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim oAuftrag As cls_Auftrag = clsFunctions.getAuftrag(clsFunctions.getAuftragMaxID(0, 0), 0, 0)
+        Assert.Equal("Wärmepumpe prüfen", oAuftrag.Betreff)
+        Assert.Equal("W2-2002", oAuftrag.WAnlagenNr)
+        Assert.Equal("K10002", oAuftrag.AdrNrGes)
+        Assert.Equal("Schmidt", clsFunctions.getAdresse("K10002").Name)
+    End Sub
+
+    ' O7: the remark edited in the overview reaches the server; a delegated order goes to the other technician.
+    <Fact>
+    Public Sub Auftrag_BemerkungUndDelegieren()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            oUeb.Show()
+            AuftraegeHolen(oSettings, oUeb)
+            Rufe(oUeb, "AktualisiereLokaleAufträge")
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
+            Dim iID As Integer = CInt(oGrid.GetData(oGrid.RowSel, "ID"))
+            Dim iMontJournID As Integer = clsFunctions.getAuftrag(iID, 0, 0).MontJournID
+
+            BeiFenster("frmAuftragBemerkungEditieren", Sub(f)
+                                                             Feld(Of RadioButton)(f, "rb_BemerkungAdd").Checked = True
+                                                             Feld(Of TextBox)(f, "tb_BemerkungAdd02").Text = "Kunde nicht da"
+                                                             Rufe(f, "but_Delegieren_Click", Nothing, EventArgs.Empty)
+                                                         End Sub)
+            Rufe(oUeb, "but_BemerkungSpeichern_Click", Nothing, EventArgs.Empty)
+            Assert.Contains("MM: Kunde nicht da", clsFunctions.getAuftrag(iID, 0, 0).Bemerkung)
+            Dim oStatus As New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}
+            Assert.Contains("MM: Kunde nicht da", oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, iMontJournID).MobAuftragContainerItemsContainer.Single.myAuftrag.Bemerkung)
+
+            BeiFenster("frmAuftragDelegieren", Sub(f)
+                                                     Feld(Of CheckBox)(f, "cb_NurMM").Checked = False ' auch Monteure ohne Gerät
+                                                     Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_AusgewählterMonteur")
+                                                     g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "PersonalNr")) = "102"), 0)
+                                                     Rufe(f, "but_Delegieren_Click", Nothing, EventArgs.Empty)
+                                                 End Sub)
+            Rufe(oUeb, "ContMen_Abgleich_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Abgleich_Delegieren")))
+            Assert.Null(clsFunctions.getAuftrag(iID, 0, 0))
+            Dim oCon2 As clsConnector = oServer.Connector("monteur2", "geheim2")
+            Assert.Contains(oCon2.objService.GetNewAuftragNext(oCon2.objAuth, oStatus, 102).MobAuftragContainerItemsContainer, Function(c) c.myAuftrag.MontJournID = iMontJournID)
+        End Using
+    End Sub
+
+    ' O8: the overview's map button geocodes the order's address on the server's map service and opens the map
+    ' window (its WebBrowser shows nothing under Mono).
+    <Fact>
+    Public Sub Auftrag_AdresseInKarte()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim oBrowserAsm = Reflection.Assembly.Load(oAsm.GetReferencedAssemblies().First(Function(n) n.Name = "ALVEDORMOBbnMOBBrowser"))
+        Dim oKarteEinst = CType(oBrowserAsm.GetType("ALVEDOR.MOB.bnMOBBrowser.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        oKarteEinst("bnMOBBrowser_de_alvedor_online_webservice_GeoCode") = oServer.BaseUrl & "GeoCode.asmx"
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            AuftraegeHolen(oSettings, oUeb)
+            oUeb.Show()
+            Dim sKarte As String = Nothing
+            BeiFenster("frmBrowser", Sub(f) sKarte = f.Text)
+            Rufe(oUeb, "but_AdresseKarte_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Karte: Müller Haustechnik GmbH", sKarte)
+        End Using
+    End Sub
+
+    ' Z1: a technician enters, copies and deletes time records for a day, moves between dates, prints the day and
+    ' sends it: the server has the hours, the local records are cleared.
+    <Fact>
+    Public Sub Zeitmeldung_erfassenKopierenLoeschenDrucken()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oZm As New frmZeitmeldung(oSettings, New clsConnector(oSettings), eAufrufart.Personenbezogen)
+            oZm.Show()
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
+            Dim dtTag = Feld(Of DateTimePicker)(oZm, "dt_ErfassungTag")
+            Dim Erfasst = Function() clsFunctions.getZeitErfassungen(101, dtTag.Value.Date, dtTag.Value.Date)
+            ' Zeilen mit Erfassung (ohne die Vorlagezeile von AllowAddNew)
+            Dim Zeilen = Function() Enumerable.Range(oGrid.Rows.Fixed, oGrid.Rows.Count - oGrid.Rows.Fixed).Count(Function(r) oGrid.GetData(r, "ID") IsNot Nothing)
+
+            Rufe(oZm, "Cont_Neu_AZt_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_AZt_Manuell")))
+            Assert.Single(Erfasst())
+            ' die neue Zeile steht im Editor der Stunden: der Nutzer tippt 2,5 und bestätigt
+            oGrid.Editor.Text = (2.5).ToString(Globalization.CultureInfo.CurrentCulture)
+            oGrid.FinishEditing(False)
+            Assert.Equal(2.5, Erfasst().Single.StdBzwAnzahl)
+
+            Rufe(oZm, "Cont_Bearb_AZt_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Bea_AZt_Kopieren")))
+            Assert.Equal({2.5, 2.5}, Erfasst().Select(Function(z) z.StdBzwAnzahl))
+            Assert.Equal(2, Zeilen())
+
+            ' anderer Tag: leer; zurück: die beiden Zeilen
+            Rufe(oZm, "but_Erf_DatumWeiter_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(0, Zeilen())
+            Rufe(oZm, "but_Erf_DatumZurück_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(2, Zeilen())
+
+            oGrid.Select(oGrid.Rows.Fixed, 1)
+            Rufe(oZm, "Cont_Bearb_AZt_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Bea_AZt_Löschen")))
+            Assert.Single(Erfasst())
+
+            Dim sPdf As String = CStr(oZm.GetType().GetMethod("DruckeZeitraum", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(oZm, {dtTag.Value.Date, dtTag.Value.Date, "Tag"}))
+            Assert.True(IO.File.Exists(sPdf))
+
+            JaAntworten = 1
+            Rufe(oZm, "Cont_Aktionen_AZt_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Akt_AZt_Versenden")))
+            Assert.Empty(Erfasst())
+            Assert.Equal(0, Zeilen())
+            Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+            Dim oAuftraege() As de.velvoro.mob.MobZeitCache = Nothing, oZeiten() As de.velvoro.mob.MobZeitCache = Nothing
+            Assert.True(oCon.objService.GetZeitCachePerson(oCon.objAuth, New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}, 101, dtTag.Value.Date, dtTag.Value.Date, False, oAuftraege, oZeiten))
+            Assert.Equal(2.5D, If(oAuftraege, {}).Concat(If(oZeiten, {})).Sum(Function(z) z.StdBzwAnzahl))
+        End Using
+    End Sub
+
+    ' Z2: a Regie order number typed into a time record is fetched from the server into the local data.
+    <Fact>
+    Public Sub Zeitmeldung_RegieauftragVomServer()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oZm As New frmZeitmeldung(oSettings, New clsConnector(oSettings), eAufrufart.Personenbezogen)
+            oZm.Show()
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
+            Dim dtTag As Date = Feld(Of DateTimePicker)(oZm, "dt_ErfassungTag").Value.Date
+            Rufe(oZm, "Cont_Neu_AZt_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_AZt_Manuell")))
+            oGrid.FinishEditing(False)
+            Assert.Equal("", clsFunctions.getRegieauftrag("R-2025-010").ProjNr)
+            For Each sSpalte As String In {"VorgangsArt", "VorgangsNr"}
+                oGrid.Select(oGrid.Rows.Fixed, oGrid.Cols.IndexOf(sSpalte))
+                oGrid.StartEditing(oGrid.Rows.Fixed, oGrid.Cols.IndexOf(sSpalte))
+                oGrid.Editor.Text = If(sSpalte = "VorgangsArt", "Regie", "R-2025-010")
+                oGrid.FinishEditing(False)
+            Next
+            Assert.Equal("Reparatur Wasserhahn Whg 3", clsFunctions.getRegieauftrag("R-2025-010").ProjBezeichnung)
+            Dim oZeit As cls_ZeitErfassung = clsFunctions.getZeitErfassungen(101, dtTag, dtTag).Single
+            Assert.Equal(0, oZeit.VorgangsArt)
+            Assert.Equal("R-2025-010", oZeit.VorgangsNr)
+        End Using
+    End Sub
+
+    ' Z1: the month overview sums the day's hours of the person.
+    <Fact>
+    Public Sub Zeitmeldung_Uebersicht_summiertMonat()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim dHeute As Date = Date.Today
+        clsFunctions.insertZeitErfassung(New cls_ZeitErfassung With {.Datum = dHeute, .PersonalNr = 101, .Name = "Test", .StdBzwAnzahl = 3, .Von = dHeute.AddHours(7), .Bis = dHeute.AddHours(10), .Lohnart = 1, .VorgangsArt = 3})
+        clsFunctions.insertZeitErfassung(New cls_ZeitErfassung With {.Datum = dHeute, .PersonalNr = 102, .Name = "Andere", .StdBzwAnzahl = 5, .Von = dHeute.AddHours(7), .Bis = dHeute.AddHours(12), .Lohnart = 1, .VorgangsArt = 3})
+        Dim oUeb As New ctrlZeitmeldungUebersicht
+        oUeb.AktualisiereAnzeige(eAufrufart.Personenbezogen, 101, -1, "", dHeute.Year, dHeute.Month)
+        Assert.Equal(3.0, oUeb.SummeStunden)
+        Assert.Equal(Date.DaysInMonth(dHeute.Year, dHeute.Month), Feld(Of DataGridView)(oUeb, "Grid_Uebersicht").Rows.Count)
+    End Sub
+
+    ' B1: a request made in frmBMNeu (without subject it is refused) is edited in frmBMbearbeitung
+    ' as the main window opens it, takes a manual material line, is closed and goes to the server with a sync.
+    <Fact>
+    Public Sub Bedarfsmeldung_AnlegenUndMaterialErfassen()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(-1, clsFunctions.getBedarfsMeldungMAXID())
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Material Test"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim iID As Integer = clsFunctions.getBedarfsMeldungMAXID()
+        Dim oBM As cls_BedarfsMeldung = clsFunctions.getBedarfsMeldung(iID)
+        Assert.Equal("Material Test", oBM.Text)
+        Assert.StartsWith("~", oBM.Nummer)
+        Using oBearb As New frmBMbearbeitung(oSettings, New clsConnector(oSettings), iID, "", True)
+            oBearb.Show()
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_Manuell")))
+            Assert.Single(clsFunctions.getBedarfsPositionen(iID))
+            JaAntworten = 1
+            Rufe(oBearb, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(400, clsFunctions.getBedarfsMeldung(iID).MOBStatus)
+        End Using
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+        End Using
+        ' der Abgleich ersetzt die lokale Meldung durch die des Servers
+        Dim oGesendet As cls_BedarfsMeldung = Assert.Single(clsFunctions.getBedarfsMeldungen("> 0", "= 500"))
+        Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+        Dim oAufServer = Assert.Single(oCon.objService.GetBedarfsmeldungenCheck2(oCon.objAuth, New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}, {oGesendet.ID_Hauptsystem}).BedarfsmeldungenItemsContainer)
+        Assert.Equal(oBM.Nummer, oAufServer.myBM.Nummer)
+        Assert.Single(oAufServer.PositionenItemsContainer)
+    End Sub
+
+End Class

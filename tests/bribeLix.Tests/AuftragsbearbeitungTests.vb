@@ -1,0 +1,323 @@
+Imports System.IO
+Imports System.Reflection
+Imports ALVEDOR.MOB.melriTix
+Imports ALVEDOR.MOB.bribeLix
+Imports C1.Win.C1FlexGrid
+Imports Janus.Windows.UI.CommandBars
+
+' E - editing one order: frmAuftragsbearbeitung as frmMainForm.OpenMdiForm opens it (order ID,
+' MontageauftragsART, history flag), on a fresh copy of App_Data. Menu commands are raised through
+' the menus' own CommandClick event, grid edits through the grid's editor; dialogs that the window
+' opens modally are answered by a timer on the window's thread.
+<Collection("Datenbanken")>
+Public Class AuftragsbearbeitungTests
+    Implements IDisposable
+
+    Private Const BF As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+    Private ReadOnly sPfad As String = NeueDatenbanken()
+    Private ReadOnly objSettings As New clsSettings With {.ALVEDORUserID = "MM", .ALVEDORMonteurPersonalNr = 101, .ALVEDORMonteurName = "Mustermann, Max"}
+    Private ReadOnly objConnector As New clsConnector(objSettings)
+    Private ReadOnly lFenster As New List(Of Form)
+    Private ReadOnly lDialoge As New List(Of String)
+    Private WithEvents tmrDialog As New Timer With {.Interval = 20}
+    ''' <summary>What to do with the next modal dialog (other than a message box); without one it is closed.</summary>
+    Private DialogAktion As Action(Of Form)
+
+    Public Sub New()
+        ' the code writes its prints and temp files to %temp%
+        Environment.SetEnvironmentVariable("temp", Path.GetTempPath())
+        Dim oLA As New cls_Lohnart With {.LohnartID = 1, .Beschriftung = "Normalstunden", .VerarbMerker = 0}
+        clsFunctions.insertLohnart(oLA)
+        tmrDialog.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmrDialog.Stop()
+        For Each f In lFenster
+            If Not f.IsDisposed Then f.Dispose()
+        Next
+    End Sub
+
+    Private Sub tmrDialog_Tick(sender As Object, e As EventArgs) Handles tmrDialog.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If Not f.Modal OrElse Not f.Visible OrElse f.GetType().Name = "MessageBoxForm" OrElse f.Tag IsNot Nothing Then Continue For
+            f.Tag = "erledigt"
+            lDialoge.Add(f.GetType().Name)
+            Dim a = DialogAktion
+            DialogAktion = Nothing
+            If a IsNot Nothing Then a(f)
+            If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+        Next
+    End Sub
+
+    Private Shared Sub Pumpe(Optional ms As Integer = 100)
+        Dim t As Date = Date.Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Loop While Date.Now < t
+    End Sub
+
+    Private Shared Function Feld(Of T)(o As Object, sName As String) As T
+        Dim ty As Type = o.GetType()
+        While ty IsNot Nothing
+            Dim pi = ty.GetProperty(sName, BF Or BindingFlags.DeclaredOnly)
+            If pi IsNot Nothing Then Return CType(pi.GetValue(o, Nothing), T)
+            Dim fi = ty.GetField(sName, BF Or BindingFlags.DeclaredOnly)
+            If fi IsNot Nothing Then Return CType(fi.GetValue(o), T)
+            ty = ty.BaseType
+        End While
+        Throw New MissingMemberException(o.GetType().Name, sName)
+    End Function
+
+    Private Shared Sub Rufe(o As Object, sName As String, ParamArray a() As Object)
+        o.GetType().GetMethod(sName, BF).Invoke(o, a)
+    End Sub
+
+    ''' <summary>Raises the menu's CommandClick for the command key, as a click on its entry does.</summary>
+    Private Shared Sub Befehl(f As Form, sMenue As String, sKey As String)
+        Dim oMenue As UIContextMenu = Feld(Of UIContextMenu)(f, sMenue)
+        Dim d = CType(GetType(UIContextMenu).GetField("CommandClickEvent", BF).GetValue(oMenue), [Delegate])
+        Assert.NotNull(d)
+        d.DynamicInvoke(oMenue, New CommandEventArgs(New UICommand(sKey)))
+        Pumpe()
+    End Sub
+
+    Private Shared Sub Reiter(f As Form, sKey As String)
+        Dim oTab As Janus.Windows.UI.Tab.UITab = Feld(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1")
+        For i As Integer = 0 To oTab.TabPages.Count - 1
+            If oTab.TabPages.Item(i).Key = sKey Then oTab.SelectedIndex = i
+        Next
+        Pumpe()
+    End Sub
+
+    ''' <summary>Enters oWert in the cell's editor and ends the edit, as the user does.</summary>
+    Private Shared Sub Eingabe(g As C1FlexGrid, iRow As Integer, sSpalte As String, oWert As Object)
+        g.Select(iRow, g.Cols(sSpalte).Index)
+        Assert.True(g.StartEditing(iRow, g.Cols(sSpalte).Index))
+        If TypeOf g.Editor Is DateTimePicker Then
+            CType(g.Editor, DateTimePicker).Value = CDate(oWert)
+        Else
+            g.Editor.Text = Convert.ToString(oWert)
+        End If
+        g.FinishEditing(False)
+        Pumpe()
+    End Sub
+
+    Private Function NeuerAuftrag(sNr As String, Optional iART As Integer = 0, Optional iMOBStatus As Integer = 0, Optional sVorgangsNr As String = "") As Integer
+        Assert.True(clsFunctions.insertAuftrag(New cls_Auftrag With {.Montageauftragsnummer = sNr, .Betreff = "Heizung warten", .AdrNrGes = "K10001",
+            .Termin = Date.Today.AddHours(8), .TerminBis = Date.Today.AddHours(10), .MontageauftragsART = iART, .VorgangsArt = If(sVorgangsNr = "", 0, 1),
+            .VorgangsNr = sVorgangsNr, .MOBStatus = iMOBStatus, .Wiedervorlage = Date.Today}, 0))
+        Return clsFunctions.getAuftragMaxID(iART, 0)
+    End Function
+
+    ''' <summary>The order window as OpenMdiForm makes it (iID2 -1: Montageauftrag), shown.</summary>
+    Private Function Oeffnen(iID As Integer, Optional iART As Integer = -1) As frmAuftragsbearbeitung
+        Dim f As New frmAuftragsbearbeitung(objSettings, objConnector, iID, "AUFTRUEB=TRUE", iART, 0)
+        lFenster.Add(f)
+        f.Show()
+        Pumpe(300)
+        Return f
+    End Function
+
+    ' E1: the order opens, every tab shows, the order number is in the QR code.
+    <Fact>
+    Public Sub Auftrag_OeffnenReiterUndQRCode()
+        Dim f = Oeffnen(NeuerAuftrag("MA-E1"))
+        Dim oTab As Janus.Windows.UI.Tab.UITab = Feld(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1")
+        Dim lReiter As New List(Of String)
+        For i As Integer = 0 To oTab.TabPages.Count - 1
+            oTab.SelectedIndex = i
+            Pumpe()
+            lReiter.Add(oTab.SelectedTab.Key)
+        Next
+        Assert.Equal({"TabPage_Kopfdaten", "TabPage_Materialverbrauch", "TabPage_Sonstiges", "TabPage_Arbeitszeit", "TabPage_Abschluss"}, lReiter)
+        Assert.StartsWith("MA-E1||Heizung warten", Feld(Of Control)(f, "QRCode_Montageauftragsnummer").Text)
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+    End Sub
+
+    ' E2: manual and text positions are added, a position moves down, a text position is edited in its dialog.
+    <Fact>
+    Public Sub Positionen_AnlegenVerschiebenTextBearbeiten()
+        Dim f = Oeffnen(NeuerAuftrag("MA-E2"))
+        Reiter(f, "TabPage_Materialverbrauch")
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Material")
+
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Manuell")
+        g.Editor.Text = "2" : g.FinishEditing(False) : Pumpe()
+        ' the new text position opens its text dialog; the text is taken over there
+        DialogAktion = Sub(d)
+                           Feld(Of RichTextBox)(d, "RTF_Box").Text = "Hinweis an den Kunden"
+                           Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Text")
+        Pumpe(300)
+
+        Dim lPos As List(Of cls_Position) = clsFunctions.getAuftragPositionen("MA-E2", 0, 0).oPositionen
+        Assert.Equal({"P", "B"}, lPos.Select(Function(p) p.PosSaKZ))
+        Assert.Equal(2D, lPos(0).PosMenge)
+        Assert.Equal("Hinweis an den Kunden", lPos(1).PosLText)
+
+        g.Select(1, g.Cols("Menge").Index)
+        Befehl(f, "Cont_Bearb_Mat", "Bea_Mat_Down")
+        lPos = clsFunctions.getAuftragPositionen("MA-E2", 0, 0).oPositionen.OrderBy(Function(p) p.PosNr).ToList
+        Assert.Equal({"B", "P"}, lPos.Select(Function(p) p.PosSaKZ))
+        Assert.Equal("B", Convert.ToString(g.GetData(1, "PosSaKZ")))
+        Assert.Contains("frmPosTextbearbeitung", lDialoge)
+    End Sub
+
+    ' E3: goods withdrawn from the project's site store become a position through frmBstLagerInPosition.
+    <Fact>
+    Public Sub Lagerware_AusBaustellenlagerWirdPosition()
+        File.Copy(sPfad & "PROJEKT_VORLAGE.mdx", sPfad & "P-E3.mdb")
+        Assert.True(clsFunctions.insertProjektBstLagerBelegBuchungen("P-E3", New List(Of cls_ProjektBstLagerBelegBuchung) From {
+            New cls_ProjektBstLagerBelegBuchung With {.ID = 7, .ProjNr = "P-E3", .BelegNr = "LS-900", .Katalog = "GH", .ArtNr = "CU-15", .Kurztext1 = "Kupferrohr 15 mm",
+                .MengenEinh = "m", .Menge = 50, .DatumErfasst = Date.Today}}))
+        Dim f = Oeffnen(NeuerAuftrag("MA-E3", sVorgangsNr:="P-E3"))
+        Reiter(f, "TabPage_Materialverbrauch")
+
+        DialogAktion = Sub(d)
+                           Dim gb As C1FlexGrid = Feld(Of C1FlexGrid)(d, "Grid_Buchungen")
+                           Assert.Equal(2, gb.Rows.Count)
+                           gb.SetData(1, "Auswahl", True)
+                           gb.SetData(1, "Menge", 12.5)
+                           Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Bearb_Mat", "Bea_Mat_Lagerabgleich")
+        Pumpe(300)
+
+        Dim oPos As cls_Position = Assert.Single(clsFunctions.getAuftragPositionen("MA-E3", 0, 0).oPositionen)
+        Assert.Equal(12.5D, oPos.PosMenge)
+        Assert.Equal("Kupferrohr 15 mm", oPos.PosText1)
+        Assert.Contains("frmBstLagerInPosition", lDialoge)
+    End Sub
+
+    ' E4: work times are added by the menu, edited in the grid (hours move the end), overlaps are marked,
+    ' and a past day is refused when only today may be entered.
+    <Fact>
+    Public Sub Arbeitszeiten_NeuBearbeitenUeberschneidung()
+        objSettings.ArbZtCheckUeberschneidungen = 1
+        objSettings.ArbZtErfassungNurHeute = 1
+        Dim iID = NeuerAuftrag("MA-E4")
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Arbeitszeit")
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Arbeitszeit")
+
+        Befehl(f, "Cont_Neu_AZt", "Neu_AZt_Manuell")
+        Befehl(f, "Cont_Neu_AZt", "Neu_AZt_Manuell")
+        Assert.Equal(2, clsFunctions.getAuftragAZten(iID, 0, 0).Count)
+
+        Dim iErste As Integer = Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) g.GetData(r, "ID") IsNot Nothing)
+        Dim iZweite As Integer = Enumerable.Range(iErste + 1, g.Rows.Count - iErste - 1).First(Function(r) g.GetData(r, "ID") IsNot Nothing)
+        Dim iAZt1 As Integer = CInt(g.GetData(iErste, "ID"))
+        Eingabe(g, iErste, "ZeitVon", Date.Today.AddHours(8))
+        Eingabe(g, iErste, "Arbeitszeit", 2.5D)
+        Dim oAZt As cls_Arbeitszeit = clsFunctions.getAuftragAZt(iAZt1, 0, 0)
+        Assert.Equal(2.5D, oAZt.StdBzwAnzahl)
+        Assert.Equal(Date.Today.AddHours(10.5), oAZt.AutoLogDatumBis)
+
+        Eingabe(g, iZweite, "ZeitVon", Date.Today.AddHours(9))
+        Assert.True(Feld(Of Label)(f, "lbl_AZt_Überschneidung").Visible)
+
+        Dim iRowAZt1 As Integer = Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) Equals(g.GetData(r, "ID"), iAZt1))
+        Eingabe(g, iRowAZt1, "Datum", Date.Today.AddDays(-1))
+        Assert.Equal(Date.Today, clsFunctions.getAuftragAZt(iAZt1, 0, 0).Datum.Date)
+        Assert.Contains(Meldungen, Function(m) m.Contains("vergangener Tage"))
+    End Sub
+
+    ' E5: the work done and the done flag written on the "Sonstiges" tab are stored with the order.
+    <Fact>
+    Public Sub AusgefuehrteArbeiten_WerdenGespeichert()
+        Dim iID = NeuerAuftrag("MA-E5")
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Sonstiges")
+        Rufe(f, "but_Sonstiges_Arbeiten_Click", Nothing, EventArgs.Empty)
+        Dim c As Control = Feld(Of Control)(f, "myAuftragAusgefuehrteArbeiten")
+        Feld(Of TextBox)(c, "tb_Sonst_AusgefArbeit").Text = "Brenner gereinigt, Abgas gemessen"
+        Feld(Of RadioButton)(c, "rb_Sonst_ErledigtJa").Checked = True
+        Reiter(f, "TabPage_Abschluss")
+        Rufe(c, "ctrlAuftragAusgefuehrteArbeiten_Leave", Nothing, EventArgs.Empty)
+        Dim oAuftrag As cls_Auftrag = clsFunctions.getAuftrag(iID, 0, 0)
+        Assert.Equal(1, oAuftrag.AuftrErledigt)
+        Assert.Equal("Brenner gereinigt, Abgas gemessen", oAuftrag.AuftrAusgefArb)
+    End Sub
+
+    ' E12: an order whose "work done" answer is missing is not closed.
+    <Fact>
+    Public Sub Abschliessen_OhneErledigtAngabeAbgelehnt()
+        objSettings.AllgArbeitErledigtPflichtfeld = 1
+        Dim iID = NeuerAuftrag("MA-E12")
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Abschluss")
+        Rufe(f, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+        Pumpe(300)
+        Assert.Contains(Meldungen, Function(m) m.Contains("Pflichtangabe"))
+        Assert.Equal(0, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+    End Sub
+
+    ' E13: the work report prints to PDF and is archived as the order's item; the print menu prints the
+    ' material slip; closing a finished order without a report prints and archives it silently.
+    <Fact>
+    Public Sub Druck_BerichtArchiviertMaterialscheinUndStillBeimSchliessen()
+        Assert.True(clsFunctions.insertBase64Item(New cls_Base64Item With {.Art = 102, .ItemBeschreibung = "Montagebericht",
+            .ItemBase64 = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("[Project]")), .ItemDateiname = "Montage-Bericht0.rap", .ItemEndung = "rap", .CreateDate = Date.Now}))
+        Dim iID = NeuerAuftrag("MA-E13")
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Abschluss")
+        Rufe(f, "but_Abschluss_Drucken_Click", Nothing, EventArgs.Empty)
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+        Dim oPdf As cls_Base64Item = Assert.Single(clsFunctions.getAuftragBase64Item(iID, 6, 0, 0))
+        Assert.Contains("MA-E13", Text.Encoding.Default.GetString(Convert.FromBase64String(oPdf.ItemBase64)))
+
+        Dim dVor As Date = Date.Now.AddSeconds(-1)
+        Befehl(f, "Cont_Abschluss_Druck", "Abschluss_Druck_Materialschein")
+        Assert.Contains(Directory.GetFiles(Path.GetTempPath(), "MA-E13_*_MAT.pdf"), Function(s) File.GetLastWriteTime(s) >= dVor)
+
+        objSettings.AutoDruckAuchOhneKdUnterschrift = 1
+        Dim iID2 = NeuerAuftrag("MA-E13B", iMOBStatus:=400)
+        Dim f2 = Oeffnen(iID2)
+        f2.Close()
+        Pumpe()
+        Assert.Single(clsFunctions.getAuftragBase64Item(iID2, 6, 0, 0))
+    End Sub
+
+    ' E14: the long text of a position shows read-only in the text dialog.
+    <Fact>
+    Public Sub Langtext_WirdImTextfensterGezeigt()
+        Dim iID = NeuerAuftrag("MA-E14")
+        Assert.True(clsFunctions.insertAuftragPosition(New cls_Position(cls_Position.enPosArt.Material) With {.PosProj = "MA-E14", .PosNr = "001",
+            .PosKey = clsFunctions.getPosKey("MA-E14", "001"), .PosSaKZ = "P", .PosMenge = 1, .PosText1 = "Ventil", .PosLText = "Thermostatventil, DN 15, voreinstellbar"}, 0, 0))
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Materialverbrauch")
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Material")
+        g.Select(1, g.Cols("Menge").Index)
+        Dim sText As String = Nothing
+        DialogAktion = Sub(d) sText = AlleTexte(d)
+        Rufe(f, "llbl_LTAnzeige_LinkClicked", Nothing, Nothing)
+        Assert.Contains("Thermostatventil, DN 15, voreinstellbar", sText)
+    End Sub
+
+    Private Shared Function AlleTexte(c As Control) As String
+        Dim s As String = ""
+        For Each x As Control In c.Controls
+            s &= x.Text & vbLf & AlleTexte(x)
+        Next
+        Return s
+    End Function
+
+    ' E15: a new daily report of a project opens as an order of type 3 and prints as daily report.
+    <Fact>
+    Public Sub Tagesbericht_NeuAnlegenOeffnen()
+        Dim fNeu As New frmBerichtNeu(objSettings, objConnector, "PROJEKTDETAILS=TRUE", New cls_Projekt With {.ProjNr = "P-E15", .ProjAdr = "K10002"})
+        lFenster.Add(fNeu)
+        fNeu.Show()
+        Feld(Of TextBox)(fNeu, "tb_VorgangsNr").Text = "P-E15"
+        Rufe(fNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        Dim iID As Integer = clsFunctions.getAuftragMaxID(3, 0)
+        Dim oBericht As cls_Auftrag = clsFunctions.getAuftrag(iID, 3, 0)
+        Assert.Equal("P-E15", oBericht.VorgangsNr)
+        Dim f = Oeffnen(iID, 3)
+        Assert.Equal("Tagesbericht " & Date.Today.ToString("dd.MM.yyyy") & " - Projekt: P-E15", f.Text)
+    End Sub
+
+End Class

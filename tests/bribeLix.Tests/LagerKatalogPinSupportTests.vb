@@ -1,0 +1,162 @@
+Imports ALVEDOR.MOB.melriTix
+Imports ALVEDOR.MOB.bribeLix
+Imports System.Reflection
+
+' Issues 12, 15, 16, 18: stock client (L1), devices (L3), catalogue sets (K3), pinboards (PI1) and the
+' support tools (M1), through the windows that the main window opens, on fresh local databases and the
+' server stand-in (seed: monteur1/geheim1 = PersonalNr 101, KZ MM). Message boxes are closed by
+' TestDatenbanken's watcher.
+<Collection("Datenbanken")>
+Public Class LagerKatalogPinSupportTests
+    Implements IClassFixture(Of ServerFixture)
+
+    Private ReadOnly oServer As ServerFixture
+
+    Public Sub New(ByVal oServer As ServerFixture)
+        Me.oServer = oServer
+        oServer.NeuerSpeicher()
+        NeueDatenbanken()
+    End Sub
+
+    Private Shared Sub Rufe(ByVal o As Object, ByVal sMethode As String, ParamArray args() As Object)
+        o.GetType().GetMethod(sMethode, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Feld(Of T)(ByVal o As Object, ByVal sName As String) As T
+        Dim t0 As Type = o.GetType()
+        While t0 IsNot Nothing
+            Dim f = t0.GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return CType(f.GetValue(o), T)
+            Dim p = t0.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return CType(p.GetValue(o), T)
+            t0 = t0.BaseType
+        End While
+        Throw New MissingMemberException(o.GetType().Name, sName)
+    End Function
+
+    Private Function Einstellungen() As clsSettings
+        Dim o = oServer.Einstellungen("monteur1", "geheim1")
+        o.ALVEDORUserID = "MM"
+        o.ALVEDORMonteurPersonalNr = 101
+        o.ALVEDORFirmenID = "FIRMA1"
+        o.ALVEDORUserMemberIn = "1|2"
+        Return o
+    End Function
+
+    Private Shared Function Zeilen(ByVal g As C1.Win.C1FlexGrid.C1FlexGrid, ByVal sSpalte As String) As List(Of String)
+        Dim l As New List(Of String)
+        For i As Integer = g.Rows.Fixed To g.Rows.Count - 1
+            l.Add(CStr(g.GetData(i, sSpalte)))
+        Next
+        Return l
+    End Function
+
+    ' PI1: my boards as tiles; a tile shows its board; subscribers are added and removed on the server.
+    <Fact>
+    Public Sub Pinnwaende_Kachel_Tafel_und_Abonnenten()
+        Dim oSettings = Einstellungen()
+        Dim oCon = oServer.Connector("monteur1", "geheim1")
+        Using f As New frmPinÜbersicht(oSettings, oCon)
+            f.Show()
+            Application.DoEvents()
+            Dim pan = Feld(Of FlowLayoutPanel)(f, "pan_AktivePinnwände")
+            Dim oKachel = Assert.IsType(Of ctrl_PinAktiveWand)(Assert.Single(pan.Controls.Cast(Of Control)))
+            Rufe(oKachel, "Label1_Click", Nothing, EventArgs.Empty)
+            Dim oTafel = Feld(Of ctrl_Pinnwand)(f, "Ctrl_Pinnwand1")
+            Assert.Contains("Allgemeine Infos", Feld(Of Label)(oTafel, "lbl_Kopf").Text)
+            Dim oBuBo = Feld(Of de.velvoro.bubo.BuBo)(oTafel, "myBuBo")
+
+            Using d As New frmPinAktiveUser(oSettings, oCon, oBuBo)
+                d.Show()
+                Application.DoEvents()
+                Dim gAktiv = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "Grid_DerzeitAktiveUser")
+                Dim gFrei = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "Grid_VerfügbareUser")
+                Assert.Equal({"MM"}, Zeilen(gAktiv, "KZ"))
+                gFrei.Select(Zeilen(gFrei, "KZ").IndexOf("EB") + 1, 0)
+                Rufe(d, "but_AddUserActive_Click", Nothing, EventArgs.Empty)
+                Assert.Equal({"MM", "EB"}, Zeilen(gAktiv, "KZ"))
+                Assert.DoesNotContain("EB", Zeilen(gFrei, "KZ"))
+                gAktiv.Select(2, 0)
+                Rufe(d, "but_RemoveUserActive_Click", Nothing, EventArgs.Empty)
+                Assert.Equal({"MM"}, Zeilen(gAktiv, "KZ"))
+            End Using
+            Dim st As New de.velvoro.bubo.MobStateInfo With {.state = True}
+            Assert.Single(oCon.objServiceBuBo.getBuboUserAbosByBuBo(oCon.objAuthBuBo, st, oBuBo.ID))
+        End Using
+    End Sub
+
+    ' L3: the device window lists the devices issued to the technician, with their inspection dates.
+    <Fact>
+    Public Sub Geraeteverwaltung_zeigt_eigene_Geraete()
+        Using f As New frmGumv(Einstellungen(), oServer.Connector("monteur1", "geheim1"), True)
+            f.Show()
+            Application.DoEvents()
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Geräte")
+            Assert.Equal({"G-001"}, Zeilen(g, "Geraetenummer"))
+            Assert.Contains("G-001", Zeilen(Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Prüfungen"), "Geraetenummer"))
+        End Using
+    End Sub
+
+    ' L1: an article search lists the stock articles, and the selected one shows its stock per location.
+    <Fact>
+    Public Sub Lagerclient_Suche_und_Bestand_je_Lagerort()
+        Using f As New frmLagerClient(Einstellungen(), oServer.Connector("monteur1", "geheim1"))
+            f.Show()
+            Application.DoEvents()
+            Feld(Of TextBox)(f, "tb_Suche").Text = "Kupfer"
+            Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
+            Dim gArtikel = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Artikel")
+            Assert.Equal({"CU-15"}, Zeilen(gArtikel, "Lagernummer"))
+            gArtikel.Select(1, 0)
+            Application.DoEvents()
+            Dim gBestand = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_OrtBestand")
+            Assert.True(gBestand.Rows.Count > 1)
+            Assert.StartsWith("Lagerbestand gesamt: ", Feld(Of Label)(f, "lbl_BestandGesamt").Text)
+            Assert.NotEqual("Lagerbestand gesamt: 0", Feld(Of Label)(f, "lbl_BestandGesamt").Text)
+        End Using
+    End Sub
+
+    ' K3: a catalogue set is packed into a zip with its info note and restored from it.
+    <Fact>
+    Public Sub Katalogsatz_Export_und_Import()
+        Dim oSettings = Einstellungen()
+        oSettings.ALVEDORUserName = "Max Mustermann"
+        Dim m As New ALVEDOR.MOB.bribeLix._00_Klassen_Allgemein.KatalogswizardManager(oSettings)
+        Dim sZip As String = clsFunctions.Path2App_Data & "export.zip"
+        clsFunctions.Path2App_Index = clsFunctions.Path2App_Data & "App_Index" & IO.Path.DirectorySeparatorChar
+        IO.Directory.CreateDirectory(clsFunctions.Path2App_Index)
+        m.CreateZipFile(m.GetExportdateien(), sZip)
+        Assert.Contains("Exportuser: Max Mustermann", m.GetImportInfo(sZip))
+        Assert.Contains("bnMOBLager.mdb", m.GetImportdateien(sZip).Select(Function(x) x.Name))
+        Dim sLager As String = clsFunctions.Path2App_Data & "bnMOBLager.mdb"
+        Dim iLaenge As Long = New IO.FileInfo(sLager).Length
+        IO.File.Delete(sLager)
+        m.ImportDateien(sZip)
+        Assert.Equal(iLaenge, New IO.FileInfo(sLager).Length)
+    End Sub
+
+    ' M1: the tools stay locked until the support password; compacting backs the database up first.
+    <Fact>
+    Public Sub Support_Kennwort_und_Komprimieren()
+        Using f As New frmSupport(Einstellungen(), oServer.Connector("monteur1", "geheim1"))
+            f.Show()
+            Application.DoEvents()
+            Dim tc = Feld(Of TabControl)(f, "TabControl1")
+            Feld(Of TextBox)(f, "tb_SupportKennwort").Text = "830"
+            Assert.False(tc.Enabled)
+            Feld(Of TextBox)(f, "tb_SupportKennwort").Text = "8300"
+            Assert.True(tc.Enabled)
+            tc.SelectedIndex = 1
+            Application.DoEvents()
+            Dim clb = Feld(Of CheckedListBox)(f, "clb_DBPflege")
+            clb.SetItemChecked(clb.Items.IndexOf("bnMOBLager.mdb"), True)
+            Rufe(f, "but_DBPflegeStart_Click", Nothing, EventArgs.Empty)
+            Dim sLog = Feld(Of TextBox)(f, "tb_DBPflegeLog").Text
+            Assert.True(sLog.Contains("Komprimieren beendet / bnMOBLager.mdb"), sLog & String.Join("|", Meldungen))
+            Assert.Single(IO.Directory.GetFiles(clsFunctions.Path2App_Data & "_backup", "bnMOBLager.mdb.*.bak"))
+            Assert.True(IO.File.Exists(clsFunctions.Path2App_Data & "bnMOBLager.mdb"))
+        End Using
+    End Sub
+
+End Class
