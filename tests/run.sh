@@ -1,0 +1,23 @@
+#!/bin/sh
+# Builds the solution and runs the tests one test class per test host under Xvfb. Mono's WinForms can
+# crash a test host natively (SIGSEGV) after many windows; a class whose host crashed runs again (3 tries).
+cd "$(dirname "$0")/.." || exit 1
+export MONO_IOMAP=all temp=/tmp TEMP=/tmp
+dotnet build bribeLix.slnx -nologo -v q || exit 1
+bestanden=0; fehlgeschlagen=0; rc=0
+for klasse in $(grep -l "<Fact>" tests/bribeLix.Tests/*.vb | xargs -n1 basename | sed 's/\.vb$//'); do
+  for versuch in 1 2 3; do
+    aus=$(xvfb-run -a dotnet test tests/bribeLix.Tests --no-build --filter "FullyQualifiedName~bribeLix.Tests.$klasse." 2>&1)
+    echo "$aus" | grep -q "Test host process crashed" || break
+    echo "$klasse: test host crashed (try $versuch)"
+  done
+  echo "$aus" | grep -q "No test matches" && continue
+  echo "$aus" | grep -E "^\s*(Passed|Failed)!|\[FAIL\]" | sed "s/^/$klasse: /"
+  zeile=$(echo "$aus" | grep -E "^\s*(Passed|Failed)!" | tail -1)
+  p=$(echo "$zeile" | sed -n 's/.*Passed: *\([0-9]*\).*/\1/p'); f=$(echo "$zeile" | sed -n 's/.*Failed: *\([0-9]*\).*/\1/p')
+  [ -n "$p" ] || { rc=1; echo "$klasse: no result"; echo "$aus" | tail -20; continue; }
+  bestanden=$((bestanden + p)); fehlgeschlagen=$((fehlgeschlagen + f))
+  [ "$f" = "0" ] || { rc=1; echo "$aus" | grep -A15 "Error Message" | head -60; }
+done
+echo "$bestanden passed, $fehlgeschlagen failed"
+exit $rc
