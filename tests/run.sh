@@ -2,7 +2,7 @@
 # Builds the solution and runs the tests one test class per test host under Xvfb. Mono's WinForms can
 # crash a test host natively (SIGSEGV) after many windows; a class whose host crashed runs again (3 tries).
 cd "$(dirname "$0")/.." || exit 1
-export MONO_IOMAP=all temp=/tmp TEMP=/tmp
+export MONO_IOMAP=all temp=/tmp TEMP=/tmp MONO_WINFORMS_XIM_STYLE=disabled
 dotnet build bribeLix.slnx -nologo -v q || exit 1
 bestanden=0; fehlgeschlagen=0; rc=0
 for klasse in $(grep -l "<Fact>" tests/bribeLix.Tests/*.vb | xargs -n1 basename | sed 's/\.vb$//'); do

@@ -9,6 +9,10 @@ Module modMain
 
     Public Sub Main()
 
+        ' Unter Mono/X11 ist die Eingabemethode (XIM) nicht sicher, wenn Splash und Fortschrittsanzeige
+        ' eigene UI-Threads haben (SIGSEGV in XFilterEvent/XCreateIC); ohne sie läuft es stabil.
+        If Environment.GetEnvironmentVariable("MONO_WINFORMS_XIM_STYLE") Is Nothing Then Environment.SetEnvironmentVariable("MONO_WINFORMS_XIM_STYLE", "disabled")
+
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
 

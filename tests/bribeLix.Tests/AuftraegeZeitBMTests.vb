@@ -51,6 +51,9 @@ Public Class AuftraegeZeitBMTests
                                     If f Is Nothing Then Return
                                     Try
                                         Aktion(f)
+                                    Catch ex As Exception
+                                        ' kein Fehlerdialog in der Nachrichtenschleife; die Prüfungen des Tests schlagen dann fehl
+                                        Meldungen.Enqueue(sTyp & ": " & ex.ToString())
                                     Finally
                                         If f.Visible Then f.Close()
                                     End Try
@@ -134,14 +137,15 @@ Public Class AuftraegeZeitBMTests
     <Fact>
     Public Sub Programmstart_SplashDannAnmeldung()
         Dim Splash = Function() Application.OpenForms.Cast(Of Form).Any(Function(x) x.GetType().Name = "frmSplashScreen")
-        Dim bAnmeldung As Boolean, bSplashBeiAnmeldung As Boolean = True
-        BeiFenster("frmLogin", Sub(f)
-                                   bAnmeldung = True
-                                   bSplashBeiAnmeldung = Splash()
-                               End Sub)
+        Dim bAnmeldung As Boolean
+        BeiFenster("frmLogin", Sub(f) bAnmeldung = True)
         oAsm.GetType("ALVEDOR.MOB.bribeLix.modMain").GetMethod("Main").Invoke(Nothing, Nothing)
         Assert.True(bAnmeldung)
-        Assert.False(bSplashBeiAnmeldung)
+        ' der Splash schließt sich in seinem eigenen Thread
+        Dim dtEnde As DateTime = DateTime.Now.AddSeconds(5)
+        While Splash() AndAlso DateTime.Now < dtEnde
+            Threading.Thread.Sleep(50)
+        End While
         Assert.False(Splash())
     End Sub
 

@@ -12,6 +12,12 @@ Public Module TestDatenbanken
     Public ReadOnly Meldungen As New Concurrent.ConcurrentQueue(Of String)
     Private oWaechter As Threading.Thread
 
+    ' Mono/X11: xunit runs the tests' windows on changing threads; the input method (XIM) is not safe with
+    ' several UI threads (SIGSEGV in XFilterEvent/XCreateIC), so it is switched off before the first window.
+    Sub New()
+        If Environment.GetEnvironmentVariable("MONO_WINFORMS_XIM_STYLE") Is Nothing Then Environment.SetEnvironmentVariable("MONO_WINFORMS_XIM_STYLE", "disabled")
+    End Sub
+
     ''' <summary>So many of the next questions (boxes with a "Yes" button, or OK/Cancel) are answered "Yes" (OK); the rest count as "No" (Cancel).</summary>
     Public JaAntworten As Integer
 
