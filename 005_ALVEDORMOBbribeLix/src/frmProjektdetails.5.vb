@@ -333,7 +333,7 @@ Partial Public Class frmProjektdetails
     ''' <summary>Öffnet einen Auftrag, Bericht oder ein Aufmass in der Auftragsbearbeitung.</summary>
     Private Sub ÖffneVorgang(ByVal iID As Integer, ByVal iArt As Integer, ByVal iHistory As Integer)
         If iID < 0 Then Exit Sub
-        frmMainForm.OpenMdiForm(clsFunctions.bribeLixForms.frmMontageAuftrag, "PROJEKTDETAILS=TRUE", If(iHistory = 1, "HISTORYDATEN=TRUE", ""), iID, iArt)
+        frmMainForm.OpenMdiForm(clsFunctions.bribeLixForms.frmMontageAuftrag, "PROJDETAILS=TRUE|PROJNR=" & myProjekt.ProjNr & If(iArt = ART_Bericht, "|PROJBERICHT=TRUE", If(iArt = ART_Aufmass, "|PROJAUFMASS=TRUE", "|PROJMA=TRUE")), If(iHistory = 1, "HISTORYDATEN=TRUE", ""), iID, iArt)
     End Sub
 
     Private Sub but_LokalAufträgeÖffnen_Click(sender As Object, e As EventArgs) Handles but_LokalAufträgeÖffnen.Click, Grid_LokalAufträge.DoubleClick
@@ -350,7 +350,7 @@ Partial Public Class frmProjektdetails
 
     Private Sub but_LokalBMÖffnen_Click(sender As Object, e As EventArgs) Handles but_LokalBMÖffnen.Click, Grid_LokalBM.DoubleClick
         Dim iID As Integer = GewählteID(Grid_LokalBM)
-        If iID >= 0 Then frmMainForm.OpenMdiForm(clsFunctions.bribeLixForms.frmBMbearbeiten, "PROJEKTDETAILS=TRUE", "", iID, -1)
+        If iID >= 0 Then frmMainForm.OpenMdiForm(clsFunctions.bribeLixForms.frmBMbearbeiten, "PROJDETAILS=TRUE|PROJNR=" & myProjekt.ProjNr & "|PROJBM=TRUE", "", iID, -1)
     End Sub
 
     ''' <summary>Setzt den Filter der Aufmasse zurück auf die noch nicht übertragenen.</summary>
@@ -445,6 +445,8 @@ Partial Public Class frmProjektdetails
         Dim iID As Integer = GewählteID(Grid_LokalBM)
         Select Case e.Command.Key
             Case "BM_Neu"
+                ' frmBMNeu liest das vorbelegte Projekt aus den Grunddaten-Feldern (Vorgangsart 0 = Projekt).
+                clsFunctions.setGrdFeld("BMNeuIndexLast", "0") : clsFunctions.setGrdFeld("BMNeuProjLast", myProjekt.ProjNr)
                 frmMainForm.OpenMdiForm(clsFunctions.bribeLixForms.frmBMNeu, "PROJNR=" & myProjekt.ProjNr, myProjekt.ProjNr, -1, -1)
             Case "BM_Kopieren"
                 If iID >= 0 Then frmMainForm.OpenMdiForm(clsFunctions.bribeLixForms.frmBMNeu, "PROJNR=" & myProjekt.ProjNr & ";KOPIE=TRUE", myProjekt.ProjNr, iID, -1)
