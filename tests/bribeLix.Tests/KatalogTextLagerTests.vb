@@ -308,7 +308,7 @@ Public Class KatalogTextLagerTests
                 Threading.Thread.Sleep(100)
             End While
             Threading.Thread.Sleep(100)
-            Assert.Equal(oServer.BaseUrl & "/relay/MOB/pwa/bnapp/#/home/benutzerkalender/desktop", IO.File.ReadAllText(sProtokoll).Trim)
+            Assert.Equal(oServer.BaseUrl & "relay/MOB/pwa/bnapp/#/home/benutzerkalender/desktop", IO.File.ReadAllText(sProtokoll).Trim)
         Finally
             Environment.SetEnvironmentVariable("PATH", sPfad)
         End Try

@@ -131,7 +131,7 @@ Namespace Global.MobServer
             End If
             sAppKuerzel = Speicher.Einstellung("AppKuerzel")
             Dim u = Context.Request.Url
-            sAppServer = u.Scheme & "://" & u.Authority & "/"
+            sAppServer = u.Scheme & "://" & u.Authority
             Return sFirma
         End Function
 
