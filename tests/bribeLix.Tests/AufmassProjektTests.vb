@@ -111,6 +111,35 @@ Public Class AufmassProjektTests
         Rufe(c, "but_Übernahme_Click", Nothing, EventArgs.Empty)
     End Sub
 
+    ''' <summary>The program's main window (the default instance that Sub Main runs), set up as Sub Main does.</summary>
+    Private Function Hauptfenster() As frmMainForm
+        Dim oForms As Object = oAsm.GetType("ALVEDOR.MOB.bribeLix.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim oMain = CType(oForms.GetType().GetProperty("frmMainForm").GetValue(oForms), frmMainForm)
+        oMain.Init(oSettings, oCon)
+        oMain.Show()
+        Return oMain
+    End Function
+
+    ''' <summary>Acts in the window of type T once it shows (also inside its ShowDialog loop); closes it if it stays open.</summary>
+    Private Shared Sub BeiFenster(Of T As Form)(ByVal Aktion As Action(Of T))
+        Dim oTimer As New Windows.Forms.Timer With {.Interval = 100}
+        Dim dtEnde As Date = Now.AddSeconds(30)
+        AddHandler oTimer.Tick, Sub()
+                                    Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                    If f Is Nothing AndAlso Now < dtEnde Then Return
+                                    oTimer.Dispose()
+                                    If f Is Nothing Then Return
+                                    Try
+                                        Aktion(f)
+                                    Catch ex As Exception
+                                        Meldungen.Enqueue(ex.ToString())
+                                    Finally
+                                        If f.Visible Then f.Close()
+                                    End Try
+                                End Sub
+        oTimer.Start()
+    End Sub
+
     ' P5: the project found on the server lands in its own database with header, LV, addenda,
     ' booked measurements and site stock.
     <Fact>
@@ -343,6 +372,71 @@ Public Class AufmassProjektTests
         Assert.Equal({0, 1}, lKopf.Select(Function(z) z.Blatt).OrderBy(Function(b) b).ToArray())
         ' the next one after it
         Assert.Equal(3.0, NeuesAufmass().PlanStunden)
+    End Sub
+
+    ' A5: "copy measurement" in the project file makes a new measurement through frmAufmassNeu with the
+    ' marked one's lines and opens it in the order window; closing that returns to the project file's
+    ' measurements.
+    <Fact>
+    Public Sub A5_Aufmass_kopieren_aus_der_Projektakte()
+        Assert.True(ProjektHolen())
+        Dim oQuelle As cls_Auftrag = NeuesAufmass()
+        Dim oHost As Form = Nothing
+        Erfasse(Erfassung(oQuelle, oHost), POS_ROHR, "Wand: 2*3", 2D)
+        oHost.Close()
+        Dim oMain As frmMainForm = Hauptfenster()
+        Try
+            Using f As New frmProjektdetails(oSettings, oCon, PNR, "")
+                f.Show()
+                WarteAufZaehler(f)
+                Feld(Of TabControl)(f, "TabControl_Projektdetails").SelectedTab = Feld(Of TabPage)(f, "tab_Aktionen")
+                Feld(Of TabControl)(f, "TabControl_Aktionen").SelectedTab = Feld(Of TabPage)(f, "TabAktion_Aufmasse")
+                Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_LokalAufmasse").Select(1, 1)
+                BeiFenster(Of frmAufmassNeu)(Sub(d) Rufe(d, "but_Anlegen_Click", Nothing, EventArgs.Empty))
+                Rufe(f, "ContMen_Aufmass_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Aufmass_Kopieren")))
+            End Using
+            Dim oKopie As cls_Auftrag = clsFunctions.getAuftrag(clsFunctions.getAuftragMaxID(4, 0), 4, 0)
+            Assert.Equal(3.0, oKopie.PlanStunden)
+            Dim z = Assert.Single(Zeilen(oKopie))
+            Assert.Equal("Wand:2*3", z.RechenAnsatz)
+            Assert.Equal(12.0, z.Ergebnis)
+            Rufe(Assert.Single(oMain.MdiChildren.OfType(Of frmAuftragsbearbeitung)), "but_Schliessen_Click", Nothing, EventArgs.Empty)
+            Dim oAkte = Assert.Single(oMain.MdiChildren.OfType(Of frmProjektdetails))
+            Assert.Same(Feld(Of TabPage)(oAkte, "TabAktion_Aufmasse"), Feld(Of TabControl)(oAkte, "TabControl_Aktionen").SelectedTab)
+        Finally
+            oMain.Close()
+        End Try
+    End Sub
+
+    ' A5: an external line from the site stock's bill of quantities lands in the open measurement with
+    ' a new explanation, which is kept for the project.
+    <Fact>
+    Public Sub A5_Externe_Zeile_aus_dem_Baustellenlager()
+        Assert.True(ProjektHolen())
+        Dim oAufmass As cls_Auftrag = NeuesAufmass()
+        oSettings.ALVEDORUserRights &= "|LVBstLabRead=1"
+        Using f As New frmProjektdetails(oSettings, oCon, PNR, "")
+            f.Show()
+            WarteAufZaehler(f)
+            Feld(Of TabControl)(f, "TabControl_Projektdetails").SelectedTab = Feld(Of TabPage)(f, "tab_Baustellenlager")
+            Dim c As Object = Feld(Of Object)(f, "Ctrl_Baustellenlager1")
+            Feld(Of TabControl)(c, "Tab_Bstlager").SelectedTab = Feld(Of TabPage)(c, "tabpage_leistungsverzeichnis")
+            Feld(Of ComboBox)(c, "cb_Titel").SelectedIndex = 1
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Positionen")
+            g.Select(g.FindRow(POS_ROHR, 1, g.Cols("PosKey").Index, True, True, False), 1)
+            BeiFenster(Of frmAufmassExternZeileEinfügen)(Sub(d)
+                                                             Feld(Of RadioButton)(d, "rb_AktionErläuterung_neu").Checked = True
+                                                             Feld(Of TextBox)(d, "tb_Erläuterung").Text = "Flur EG"
+                                                             Feld(Of TextBox)(d, "tb_Rechenansatz").Text = "2,5*4"
+                                                             Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                                         End Sub)
+            Rufe(c, "but_PositionAufmessen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim z = Assert.Single(Zeilen(oAufmass))
+        Assert.Equal(POS_ROHR, z.PosKey)
+        Assert.Equal("Flur EG", z.Erlaeuterung)
+        Assert.Equal(10.0, z.Ergebnis)
+        Assert.Contains("Flur EG", clsFunctions.getGrdFeld("AE-" & PNR).GrdInhalt)
     End Sub
 
 End Class
