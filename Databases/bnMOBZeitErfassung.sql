@@ -4,6 +4,7 @@
 PRAGMA journal_mode=WAL;
 
 CREATE TABLE ZeitCache (
+  ID INTEGER PRIMARY KEY AUTOINCREMENT,
   AbwWO INTEGER,
   AusZeitApp INTEGER,
   Bemerkung TEXT(255),

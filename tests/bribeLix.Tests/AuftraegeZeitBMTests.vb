@@ -430,6 +430,43 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal(Date.DaysInMonth(dHeute.Year, dHeute.Month), Feld(Of DataGridView)(oUeb, "Grid_Uebersicht").Rows.Count)
     End Sub
 
+    ' Z1: from the main window, the week and month print write that week's / month's records (own and from the main
+    ' system's time cache, not the others) into the PDF.
+    <Fact>
+    Public Sub Zeitmeldung_DruckWocheUndMonat()
+        Dim oSettings As clsSettings = Angemeldet()
+        For Each t In {(12, 8, 2.0), (12, 2, 3.0), (11, 30, 4.0)}
+            Dim d As New Date(2026, t.Item1, t.Item2)
+            clsFunctions.insertZeitErfassung(New cls_ZeitErfassung With {.Datum = d, .PersonalNr = 101, .Name = "Test", .StdBzwAnzahl = t.Item3, .Von = d.AddHours(7), .Bis = d.AddHours(9), .Lohnart = 1, .VorgangsArt = 3})
+        Next
+        ' eine Zeit vom Hauptsystem (Zeitcache, wie die Prüfung sie ablegt)
+        clsFunctions.insertZeitCache(New cls_ZeitCache With {.Datum = New Date(2026, 12, 10), .PersonalNr = 101, .Name = "Test", .StdBzwAnzahl = 1.5, .LohnArt = 1, .VorgangsArt = 3}, "T")
+        Using oMain As New frmMainForm
+            oMain.Init(oSettings, New clsConnector(oSettings))
+            oMain.Show()
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmZeitmeldungPersoenlich, "", "", -1, -1)
+            Dim oZm As frmZeitmeldung = oMain.MdiChildren.OfType(Of frmZeitmeldung).Single
+            Feld(Of DateTimePicker)(oZm, "dt_DruckTag").Value = New Date(2026, 12, 9)
+            Dim Pdf = Function(sArt As String) As String
+                          Dim dtVor As DateTime = DateTime.Now.AddSeconds(-1)
+                          Rufe(oZm, "but_Drucken" & sArt & "_Click", Nothing, EventArgs.Empty)
+                          Dim oDatei = New IO.DirectoryInfo(IO.Path.GetTempPath()).GetFiles("ZM_" & sArt & "_101_*.pdf").Where(Function(f) f.LastWriteTime >= dtVor).OrderBy(Function(f) f.LastWriteTime).Last()
+                          Return Text.Encoding.GetEncoding(1252).GetString(IO.File.ReadAllBytes(oDatei.FullName))
+                      End Function
+            Dim sWoche As String = Pdf("Woche")
+            Assert.Contains("Zeile.Datum: 08.12.2026", sWoche)
+            Assert.Contains("Zeile.Datum: 10.12.2026", sWoche)
+            Assert.DoesNotContain("02.12.2026", sWoche)
+            Assert.Contains("Zeitmeldung.SummeStunden: 3.5", sWoche.Replace(",", "."))
+            Dim sMonat As String = Pdf("Monat")
+            Assert.Contains("Zeile.Datum: 02.12.2026", sMonat)
+            Assert.Contains("Zeile.Datum: 08.12.2026", sMonat)
+            Assert.DoesNotContain("30.11.2026", sMonat)
+            Assert.Contains("Zeitmeldung.SummeStunden: 6.5", sMonat.Replace(",", "."))
+            oMain.Close()
+        End Using
+    End Sub
+
     ' B1: a request made in frmBMNeu (without subject it is refused) is edited in frmBMbearbeitung
     ' as the main window opens it, takes a manual material line, is closed and goes to the server with a sync.
     <Fact>
