@@ -9,7 +9,7 @@ Public Class Ink
 
     Public ReadOnly Property Strokes As New Strokes
 
-    ''' <summary>True after strokes were added or deleted since the ink was created or loaded.</summary>
+    ''' <summary>True after strokes were added or deleted since the ink was created, loaded or saved.</summary>
     Public Property Dirty As Boolean
 
     Public Sub DeleteStrokes()
@@ -18,6 +18,7 @@ Public Class Ink
     End Sub
 
     Public Function Save(ByVal format As PersistenceFormat) As Byte()
+        Dirty = False
         Select Case format
             Case PersistenceFormat.Gif
                 Return SaveGif()

@@ -378,4 +378,44 @@ Public Class AnhaengeMedienTests
         Assert.Equal("%PDF-neu", Inhalt(Items(5).Single(Function(i) i.ItemDateiname = "anders.pdf")))
     End Sub
 
+    ' E11: the device settings choose the pad; the order window's signature buttons open its window (signotec
+    ' pad, touchpad), technician and customer sign there, the signatures are stored as the order's Base64 items,
+    ' shown in the order window and deleted by its delete buttons.
+    <Fact>
+    Public Sub E11_Unterschriften_SignPadUndTouchpad()
+        For Each bTouchpad As Boolean In {False, True}
+            Dim iVorher As Integer = Meldungen.Count
+            Dim oEinst As New clsSettings With {.ALVEDORUserID = "MO", .UseSignotecSignPadNeuSigma = Not bTouchpad, .UseSignTouchpad = bTouchpad}
+            Assert.True(clsFunctions.insertAuftrag(New cls_Auftrag With {.Montageauftragsnummer = "E11" & bTouchpad, .Betreff = "Bad", .MOBStatus = 400}, 0))
+            Dim iID As Integer = clsFunctions.getAuftragMaxID(0, 0)
+            Using f As New ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung(oEinst, New clsConnector(oEinst), iID, "AUFTRUEB=TRUE", -1, 0)
+                f.Show()
+                Dim oTab = Teil(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1")
+                oTab.SelectedIndex = Enumerable.Range(0, oTab.TabPages.Count).First(Function(i) oTab.TabPages.Item(i).Key = "TabPage_Abschluss")
+                For Each sFeld As String In {"UntMont", "UntKunde"}
+                    oFenster.Enqueue(Sub(d)
+                                         If bTouchpad Then
+                                             Dim gb = Teil(Of Control)(d, "gb_Unterschrift")
+                                             Ereignis(gb, "MouseDown", 10, 10) : Ereignis(gb, "MouseMove", 80, 40) : Ereignis(gb, "MouseUp", 80, 40)
+                                         End If
+                                         Knopf(d, "but_Unt_Activate").PerformClick()
+                                     End Sub)
+                    Teil(Of Button)(f, "but_" & sFeld & "_Activate").PerformClick()
+                Next
+                Dim oMonteur As cls_Base64Item = Assert.Single(clsFunctions.getAuftragBase64Item(iID, 2, 0, 0))
+                Dim oKunde As cls_Base64Item = Assert.Single(clsFunctions.getAuftragBase64Item(iID, 1, 0, 0))
+                Assert.Equal(If(bTouchpad, "Unterschrift_Kunde.gif", "Unterschrift_Kunde.jpg"), oKunde.ItemDateiname)
+                Assert.NotNull(Teil(Of PictureBox)(f, "pbUnterschriftMonteur").Image)
+                Assert.NotNull(Teil(Of PictureBox)(f, "pbUnterschriftKunde").Image)
+                JaAntworten = 2
+                Teil(Of Button)(f, "but_UntMont_delete").PerformClick()
+                Teil(Of Button)(f, "but_UntKunde_delete").PerformClick()
+                Assert.Empty(clsFunctions.getAuftragBase64Item(iID, -1, 0, 0).Where(Function(i) i.Art = 1 OrElse i.Art = 2))
+                Assert.Null(Teil(Of PictureBox)(f, "pbUnterschriftKunde").Image)
+                ' the pad window asks nothing more once the signature is stored
+                Assert.Equal({"Wollen Sie die Monteur-Unterschrift wirklich löschen ?", "Wollen Sie die Kunden-Unterschrift wirklich löschen ?"}, Meldungen.Skip(iVorher))
+            End Using
+        Next
+    End Sub
+
 End Class
