@@ -183,8 +183,7 @@ Public Class frmPhotoCapture
             ' The name has one-second resolution, so two shots in the same second get the same
             ' path.
             Dim tmp1 As String = Date.Now.ToString("ddMMyyyyHHmmss")
-            ' VB strings have no escapes, so "\\" puts two backslashes into the path.
-            Dim tmp2 As String = (System.Environment.GetEnvironmentVariable("temp")) & "\\" & tmp1 & ".jpg"
+            Dim tmp2 As String = IO.Path.Combine(IO.Path.GetTempPath(), tmp1 & ".jpg")
 
             bmp.Save(tmp2, System.Drawing.Imaging.ImageFormat.Jpeg)
             PhotoShot = True

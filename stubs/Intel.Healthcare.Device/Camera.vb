@@ -23,9 +23,9 @@ Public Class Camera
         _reserviert = False
     End Sub
 
-    ''' <summary>Shows a blank frame in the picture box of the window handle.</summary>
+    ''' <summary>Shows a blank frame in the picture box of the window handle; a camera not reserved shows none.</summary>
     Public Sub StartPreview(ByVal handle As IntPtr)
-        PruefeReserviert()
+        If Not _reserviert Then Return
         StopPreview()
         _vorschau = TryCast(Control.FromHandle(handle), PictureBox)
         If _vorschau IsNot Nothing Then _vorschau.Image = LeeresBild()

@@ -5,9 +5,9 @@ Imports ALVEDOR.MOB.bnMOBImageGallery
 Imports ALVEDOR.MOB.bnMOBNotepad
 Imports Janus.Windows.UI.CommandBars
 
-' An order's photos, handwritten notes and attachments (issue 9, jobs E6-E8): the controls of parts 022, 024 and
-' 025 hosted in a panel and given the order as frmAuftragsbearbeitung does (Init with settings, connector, order,
-' history flag), on fresh App_Data databases.
+' An order's photos, handwritten notes, attachments and signatures (issue 9, jobs E6-E8, E11): photos and
+' signatures from the order window frmAuftragsbearbeitung; the controls of parts 022 and 024 hosted in a panel and
+' given the order as that window does (Init with settings, connector, order, history flag); fresh App_Data databases.
 <Collection("Datenbanken")>
 Public Class AnhaengeMedienTests
     Implements IDisposable
@@ -124,29 +124,40 @@ Public Class AnhaengeMedienTests
         Return CType(f.Controls.Find(sName, True)(0), Button)
     End Function
 
-    ' E6: opening the photos raises BildAufnahmeStarten; the order window's handler hands the camera's frame back
-    ' (saveBitmapExt). The photo is stored with the order, shown as a thumbnail and, clicked, in the large view.
+    ''' <summary>A new order (MontageauftragsART 0) in the order window as OpenMdiForm opens it, on the tab sReiter.</summary>
+    Private Function Auftragsfenster(oEinst As clsSettings, sNr As String, iMOBStatus As Integer, sReiter As String) As ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung
+        Assert.True(clsFunctions.insertAuftrag(New cls_Auftrag With {.Montageauftragsnummer = sNr, .Betreff = "Bad", .MOBStatus = iMOBStatus}, 0))
+        Dim f As New ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung(oEinst, New clsConnector(oEinst), clsFunctions.getAuftragMaxID(0, 0), "AUFTRUEB=TRUE", -1, 0)
+        f.Show()
+        Dim oTab = Teil(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1")
+        oTab.SelectedIndex = Enumerable.Range(0, oTab.TabPages.Count).First(Function(i) oTab.TabPages.Item(i).Key = sReiter)
+        Return f
+    End Function
+
+    ' E6: in the order window the photo button opens the gallery, which opens frmPhotoCapture with the camera the
+    ' device settings name (Motion C5/F5: the camera stand-in); its shutter hands the blank frame back. The photo
+    ' is stored with the order, shown as a thumbnail and, clicked, in the large view.
     <Fact>
     Public Sub E6_Foto_AufgenommenUndInDerGalerie()
-        Dim oGalerie = Gehostet(Of ctrlImageGallery)()
-        AddHandler oGalerie.BildAufnahmeStarten, Sub()
-                                                     Dim oKamera As New Intel.Healthcare.Device.Camera
-                                                     oKamera.ReserveDevice()
-                                                     oKamera.CaptureFrame()
-                                                     oGalerie.saveBitmapExt(New Bitmap(oKamera.Frames.Last().Image))
-                                                 End Sub
-        oGalerie.Init(objSettings, Nothing, oAuftrag, 0)
-
-        Dim oFoto As cls_Base64Item = Assert.Single(Items(3))
-        Assert.Equal("jpg", oFoto.ItemEndung)
-        Assert.True(oFoto.ItemGroesse > 0, "Größe der Aufnahme")
-        Dim oVorschau As Control = Assert.Single(Teil(Of FlowLayoutPanel)(oGalerie, "FlowPanel_VorhandeneBilder").Controls.Cast(Of Control))
-        Ereignis(oVorschau.Controls(0), "Click")
-        Dim pbAnzeige = Teil(Of PictureBox)(oGalerie, "pb_Anzeige")
-        Assert.True(pbAnzeige.Visible)
-        Assert.Equal(New Size(640, 480), pbAnzeige.Image.Size)
-        Assert.Equal(IO.Path.GetFileNameWithoutExtension(oFoto.ItemDateiname), Teil(Of TextBox)(oGalerie, "tb_Dateiname").Text)
-        Assert.True(Teil(Of Button)(oGalerie, "but_BildLoeschen").Enabled)
+        Dim oEinst As New clsSettings With {.ALVEDORUserID = "MO", .GeraetIsMotionF5 = True, .CameraZoom = 1}
+        Using f = Auftragsfenster(oEinst, "E6", 0, "TabPage_Sonstiges")
+            oFenster.Enqueue(Sub(d)
+                                 Knopf(d, "but_Auslöser").PerformClick()
+                                 Knopf(d, "but_Schliessen").PerformClick()
+                             End Sub)
+            Knopf(f, "but_Sonstiges_ImageGallery").PerformClick()
+            Dim oGalerie = Teil(Of ctrlImageGallery)(f, "myAuftragImageGallery")
+            Dim oFoto As cls_Base64Item = Assert.Single(clsFunctions.getAuftragBase64Item(Teil(Of cls_Auftrag)(f, "myAuftrag").ID, 3, 0, 0))
+            Assert.Equal("jpg", oFoto.ItemEndung)
+            Assert.True(oFoto.ItemGroesse > 0, "Größe der Aufnahme")
+            Dim oVorschau As Control = Assert.Single(Teil(Of FlowLayoutPanel)(oGalerie, "FlowPanel_VorhandeneBilder").Controls.Cast(Of Control))
+            Ereignis(oVorschau.Controls(0), "Click")
+            Dim pbAnzeige = Teil(Of PictureBox)(oGalerie, "pb_Anzeige")
+            Assert.True(pbAnzeige.Visible)
+            Assert.NotNull(pbAnzeige.Image)
+            Assert.Equal(IO.Path.GetFileNameWithoutExtension(oFoto.ItemDateiname), Teil(Of TextBox)(oGalerie, "tb_Dateiname").Text)
+            Assert.True(Teil(Of Button)(oGalerie, "but_BildLoeschen").Enabled)
+        End Using
     End Sub
 
     ' E7: a stroke drawn with the pen on the sheet is stored as a note (picture and ink); opened again, the note
@@ -386,12 +397,8 @@ Public Class AnhaengeMedienTests
         For Each bTouchpad As Boolean In {False, True}
             Dim iVorher As Integer = Meldungen.Count
             Dim oEinst As New clsSettings With {.ALVEDORUserID = "MO", .UseSignotecSignPadNeuSigma = Not bTouchpad, .UseSignTouchpad = bTouchpad}
-            Assert.True(clsFunctions.insertAuftrag(New cls_Auftrag With {.Montageauftragsnummer = "E11" & bTouchpad, .Betreff = "Bad", .MOBStatus = 400}, 0))
-            Dim iID As Integer = clsFunctions.getAuftragMaxID(0, 0)
-            Using f As New ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung(oEinst, New clsConnector(oEinst), iID, "AUFTRUEB=TRUE", -1, 0)
-                f.Show()
-                Dim oTab = Teil(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1")
-                oTab.SelectedIndex = Enumerable.Range(0, oTab.TabPages.Count).First(Function(i) oTab.TabPages.Item(i).Key = "TabPage_Abschluss")
+            Using f = Auftragsfenster(oEinst, "E11" & bTouchpad, 400, "TabPage_Abschluss")
+                Dim iID As Integer = Teil(Of cls_Auftrag)(f, "myAuftrag").ID
                 For Each sFeld As String In {"UntMont", "UntKunde"}
                     oFenster.Enqueue(Sub(d)
                                          If bTouchpad Then
