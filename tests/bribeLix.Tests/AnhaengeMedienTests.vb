@@ -124,10 +124,10 @@ Public Class AnhaengeMedienTests
         Return CType(f.Controls.Find(sName, True)(0), Button)
     End Function
 
-    ''' <summary>A new order (MontageauftragsART 0) in the order window as OpenMdiForm opens it, on the tab sReiter.</summary>
-    Private Function Auftragsfenster(oEinst As clsSettings, sNr As String, iMOBStatus As Integer, sReiter As String) As ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung
-        Assert.True(clsFunctions.insertAuftrag(New cls_Auftrag With {.Montageauftragsnummer = sNr, .Betreff = "Bad", .MOBStatus = iMOBStatus}, 0))
-        Dim f As New ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung(oEinst, New clsConnector(oEinst), clsFunctions.getAuftragMaxID(0, 0), "AUFTRUEB=TRUE", -1, 0)
+    ''' <summary>The new order (MontageauftragsART 0) in the order window as OpenMdiForm opens it, on the tab sReiter.</summary>
+    Private Function Auftragsfenster(oEinst As clsSettings, oNeu As cls_Auftrag, sReiter As String, Optional oCon As clsConnector = Nothing) As ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung
+        Assert.True(clsFunctions.insertAuftrag(oNeu, 0))
+        Dim f As New ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung(oEinst, If(oCon, New clsConnector(oEinst)), clsFunctions.getAuftragMaxID(0, 0), "AUFTRUEB=TRUE", -1, 0)
         f.Show()
         Dim oTab = Teil(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1")
         oTab.SelectedIndex = Enumerable.Range(0, oTab.TabPages.Count).First(Function(i) oTab.TabPages.Item(i).Key = sReiter)
@@ -140,7 +140,7 @@ Public Class AnhaengeMedienTests
     <Fact>
     Public Sub E6_Foto_AufgenommenUndInDerGalerie()
         Dim oEinst As New clsSettings With {.ALVEDORUserID = "MO", .GeraetIsMotionF5 = True, .CameraZoom = 1}
-        Using f = Auftragsfenster(oEinst, "E6", 0, "TabPage_Sonstiges")
+        Using f = Auftragsfenster(oEinst, New cls_Auftrag With {.Montageauftragsnummer = "E6"}, "TabPage_Sonstiges")
             oFenster.Enqueue(Sub(d)
                                  Knopf(d, "but_Auslöser").PerformClick()
                                  Knopf(d, "but_Schliessen").PerformClick()
@@ -389,6 +389,35 @@ Public Class AnhaengeMedienTests
         Assert.Equal("%PDF-neu", Inhalt(Items(5).Single(Function(i) i.ItemDateiname = "anders.pdf")))
     End Sub
 
+    ' E9: for an order of a project the order's context panel names the project, its extra infos and addresses; the
+    ' order's pinboard is the project's board on the server (seed: one entry), and a message sent there is added.
+    <Fact>
+    Public Sub E9_Vorgangsinfo_und_Pinnwand()
+        Using oServer As New ServerFixture()
+            Dim oEinst As clsSettings = oServer.Einstellungen("monteur1", "geheim1")
+            oEinst.ALVEDORUserID = "MO" : oEinst.BuBoDefinition = 1
+            Assert.True(clsFunctions.insertProjekt(New cls_Projekt With {.ProjNr = "P-2025-001", .ProjAdr = "K10002", .RechAdr = "K10003", .Info1 = "EG", .Info2 = "Heizung", .Info3 = "Bad"}))
+            Using f = Auftragsfenster(oEinst, New cls_Auftrag With {.Montageauftragsnummer = "E9", .VorgangsArt = 1, .VorgangsNr = "P-2025-001", .AdrNrGes = "K10002"},
+                                      "TabPage_Sonstiges", oServer.Connector("monteur1", "geheim1"))
+                Knopf(f, "but_Sonstiges_Vorgangsinfo").PerformClick()
+                Dim oInfo As Control = Teil(Of Control)(f, "myAuftragVorgangsbrowser")
+                Assert.Equal({"Projekt", "P-2025-001", "EG / Heizung / Bad", "Projekt/Lieferadresse: K10002", "Rechnungsadresse: K10003"},
+                             {"lbl_Vorgangsart", "lbl_VorgangsNr", "lbl_Zusatzinfos", "llbl_ProjektAdr", "llbl_RechnungsAdr"}.Select(Function(n) Teil(Of Control)(oInfo, n).Text))
+
+                Knopf(f, "but_Sonstiges_Pinnwand").PerformClick()
+                Dim oPin As Control = Teil(Of Control)(f, "myAuftragPinnwand")
+                Assert.Equal("Pinnwand Projekt P-2025-001 - Baustelle EFH Schmidt", Teil(Of Label)(oPin, "lbl_Kopf").Text)
+                Dim lv = Teil(Of ListView)(oPin, "lv_Einträge")
+                Assert.Single(lv.Items)
+                Teil(Of TextBox)(oPin, "tb_Nachricht").Text = "Material liegt bereit"
+                Teil(Of Button)(oPin, "but_Senden").PerformClick()
+                Assert.Equal(2, lv.Items.Count)
+                Assert.Equal("Material liegt bereit", lv.Items(0).SubItems(2).Text)
+                Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+            End Using
+        End Using
+    End Sub
+
     ' E11: the device settings choose the pad; the order window's signature buttons open its window (signotec
     ' pad, touchpad), technician and customer sign there, the signatures are stored as the order's Base64 items,
     ' shown in the order window and deleted by its delete buttons.
@@ -397,7 +426,7 @@ Public Class AnhaengeMedienTests
         For Each bTouchpad As Boolean In {False, True}
             Dim iVorher As Integer = Meldungen.Count
             Dim oEinst As New clsSettings With {.ALVEDORUserID = "MO", .UseSignotecSignPadNeuSigma = Not bTouchpad, .UseSignTouchpad = bTouchpad}
-            Using f = Auftragsfenster(oEinst, "E11" & bTouchpad, 400, "TabPage_Abschluss")
+            Using f = Auftragsfenster(oEinst, New cls_Auftrag With {.Montageauftragsnummer = "E11" & bTouchpad, .MOBStatus = 400}, "TabPage_Abschluss")
                 Dim iID As Integer = Teil(Of cls_Auftrag)(f, "myAuftrag").ID
                 For Each sFeld As String In {"UntMont", "UntKunde"}
                     oFenster.Enqueue(Sub(d)
