@@ -438,7 +438,7 @@ Public Class AnhaengeMedienTests
                                      End Sub)
                     Teil(Of Button)(f, "but_" & sFeld & "_Activate").PerformClick()
                 Next
-                Dim oMonteur As cls_Base64Item = Assert.Single(clsFunctions.getAuftragBase64Item(iID, 2, 0, 0))
+                Assert.Single(clsFunctions.getAuftragBase64Item(iID, 2, 0, 0))
                 Dim oKunde As cls_Base64Item = Assert.Single(clsFunctions.getAuftragBase64Item(iID, 1, 0, 0))
                 Assert.Equal(If(bTouchpad, "Unterschrift_Kunde.gif", "Unterschrift_Kunde.jpg"), oKunde.ItemDateiname)
                 Assert.NotNull(Teil(Of PictureBox)(f, "pbUnterschriftMonteur").Image)
