@@ -5,9 +5,9 @@ Imports ALVEDOR.MOB.bnMOBImageGallery
 Imports ALVEDOR.MOB.bnMOBNotepad
 Imports Janus.Windows.UI.CommandBars
 
-' An order's photos, handwritten notes and attachments (issue 9, jobs E6-E8): the controls of parts 022, 024 and
-' 025 hosted in a panel and given the order as frmAuftragsbearbeitung does (Init with settings, connector, order,
-' history flag), on fresh App_Data databases.
+' An order's photos, handwritten notes, attachments and signatures (issue 9, jobs E6-E8, E11): photos and
+' signatures from the order window frmAuftragsbearbeitung; the controls of parts 022 and 024 hosted in a panel and
+' given the order as that window does (Init with settings, connector, order, history flag); fresh App_Data databases.
 <Collection("Datenbanken")>
 Public Class AnhaengeMedienTests
     Implements IDisposable
@@ -124,29 +124,40 @@ Public Class AnhaengeMedienTests
         Return CType(f.Controls.Find(sName, True)(0), Button)
     End Function
 
-    ' E6: opening the photos raises BildAufnahmeStarten; the order window's handler hands the camera's frame back
-    ' (saveBitmapExt). The photo is stored with the order, shown as a thumbnail and, clicked, in the large view.
+    ''' <summary>The new order (MontageauftragsART 0) in the order window as OpenMdiForm opens it, on the tab sReiter.</summary>
+    Private Function Auftragsfenster(oEinst As clsSettings, oNeu As cls_Auftrag, sReiter As String, Optional oCon As clsConnector = Nothing) As ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung
+        Assert.True(clsFunctions.insertAuftrag(oNeu, 0))
+        Dim f As New ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung(oEinst, If(oCon, New clsConnector(oEinst)), clsFunctions.getAuftragMaxID(0, 0), "AUFTRUEB=TRUE", -1, 0)
+        f.Show()
+        Dim oTab = Teil(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1")
+        oTab.SelectedIndex = Enumerable.Range(0, oTab.TabPages.Count).First(Function(i) oTab.TabPages.Item(i).Key = sReiter)
+        Return f
+    End Function
+
+    ' E6: in the order window the photo button opens the gallery, which opens frmPhotoCapture with the camera the
+    ' device settings name (Motion C5/F5: the camera stand-in); its shutter hands the blank frame back. The photo
+    ' is stored with the order, shown as a thumbnail and, clicked, in the large view.
     <Fact>
     Public Sub E6_Foto_AufgenommenUndInDerGalerie()
-        Dim oGalerie = Gehostet(Of ctrlImageGallery)()
-        AddHandler oGalerie.BildAufnahmeStarten, Sub()
-                                                     Dim oKamera As New Intel.Healthcare.Device.Camera
-                                                     oKamera.ReserveDevice()
-                                                     oKamera.CaptureFrame()
-                                                     oGalerie.saveBitmapExt(New Bitmap(oKamera.Frames.Last().Image))
-                                                 End Sub
-        oGalerie.Init(objSettings, Nothing, oAuftrag, 0)
-
-        Dim oFoto As cls_Base64Item = Assert.Single(Items(3))
-        Assert.Equal("jpg", oFoto.ItemEndung)
-        Assert.True(oFoto.ItemGroesse > 0, "Größe der Aufnahme")
-        Dim oVorschau As Control = Assert.Single(Teil(Of FlowLayoutPanel)(oGalerie, "FlowPanel_VorhandeneBilder").Controls.Cast(Of Control))
-        Ereignis(oVorschau.Controls(0), "Click")
-        Dim pbAnzeige = Teil(Of PictureBox)(oGalerie, "pb_Anzeige")
-        Assert.True(pbAnzeige.Visible)
-        Assert.Equal(New Size(640, 480), pbAnzeige.Image.Size)
-        Assert.Equal(IO.Path.GetFileNameWithoutExtension(oFoto.ItemDateiname), Teil(Of TextBox)(oGalerie, "tb_Dateiname").Text)
-        Assert.True(Teil(Of Button)(oGalerie, "but_BildLoeschen").Enabled)
+        Dim oEinst As New clsSettings With {.ALVEDORUserID = "MO", .GeraetIsMotionF5 = True, .CameraZoom = 1}
+        Using f = Auftragsfenster(oEinst, New cls_Auftrag With {.Montageauftragsnummer = "E6"}, "TabPage_Sonstiges")
+            oFenster.Enqueue(Sub(d)
+                                 Knopf(d, "but_Auslöser").PerformClick()
+                                 Knopf(d, "but_Schliessen").PerformClick()
+                             End Sub)
+            Knopf(f, "but_Sonstiges_ImageGallery").PerformClick()
+            Dim oGalerie = Teil(Of ctrlImageGallery)(f, "myAuftragImageGallery")
+            Dim oFoto As cls_Base64Item = Assert.Single(clsFunctions.getAuftragBase64Item(Teil(Of cls_Auftrag)(f, "myAuftrag").ID, 3, 0, 0))
+            Assert.Equal("jpg", oFoto.ItemEndung)
+            Assert.True(oFoto.ItemGroesse > 0, "Größe der Aufnahme")
+            Dim oVorschau As Control = Assert.Single(Teil(Of FlowLayoutPanel)(oGalerie, "FlowPanel_VorhandeneBilder").Controls.Cast(Of Control))
+            Ereignis(oVorschau.Controls(0), "Click")
+            Dim pbAnzeige = Teil(Of PictureBox)(oGalerie, "pb_Anzeige")
+            Assert.True(pbAnzeige.Visible)
+            Assert.NotNull(pbAnzeige.Image)
+            Assert.Equal(IO.Path.GetFileNameWithoutExtension(oFoto.ItemDateiname), Teil(Of TextBox)(oGalerie, "tb_Dateiname").Text)
+            Assert.True(Teil(Of Button)(oGalerie, "but_BildLoeschen").Enabled)
+        End Using
     End Sub
 
     ' E7: a stroke drawn with the pen on the sheet is stored as a note (picture and ink); opened again, the note
@@ -376,6 +387,71 @@ Public Class AnhaengeMedienTests
         Assert.Equal(1, Items(5).Single(Function(i) i.ItemDateiname = "gleich.pdf").UebertragungsArt)
         Assert.Equal(0, Items(5).Single(Function(i) i.ItemDateiname = "anders.pdf").UebertragungsArt)
         Assert.Equal("%PDF-neu", Inhalt(Items(5).Single(Function(i) i.ItemDateiname = "anders.pdf")))
+    End Sub
+
+    ' E9: for an order of a project the order's context panel names the project, its extra infos and addresses; the
+    ' order's pinboard is the project's board on the server (seed: one entry), and a message sent there is added.
+    <Fact>
+    Public Sub E9_Vorgangsinfo_und_Pinnwand()
+        Using oServer As New ServerFixture()
+            Dim oEinst As clsSettings = oServer.Einstellungen("monteur1", "geheim1")
+            oEinst.ALVEDORUserID = "MO" : oEinst.BuBoDefinition = 1
+            Assert.True(clsFunctions.insertProjekt(New cls_Projekt With {.ProjNr = "P-2025-001", .ProjAdr = "K10002", .RechAdr = "K10003", .Info1 = "EG", .Info2 = "Heizung", .Info3 = "Bad"}))
+            Using f = Auftragsfenster(oEinst, New cls_Auftrag With {.Montageauftragsnummer = "E9", .VorgangsArt = 1, .VorgangsNr = "P-2025-001", .AdrNrGes = "K10002"},
+                                      "TabPage_Sonstiges", oServer.Connector("monteur1", "geheim1"))
+                Knopf(f, "but_Sonstiges_Vorgangsinfo").PerformClick()
+                Dim oInfo As Control = Teil(Of Control)(f, "myAuftragVorgangsbrowser")
+                Assert.Equal({"Projekt", "P-2025-001", "EG / Heizung / Bad", "Projekt/Lieferadresse: K10002", "Rechnungsadresse: K10003"},
+                             {"lbl_Vorgangsart", "lbl_VorgangsNr", "lbl_Zusatzinfos", "llbl_ProjektAdr", "llbl_RechnungsAdr"}.Select(Function(n) Teil(Of Control)(oInfo, n).Text))
+
+                Knopf(f, "but_Sonstiges_Pinnwand").PerformClick()
+                Dim oPin As Control = Teil(Of Control)(f, "myAuftragPinnwand")
+                Assert.Equal("Pinnwand Projekt P-2025-001 - Baustelle EFH Schmidt", Teil(Of Label)(oPin, "lbl_Kopf").Text)
+                Dim lv = Teil(Of ListView)(oPin, "lv_Einträge")
+                Assert.Single(lv.Items)
+                Teil(Of TextBox)(oPin, "tb_Nachricht").Text = "Material liegt bereit"
+                Teil(Of Button)(oPin, "but_Senden").PerformClick()
+                Assert.Equal(2, lv.Items.Count)
+                Assert.Equal("Material liegt bereit", lv.Items(0).SubItems(2).Text)
+                Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+            End Using
+        End Using
+    End Sub
+
+    ' E11: the device settings choose the pad; the order window's signature buttons open its window (signotec
+    ' pad, touchpad), technician and customer sign there, the signatures are stored as the order's Base64 items,
+    ' shown in the order window and deleted by its delete buttons.
+    <Fact>
+    Public Sub E11_Unterschriften_SignPadUndTouchpad()
+        For Each bTouchpad As Boolean In {False, True}
+            Dim iVorher As Integer = Meldungen.Count
+            Dim oEinst As New clsSettings With {.ALVEDORUserID = "MO", .UseSignotecSignPadNeuSigma = Not bTouchpad, .UseSignTouchpad = bTouchpad}
+            Using f = Auftragsfenster(oEinst, New cls_Auftrag With {.Montageauftragsnummer = "E11" & bTouchpad, .MOBStatus = 400}, "TabPage_Abschluss")
+                Dim iID As Integer = Teil(Of cls_Auftrag)(f, "myAuftrag").ID
+                For Each sFeld As String In {"UntMont", "UntKunde"}
+                    oFenster.Enqueue(Sub(d)
+                                         If bTouchpad Then
+                                             Dim gb = Teil(Of Control)(d, "gb_Unterschrift")
+                                             Ereignis(gb, "MouseDown", 10, 10) : Ereignis(gb, "MouseMove", 80, 40) : Ereignis(gb, "MouseUp", 80, 40)
+                                         End If
+                                         Knopf(d, "but_Unt_Activate").PerformClick()
+                                     End Sub)
+                    Teil(Of Button)(f, "but_" & sFeld & "_Activate").PerformClick()
+                Next
+                Assert.Single(clsFunctions.getAuftragBase64Item(iID, 2, 0, 0))
+                Dim oKunde As cls_Base64Item = Assert.Single(clsFunctions.getAuftragBase64Item(iID, 1, 0, 0))
+                Assert.Equal(If(bTouchpad, "Unterschrift_Kunde.gif", "Unterschrift_Kunde.jpg"), oKunde.ItemDateiname)
+                Assert.NotNull(Teil(Of PictureBox)(f, "pbUnterschriftMonteur").Image)
+                Assert.NotNull(Teil(Of PictureBox)(f, "pbUnterschriftKunde").Image)
+                JaAntworten = 2
+                Teil(Of Button)(f, "but_UntMont_delete").PerformClick()
+                Teil(Of Button)(f, "but_UntKunde_delete").PerformClick()
+                Assert.Empty(clsFunctions.getAuftragBase64Item(iID, -1, 0, 0).Where(Function(i) i.Art = 1 OrElse i.Art = 2))
+                Assert.Null(Teil(Of PictureBox)(f, "pbUnterschriftKunde").Image)
+                ' the pad window asks nothing more once the signature is stored
+                Assert.Equal({"Wollen Sie die Monteur-Unterschrift wirklich löschen ?", "Wollen Sie die Kunden-Unterschrift wirklich löschen ?"}, Meldungen.Skip(iVorher))
+            End Using
+        Next
     End Sub
 
 End Class
