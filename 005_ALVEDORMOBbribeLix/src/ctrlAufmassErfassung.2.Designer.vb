@@ -32,6 +32,7 @@ Partial Class ctrlAufmassErfassung
     Friend WithEvents but_PositionMehrfachauswahl As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
     Friend WithEvents but_PositionAuswahlLeeren As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
     Friend WithEvents but_ZeileBearbeiten As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
+    Friend WithEvents but_ZeileDuplizieren As ALVEDOR.MOB.bnMOBButtons.bnMOBButton
     Friend WithEvents tb_PositionsSuche As System.Windows.Forms.TextBox
     Friend WithEvents lbl_Suche As System.Windows.Forms.Label
     Friend WithEvents lbl_Anzeigeoptionen As System.Windows.Forms.Label

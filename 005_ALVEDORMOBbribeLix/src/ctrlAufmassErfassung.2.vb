@@ -190,6 +190,7 @@ Partial Friend Class ctrlAufmassErfassung
             Me.but_ZeileFoto.Enabled = False
             Me.but_ZeileLöschen.Visible = False
             Me.but_ZeileLöschen.Enabled = False
+            Me.but_ZeileDuplizieren.Visible = False
             Me.but_Eingabehilfe.Visible = False
             Me.but_Eingabehilfe.Enabled = False
             Me.Grid_Zeilen.Enabled = False
@@ -203,6 +204,7 @@ Partial Friend Class ctrlAufmassErfassung
             Me.but_ZeileFoto.Enabled = True
             Me.but_ZeileLöschen.Visible = True
             Me.but_ZeileLöschen.Enabled = True
+            Me.but_ZeileDuplizieren.Visible = True
             Me.but_Eingabehilfe.Visible = True
             Me.but_Eingabehilfe.Enabled = True
             Me.Grid_Zeilen.Enabled = True

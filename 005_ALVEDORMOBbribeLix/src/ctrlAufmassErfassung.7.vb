@@ -324,6 +324,37 @@ Partial Class ctrlAufmassErfassung
     End Sub
 
     ''' <summary>
+    ''' Copies the selected lines of the active tab into this measurement with the explanation chosen
+    ''' in the options dialog. Rows of other measurements and sums (ID -1) are left out.
+    ''' </summary>
+    Private Sub but_ZeileDuplizieren_Click(sender As Object, e As EventArgs) Handles but_ZeileDuplizieren.Click
+        Dim grid As C1.Win.C1FlexGrid.C1FlexGrid = If(TabControl_ZeilenGrids.SelectedIndex = 1, Grid_ZeilenErl, Grid_Zeilen)
+        Dim lZeilenIDs As New List(Of Integer)
+        For Each iRow As C1.Win.C1FlexGrid.Row In grid.Rows.Selected
+            If grid.GetData(iRow.Index, "ID") IsNot Nothing AndAlso CInt(grid.GetData(iRow.Index, "ID")) >= 0 Then lZeilenIDs.Add(CInt(grid.GetData(iRow.Index, "ID")))
+        Next
+        If lZeilenIDs.Count = 0 Then Exit Sub
+        Using frm As New frmAufmassZeilenDuplizierOptionen(oAufmass, Me.lErläuterungen, lZeilenIDs.Count)
+            frm.ShowDialog()
+            ' A new explanation was added to this list and saved by the dialog.
+            If frm.bNeueErläuterungHinzugefügt Then InitialisiereAnzeige_Erläuterungen()
+            If frm.bAuswahlUndUebernahme Then
+                For Each iZeileId As Integer In lZeilenIDs
+                    Dim oAufmasszeile As cls_ProjektAufmass = clsFunctions.getAuftragAufmassZeileByID(iZeileId, 4, iHistory)
+                    oAufmasszeile.ZeileInt = clsFunctions.getAuftragAufmassMAXZeilenNr(oAufmass.ID, CInt(oAufmass.PlanStunden), oAufmasszeile.Blatt, oAufmasszeile.ZwBlatt, 4, iHistory) + 1
+                    oAufmasszeile.Zeile = oAufmasszeile.ZeileInt.ToString
+                    oAufmasszeile.AufmassKey = clsFunctions.getAuftragAufmassKey(oAufmass.VorgangsNr, CInt(oAufmass.PlanStunden), oAufmasszeile.Blatt, oAufmasszeile.ZwBlatt, oAufmasszeile.ZeileInt)
+                    oAufmasszeile.Erlaeuterung = frm.sAuswahlErläuterung
+                    oAufmasszeile.ErstDatum = Date.Now
+                    oAufmasszeile.BearbeiterErst = objSettings.ALVEDORUserID
+                    clsFunctions.insertAuftragAufmass(oAufmass.ID, oAufmasszeile, 4, iHistory)
+                Next
+                AktualisiereAnzeige_Aufmasszeilen(Nothing)
+            End If
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Turns decimal dots into commas while keeping the "./." negation marker, so "./. 2.5*3"
     ''' becomes "./. 2,5*3". A literal "@/@" in the input would also come back as "./.".
     ''' </summary>

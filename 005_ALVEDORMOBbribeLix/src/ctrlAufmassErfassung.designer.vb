@@ -43,6 +43,7 @@ Partial Class ctrlAufmassErfassung
         Me.but_Formel = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
         Me.but_Eingabehilfe = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
         Me.but_ZeileLöschen = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
+        Me.but_ZeileDuplizieren = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
         Me.gb_Erfassung = New System.Windows.Forms.GroupBox()
         Me.but_ÜbernahmeAngebotsmengen = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
         Me.but_Übernahme = New ALVEDOR.MOB.bnMOBButtons.bnMOBButton()
@@ -377,6 +378,7 @@ Partial Class ctrlAufmassErfassung
         Me.split_Innen.Panel2.Controls.Add(Me.but_Formel)
         Me.split_Innen.Panel2.Controls.Add(Me.but_Eingabehilfe)
         Me.split_Innen.Panel2.Controls.Add(Me.but_ZeileLöschen)
+        Me.split_Innen.Panel2.Controls.Add(Me.but_ZeileDuplizieren)
         Me.split_Innen.Panel2.Controls.Add(Me.gb_Erfassung)
         Me.split_Innen.Panel2.Controls.Add(Me.lbl_Anzeige)
         Me.split_Innen.Size = New System.Drawing.Size(566, 673)
@@ -610,6 +612,19 @@ Partial Class ctrlAufmassErfassung
         Me.but_ZeileLöschen.TabIndex = 14
         Me.but_ZeileLöschen.ToolTipText = "Löscht die markierte Aufmasszeile"
         Me.but_ZeileLöschen.VisualStyle = Janus.Windows.UI.VisualStyle.Office2007
+        '
+        'but_ZeileDuplizieren
+        '
+        Me.but_ZeileDuplizieren.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.but_ZeileDuplizieren.Image = My.Resources.Resources.element_add
+        Me.but_ZeileDuplizieren.ImageHorizontalAlignment = Janus.Windows.EditControls.ImageHorizontalAlignment.Near
+        Me.but_ZeileDuplizieren.ImageSize = New System.Drawing.Size(24, 24)
+        Me.but_ZeileDuplizieren.Location = New System.Drawing.Point(521, 295)
+        Me.but_ZeileDuplizieren.Name = "but_ZeileDuplizieren"
+        Me.but_ZeileDuplizieren.Size = New System.Drawing.Size(35, 30)
+        Me.but_ZeileDuplizieren.TabIndex = 18
+        Me.but_ZeileDuplizieren.ToolTipText = "Dupliziert die markierten Aufmasszeilen"
+        Me.but_ZeileDuplizieren.VisualStyle = Janus.Windows.UI.VisualStyle.Office2007
         '
         'gb_Erfassung
         '

@@ -439,4 +439,35 @@ Public Class AufmassProjektTests
         Assert.Contains("Flur EG", clsFunctions.getGrdFeld("AE-" & PNR).GrdInhalt)
     End Sub
 
+    ' A5: a line marked in the capture is duplicated through the options dialog into the same
+    ' measurement; the copy gets the explanation given there, which the capture then offers.
+    <Fact>
+    Public Sub A5_Zeilen_duplizieren_mit_Erlaeuterung()
+        Assert.True(ProjektHolen())
+        Dim oAufmass As cls_Auftrag = NeuesAufmass()
+        Dim oHost As Form = Nothing
+        Dim c As Object = Erfassung(oAufmass, oHost)
+        Erfasse(c, POS_ROHR, "2*3", 2D)
+        Dim z = Assert.Single(Zeilen(oAufmass))
+        Dim gz = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Zeilen")
+        gz.Select(gz.FindRow(z.ID.ToString, 0, gz.Cols("ID").Index, True, True, False), 1)
+        Dim sAnzeige As String = ""
+        BeiFenster(Of frmAufmassZeilenDuplizierOptionen)(Sub(d)
+                                                              sAnzeige = Feld(Of Label)(d, "lbl_AktionAnzahl").Text
+                                                              Feld(Of RadioButton)(d, "rb_AktionErläuterung_neu").Checked = True
+                                                              Feld(Of TextBox)(d, "tb_Erläuterung").Text = "Flur EG"
+                                                              Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                                          End Sub)
+        Rufe(c, "but_ZeileDuplizieren_Click", Nothing, EventArgs.Empty)
+        Dim ge = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Erlaeuterungen")
+        Assert.Contains("Flur EG", Enumerable.Range(0, ge.Cols.Count).Select(Function(s) CStr(ge.GetData(0, s))))
+        oHost.Close()
+        Assert.StartsWith("Es werden 1 ", sAnzeige)
+        Dim l = Zeilen(oAufmass).OrderBy(Function(x) x.ZeileInt).ToList()
+        Assert.Equal(2, l.Count)
+        Assert.Equal({"", "Flur EG"}, l.Select(Function(x) x.Erlaeuterung).ToArray())
+        Assert.All(l, Sub(x) Assert.Equal(12.0, x.Ergebnis))
+        Assert.Equal(z.ZeileInt + 1, l(1).ZeileInt)
+    End Sub
+
 End Class
