@@ -166,6 +166,43 @@ Public Class AuftragsbearbeitungTests
         Assert.Contains("frmPosTextbearbeitung", lDialoge)
     End Sub
 
+    ' E2: a flat-rate article and a position of another order become positions of the order.
+    <Fact>
+    Public Sub Positionen_PauschalartikelUndAusAnderemAuftrag()
+        objSettings.PSCPauschalartikelliste.lPauschalartikel.Add(New clsMOBPauschalartikel With {.iArt = 0, .sBezeichnung = "Anfahrt",
+            .sManArtikelKurztext1 = "Anfahrtspauschale", .sManArtikelEinheit = "Stk"})
+        Dim iQuelle = NeuerAuftrag("MA-E2Q")
+        Assert.True(clsFunctions.insertAuftragPosition(New cls_Position(cls_Position.enPosArt.Material) With {.PosProj = "MA-E2Q", .PosNr = "001",
+            .PosKey = clsFunctions.getPosKey("MA-E2Q", "001"), .PosSaKZ = "P", .PosSaSZ = "N", .PosMenge = 4, .PosText1 = "Kupferrohr 15 mm"}, 0, 0))
+        Dim f = Oeffnen(NeuerAuftrag("MA-E2P"))
+        Reiter(f, "TabPage_Materialverbrauch")
+
+        DialogAktion = Sub(d)
+                           Dim ga As C1FlexGrid = Feld(Of C1FlexGrid)(d, "Grid_Artikel")
+                           ga.SetData(1, "OK", True)
+                           ga.SetData(1, "Menge", 2)
+                           Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Pauschal")
+        Pumpe(300)
+        ' the other order is chosen on the order tab, its position taken over on the positions tab
+        DialogAktion = Sub(d)
+                           Feld(Of TabControl)(d, "TabControl1").SelectedIndex = 1
+                           Dim gl As C1FlexGrid = Feld(Of C1FlexGrid)(d, "Grid_LokalAufträge")
+                           gl.Select(Enumerable.Range(1, gl.Rows.Count - 1).First(Function(r) CInt(gl.GetData(r, "ID")) = iQuelle), 1)
+                           Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                           Feld(Of C1FlexGrid)(d, "Grid_Material").Rows(1).Selected = True
+                           Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Kopie")
+        Pumpe(300)
+
+        Dim lPos As List(Of cls_Position) = clsFunctions.getAuftragPositionen("MA-E2P", 0, 0).oPositionen
+        Assert.Equal({"Anfahrtspauschale|2", "Kupferrohr 15 mm|4"}, lPos.Select(Function(p) p.PosText1 & "|" & p.PosMenge.ToString("0.##")))
+        Assert.Equal({"frmPauschalartikelInPosition", "frmAuftragsPositionsauswahl"}, lDialoge)
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+    End Sub
+
     ' E3: goods withdrawn from the project's site store become a position through frmBstLagerInPosition.
     <Fact>
     Public Sub Lagerware_AusBaustellenlagerWirdPosition()
