@@ -11,19 +11,24 @@ Imports Janus.Windows.UI.CommandBars
 ' opens modally are answered by a timer on the window's thread.
 <Collection("Datenbanken")>
 Public Class AuftragsbearbeitungTests
-    Implements IDisposable
+    Implements IDisposable, IClassFixture(Of ServerFixture)
 
     Private Const BF As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Private ReadOnly sPfad As String = NeueDatenbanken()
-    Private ReadOnly objSettings As New clsSettings With {.ALVEDORUserID = "MM", .ALVEDORMonteurPersonalNr = 101, .ALVEDORMonteurName = "Mustermann, Max"}
-    Private ReadOnly objConnector As New clsConnector(objSettings)
+    Private ReadOnly objSettings As clsSettings
+    Private ReadOnly objConnector As clsConnector
     Private ReadOnly lFenster As New List(Of Form)
     Private ReadOnly lDialoge As New List(Of String)
     Private WithEvents tmrDialog As New Timer With {.Interval = 20}
     ''' <summary>What to do with the next modal dialog (other than a message box); without one it is closed.</summary>
     Private DialogAktion As Action(Of Form)
 
-    Public Sub New()
+    ' the technician signed in on the server stand-in (seed: catalogues, project P-2025-001), as the main window holds him
+    Public Sub New(oServer As ServerFixture)
+        oServer.NeuerSpeicher()
+        objSettings = oServer.Einstellungen("monteur1", "geheim1")
+        objSettings.ALVEDORUserID = "MM" : objSettings.ALVEDORMonteurPersonalNr = 101 : objSettings.ALVEDORMonteurName = "Mustermann, Max"
+        objConnector = oServer.Connector("monteur1", "geheim1")
         ' the code writes its prints and temp files to %temp%
         Environment.SetEnvironmentVariable("temp", Path.GetTempPath())
         Dim oLA As New cls_Lohnart With {.LohnartID = 1, .Beschriftung = "Normalstunden", .VerarbMerker = 0}
@@ -201,6 +206,56 @@ Public Class AuftragsbearbeitungTests
         Assert.Equal({"Anfahrtspauschale|2", "Kupferrohr 15 mm|4"}, lPos.Select(Function(p) p.PosText1 & "|" & p.PosMenge.ToString("0.##")))
         Assert.Equal({"frmPauschalartikelInPosition", "frmAuftragsPositionsauswahl"}, lDialoge)
         Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+    End Sub
+
+    ' E2: the catalogues are downloaded with their search index; the order's catalogue picker finds an article and hands it over.
+    <Fact>
+    Public Sub Positionen_AusKatalog()
+        clsFunctions.Path2App_Index = sPfad & "App_Index" & Path.DirectorySeparatorChar
+        objSettings.ALVEDORFirmenID = "FIRMA1"
+        Using k As New frmKatalogspflege(objSettings, objConnector)
+            k.Show()
+            Rufe(k, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
+            Dim gk As C1FlexGrid = Feld(Of C1FlexGrid)(k, "Grid_OnlineKataloge")
+            For i As Integer = 1 To gk.Rows.Count - 1
+                gk.SetData(i, "Auswahl", True)
+            Next
+            Rufe(k, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim f = Oeffnen(NeuerAuftrag("MA-E2K"))
+        Reiter(f, "TabPage_Materialverbrauch")
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_AusKatalog")
+        Dim a = Assert.Single(Application.OpenForms.OfType(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl))
+        lFenster.Add(a)
+        Feld(Of TextBox)(a, "tb_Suche").Text = "kupfer"
+        Rufe(a, "but_Suche_Click", Nothing, EventArgs.Empty)
+        Feld(Of DataGridView)(a, "Grid_Artikel").Rows(0).Selected = True
+        Feld(Of NumericUpDown)(a, "num_Menge").Value = 3
+        Rufe(a, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+        Pumpe()
+        Dim oPos As cls_Position = Assert.Single(clsFunctions.getAuftragPositionen("MA-E2K", 0, 0).oPositionen)
+        Assert.Equal(("GHNDCU-15", 3D), (oPos.PosArtNr, oPos.PosMenge))
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+    End Sub
+
+    ' E2: the order's project is fetched from the server and a position of its LV taken over.
+    <Fact>
+    Public Sub Positionen_AusProjektLV()
+        Dim f = Oeffnen(NeuerAuftrag("MA-E2L", sVorgangsNr:="P-2025-001"))
+        Reiter(f, "TabPage_Materialverbrauch")
+        JaAntworten = 1
+        DialogAktion = Sub(d)
+                           Dim gl As C1FlexGrid = Feld(Of C1FlexGrid)(Feld(Of Control)(d, "Ctrl_Leistungsverzeichnis1"), "Grid_Positionen")
+                           Feld(Of ComboBox)(Feld(Of Control)(d, "Ctrl_Leistungsverzeichnis1"), "cb_Titel").SelectedIndex = 1 ' "Alle Positionen"
+                           gl.Select(Enumerable.Range(1, gl.Rows.Count - 1).First(Function(r) Convert.ToString(gl.GetData(r, "PosKey")) = "P-2025-001-01-0020"), 1)
+                           Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_AusLV")
+        Pumpe(300)
+        Dim oPos As cls_Position = Assert.Single(clsFunctions.getAuftragPositionen("MA-E2L", 0, 0).oPositionen)
+        Assert.Equal(("Kupferrohr 15 mm", 24D), (oPos.PosText1, oPos.PosMenge))
+        Assert.Equal({"frmProjektLVPositionsauswahl"}, lDialoge)
+        Assert.Single(Meldungen)
     End Sub
 
     ' E3: goods withdrawn from the project's site store become a position through frmBstLagerInPosition.
