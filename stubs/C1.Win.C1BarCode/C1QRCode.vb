@@ -1,6 +1,6 @@
-' Stand-in for C1QRCode of the ComponentOne assembly C1.Win.C1BarCode. A plain stand-in: it does not
-' encode a QR code; it shows a placeholder image for its Text (the three corner marks of a QR code
-' and the text below them), redrawn whenever Text or SymbolSize changes.
+' Stand-in for C1QRCode of the ComponentOne assembly C1.Win.C1BarCode. It hands the encoding of its Text
+' on to ZXing.Net (QRCodeWriter) and shows the QR code as its image, one module SymbolSize pixels wide,
+' redrawn whenever Text or SymbolSize changes.
 Namespace C1.Win.C1BarCode
     Public Class C1QRCode
         Inherits PictureBox
@@ -40,20 +40,15 @@ Namespace C1.Win.C1BarCode
                 Image = Nothing
             Else
                 Dim m = _symbolSize
-                Dim side = 25 * m
-                Dim bmp As New Bitmap(side + 8 * m, side + 8 * m + 14)
+                Dim qr As ZXing.Common.BitMatrix = New ZXing.QrCode.QRCodeWriter().encode(Text, ZXing.BarcodeFormat.QR_CODE, 0, 0)
+                Dim bmp As New Bitmap(qr.Width * m, qr.Height * m)
                 Using g = Graphics.FromImage(bmp)
                     g.Clear(Color.White)
-                    Dim o = 4 * m
-                    For Each p In {New Point(o, o), New Point(o + side - 7 * m, o), New Point(o, o + side - 7 * m)}
-                        g.FillRectangle(Brushes.Black, p.X, p.Y, 7 * m, 7 * m)
-                        g.FillRectangle(Brushes.White, p.X + m, p.Y + m, 5 * m, 5 * m)
-                        g.FillRectangle(Brushes.Black, p.X + 2 * m, p.Y + 2 * m, 3 * m, 3 * m)
+                    For y As Integer = 0 To qr.Height - 1
+                        For x As Integer = 0 To qr.Width - 1
+                            If qr(x, y) Then g.FillRectangle(Brushes.Black, x * m, y * m, m, m)
+                        Next
                     Next
-                    Using f As New Font(FontFamily.GenericSansSerif, 7.0F)
-                        TextRenderer.DrawText(g, Text, f, New Rectangle(0, side + 8 * m, bmp.Width, 14), Color.Black,
-                                              TextFormatFlags.HorizontalCenter Or TextFormatFlags.EndEllipsis)
-                    End Using
                 End Using
                 Image = bmp
             End If

@@ -137,7 +137,9 @@ Public Class AuftragsbearbeitungTests
             lReiter.Add(oTab.SelectedTab.Key)
         Next
         Assert.Equal({"TabPage_Kopfdaten", "TabPage_Materialverbrauch", "TabPage_Sonstiges", "TabPage_Arbeitszeit", "TabPage_Abschluss"}, lReiter)
-        Assert.StartsWith("MA-E1||Heizung warten", Feld(Of Control)(f, "QRCode_Montageauftragsnummer").Text)
+        Dim oQR As PictureBox = Feld(Of PictureBox)(f, "QRCode_Montageauftragsnummer")
+        Assert.StartsWith("MA-E1||Heizung warten", oQR.Text)
+        Assert.Equal(oQR.Text, New ZXing.BarcodeReader().Decode(CType(oQR.Image, Drawing.Bitmap)).Text)
         Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
     End Sub
 
