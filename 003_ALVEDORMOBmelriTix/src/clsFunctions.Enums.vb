@@ -46,10 +46,10 @@ Partial Public Class clsFunctions
         azt2_pause = 302
     End Enum
 
-    ''' <summary>MontageauftragsART: 0 Montageauftrag, 3 Projekt-Tagesbericht.</summary>
+    ''' <summary>MontageauftragsART: 0 Montageauftrag (also of a project, whose positions carry the stock bookings).</summary>
     Public Enum enAuftragsArt
         Montageauftrag = 0
-        Projekt = 3
+        Projekt = 0
     End Enum
 
     ''' <summary>VorgangsArt eines Auftrags: 0 Regie, 1 Projekt, 2 Wartung.</summary>

@@ -260,9 +260,11 @@ Public Class AuftragsbearbeitungTests
         Assert.Single(Meldungen)
     End Sub
 
-    ' E3: goods withdrawn from the project's site store become a position through frmBstLagerInPosition.
+    ' E3: goods withdrawn from the project's site store become a position through frmBstLagerInPosition;
+    ' a later change of its quantity is booked to a stock source (frmPosLagerMengenänderung, then Gemischt).
     <Fact>
     Public Sub Lagerware_AusBaustellenlagerWirdPosition()
+        objSettings.AllgLagerbuchungAktiv = 1
         File.Copy(sPfad & "PROJEKT_VORLAGE.mdx", sPfad & "P-E3.mdb")
         Assert.True(clsFunctions.insertProjektBstLagerBelegBuchungen("P-E3", New List(Of cls_ProjektBstLagerBelegBuchung) From {
             New cls_ProjektBstLagerBelegBuchung With {.ID = 7, .ProjNr = "P-E3", .BelegNr = "LS-900", .Katalog = "GH", .ArtNr = "CU-15", .Kurztext1 = "Kupferrohr 15 mm",
@@ -284,6 +286,20 @@ Public Class AuftragsbearbeitungTests
         Assert.Equal(12.5D, oPos.PosMenge)
         Assert.Equal("Kupferrohr 15 mm", oPos.PosText1)
         Assert.Contains("frmBstLagerInPosition", lDialoge)
+
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Material")
+        DialogAktion = Sub(d)
+                           Feld(Of RadioButton)(d, "rb_30_KFZ").Checked = True
+                           Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Eingabe(g, 1, "Menge", 15)
+        DialogAktion = Sub(d)
+                           Feld(Of RadioButton)(d, "rb_40_Hauptlager").Checked = True
+                           Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Eingabe(g, 1, "Menge", 16)
+        Assert.Equal({"frmPosLagerMengenänderung", "frmPosLagerMengenänderungGemischt"}, lDialoge.Skip(1))
+        Assert.Equal({"10|12.5", "30|2.5", "40|1"}, clsFunctions.getAuftragPositionLagerinfos(oPos.PosKey, 0, 0).Select(Function(l) l.BuchungsArt & "|" & l.BuchungsMenge.ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
     ' E4: work times are added by the menu, edited in the grid (hours move the end), overlaps are marked,
