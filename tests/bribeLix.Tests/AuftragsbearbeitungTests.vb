@@ -391,6 +391,36 @@ Public Class AuftragsbearbeitungTests
         Assert.Single(clsFunctions.getAuftragBase64Item(iID2, 6, 0, 0))
     End Sub
 
+    ' E13: the print menu prints an extra document and the tabular Aufmass of the order's project from their
+    ' templates and archives both; it opens the e-mail preparation.
+    <Fact>
+    Public Sub Druck_MenueZusatzdokumentAufmassMail()
+        For Each iArt In {102, 110}
+            Assert.True(clsFunctions.insertBase64Item(New cls_Base64Item With {.Art = iArt, .ItemBeschreibung = "Formular " & iArt,
+                .ItemBase64 = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("[Project]")), .ItemDateiname = "F" & iArt & ".lst", .ItemEndung = "lst", .CreateDate = Date.Now}))
+        Next
+        Assert.True(clsFunctions.insertProjekt(New cls_Projekt With {.ProjNr = "P-E13", .ProjBezeichnung = "Neubau", .ProjAdr = "K10002"}))
+        Dim iID = NeuerAuftrag("MA-E13M", sVorgangsNr:="P-E13")
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Abschluss")
+        DialogAktion = Sub(d)
+                           Feld(Of C1FlexGrid)(d, "Grid_Formularauswahl").Select(1, 1)
+                           Feld(Of CheckBox)(d, "cb_DruckPDFAnhangArchivieren").Checked = True
+                           Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Abschluss_Druck", "Abschluss_Druck_Zusatzdokument")
+        DialogAktion = Sub(d)
+                           Feld(Of CheckBox)(d, "cb_DruckPDFAnhangArchivieren").Checked = True
+                           Rufe(d, "but_Drucken_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Abschluss_Druck", "Abschluss_Druck_AufmassTabellarisch")
+        Befehl(f, "Cont_Abschluss_Druck", "Abschluss_Mail")
+        Assert.Equal({"frmDruckZusatzdokument", "frmDruckZusatzdokumenteUeberwachenUndArchivieren", "frmAufmassDruckTabellarisch",
+                      "frmDruckZusatzdokumenteUeberwachenUndArchivieren", "frmMailvorbereitung"}, lDialoge)
+        Assert.Equal(2, clsFunctions.getAuftragBase64Item(iID, 5, 0, 0).Count)
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+    End Sub
+
     ' E14: the long text of a position shows read-only in the text dialog.
     <Fact>
     Public Sub Langtext_WirdImTextfensterGezeigt()
