@@ -11,19 +11,24 @@ Imports Janus.Windows.UI.CommandBars
 ' opens modally are answered by a timer on the window's thread.
 <Collection("Datenbanken")>
 Public Class AuftragsbearbeitungTests
-    Implements IDisposable
+    Implements IDisposable, IClassFixture(Of ServerFixture)
 
     Private Const BF As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Private ReadOnly sPfad As String = NeueDatenbanken()
-    Private ReadOnly objSettings As New clsSettings With {.ALVEDORUserID = "MM", .ALVEDORMonteurPersonalNr = 101, .ALVEDORMonteurName = "Mustermann, Max"}
-    Private ReadOnly objConnector As New clsConnector(objSettings)
+    Private ReadOnly objSettings As clsSettings
+    Private ReadOnly objConnector As clsConnector
     Private ReadOnly lFenster As New List(Of Form)
     Private ReadOnly lDialoge As New List(Of String)
     Private WithEvents tmrDialog As New Timer With {.Interval = 20}
     ''' <summary>What to do with the next modal dialog (other than a message box); without one it is closed.</summary>
     Private DialogAktion As Action(Of Form)
 
-    Public Sub New()
+    ' the technician signed in on the server stand-in (seed: catalogues, project P-2025-001), as the main window holds him
+    Public Sub New(oServer As ServerFixture)
+        oServer.NeuerSpeicher()
+        objSettings = oServer.Einstellungen("monteur1", "geheim1")
+        objSettings.ALVEDORUserID = "MM" : objSettings.ALVEDORMonteurPersonalNr = 101 : objSettings.ALVEDORMonteurName = "Mustermann, Max"
+        objConnector = oServer.Connector("monteur1", "geheim1")
         ' the code writes its prints and temp files to %temp%
         Environment.SetEnvironmentVariable("temp", Path.GetTempPath())
         Dim oLA As New cls_Lohnart With {.LohnartID = 1, .Beschriftung = "Normalstunden", .VerarbMerker = 0}
@@ -132,7 +137,9 @@ Public Class AuftragsbearbeitungTests
             lReiter.Add(oTab.SelectedTab.Key)
         Next
         Assert.Equal({"TabPage_Kopfdaten", "TabPage_Materialverbrauch", "TabPage_Sonstiges", "TabPage_Arbeitszeit", "TabPage_Abschluss"}, lReiter)
-        Assert.StartsWith("MA-E1||Heizung warten", Feld(Of Control)(f, "QRCode_Montageauftragsnummer").Text)
+        Dim oQR As PictureBox = Feld(Of PictureBox)(f, "QRCode_Montageauftragsnummer")
+        Assert.StartsWith("MA-E1||Heizung warten", oQR.Text)
+        Assert.Equal(oQR.Text, New ZXing.BarcodeReader().Decode(CType(oQR.Image, Drawing.Bitmap)).Text)
         Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
     End Sub
 
@@ -166,9 +173,98 @@ Public Class AuftragsbearbeitungTests
         Assert.Contains("frmPosTextbearbeitung", lDialoge)
     End Sub
 
-    ' E3: goods withdrawn from the project's site store become a position through frmBstLagerInPosition.
+    ' E2: a flat-rate article and a position of another order become positions of the order.
+    <Fact>
+    Public Sub Positionen_PauschalartikelUndAusAnderemAuftrag()
+        objSettings.PSCPauschalartikelliste.lPauschalartikel.Add(New clsMOBPauschalartikel With {.iArt = 0, .sBezeichnung = "Anfahrt",
+            .sManArtikelKurztext1 = "Anfahrtspauschale", .sManArtikelEinheit = "Stk"})
+        Dim iQuelle = NeuerAuftrag("MA-E2Q")
+        Assert.True(clsFunctions.insertAuftragPosition(New cls_Position(cls_Position.enPosArt.Material) With {.PosProj = "MA-E2Q", .PosNr = "001",
+            .PosKey = clsFunctions.getPosKey("MA-E2Q", "001"), .PosSaKZ = "P", .PosSaSZ = "N", .PosMenge = 4, .PosText1 = "Kupferrohr 15 mm"}, 0, 0))
+        Dim f = Oeffnen(NeuerAuftrag("MA-E2P"))
+        Reiter(f, "TabPage_Materialverbrauch")
+
+        DialogAktion = Sub(d)
+                           Dim ga As C1FlexGrid = Feld(Of C1FlexGrid)(d, "Grid_Artikel")
+                           ga.SetData(1, "OK", True)
+                           ga.SetData(1, "Menge", 2)
+                           Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Pauschal")
+        Pumpe(300)
+        ' the other order is chosen on the order tab, its position taken over on the positions tab
+        DialogAktion = Sub(d)
+                           Feld(Of TabControl)(d, "TabControl1").SelectedIndex = 1
+                           Dim gl As C1FlexGrid = Feld(Of C1FlexGrid)(d, "Grid_LokalAufträge")
+                           gl.Select(Enumerable.Range(1, gl.Rows.Count - 1).First(Function(r) CInt(gl.GetData(r, "ID")) = iQuelle), 1)
+                           Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                           Feld(Of C1FlexGrid)(d, "Grid_Material").Rows(1).Selected = True
+                           Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Kopie")
+        Pumpe(300)
+
+        Dim lPos As List(Of cls_Position) = clsFunctions.getAuftragPositionen("MA-E2P", 0, 0).oPositionen
+        Assert.Equal({"Anfahrtspauschale|2", "Kupferrohr 15 mm|4"}, lPos.Select(Function(p) p.PosText1 & "|" & p.PosMenge.ToString("0.##")))
+        Assert.Equal({"frmPauschalartikelInPosition", "frmAuftragsPositionsauswahl"}, lDialoge)
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+    End Sub
+
+    ' E2: the catalogues are downloaded with their search index; the order's catalogue picker finds an article and hands it over.
+    <Fact>
+    Public Sub Positionen_AusKatalog()
+        clsFunctions.Path2App_Index = sPfad & "App_Index" & Path.DirectorySeparatorChar
+        objSettings.ALVEDORFirmenID = "FIRMA1"
+        Using k As New frmKatalogspflege(objSettings, objConnector)
+            k.Show()
+            Rufe(k, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
+            Dim gk As C1FlexGrid = Feld(Of C1FlexGrid)(k, "Grid_OnlineKataloge")
+            For i As Integer = 1 To gk.Rows.Count - 1
+                gk.SetData(i, "Auswahl", True)
+            Next
+            Rufe(k, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim f = Oeffnen(NeuerAuftrag("MA-E2K"))
+        Reiter(f, "TabPage_Materialverbrauch")
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_AusKatalog")
+        Dim a = Assert.Single(Application.OpenForms.OfType(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl))
+        lFenster.Add(a)
+        Feld(Of TextBox)(a, "tb_Suche").Text = "kupfer"
+        Rufe(a, "but_Suche_Click", Nothing, EventArgs.Empty)
+        Feld(Of DataGridView)(a, "Grid_Artikel").Rows(0).Selected = True
+        Feld(Of NumericUpDown)(a, "num_Menge").Value = 3
+        Rufe(a, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+        Pumpe()
+        Dim oPos As cls_Position = Assert.Single(clsFunctions.getAuftragPositionen("MA-E2K", 0, 0).oPositionen)
+        Assert.Equal(("GHNDCU-15", 3D), (oPos.PosArtNr, oPos.PosMenge))
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+    End Sub
+
+    ' E2: the order's project is fetched from the server and a position of its LV taken over.
+    <Fact>
+    Public Sub Positionen_AusProjektLV()
+        Dim f = Oeffnen(NeuerAuftrag("MA-E2L", sVorgangsNr:="P-2025-001"))
+        Reiter(f, "TabPage_Materialverbrauch")
+        JaAntworten = 1
+        DialogAktion = Sub(d)
+                           Dim gl As C1FlexGrid = Feld(Of C1FlexGrid)(Feld(Of Control)(d, "Ctrl_Leistungsverzeichnis1"), "Grid_Positionen")
+                           Feld(Of ComboBox)(Feld(Of Control)(d, "Ctrl_Leistungsverzeichnis1"), "cb_Titel").SelectedIndex = 1 ' "Alle Positionen"
+                           gl.Select(Enumerable.Range(1, gl.Rows.Count - 1).First(Function(r) Convert.ToString(gl.GetData(r, "PosKey")) = "P-2025-001-01-0020"), 1)
+                           Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_AusLV")
+        Pumpe(300)
+        Dim oPos As cls_Position = Assert.Single(clsFunctions.getAuftragPositionen("MA-E2L", 0, 0).oPositionen)
+        Assert.Equal(("Kupferrohr 15 mm", 24D), (oPos.PosText1, oPos.PosMenge))
+        Assert.Equal({"frmProjektLVPositionsauswahl"}, lDialoge)
+        Assert.Single(Meldungen)
+    End Sub
+
+    ' E3: goods withdrawn from the project's site store become a position through frmBstLagerInPosition;
+    ' a later change of its quantity is booked to a stock source (frmPosLagerMengenänderung, then Gemischt).
     <Fact>
     Public Sub Lagerware_AusBaustellenlagerWirdPosition()
+        objSettings.AllgLagerbuchungAktiv = 1
         File.Copy(sPfad & "PROJEKT_VORLAGE.mdx", sPfad & "P-E3.mdb")
         Assert.True(clsFunctions.insertProjektBstLagerBelegBuchungen("P-E3", New List(Of cls_ProjektBstLagerBelegBuchung) From {
             New cls_ProjektBstLagerBelegBuchung With {.ID = 7, .ProjNr = "P-E3", .BelegNr = "LS-900", .Katalog = "GH", .ArtNr = "CU-15", .Kurztext1 = "Kupferrohr 15 mm",
@@ -190,6 +286,20 @@ Public Class AuftragsbearbeitungTests
         Assert.Equal(12.5D, oPos.PosMenge)
         Assert.Equal("Kupferrohr 15 mm", oPos.PosText1)
         Assert.Contains("frmBstLagerInPosition", lDialoge)
+
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Material")
+        DialogAktion = Sub(d)
+                           Feld(Of RadioButton)(d, "rb_30_KFZ").Checked = True
+                           Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Eingabe(g, 1, "Menge", 15)
+        DialogAktion = Sub(d)
+                           Feld(Of RadioButton)(d, "rb_40_Hauptlager").Checked = True
+                           Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Eingabe(g, 1, "Menge", 16)
+        Assert.Equal({"frmPosLagerMengenänderung", "frmPosLagerMengenänderungGemischt"}, lDialoge.Skip(1))
+        Assert.Equal({"10|12.5", "30|2.5", "40|1"}, clsFunctions.getAuftragPositionLagerinfos(oPos.PosKey, 0, 0).Select(Function(l) l.BuchungsArt & "|" & l.BuchungsMenge.ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
     ' E4: work times are added by the menu, edited in the grid (hours move the end), overlaps are marked,
@@ -279,6 +389,36 @@ Public Class AuftragsbearbeitungTests
         f2.Close()
         Pumpe()
         Assert.Single(clsFunctions.getAuftragBase64Item(iID2, 6, 0, 0))
+    End Sub
+
+    ' E13: the print menu prints an extra document and the tabular Aufmass of the order's project from their
+    ' templates and archives both; it opens the e-mail preparation.
+    <Fact>
+    Public Sub Druck_MenueZusatzdokumentAufmassMail()
+        For Each iArt In {102, 110}
+            Assert.True(clsFunctions.insertBase64Item(New cls_Base64Item With {.Art = iArt, .ItemBeschreibung = "Formular " & iArt,
+                .ItemBase64 = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("[Project]")), .ItemDateiname = "F" & iArt & ".lst", .ItemEndung = "lst", .CreateDate = Date.Now}))
+        Next
+        Assert.True(clsFunctions.insertProjekt(New cls_Projekt With {.ProjNr = "P-E13", .ProjBezeichnung = "Neubau", .ProjAdr = "K10002"}))
+        Dim iID = NeuerAuftrag("MA-E13M", sVorgangsNr:="P-E13")
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Abschluss")
+        DialogAktion = Sub(d)
+                           Feld(Of C1FlexGrid)(d, "Grid_Formularauswahl").Select(1, 1)
+                           Feld(Of CheckBox)(d, "cb_DruckPDFAnhangArchivieren").Checked = True
+                           Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Abschluss_Druck", "Abschluss_Druck_Zusatzdokument")
+        DialogAktion = Sub(d)
+                           Feld(Of CheckBox)(d, "cb_DruckPDFAnhangArchivieren").Checked = True
+                           Rufe(d, "but_Drucken_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Abschluss_Druck", "Abschluss_Druck_AufmassTabellarisch")
+        Befehl(f, "Cont_Abschluss_Druck", "Abschluss_Mail")
+        Assert.Equal({"frmDruckZusatzdokument", "frmDruckZusatzdokumenteUeberwachenUndArchivieren", "frmAufmassDruckTabellarisch",
+                      "frmDruckZusatzdokumenteUeberwachenUndArchivieren", "frmMailvorbereitung"}, lDialoge)
+        Assert.Equal(2, clsFunctions.getAuftragBase64Item(iID, 5, 0, 0).Count)
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
     End Sub
 
     ' E14: the long text of a position shows read-only in the text dialog.
