@@ -159,4 +159,43 @@ Public Class LagerKatalogPinSupportTests
         End Using
     End Sub
 
+    ' L1: the other baskets of the stock client (return to an order, transfer to a vehicle, count) are filled,
+    ' sent to the booking processor, and the server's stock follows each (seed: CU-15 320 in the main warehouse).
+    <Fact>
+    Public Sub Lagerclient_Rueckgabe_Umbuchung_Inventur_senden()
+        Dim oSettings = Einstellungen()
+        oSettings.ALVEDORUserRights = "AufmassLagerBuchung=2|AufmassLagerEntnahmeBearbeiten=2|AufmassLagerUmbuchungBearbeiten=2|AufmassLagerInventurBearbeiten=2"
+        Dim oCon = oServer.Connector("monteur1", "geheim1")
+        Dim Bestand = Function(iOrt As Integer) CDbl(oCon.objService.GetLagerbestandinformationen(oCon.objAuth, New de.velvoro.mob.MobStateInfo With {.state = True},
+                                                   {"@@@@CU-15"}).Single().LagerArtikelBeständeItems.Single(Function(b) b.LagerortID = iOrt).LagerBestand)
+        Using f As New frmLagerClient(oSettings, oCon)
+            f.Show()
+            Application.DoEvents()
+            Feld(Of TextBox)(f, "tb_Suche").Text = "Kupfer"
+            Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
+            Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Artikel").Select(1, 0)
+            Dim Senden = Sub(sBefehl As String, sMenge As String, sLager2 As String)
+                             Rufe(f, "con_WKNeu_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(Feld(Of Janus.Windows.UI.CommandBars.UICommand)(f, sBefehl)))
+                             Feld(Of ComboBox)(f, "cb_WKLager1").SelectedItem = "Hauptlager"
+                             If sLager2 <> "" Then Feld(Of ComboBox)(f, "cb_WKLager2").SelectedItem = sLager2
+                             Feld(Of TextBox)(f, "tb_WKVorgangsNummer").Text = "P-2025-001"
+                             Feld(Of TextBox)(f, "tb_Rechenansatz").Text = sMenge
+                             Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                             Assert.True(Feld(Of Control)(f, "but_WKSenden").Enabled, sBefehl)
+                             JaAntworten = 2
+                             Rufe(f, "but_WKSenden_Click", Nothing, EventArgs.Empty)
+                             Assert.True(Meldungen.Any(Function(s) s.Contains("war erfolgreich")), String.Join("|", Meldungen))
+                             While Meldungen.TryDequeue(Nothing)
+                             End While
+                         End Sub
+            Senden("MaterialRuecknahme1", "5", "")
+            Assert.Equal(325.0, Bestand(1))
+            Senden("LagerUmbuchung1", "25", "Fahrzeug MM")
+            Assert.Equal(300.0, Bestand(1))
+            Assert.Equal(45.0, Bestand(2))
+            Senden("InventurBuchung1", "310", "")
+            Assert.Equal(310.0, Bestand(1))
+        End Using
+    End Sub
+
 End Class

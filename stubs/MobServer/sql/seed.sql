@@ -155,11 +155,11 @@ INSERT INTO W2MessdatenArten VALUES (1, 'Trinkwasser', 'Temperatur Vorlauf °C',
 INSERT INTO W2Messdaten (fkAnlagenNr, Art, Datum, Benutzer, Beschreibung, MesswertTyp01, Messwert01, MesswertTyp02, Messwert02, MesswertTyp03, Messwert03) VALUES
  ('W2-2001', 'Trinkwasser', '2025-02-10 10:00:00', 'EB', 'Jahresprüfung', 'Temperatur Vorlauf °C', '62', 'Temperatur Rücklauf °C', '57', 'Probe entnommen', 'ja');
 
--- Besitzer: the location above (-1 = a main warehouse); PfadKomplett from the main warehouse down
+-- Besitzer: the location above (-1 = a main warehouse, also each technician's vehicle); PfadKomplett from the main warehouse down
 INSERT INTO Lagerorte (ID, Lagername, TeilEinheiten, AngelegtAm, AngelegtDurch, Besitzer, PfadKomplett) VALUES
  (1, 'Hauptlager', 0, '2018-01-01 00:00:00', 'BU', -1, '\Hauptlager\'),
- (2, 'Fahrzeug MM', 0, '2020-01-01 00:00:00', 'BU', 1, '\Hauptlager\Fahrzeug MM\'),
- (3, 'Fahrzeug EB', 0, '2020-01-01 00:00:00', 'BU', 1, '\Hauptlager\Fahrzeug EB\');
+ (2, 'Fahrzeug MM', 0, '2020-01-01 00:00:00', 'BU', -1, '\Fahrzeug MM\'),
+ (3, 'Fahrzeug EB', 0, '2020-01-01 00:00:00', 'BU', -1, '\Fahrzeug EB\');
 INSERT INTO LagerArtikel (LagerNr, Kurztext1, Kurztext2, MengenEH, KoArt, MinBestand, MaxBestand, Infotext, DPreis) VALUES
  ('CU-15', 'Kupferrohr 15 mm', 'Stange 5 m', 'm', 2, 50, 500, '', 6.2),
  ('DICHT-SET', 'Dichtungssatz Brenner', 'Vaillant ecoTEC', 'Stk', 2, 5, 30, '', 14.9),
