@@ -198,4 +198,50 @@ Public Class LagerKatalogPinSupportTests
         End Using
     End Sub
 
+    ' L3: monteur2 finds monteur1's drill in the device search, opens it and takes it over; the server books it
+    ' to him, and his device window lists it. (The watcher closes the OK-only success box, which Mono counts as
+    ' Cancel, so the test closes the two dialogs itself.)
+    <Fact>
+    Public Sub Geraet_suchen_und_uebernehmen()
+        Dim oSettings = oServer.Einstellungen("monteur2", "geheim2")
+        oSettings.ALVEDORUserID = "EB" : oSettings.ALVEDORMonteurPersonalNr = 102 : oSettings.ALVEDORUserMemberIn = "1"
+        oSettings.ALVEDORUserRights = "GUMV_ALLG_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=2"
+        Dim bFrei As Boolean = False, bGesendet As Boolean = False, iTicks As Integer = 0
+        Using f As New frmGumv(oSettings, oServer.Connector("monteur2", "geheim2"), True), oTimer As New Timer With {.Interval = 100}
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal({"G-003"}, Zeilen(Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Geräte"), "Geraetenummer"))
+            AddHandler oTimer.Tick,
+                Sub()
+                    iTicks += 1
+                    Dim g = Application.OpenForms.OfType(Of frmGumvGerät).FirstOrDefault(Function(x) x.Visible)
+                    Dim d = Application.OpenForms.OfType(Of frmGumvSuche).FirstOrDefault(Function(x) x.Visible)
+                    If iTicks > 300 OrElse Meldungen.Any(Function(s) s.Contains("war erfolgreich")) Then
+                        g?.Close() : d?.Close()
+                    ElseIf g IsNot Nothing AndAlso Not bGesendet Then
+                        bGesendet = True
+                        bFrei = Feld(Of Control)(g, "but_ÜbernahmeSenden").Enabled
+                        JaAntworten = 1
+                        g.BeginInvoke(Sub() Rufe(g, "but_ÜbernahmeSenden_Click", Nothing, EventArgs.Empty))
+                    ElseIf d IsNot Nothing AndAlso g Is Nothing AndAlso d.Tag Is Nothing Then
+                        d.Tag = "gesucht"
+                        Feld(Of TextBox)(d, "tb_Suche").Text = "Bohrhammer"
+                        Rufe(d, "but_Suchen_Click", Nothing, EventArgs.Empty)
+                        Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "Grid_Treffer").Select(1, 0)
+                        d.BeginInvoke(Sub() Rufe(d, "but_Details_Click", Nothing, EventArgs.Empty))
+                    End If
+                End Sub
+            oTimer.Start()
+            Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
+            oTimer.Stop()
+        End Using
+        Assert.True(bFrei, String.Join("|", Meldungen))
+        Assert.Contains(Meldungen, Function(s) s.StartsWith("Der Versand des Befehls für die 'Geräte-Übergabe' war erfolgreich."))
+        Using f As New frmGumv(oSettings, oServer.Connector("monteur2", "geheim2"), True)
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal({"G-001", "G-003"}, Zeilen(Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Geräte"), "Geraetenummer"))
+        End Using
+    End Sub
+
 End Class
