@@ -465,4 +465,128 @@ Public Class AuftraegeZeitBMTests
         Assert.Single(oAufServer.PositionenItemsContainer)
     End Sub
 
+    ' B1: frmBMNeu copies subject and process from an earlier request (frmBMAuswahl) and from an order
+    ' (frmAuftragsauswahl); the request made from the order is linked to it, and in frmBMbearbeitung takes
+    ' material from that order and from the project's LV (project fetched from the server).
+    <Fact>
+    Public Sub Bedarfsmeldung_KopieUndMaterialAusAuftragUndLV()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            AuftraegeHolen(oSettings, oUeb)
+        End Using
+        Dim oProjekt As New ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline
+        oProjekt.init(oSettings, New clsConnector(oSettings))
+        Assert.True(oProjekt.loadProjektOnline("P-2025-001", True, New ALVEDOR.MOB.bnMOBForm.bnMOBForm) AndAlso oProjekt.loadProjektOnlineExtended("P-2025-001", False, New ALVEDOR.MOB.bnMOBForm.bnMOBForm))
+        Dim Waehle = Sub(f As Object, sGrid As String, sSpalte As String, sWert As String)
+                         Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, sGrid)
+                         g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, sSpalte)) = sWert), 1)
+                     End Sub
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            Feld(Of ComboBox)(oNeu, "cb_Vorgang").SelectedIndex = 1
+            Feld(Of TextBox)(oNeu, "tb_VorgangsNr").Text = "R-2025-010"
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Wasserhahn"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            BeiFenster("frmBMAuswahl", Sub(f)
+                                           Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_LokalBM").Select(1, 1)
+                                           Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                       End Sub)
+            Rufe(oNeu, "but_KopieBM_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Wasserhahn", Feld(Of TextBox)(oNeu, "tb_Betreff").Text)
+            Assert.Equal(("Regie", "R-2025-010"), (CStr(Feld(Of ComboBox)(oNeu, "cb_Vorgang").SelectedItem), Feld(Of TextBox)(oNeu, "tb_VorgangsNr").Text))
+            BeiFenster("frmAuftragsauswahl", Sub(f)
+                                                 Waehle(f, "Grid_LokalAufträge", "AuftrNr", "MA-1002")
+                                                 Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                             End Sub)
+            Rufe(oNeu, "but_AusMontauftrag_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("zu MA # MA-1002", Feld(Of TextBox)(oNeu, "tb_Betreff").Text)
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim oBM As cls_BedarfsMeldung = clsFunctions.getBedarfsMeldung(clsFunctions.getBedarfsMeldungMAXID())
+        Assert.Equal(("P-2025-001", 1), (oBM.VorgangsNr, oBM.VorgangsArt))
+        Assert.Equal("MA-1002", clsFunctions.getBedarfsmeldungZuordnungFuerBedarfsmeldung(oBM.Nummer))
+
+        Using oBearb As New frmBMbearbeitung(oSettings, New clsConnector(oSettings), oBM.ID, "", True)
+            oBearb.Show()
+            BeiFenster("frmAuftragsPositionsauswahl", Sub(f)
+                                                          Waehle(f, "Grid_Material", "ID", "MA-1002-1")
+                                                          Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                                      End Sub)
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusAuftrag")))
+            BeiFenster("frmProjektLVPositionsauswahl", Sub(f)
+                                                           Dim oLV As Object = Feld(Of Object)(f, "Ctrl_Leistungsverzeichnis1")
+                                                           Feld(Of ComboBox)(oLV, "cb_Titel").SelectedIndex = 1
+                                                           Waehle(oLV, "Grid_Positionen", "PosKey", "P-2025-001-01-0010")
+                                                           Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                                       End Sub)
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusLV")))
+        End Using
+        Dim lPos = clsFunctions.getBedarfsPositionen(oBM.ID)
+        Assert.Equal({"HK-22-600", "HK-22-600", "KONS-HK"}, lPos.Select(Function(p) p.Katalog & p.ArtNr))
+        Assert.Equal({3.0, 6.0, 72.0}, lPos.Select(Function(p) p.Bedarf))
+        Assert.Equal("P-2025-001-01-0010", lPos(1).LVPos)
+    End Sub
+
+    ' B1: material from the catalogue (downloaded from the server, search index built) is edited in the grid and
+    ' deleted; a closed request is locked and, reopened, editable again.
+    <Fact>
+    Public Sub Bedarfsmeldung_KatalogBearbeitenLoeschenWiedereroeffnen()
+        Dim oSettings As clsSettings = Angemeldet()
+        oSettings.KatUebertragungManuell = True
+        clsFunctions.Path2App_Index = clsFunctions.Path2App_Data & "App_Index" & IO.Path.DirectorySeparatorChar
+        Using oPflege As New frmKatalogspflege(oSettings, New clsConnector(oSettings))
+            oPflege.Show()
+            Rufe(oPflege, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oPflege, "Grid_OnlineKataloge")
+            g.SetData(1, "Auswahl", True)
+            Rufe(oPflege, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oIndex As New frmArtikelsucheAufbau(oSettings, New clsConnector(oSettings), True)
+            oIndex.Show()
+            Feld(Of CheckBox)(oIndex, "cb_AlleKatalog").Checked = True
+            Rufe(oIndex, "but_Aufbau_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            Feld(Of ComboBox)(oNeu, "cb_Vorgang").SelectedIndex = 3
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Lager auffüllen"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim iID As Integer = clsFunctions.getBedarfsMeldungMAXID()
+        Using oBearb As New frmBMbearbeitung(oSettings, New clsConnector(oSettings), iID, "", True)
+            oBearb.Show()
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oBearb, "Grid_Material")
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusKatalog")))
+            Using oKatalog As ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl = Application.OpenForms.OfType(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl).Single
+                Feld(Of TextBox)(oKatalog, "tb_Suche").Text = "kupfer"
+                Rufe(oKatalog, "but_Suche_Click", Nothing, EventArgs.Empty)
+                Feld(Of NumericUpDown)(oKatalog, "num_Menge").Value = 5
+                Rufe(oKatalog, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+            End Using
+            Dim oPos As cls_BedarfsPosition = Assert.Single(clsFunctions.getBedarfsPositionen(iID))
+            Assert.Equal(("GHND", "CU-15", 5.0), (oPos.Katalog, oPos.ArtNr, oPos.Bedarf))
+            ' der Nutzer ändert die Menge in der Zeile
+            oGrid.StartEditing(1, oGrid.Cols.IndexOf("Bedarf"))
+            oGrid.Editor.Text = "12"
+            oGrid.FinishEditing(False)
+            Assert.Equal(12.0, clsFunctions.getBedarfsPosition(oPos.ID).Bedarf)
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_Manuell")))
+            oGrid.FinishEditing(False)
+            oGrid.Select(1, 1)
+            Rufe(oBearb, "Cont_Bearb_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Bea_Mat_Löschen")))
+            Assert.Equal({"MAN."}, clsFunctions.getBedarfsPositionen(iID).Select(Function(p) p.Katalog))
+
+            JaAntworten = 2
+            Rufe(oBearb, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(400, clsFunctions.getBedarfsMeldung(iID).MOBStatus)
+            Assert.False(Feld(Of Control)(oBearb, "but_Mat_Neu").Enabled)
+            Rufe(oBearb, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(0, clsFunctions.getBedarfsMeldung(iID).MOBStatus)
+            Assert.True(Feld(Of Control)(oBearb, "but_Mat_Neu").Enabled)
+        End Using
+    End Sub
+
 End Class

@@ -84,10 +84,10 @@ INSERT INTO Auftraege (MontJournID, Montageauftragsnummer, VorgangsNr, VorgangsA
   '0234 98765', 'Wohnbau AG', '', 'Regie', 20, 'W2-2001', 2, 'Wohnung 3, 2. OG', 1, 'BU', '2026-01-04 11:00:00', -1, 0, 1,
   'K10003', 'Wohnbau AG', 'Am Markt 3', '23456', 'Beispielheim', 102, '');
 INSERT INTO Positionen (MontJournID, PosKey, PosSaNT, PosMenge, PosEP, PosGP, PosKoArt, PosProj, PosTitel, PosNr, PosSaKZ, PosArtNr, PosEinh, PosText1, PosText2) VALUES
- (1001, 'MA-1001-1', 1, 1, 149, 149, 1, '', '', '1', 'A', 'WART-GAS', 'Pausch', 'Wartung Gas-Brennwertgerät', 'inkl. Abgasmessung'),
- (1001, 'MA-1001-2', 1, 1, 18.5, 18.5, 2, '', '', '2', 'A', 'DICHT-SET', 'Stk', 'Dichtungssatz Brenner', ''),
- (1002, 'MA-1002-1', 1, 3, 289, 867, 2, 'P-2025-001', '01', '0010', 'A', 'HK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm'),
- (1003, 'MA-1003-1', 1, 1, 35, 35, 2, '', '', '1', 'A', 'KART-35', 'Stk', 'Kartusche 35 mm', '');
+ (1001, 'MA-1001-1', 1, 1, 149, 149, 1, 'MA-1001', '', '1', 'A', 'WART-GAS', 'Pausch', 'Wartung Gas-Brennwertgerät', 'inkl. Abgasmessung'),
+ (1001, 'MA-1001-2', 1, 1, 18.5, 18.5, 2, 'MA-1001', '', '2', 'A', 'DICHT-SET', 'Stk', 'Dichtungssatz Brenner', ''),
+ (1002, 'MA-1002-1', 1, 3, 289, 867, 2, 'MA-1002', '01', '0010', 'A', 'HK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm'),
+ (1003, 'MA-1003-1', 1, 1, 35, 35, 2, 'MA-1003', '', '1', 'A', 'KART-35', 'Stk', 'Kartusche 35 mm', '');
 INSERT INTO Termine (TerminID, MontJournID, Art, Typ, Status, Kurzbezeichnung, Beschreibung, Adresse, TerminVon, TerminBis, Createuser, Createdate) VALUES
  (501, 1001, 'M', 'Montage', '1', 'Wartung Müller', 'Jährliche Heizungswartung', 'K10001', '2026-01-15 08:00:00', '2026-01-15 10:00:00', 'BU', '2026-01-02 09:00:00'),
  (502, 1002, 'M', 'Montage', '1', 'HK Schmidt', 'Heizkörper montieren EG', 'K10002', '2026-01-16 07:30:00', '2026-01-16 15:30:00', 'BU', '2026-01-03 10:00:00'),
