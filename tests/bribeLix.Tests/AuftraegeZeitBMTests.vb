@@ -589,4 +589,40 @@ Public Class AuftraegeZeitBMTests
         End Using
     End Sub
 
+    ' O5: a manual order copied from a downloaded order (frmAuftragsauswahl) takes its address and process;
+    ' a text block downloaded from the server is appended to the remark (014).
+    <Fact>
+    Public Sub NeuerAuftrag_KopieAusAuftragMitTextbaustein()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            AuftraegeHolen(oSettings, oUeb)
+        End Using
+        Using oPflege As New frmTextbausteinpflege(oSettings, New clsConnector(oSettings))
+            oPflege.Show()
+            Rufe(oPflege, "but_UebertrageTextbausteine_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oNeu As New frmAuftragNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            BeiFenster("frmAuftragsauswahl", Sub(f)
+                                                 Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_LokalAufträge")
+                                                 g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "AuftrNr")) = "MA-1001"), 1)
+                                                 Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                             End Sub)
+            Rufe(oNeu, "but_Kopie_Click", Nothing, EventArgs.Empty)
+            Rufe(oNeu, "tb_Bemerkungen_Enter", Nothing, EventArgs.Empty)
+            BeiFenster("frmTextbausteine", Sub(f)
+                                               Dim tv = Feld(Of TreeView)(f, "tv_Struktur")
+                                               tv.SelectedNode = tv.Nodes.Find("TX:TB-0002", True).Single()
+                                               Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                           End Sub)
+            Rufe(oNeu, "but_Textbaustein_Click", Nothing, EventArgs.Empty)
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim oQuelle As cls_Auftrag = clsFunctions.getAuftrag("MA-1001", 0, 0)
+        Dim oAuftrag As cls_Auftrag = clsFunctions.getAuftrag(clsFunctions.getAuftragMaxID(0, 0), 0, 0)
+        Assert.StartsWith("Kopie von Auftrag # MA-1001", oAuftrag.Betreff)
+        Assert.EndsWith("Wartung durchgeführt, Anlage ohne Befund.", oAuftrag.Bemerkung)
+        Assert.Equal(("K10001", oQuelle.VorgangsArt, oQuelle.VorgangsNr), (oAuftrag.AdrNrGes, oAuftrag.VorgangsArt, oAuftrag.VorgangsNr))
+    End Sub
+
 End Class
