@@ -625,4 +625,39 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal(("K10001", oQuelle.VorgangsArt, oQuelle.VorgangsNr), (oAuftrag.AdrNrGes, oAuftrag.VorgangsArt, oAuftrag.VorgangsNr))
     End Sub
 
+    ' O7: relinking an order's V2 plant (to another plant at its address) in the order window pushes the changed
+    ' header to the server (UpdateMontageauftragKopfdatenV2: edited by the technician).
+    <Fact>
+    Public Sub Auftrag_AnlagentauschSchicktKopfdaten()
+        Dim oSettings As clsSettings = oServer.Einstellungen("monteur2", "geheim2")
+        oSettings.ALVEDORUserID = "EB" : oSettings.ALVEDORMonteurPersonalNr = 102 : oSettings.AllgTerminDurchAZtAktionAnpassen = 0
+        oSettings.ALVEDORUserRights = "Auftragsverwaltung_Wartungsaufträge=2"
+        Dim oCon As New clsConnector(oSettings)
+        Dim oJou As New ALVEDOR.MOB.bnMOBMontJournOnline.clsMontJournOnline
+        Assert.True(oJou.init(oSettings, oCon))
+        oJou.initForm(New ALVEDOR.MOB.bnMOBForm.bnMOBForm)
+        Assert.True(oJou.doNurAuftragsDownload(True, 0))
+        Dim oAuftrag As cls_Auftrag = clsFunctions.getAuftrag("MA-1003", 0, 0)
+        Dim oWartung As New ALVEDOR.MOB.bnMOBWartungOnline.clsWartungOnline
+        oWartung.init(oSettings, oCon)
+        Assert.True(oWartung.W2AnlageNachladenEinzeln(oAuftrag.WAnlagenNr, New ALVEDOR.MOB.bnMOBForm.bnMOBForm, oAuftrag.Anlagenart))
+        Using f As New frmAuftragsbearbeitung(oSettings, oCon, oAuftrag.ID, "", -1, 0)
+            f.Show()
+            Dim oTab = Feld(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1")
+            oTab.SelectedTab = oTab.TabPages("TabPage_WartungV2")
+            Application.DoEvents()
+            BeiFenster("frmWartungV2Auswahl", Sub(d)
+                                                  ' die Suche ist auf die Adresse des Auftrags beschränkt
+                                                  Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "Grid_Anlagenauswahl")
+                                                  g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "AnlagenNr")) = "W2-2003"), 1)
+                                                  Rufe(d, "but_Uebernahme_Click", Nothing, EventArgs.Empty)
+                                              End Sub)
+            Rufe(Feld(Of Object)(f, "myCtrlWartungV2"), "Cont_Anlagedaten_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Anlagedaten_Anlagentausch")))
+        End Using
+        Assert.Equal("W2-2003", clsFunctions.getAuftrag(oAuftrag.ID, 0, 0).WAnlagenNr)
+        Dim oStatus As New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}
+        Dim oAufServer = oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, oAuftrag.MontJournID).MobAuftragContainerItemsContainer.Single.myAuftrag
+        Assert.Equal(("W2-2003", "EB"), (oAufServer.WAnlagenNr, oAufServer.EditUser))
+    End Sub
+
 End Class

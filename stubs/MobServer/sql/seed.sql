@@ -211,3 +211,6 @@ INSERT INTO GumvGeraete (Geraetenummer, Geraetename, Kurztext2, Anschaffungsdatu
  ('G-001', 'Bohrhammer Hilti', 'TE 30', '2021-03-01 00:00:00', '2026-03-01 00:00:00', 'HT-30-4455', 0, 1, '', 1, 101, 'MM', 'P-2025-001', '2026-01-07 00:00:00', 'Hilti', 'TE 30', 'Werkzeug', 'Hauptlager', '2026-02-15 00:00:00', 'UVV-Prüfung'),
  ('G-002', 'Abgasmessgerät', 'Testo 330', '2020-06-01 00:00:00', '2026-06-01 00:00:00', 'TS-330-111', 0, 2, 'Kalibrierung jährlich', 0, 0, '', 'Hauptlager', NULL, 'Testo', '330-2', 'Messgerät', 'Hauptlager', '2026-05-01 00:00:00', 'Kalibrierung'),
  ('G-003', 'Pressmaschine', 'Geberit', '2022-01-10 00:00:00', '2026-01-10 00:00:00', 'GB-PR-77', 0, 1, '', 1, 102, 'EB', '', '2025-12-01 00:00:00', 'Geberit', 'ACO 203', 'Werkzeug', 'Hauptlager', NULL, NULL);
+-- a second V2 plant at the address of W2-2001: an order in work is relinked only to plants at its address
+INSERT INTO W2Anlagen (AnlagenNr, Art, Abteilungsnummer, Bemerkung, Bezeichnung, AdresseEigentuemer, AdresseRechnung, AdresseAnlage, ErfasstDatum, ErfasstUser, InfoText, Monteur) VALUES
+ ('W2-2003', 2, 20, '', 'Heizungsanlage Am Markt 3', 'K10003', 'K10003', 'K10003', '2023-03-01 00:00:00', 'BU', '', 'EB');
