@@ -465,9 +465,18 @@ Public Class AuftraegeZeitBMTests
         Assert.Single(oAufServer.PositionenItemsContainer)
     End Sub
 
+    ''' <summary>Das Hauptfenster, wie Sub Main es zeigt (Standardinstanz, die auch die Fenster über OpenMdiForm aufrufen).</summary>
+    Private Shared Function Hauptfenster(ByVal oSettings As clsSettings) As frmMainForm
+        Dim oForms As Object = oAsm.GetType("ALVEDOR.MOB.bribeLix.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim oMain = CType(oForms.GetType().GetProperty("frmMainForm").GetValue(oForms), frmMainForm)
+        oMain.Init(oSettings, New clsConnector(oSettings))
+        oMain.Show()
+        Return oMain
+    End Function
+
     ' B1: frmBMNeu copies subject and process from an earlier request (frmBMAuswahl) and from an order
-    ' (frmAuftragsauswahl); the request made from the order is linked to it, and in frmBMbearbeitung takes
-    ' material from that order and from the project's LV (project fetched from the server).
+    ' (frmAuftragsauswahl); the request made from the order is linked to it and, opened from the main window's
+    ' overview, takes material from that order and from the project's LV (project fetched from the server).
     <Fact>
     Public Sub Bedarfsmeldung_KopieUndMaterialAusAuftragUndLV()
         Dim oSettings As clsSettings = Angemeldet()
@@ -509,8 +518,14 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal(("P-2025-001", 1), (oBM.VorgangsNr, oBM.VorgangsArt))
         Assert.Equal("MA-1002", clsFunctions.getBedarfsmeldungZuordnungFuerBedarfsmeldung(oBM.Nummer))
 
-        Using oBearb As New frmBMbearbeitung(oSettings, New clsConnector(oSettings), oBM.ID, "", True)
-            oBearb.Show()
+        ' die Übersicht des Hauptfensters (frmBMAuswahl) öffnet die gewählte Meldung zur Bearbeitung
+        Using oMain As frmMainForm = Hauptfenster(oSettings)
+            BeiFenster("frmBMAuswahl", Sub(f)
+                                           Waehle(f, "Grid_LokalBM", "ID", CStr(oBM.ID))
+                                           Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                       End Sub)
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.Bedarfsmeldungen, "", "", -1, -1)
+            Dim oBearb As frmBMbearbeitung = oMain.MdiChildren.OfType(Of frmBMbearbeitung).Single
             BeiFenster("frmAuftragsPositionsauswahl", Sub(f)
                                                           Waehle(f, "Grid_Material", "ID", "MA-1002-1")
                                                           Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
@@ -523,6 +538,7 @@ Public Class AuftraegeZeitBMTests
                                                            Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
                                                        End Sub)
             Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusLV")))
+            oMain.Close()
         End Using
         Dim lPos = clsFunctions.getBedarfsPositionen(oBM.ID)
         Assert.Equal({"HK-22-600", "HK-22-600", "KONS-HK"}, lPos.Select(Function(p) p.Katalog & p.ArtNr))
@@ -530,8 +546,9 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal("P-2025-001-01-0010", lPos(1).LVPos)
     End Sub
 
-    ' B1: material from the catalogue (downloaded from the server, search index built) is edited in the grid and
-    ' deleted; a closed request is locked and, reopened, editable again.
+    ' B1: a request made from the main window's entry opens for editing; material from the catalogue (downloaded
+    ' from the server, search index built) is edited in the grid and deleted; a closed request is locked and,
+    ' reopened, editable again.
     <Fact>
     Public Sub Bedarfsmeldung_KatalogBearbeitenLoeschenWiedereroeffnen()
         Dim oSettings As clsSettings = Angemeldet()
@@ -549,15 +566,15 @@ Public Class AuftraegeZeitBMTests
             Feld(Of CheckBox)(oIndex, "cb_AlleKatalog").Checked = True
             Rufe(oIndex, "but_Aufbau_Click", Nothing, EventArgs.Empty)
         End Using
-        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
-            oNeu.Show()
+        ' der Menüeintrag "Neue Bedarfsmeldung" des Hauptfensters
+        Using oMain As frmMainForm = Hauptfenster(oSettings)
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmBMNeu, "AUFTRBEARB=TRUE", "", -1, -1)
+            Dim oNeu As frmBMNeu = oMain.MdiChildren.OfType(Of frmBMNeu).Single
             Feld(Of ComboBox)(oNeu, "cb_Vorgang").SelectedIndex = 3
             Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Lager auffüllen"
             Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
-        End Using
-        Dim iID As Integer = clsFunctions.getBedarfsMeldungMAXID()
-        Using oBearb As New frmBMbearbeitung(oSettings, New clsConnector(oSettings), iID, "", True)
-            oBearb.Show()
+            Dim iID As Integer = clsFunctions.getBedarfsMeldungMAXID()
+            Dim oBearb As frmBMbearbeitung = oMain.MdiChildren.OfType(Of frmBMbearbeitung).Single
             Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oBearb, "Grid_Material")
             Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusKatalog")))
             Using oKatalog As ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl = Application.OpenForms.OfType(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl).Single
@@ -586,6 +603,7 @@ Public Class AuftraegeZeitBMTests
             Rufe(oBearb, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
             Assert.Equal(0, clsFunctions.getBedarfsMeldung(iID).MOBStatus)
             Assert.True(Feld(Of Control)(oBearb, "but_Mat_Neu").Enabled)
+            oMain.Close()
         End Using
     End Sub
 
