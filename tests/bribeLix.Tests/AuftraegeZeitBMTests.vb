@@ -541,7 +541,7 @@ Public Class AuftraegeZeitBMTests
             oMain.Close()
         End Using
         Dim lPos = clsFunctions.getBedarfsPositionen(oBM.ID)
-        Assert.Equal({"HK-22-600", "HK-22-600", "KONS-HK"}, lPos.Select(Function(p) p.Katalog & p.ArtNr))
+        Assert.Equal({"GHNDHK-22-600", "GHNDHK-22-600", "GHNDKONS-HK"}, lPos.Select(Function(p) p.Katalog & p.ArtNr))
         Assert.Equal({3.0, 6.0, 72.0}, lPos.Select(Function(p) p.Bedarf))
         Assert.Equal("P-2025-001-01-0010", lPos(1).LVPos)
     End Sub

@@ -86,7 +86,7 @@ INSERT INTO Auftraege (MontJournID, Montageauftragsnummer, VorgangsNr, VorgangsA
 INSERT INTO Positionen (MontJournID, PosKey, PosSaNT, PosMenge, PosEP, PosGP, PosKoArt, PosProj, PosTitel, PosNr, PosSaKZ, PosArtNr, PosEinh, PosText1, PosText2) VALUES
  (1001, 'MA-1001-1', 1, 1, 149, 149, 1, 'MA-1001', '', '1', 'A', 'WART-GAS', 'Pausch', 'Wartung Gas-Brennwertgerät', 'inkl. Abgasmessung'),
  (1001, 'MA-1001-2', 1, 1, 18.5, 18.5, 2, 'MA-1001', '', '2', 'A', 'DICHT-SET', 'Stk', 'Dichtungssatz Brenner', ''),
- (1002, 'MA-1002-1', 1, 3, 289, 867, 2, 'MA-1002', '01', '0010', 'A', 'HK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm'),
+ (1002, 'MA-1002-1', 1, 3, 289, 867, 2, 'MA-1002', '01', '0010', 'A', 'GHNDHK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm'),
  (1003, 'MA-1003-1', 1, 1, 35, 35, 2, 'MA-1003', '', '1', 'A', 'KART-35', 'Stk', 'Kartusche 35 mm', '');
 INSERT INTO Termine (TerminID, MontJournID, Art, Typ, Status, Kurzbezeichnung, Beschreibung, Adresse, TerminVon, TerminBis, Createuser, Createdate) VALUES
  (501, 1001, 'M', 'Montage', '1', 'Wartung Müller', 'Jährliche Heizungswartung', 'K10001', '2026-01-15 08:00:00', '2026-01-15 10:00:00', 'BU', '2026-01-02 09:00:00'),
@@ -111,7 +111,7 @@ INSERT INTO ProjektPositionen (PosKey, PosProj, PosSaNT, PosMenge, PosAufmMenge,
  ('P-2025-001-02', 'P-2025-001', 0, 0, 0, 0, 0, 0, '02', '', '', 'T', '', '', 'Wärmeerzeuger', '', '', 0),
  ('P-2025-001-02-0010', 'P-2025-001', 1, 1, 0, 6900, 6900, 2, '02', '0010', '', 'P', 'WP-8KW', 'Stk', 'Luft-Wasser-Wärmepumpe 8 kW', '', 'inkl. Inbetriebnahme', 16);
 INSERT INTO ProjektPosMat (PosKey, ArtNr, PosArt, Menge, MengeNetto, NettoMat, KoArt, ProjNr, Einheit) VALUES
- ('P-2025-001-01-0010', 'HK-22-600', 'A', 6, 6, 178, 2, 'P-2025-001', 'Stk'), ('P-2025-001-01-0010', 'KONS-HK', 'Z', 12, 12, 6.5, 2, 'P-2025-001', 'Stk');
+ ('P-2025-001-01-0010', 'GHNDHK-22-600', 'A', 6, 6, 178, 2, 'P-2025-001', 'Stk'), ('P-2025-001-01-0010', 'GHNDKONS-HK', 'Z', 12, 12, 6.5, 2, 'P-2025-001', 'Stk');
 INSERT INTO ProjektNachtraege VALUES ('PN-1', 'P-2025-001', 1, 0, 'Zusätzlicher Heizkörper Bad');
 INSERT INTO Aufmasse (AufmassKey, ProjektNr, Nummer, Blatt, ZwBlatt, Menge, Ergebnis, ErstDatum, Summe, PosKey, Zeile, PosAnzeige, Titel, Position, Erlaeuterung, RechenAnsatz, Formel, Text, BearbeiterErst) VALUES
  ('A1-1', 'P-2025-001', 1, 1, 0, 1, 12.5, '2026-01-08 00:00:00', 12.5, 'P-2025-001-01-0020', '1', '01.0020', '01', '0020', 'Keller', '12.5', 'a', 'Vorlauf Keller', 'MM'),
