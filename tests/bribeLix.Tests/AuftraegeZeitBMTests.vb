@@ -502,4 +502,217 @@ Public Class AuftraegeZeitBMTests
         Assert.Single(oAufServer.PositionenItemsContainer)
     End Sub
 
+    ''' <summary>Das Hauptfenster, wie Sub Main es zeigt (Standardinstanz, die auch die Fenster über OpenMdiForm aufrufen).</summary>
+    Private Shared Function Hauptfenster(ByVal oSettings As clsSettings) As frmMainForm
+        Dim oForms As Object = oAsm.GetType("ALVEDOR.MOB.bribeLix.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim oMain = CType(oForms.GetType().GetProperty("frmMainForm").GetValue(oForms), frmMainForm)
+        oMain.Init(oSettings, New clsConnector(oSettings))
+        oMain.Show()
+        Return oMain
+    End Function
+
+    ' B1: frmBMNeu copies subject and process from an earlier request (frmBMAuswahl) and from an order
+    ' (frmAuftragsauswahl); the request made from the order is linked to it and, opened from the main window's
+    ' overview, takes material from that order and from the project's LV (project fetched from the server).
+    <Fact>
+    Public Sub Bedarfsmeldung_KopieUndMaterialAusAuftragUndLV()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            AuftraegeHolen(oSettings, oUeb)
+        End Using
+        Dim oProjekt As New ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline
+        oProjekt.init(oSettings, New clsConnector(oSettings))
+        Assert.True(oProjekt.loadProjektOnline("P-2025-001", True, New ALVEDOR.MOB.bnMOBForm.bnMOBForm) AndAlso oProjekt.loadProjektOnlineExtended("P-2025-001", False, New ALVEDOR.MOB.bnMOBForm.bnMOBForm))
+        Dim Waehle = Sub(f As Object, sGrid As String, sSpalte As String, sWert As String)
+                         Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, sGrid)
+                         g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, sSpalte)) = sWert), 1)
+                     End Sub
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            Feld(Of ComboBox)(oNeu, "cb_Vorgang").SelectedIndex = 1
+            Feld(Of TextBox)(oNeu, "tb_VorgangsNr").Text = "R-2025-010"
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Wasserhahn"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            BeiFenster("frmBMAuswahl", Sub(f)
+                                           Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_LokalBM").Select(1, 1)
+                                           Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                       End Sub)
+            Rufe(oNeu, "but_KopieBM_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Wasserhahn", Feld(Of TextBox)(oNeu, "tb_Betreff").Text)
+            Assert.Equal(("Regie", "R-2025-010"), (CStr(Feld(Of ComboBox)(oNeu, "cb_Vorgang").SelectedItem), Feld(Of TextBox)(oNeu, "tb_VorgangsNr").Text))
+            BeiFenster("frmAuftragsauswahl", Sub(f)
+                                                 Waehle(f, "Grid_LokalAufträge", "AuftrNr", "MA-1002")
+                                                 Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                             End Sub)
+            Rufe(oNeu, "but_AusMontauftrag_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("zu MA # MA-1002", Feld(Of TextBox)(oNeu, "tb_Betreff").Text)
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim oBM As cls_BedarfsMeldung = clsFunctions.getBedarfsMeldung(clsFunctions.getBedarfsMeldungMAXID())
+        Assert.Equal(("P-2025-001", 1), (oBM.VorgangsNr, oBM.VorgangsArt))
+        Assert.Equal("MA-1002", clsFunctions.getBedarfsmeldungZuordnungFuerBedarfsmeldung(oBM.Nummer))
+
+        ' die Übersicht des Hauptfensters (frmBMAuswahl) öffnet die gewählte Meldung zur Bearbeitung
+        Using oMain As frmMainForm = Hauptfenster(oSettings)
+            BeiFenster("frmBMAuswahl", Sub(f)
+                                           Waehle(f, "Grid_LokalBM", "ID", CStr(oBM.ID))
+                                           Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                       End Sub)
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.Bedarfsmeldungen, "", "", -1, -1)
+            Dim oBearb As frmBMbearbeitung = oMain.MdiChildren.OfType(Of frmBMbearbeitung).Single
+            BeiFenster("frmAuftragsPositionsauswahl", Sub(f)
+                                                          Waehle(f, "Grid_Material", "ID", "MA-1002-1")
+                                                          Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                                      End Sub)
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusAuftrag")))
+            BeiFenster("frmProjektLVPositionsauswahl", Sub(f)
+                                                           Dim oLV As Object = Feld(Of Object)(f, "Ctrl_Leistungsverzeichnis1")
+                                                           Feld(Of ComboBox)(oLV, "cb_Titel").SelectedIndex = 1
+                                                           Waehle(oLV, "Grid_Positionen", "PosKey", "P-2025-001-01-0010")
+                                                           Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                                       End Sub)
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusLV")))
+            oMain.Close()
+        End Using
+        Dim lPos = clsFunctions.getBedarfsPositionen(oBM.ID)
+        Assert.Equal({"GHNDHK-22-600", "GHNDHK-22-600", "GHNDKONS-HK"}, lPos.Select(Function(p) p.Katalog & p.ArtNr))
+        Assert.Equal({3.0, 6.0, 72.0}, lPos.Select(Function(p) p.Bedarf))
+        Assert.Equal("P-2025-001-01-0010", lPos(1).LVPos)
+    End Sub
+
+    ' B1: a request made from the main window's entry opens for editing; material from the catalogue (downloaded
+    ' from the server, search index built) is edited in the grid and deleted; a closed request is locked and,
+    ' reopened, editable again.
+    <Fact>
+    Public Sub Bedarfsmeldung_KatalogBearbeitenLoeschenWiedereroeffnen()
+        Dim oSettings As clsSettings = Angemeldet()
+        oSettings.KatUebertragungManuell = True
+        clsFunctions.Path2App_Index = clsFunctions.Path2App_Data & "App_Index" & IO.Path.DirectorySeparatorChar
+        Using oPflege As New frmKatalogspflege(oSettings, New clsConnector(oSettings))
+            oPflege.Show()
+            Rufe(oPflege, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oPflege, "Grid_OnlineKataloge")
+            g.SetData(1, "Auswahl", True)
+            Rufe(oPflege, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oIndex As New frmArtikelsucheAufbau(oSettings, New clsConnector(oSettings), True)
+            oIndex.Show()
+            Feld(Of CheckBox)(oIndex, "cb_AlleKatalog").Checked = True
+            Rufe(oIndex, "but_Aufbau_Click", Nothing, EventArgs.Empty)
+        End Using
+        ' der Menüeintrag "Neue Bedarfsmeldung" des Hauptfensters
+        Using oMain As frmMainForm = Hauptfenster(oSettings)
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmBMNeu, "AUFTRBEARB=TRUE", "", -1, -1)
+            Dim oNeu As frmBMNeu = oMain.MdiChildren.OfType(Of frmBMNeu).Single
+            Feld(Of ComboBox)(oNeu, "cb_Vorgang").SelectedIndex = 3
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Lager auffüllen"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+            Dim iID As Integer = clsFunctions.getBedarfsMeldungMAXID()
+            Dim oBearb As frmBMbearbeitung = oMain.MdiChildren.OfType(Of frmBMbearbeitung).Single
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oBearb, "Grid_Material")
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusKatalog")))
+            Using oKatalog As ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl = Application.OpenForms.OfType(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl).Single
+                Feld(Of TextBox)(oKatalog, "tb_Suche").Text = "kupfer"
+                Rufe(oKatalog, "but_Suche_Click", Nothing, EventArgs.Empty)
+                Feld(Of NumericUpDown)(oKatalog, "num_Menge").Value = 5
+                Rufe(oKatalog, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+            End Using
+            Dim oPos As cls_BedarfsPosition = Assert.Single(clsFunctions.getBedarfsPositionen(iID))
+            Assert.Equal(("GHND", "CU-15", 5.0), (oPos.Katalog, oPos.ArtNr, oPos.Bedarf))
+            ' der Nutzer ändert die Menge in der Zeile
+            oGrid.StartEditing(1, oGrid.Cols.IndexOf("Bedarf"))
+            oGrid.Editor.Text = "12"
+            oGrid.FinishEditing(False)
+            Assert.Equal(12.0, clsFunctions.getBedarfsPosition(oPos.ID).Bedarf)
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_Manuell")))
+            oGrid.FinishEditing(False)
+            oGrid.Select(1, 1)
+            Rufe(oBearb, "Cont_Bearb_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Bea_Mat_Löschen")))
+            Assert.Equal({"MAN."}, clsFunctions.getBedarfsPositionen(iID).Select(Function(p) p.Katalog))
+
+            JaAntworten = 2
+            Rufe(oBearb, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(400, clsFunctions.getBedarfsMeldung(iID).MOBStatus)
+            Assert.False(Feld(Of Control)(oBearb, "but_Mat_Neu").Enabled)
+            Rufe(oBearb, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(0, clsFunctions.getBedarfsMeldung(iID).MOBStatus)
+            Assert.True(Feld(Of Control)(oBearb, "but_Mat_Neu").Enabled)
+            oMain.Close()
+        End Using
+    End Sub
+
+    ' O5: a manual order copied from a downloaded order (frmAuftragsauswahl) takes its address and process;
+    ' a text block downloaded from the server is appended to the remark (014).
+    <Fact>
+    Public Sub NeuerAuftrag_KopieAusAuftragMitTextbaustein()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            AuftraegeHolen(oSettings, oUeb)
+        End Using
+        Using oPflege As New frmTextbausteinpflege(oSettings, New clsConnector(oSettings))
+            oPflege.Show()
+            Rufe(oPflege, "but_UebertrageTextbausteine_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oNeu As New frmAuftragNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            BeiFenster("frmAuftragsauswahl", Sub(f)
+                                                 Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_LokalAufträge")
+                                                 g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "AuftrNr")) = "MA-1001"), 1)
+                                                 Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                             End Sub)
+            Rufe(oNeu, "but_Kopie_Click", Nothing, EventArgs.Empty)
+            Rufe(oNeu, "tb_Bemerkungen_Enter", Nothing, EventArgs.Empty)
+            BeiFenster("frmTextbausteine", Sub(f)
+                                               Dim tv = Feld(Of TreeView)(f, "tv_Struktur")
+                                               tv.SelectedNode = tv.Nodes.Find("TX:TB-0002", True).Single()
+                                               Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                           End Sub)
+            Rufe(oNeu, "but_Textbaustein_Click", Nothing, EventArgs.Empty)
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim oQuelle As cls_Auftrag = clsFunctions.getAuftrag("MA-1001", 0, 0)
+        Dim oAuftrag As cls_Auftrag = clsFunctions.getAuftrag(clsFunctions.getAuftragMaxID(0, 0), 0, 0)
+        Assert.StartsWith("Kopie von Auftrag # MA-1001", oAuftrag.Betreff)
+        Assert.EndsWith("Wartung durchgeführt, Anlage ohne Befund.", oAuftrag.Bemerkung)
+        Assert.Equal(("K10001", oQuelle.VorgangsArt, oQuelle.VorgangsNr), (oAuftrag.AdrNrGes, oAuftrag.VorgangsArt, oAuftrag.VorgangsNr))
+    End Sub
+
+    ' O7: relinking an order's V2 plant (to another plant at its address) in the order window pushes the changed
+    ' header to the server (UpdateMontageauftragKopfdatenV2: edited by the technician).
+    <Fact>
+    Public Sub Auftrag_AnlagentauschSchicktKopfdaten()
+        Dim oSettings As clsSettings = oServer.Einstellungen("monteur2", "geheim2")
+        oSettings.ALVEDORUserID = "EB" : oSettings.ALVEDORMonteurPersonalNr = 102 : oSettings.AllgTerminDurchAZtAktionAnpassen = 0
+        oSettings.ALVEDORUserRights = "Auftragsverwaltung_Wartungsaufträge=2"
+        Dim oCon As New clsConnector(oSettings)
+        Dim oJou As New ALVEDOR.MOB.bnMOBMontJournOnline.clsMontJournOnline
+        Assert.True(oJou.init(oSettings, oCon))
+        oJou.initForm(New ALVEDOR.MOB.bnMOBForm.bnMOBForm)
+        Assert.True(oJou.doNurAuftragsDownload(True, 0))
+        Dim oAuftrag As cls_Auftrag = clsFunctions.getAuftrag("MA-1003", 0, 0)
+        Dim oWartung As New ALVEDOR.MOB.bnMOBWartungOnline.clsWartungOnline
+        oWartung.init(oSettings, oCon)
+        Assert.True(oWartung.W2AnlageNachladenEinzeln(oAuftrag.WAnlagenNr, New ALVEDOR.MOB.bnMOBForm.bnMOBForm, oAuftrag.Anlagenart))
+        Using f As New frmAuftragsbearbeitung(oSettings, oCon, oAuftrag.ID, "", -1, 0)
+            f.Show()
+            Dim oTab = Feld(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1")
+            oTab.SelectedTab = oTab.TabPages("TabPage_WartungV2")
+            Application.DoEvents()
+            BeiFenster("frmWartungV2Auswahl", Sub(d)
+                                                  ' die Suche ist auf die Adresse des Auftrags beschränkt
+                                                  Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "Grid_Anlagenauswahl")
+                                                  g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "AnlagenNr")) = "W2-2003"), 1)
+                                                  Rufe(d, "but_Uebernahme_Click", Nothing, EventArgs.Empty)
+                                              End Sub)
+            Rufe(Feld(Of Object)(f, "myCtrlWartungV2"), "Cont_Anlagedaten_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Anlagedaten_Anlagentausch")))
+        End Using
+        Assert.Equal("W2-2003", clsFunctions.getAuftrag(oAuftrag.ID, 0, 0).WAnlagenNr)
+        Dim oStatus As New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}
+        Dim oAufServer = oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, oAuftrag.MontJournID).MobAuftragContainerItemsContainer.Single.myAuftrag
+        Assert.Equal(("W2-2003", "EB"), (oAufServer.WAnlagenNr, oAufServer.EditUser))
+    End Sub
+
 End Class

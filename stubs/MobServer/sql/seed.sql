@@ -84,10 +84,10 @@ INSERT INTO Auftraege (MontJournID, Montageauftragsnummer, VorgangsNr, VorgangsA
   '0234 98765', 'Wohnbau AG', '', 'Regie', 20, 'W2-2001', 2, 'Wohnung 3, 2. OG', 1, 'BU', '2026-01-04 11:00:00', -1, 0, 1,
   'K10003', 'Wohnbau AG', 'Am Markt 3', '23456', 'Beispielheim', 102, '');
 INSERT INTO Positionen (MontJournID, PosKey, PosSaNT, PosMenge, PosEP, PosGP, PosKoArt, PosProj, PosTitel, PosNr, PosSaKZ, PosArtNr, PosEinh, PosText1, PosText2) VALUES
- (1001, 'MA-1001-1', 1, 1, 149, 149, 1, '', '', '1', 'A', 'WART-GAS', 'Pausch', 'Wartung Gas-Brennwertgerät', 'inkl. Abgasmessung'),
- (1001, 'MA-1001-2', 1, 1, 18.5, 18.5, 2, '', '', '2', 'A', 'DICHT-SET', 'Stk', 'Dichtungssatz Brenner', ''),
- (1002, 'MA-1002-1', 1, 3, 289, 867, 2, 'P-2025-001', '01', '0010', 'A', 'HK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm'),
- (1003, 'MA-1003-1', 1, 1, 35, 35, 2, '', '', '1', 'A', 'KART-35', 'Stk', 'Kartusche 35 mm', '');
+ (1001, 'MA-1001-1', 1, 1, 149, 149, 1, 'MA-1001', '', '1', 'A', 'WART-GAS', 'Pausch', 'Wartung Gas-Brennwertgerät', 'inkl. Abgasmessung'),
+ (1001, 'MA-1001-2', 1, 1, 18.5, 18.5, 2, 'MA-1001', '', '2', 'A', 'DICHT-SET', 'Stk', 'Dichtungssatz Brenner', ''),
+ (1002, 'MA-1002-1', 1, 3, 289, 867, 2, 'MA-1002', '01', '0010', 'A', 'GHNDHK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm'),
+ (1003, 'MA-1003-1', 1, 1, 35, 35, 2, 'MA-1003', '', '1', 'A', 'KART-35', 'Stk', 'Kartusche 35 mm', '');
 INSERT INTO Termine (TerminID, MontJournID, Art, Typ, Status, Kurzbezeichnung, Beschreibung, Adresse, TerminVon, TerminBis, Createuser, Createdate) VALUES
  (501, 1001, 'M', 'Montage', '1', 'Wartung Müller', 'Jährliche Heizungswartung', 'K10001', '2026-01-15 08:00:00', '2026-01-15 10:00:00', 'BU', '2026-01-02 09:00:00'),
  (502, 1002, 'M', 'Montage', '1', 'HK Schmidt', 'Heizkörper montieren EG', 'K10002', '2026-01-16 07:30:00', '2026-01-16 15:30:00', 'BU', '2026-01-03 10:00:00'),
@@ -111,7 +111,7 @@ INSERT INTO ProjektPositionen (PosKey, PosProj, PosSaNT, PosMenge, PosAufmMenge,
  ('P-2025-001-02', 'P-2025-001', 0, 0, 0, 0, 0, 0, '02', '', '', 'T', '', '', 'Wärmeerzeuger', '', '', 0),
  ('P-2025-001-02-0010', 'P-2025-001', 1, 1, 0, 6900, 6900, 2, '02', '0010', '', 'P', 'WP-8KW', 'Stk', 'Luft-Wasser-Wärmepumpe 8 kW', '', 'inkl. Inbetriebnahme', 16);
 INSERT INTO ProjektPosMat (PosKey, ArtNr, PosArt, Menge, MengeNetto, NettoMat, KoArt, ProjNr, Einheit) VALUES
- ('P-2025-001-01-0010', 'HK-22-600', 'A', 6, 6, 178, 2, 'P-2025-001', 'Stk'), ('P-2025-001-01-0010', 'KONS-HK', 'Z', 12, 12, 6.5, 2, 'P-2025-001', 'Stk');
+ ('P-2025-001-01-0010', 'GHNDHK-22-600', 'A', 6, 6, 178, 2, 'P-2025-001', 'Stk'), ('P-2025-001-01-0010', 'GHNDKONS-HK', 'Z', 12, 12, 6.5, 2, 'P-2025-001', 'Stk');
 INSERT INTO ProjektNachtraege VALUES ('PN-1', 'P-2025-001', 1, 0, 'Zusätzlicher Heizkörper Bad');
 INSERT INTO Aufmasse (AufmassKey, ProjektNr, Nummer, Blatt, ZwBlatt, Menge, Ergebnis, ErstDatum, Summe, PosKey, Zeile, PosAnzeige, Titel, Position, Erlaeuterung, RechenAnsatz, Formel, Text, BearbeiterErst) VALUES
  ('A1-1', 'P-2025-001', 1, 1, 0, 1, 12.5, '2026-01-08 00:00:00', 12.5, 'P-2025-001-01-0020', '1', '01.0020', '01', '0020', 'Keller', '12.5', 'a', 'Vorlauf Keller', 'MM'),
@@ -211,3 +211,6 @@ INSERT INTO GumvGeraete (Geraetenummer, Geraetename, Kurztext2, Anschaffungsdatu
  ('G-001', 'Bohrhammer Hilti', 'TE 30', '2021-03-01 00:00:00', '2026-03-01 00:00:00', 'HT-30-4455', 0, 1, '', 1, 101, 'MM', 'P-2025-001', '2026-01-07 00:00:00', 'Hilti', 'TE 30', 'Werkzeug', 'Hauptlager', '2026-02-15 00:00:00', 'UVV-Prüfung'),
  ('G-002', 'Abgasmessgerät', 'Testo 330', '2020-06-01 00:00:00', '2026-06-01 00:00:00', 'TS-330-111', 0, 2, 'Kalibrierung jährlich', 0, 0, '', 'Hauptlager', NULL, 'Testo', '330-2', 'Messgerät', 'Hauptlager', '2026-05-01 00:00:00', 'Kalibrierung'),
  ('G-003', 'Pressmaschine', 'Geberit', '2022-01-10 00:00:00', '2026-01-10 00:00:00', 'GB-PR-77', 0, 1, '', 1, 102, 'EB', '', '2025-12-01 00:00:00', 'Geberit', 'ACO 203', 'Werkzeug', 'Hauptlager', NULL, NULL);
+-- a second V2 plant at the address of W2-2001: an order in work is relinked only to plants at its address
+INSERT INTO W2Anlagen (AnlagenNr, Art, Abteilungsnummer, Bemerkung, Bezeichnung, AdresseEigentuemer, AdresseRechnung, AdresseAnlage, ErfasstDatum, ErfasstUser, InfoText, Monteur) VALUES
+ ('W2-2003', 2, 20, '', 'Heizungsanlage Am Markt 3', 'K10003', 'K10003', 'K10003', '2023-03-01 00:00:00', 'BU', '', 'EB');
