@@ -65,7 +65,7 @@ Friend Class frmWartungV2Auswahl
 
         Grid_Anlagenauswahl.Font = New Font(Grid_Anlagenauswahl.Font.FontFamily, objSettings.GridUebFontSize)
 
-        sAnlagenAdresseAnlagentauschVorher = sAnlagenAdresseAnlagentauschVorher
+        sAnlagenAdresseAnlagentauschVorher = sAnlagenAdresseAktuell
 
         ' In fixed mode the search field and search type are locked. A group number uses index 15
         ' (Gruppenanlagen-Nummer), otherwise index 4 (Anlagen-Adresskrzl.) is used with the
