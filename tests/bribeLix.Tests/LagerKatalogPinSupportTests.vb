@@ -159,4 +159,113 @@ Public Class LagerKatalogPinSupportTests
         End Using
     End Sub
 
+    ''' <summary>Handelt im nächsten (modalen) Fenster des Typs sTyp wie der Nutzer; danach wird es geschlossen.</summary>
+    Private Shared Sub BeiFenster(ByVal sTyp As String, ByVal Aktion As Action(Of Form))
+        Dim oTimer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler oTimer.Tick, Sub()
+                                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = sTyp AndAlso x.Visible)
+                                    If f Is Nothing Then Return
+                                    oTimer.Dispose()
+                                    Try
+                                        Aktion(f)
+                                    Catch ex As Exception
+                                        Meldungen.Enqueue(sTyp & ": " & ex.ToString())
+                                    Finally
+                                        If f.Visible Then f.Close()
+                                    End Try
+                                End Sub
+        oTimer.Start()
+    End Sub
+
+    ''' <summary>Öffnet frmSupport wie der Nutzer: Hauptfenster, Menü Extras -> Support, Kennwort eintippen.</summary>
+    Private Function SupportAusHauptfenster(ByVal oMain As frmMainForm) As frmSupport
+        ' angemeldet wie in Sub Main (frmLogin holt die Stammdaten, u. a. die Monteure)
+        Dim oSettings As clsSettings = oServer.Einstellungen("monteur1", "")
+        Dim oLogin = CType(Activator.CreateInstance(GetType(frmMainForm).Assembly.GetType("ALVEDOR.MOB.bribeLix.frmLogin"), oSettings, New clsConnector(oSettings)), Form)
+        Feld(Of TextBox)(oLogin, "tb_Benutzername").Text = "monteur1"
+        Feld(Of TextBox)(oLogin, "tb_Passwort").Text = "geheim1"
+        Rufe(oLogin, "but_OK_Click", Nothing, EventArgs.Empty)
+        oSettings = Feld(Of clsSettings)(oLogin, "objSettings")
+        oMain.Init(oSettings, New clsConnector(oSettings))
+        oMain.Show()
+        Application.DoEvents()
+        Dim oExtras = Feld(Of MenuStrip)(oMain, "MenuStrip1").Items.OfType(Of ToolStripMenuItem).First(Function(m) m.Text = "Extras")
+        oExtras.DropDownItems.OfType(Of ToolStripItem).First(Function(m) m.Text = "Support").PerformClick()
+        Dim f = oMain.MdiChildren.OfType(Of frmSupport).Single()
+        For Each c As Char In "8300"
+            Feld(Of TextBox)(f, "tb_SupportKennwort").AppendText(c)
+        Next
+        Return f
+    End Function
+
+    ' M1: from the main window, backup by full sync brings the orders; an archived order is restored from the
+    ' history database; delegate all hands every order back to the server.
+    <Fact>
+    Public Sub Support_Backup_Restore_Delegieren()
+        Using oMain As New frmMainForm
+            Dim f = SupportAusHauptfenster(oMain)
+            Dim tc = Feld(Of TabControl)(f, "TabControl1")
+            tc.SelectedIndex = 3
+            Rufe(f, "but_MABackup_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Backup der Aufträge erfolgreich durchgeführt", Feld(Of TextBox)(f, "tb_MABackupResult").Text)
+            ' a second backup sends the orders on the device as they are now
+            Dim oAuftrag = clsFunctions.getAuftrag("MA-1001", -1, 0)
+            Assert.True(clsFunctions.updateAuftragDetails(oAuftrag.ID, oAuftrag.AuftrGeber, "", "Heizungswartung (Gerät)", oAuftrag.MontageauftragsART, 0))
+            Rufe(f, "but_MABackup_Click", Nothing, EventArgs.Empty)
+            Dim oStatus As New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}
+            Dim oCon = oServer.Connector("monteur1", "geheim1")
+            Assert.Equal("Heizungswartung (Gerät)", oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, 1001).MobAuftragContainerItemsContainer.Single.myAuftrag.Betreff)
+            ' the log folder the tools tab hands on holds the sync's log; the temp folder exists
+            tc.SelectedIndex = 4
+            Assert.NotEmpty(IO.Directory.GetFiles(Feld(Of TextBox)(f, "tb_SystemordnerLOGS").Text, "LogDatenaustausch-*"))
+            Assert.True(IO.Directory.Exists(Feld(Of TextBox)(f, "tb_SystemordnerTEMP").Text))
+            Assert.True(clsFunctions.copyAuftragToHistory(oAuftrag.ID, oAuftrag.MontageauftragsART))
+            Assert.True(clsFunctions.deleteAuftrag(oAuftrag.ID, oAuftrag.MontageauftragsART, 0))
+
+            tc.SelectedIndex = 2
+            Feld(Of TextBox)(f, "tb_MARestoreNummer").Text = "MA-1001"
+            Rufe(f, "but_MARestore_Prüfen_Click", Nothing, EventArgs.Empty)
+            Assert.StartsWith("Auftrag gefunden: MA-1001", Feld(Of TextBox)(f, "tb_MARestoreBezeichnung").Text)
+            Rufe(f, "but_MARestore_Start_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Heizungswartung (Gerät)", clsFunctions.getAuftrag("MA-1001", -1, 0).Betreff)
+
+            tc.SelectedIndex = 7
+            Dim bAuswahl As Boolean
+            BeiFenster("frmAuftragDelegieren", Sub(d)
+                                                   bAuswahl = True
+                                                   Feld(Of CheckBox)(d, "cb_NurMM").Checked = False
+                                                   Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "Grid_AusgewählterMonteur")
+                                                   g.Select(Zeilen(g, "PersonalNr").IndexOf("102") + 1, 0)
+                                                   Rufe(d, "but_Delegieren_Click", Nothing, EventArgs.Empty)
+                                               End Sub)
+            Rufe(f, "but_MAUmzug_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Delegieren der Aufträge erfolgreich durchgeführt", Feld(Of TextBox)(f, "tb_MAUmzugResult").Text)
+            Assert.True(bAuswahl)
+            Assert.Empty(clsFunctions.getAuftraege(0, 0, -1, "", 0))
+            oMain.Close()
+        End Using
+    End Sub
+
+    ' M1: swapping a history database archives it and puts the blank template in its place; the database
+    ' test sets up and checks the local databases.
+    <Fact>
+    Public Sub Support_HistoryTausch_und_Datenbanktest()
+        Using oMain As New frmMainForm
+            Dim f = SupportAusHauptfenster(oMain)
+            Dim tc = Feld(Of TabControl)(f, "TabControl1")
+            Assert.True(clsFunctions.insertAuftrag(New cls_Auftrag With {.Montageauftragsnummer = "MA-4711", .MontageauftragsART = 0}, 1))
+            tc.SelectedIndex = 5
+            Dim clb = Feld(Of CheckedListBox)(f, "clbHistoryDatabases")
+            clb.SetItemChecked(clb.Items.IndexOf("bnMOBAuftraegeHistory.mdb"), True)
+            Rufe(f, "btnHistoryDBsTauschen_Click", Nothing, EventArgs.Empty)
+            Assert.Single(IO.Directory.GetFiles(clsFunctions.Path2App_Data & "_history", "bnMOBAuftraegeHistory.mdb_*"))
+            Assert.Null(clsFunctions.getAuftrag("MA-4711", -1, 1))
+
+            tc.SelectedIndex = 6
+            Rufe(f, "but_DBEinrichtenTesten_Click", Nothing, EventArgs.Empty)
+            Assert.Contains("Datenbank Ergänzung durchgelaufen. Erfolg: True", Meldungen)
+            oMain.Close()
+        End Using
+    End Sub
+
 End Class
