@@ -299,6 +299,14 @@ Namespace Global.MobServer
             Return True
         End Function
 
+        <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/GetBestellLieferavisProjekt", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
+        Public Function GetBestellLieferavisProjekt(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal sProjektnummer As String, ByVal sParam1 As String, ByVal sParam2 As String, ByRef oMobLieferavis() As MobLieferavis) As Boolean
+            oMobLieferavis = New MobLieferavis() {}
+            If Not Angemeldet(AuthCred, oStateInfo) Then Return False
+            oMobLieferavis = Speicher.Lade(Of MobLieferavis)("SELECT * FROM Lieferavise WHERE VorgangsNr=@p0 ORDER BY BestellNr, BestLfdNr", sProjektnummer)
+            Return True
+        End Function
+
         Private Function BuchungZuPosition(ByVal iID As Integer, ByVal p As MobPosition, ByVal sUser As String) As Integer
             Return Speicher.Ausfuehren("UPDATE BstLagerBuchungen SET PosKey=@p1, PosNr=@p2, UPosNr=@p3, Titel=@p4, UserAenderung=@p5, DatumAenderung=@p6 WHERE ID=@p0",
                                        iID, p.PosKey, p.PosNr, p.PosUNr, p.PosTitel, sUser, Date.Now)

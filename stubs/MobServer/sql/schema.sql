@@ -90,6 +90,11 @@ CREATE TABLE BstLagerBuchungen (ID INTEGER PRIMARY KEY, ProjektBeleg TEXT, ProjN
   PreisEH INTEGER, NettoMatpEH DOUBLE, NettoPreis DOUBLE, LagerNr TEXT, Herkunft TEXT, DatumBuchung DATETIME, DatumErfasst DATETIME,
   UserErfasst TEXT, DatumAenderung DATETIME, UserAenderung TEXT, CheckDate DATETIME);
 
+-- delivery notices of the orders (GetBestellLieferavisProjekt): one row per ordered line; VorgangsNr = the project
+CREATE TABLE Lieferavise (ID INTEGER PRIMARY KEY, BestellNr TEXT, Bezeichnung TEXT, BestellAdr TEXT, LieferAdr TEXT, LieferArt TEXT,
+  LieferTermin DATETIME, LieferHinweis TEXT, SachBearb TEXT, BestellFortschritt INTEGER, VorgangsNr TEXT, BestLfdNr INTEGER, ArtKat TEXT,
+  ArtNr TEXT, ArtText1 TEXT, ArtText2 TEXT, PosTitel TEXT, PosNr TEXT, BestMenge DOUBLE, Einheit TEXT, Status INTEGER);
+
 -- Regie orders
 CREATE TABLE Regieauftraege (ProjNr TEXT PRIMARY KEY, ProjAnlage DATETIME, ProjBezeichnung TEXT, ProjAdr TEXT, RechAdr TEXT,
   KoArt TEXT, AbtNr INTEGER, ZuProjNr TEXT, AuftragsNr TEXT, SachBearb TEXT, Auftraggeber TEXT, Kategorie TEXT,

@@ -123,6 +123,9 @@ INSERT INTO BstLagerBelege (ProjektBeleg, ProjNr, BelegNr, BelegBez, BelegDatum,
 INSERT INTO BstLagerBuchungen (ProjektBeleg, ProjNr, BelegNr, Katalog, ArtNr, Kurztext1, Kurztext2, KoArt, MengenEinh, Menge, PreisEH, NettoMatpEH, NettoPreis, Herkunft, DatumBuchung, DatumErfasst, UserErfasst) VALUES
  ('P-2025-001|LS-900', 'P-2025-001', 'LS-900', 'GHND', 'HK-22-600', 'Flachheizkörper Typ 22', '600 x 1000 mm', 2, 'Stk', 6, 1, 178, 1068, 'Lieferant', '2026-01-07 00:00:00', '2026-01-07 12:00:00', 'BU'),
  ('P-2025-001|LS-900', 'P-2025-001', 'LS-900', 'GHND', 'CU-15', 'Kupferrohr 15 mm', '', 2, 'm', 50, 1, 6.2, 310, 'Lieferant', '2026-01-07 00:00:00', '2026-01-07 12:00:00', 'BU');
+INSERT INTO Lieferavise (BestellNr, Bezeichnung, BestellAdr, LieferAdr, LieferArt, LieferTermin, LieferHinweis, SachBearb, BestellFortschritt, VorgangsNr, BestLfdNr, ArtKat, ArtNr, ArtText1, ArtText2, PosTitel, PosNr, BestMenge, Einheit, Status) VALUES
+ ('B-3001', 'Heizkörper OG', 'L20001', 'K10002', 'Baustelle', '2026-01-20 00:00:00', 'Anlieferung vormittags', 'BU', 1, 'P-2025-001', 1, 'GHND', 'HK-22-600', 'Flachheizkörper Typ 22', '600 x 1000 mm', '01', '0010', 4, 'Stk', 1),
+ ('B-3001', 'Heizkörper OG', 'L20001', 'K10002', 'Baustelle', '2026-01-20 00:00:00', 'Anlieferung vormittags', 'BU', 1, 'P-2025-001', 2, 'GHND', 'KONS-HK', 'Konsole Heizkörper', 'Bohrkonsole', '01', '0010', 12, 'Stk', 1);
 
 INSERT INTO Regieauftraege VALUES ('R-2025-010', '2026-01-04 00:00:00', 'Reparatur Wasserhahn Whg 3', 'K10003', 'K10003', '1', 20, 'P-2025-002', '', 'BU', 'Wohnbau AG', 'Regie', 1, 'BU', '2026-01-04 11:00:00');
 
