@@ -470,4 +470,27 @@ Public Class AufmassProjektTests
         Assert.Equal(z.ZeileInt + 1, l(1).ZeileInt)
     End Sub
 
+    ' P1: the project file opened through the main window lists, on its deliveries overview, the delivery
+    ' notices the server holds for the project (seed: order B-3001, heaters and brackets for 01.0010).
+    <Fact>
+    Public Sub P1_Projektakte_Lieferuebersicht_vom_Server()
+        Assert.True(ProjektHolen())
+        Dim oMain As frmMainForm = Hauptfenster()
+        Try
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmProjektdetails, "", PNR, -1, -1)
+            Dim f = Assert.Single(oMain.MdiChildren.OfType(Of frmProjektdetails))
+            WarteAufZaehler(f)
+            Feld(Of TabControl)(f, "TabControl_Projektdetails").SelectedTab = Feld(Of TabPage)(f, "tab_Aktionen")
+            Feld(Of TabControl)(f, "TabControl_Aktionen").SelectedTab = Feld(Of TabPage)(f, "TabAktion_Lieferbuchung")
+            Feld(Of TabControl)(f, "TabControl_Lieferungen").SelectedTab = Feld(Of TabPage)(f, "tab_Lieferungen_Uebersicht")
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(Feld(Of Object)(f, "ctrlLieferavis"), "grid_Lieferungen")
+            Assert.Equal(3, g.Rows.Count)
+            Assert.Equal({"B-3001", "B-3001"}, {CStr(g.GetData(1, "BestellNr")), CStr(g.GetData(2, "BestellNr"))})
+            Assert.Equal({"HK-22-600", "KONS-HK"}, {CStr(g.GetData(1, "ArtNr")), CStr(g.GetData(2, "ArtNr"))})
+            Assert.Equal("01.0010", CStr(g.GetData(1, "Position")))
+        Finally
+            oMain.Close()
+        End Try
+    End Sub
+
 End Class
