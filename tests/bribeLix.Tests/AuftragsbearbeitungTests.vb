@@ -460,4 +460,159 @@ Public Class AuftragsbearbeitungTests
         Assert.Equal("Tagesbericht " & Date.Today.ToString("dd.MM.yyyy") & " - Projekt: P-E15", f.Text)
     End Sub
 
+    ''' <summary>The order window as the program opens it: frmMainForm.OpenMdiForm on the main window's default instance.</summary>
+    Private Function ImHauptfenster(iID As Integer) As frmAuftragsbearbeitung
+        Dim oForms As Object = GetType(frmMainForm).Assembly.GetType("ALVEDOR.MOB.bribeLix.My.MyProject").GetProperty("Forms", BF Or BindingFlags.Static).GetValue(Nothing)
+        Dim oMain = CType(oForms.GetType().GetProperty("frmMainForm").GetValue(oForms), frmMainForm)
+        oMain.Init(objSettings, objConnector)
+        oMain.Show()
+        lFenster.Add(oMain)
+        oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmAuftragsbearbeitung, "AUFTRUEB=TRUE", "", iID, -1)
+        Pumpe(300)
+        Return oMain.MdiChildren.OfType(Of frmAuftragsbearbeitung).Single
+    End Function
+
+    ''' <summary>Answers a dialog that opens while another dialog is being answered (the dialog timer does not tick inside its own tick).</summary>
+    Private Sub Geschachtelt(aDialog As Action(Of Form), aAusloeser As Action)
+        DialogAktion = aDialog
+        Using t As New Timer With {.Interval = 20}
+            AddHandler t.Tick, Sub() tmrDialog_Tick(Nothing, EventArgs.Empty)
+            t.Start()
+            aAusloeser()
+        End Using
+    End Sub
+
+    ' E5: from the order opened in the main window, the "work done" panel's button raises a material request:
+    ' it is stored locally, linked to the order and opened for editing in the main window; its link raises another.
+    <Fact>
+    Public Sub AusgefuehrteArbeiten_BedarfsmeldungAusAuftrag()
+        Dim iID = NeuerAuftrag("MA-E5B")
+        Dim f = ImHauptfenster(iID)
+        Reiter(f, "TabPage_Sonstiges")
+        Rufe(f, "but_Sonstiges_Arbeiten_Click", Nothing, EventArgs.Empty)
+        Dim c As Control = Feld(Of Control)(f, "myAuftragAusgefuehrteArbeiten")
+        JaAntworten = 1
+        Rufe(c, "but_Bedarfsmeldung_Click", Nothing, EventArgs.Empty)
+        Pumpe(300)
+        Dim oBM As cls_BedarfsMeldung = clsFunctions.getBedarfsMeldung(clsFunctions.getBedarfsMeldungMAXID())
+        Assert.Equal("zu MA # MA-E5B", oBM.Text)
+        Assert.Equal("MA-E5B", clsFunctions.getBedarfsmeldungZuordnungFuerBedarfsmeldung(oBM.Nummer))
+        Assert.Equal(oBM.Nummer, Feld(Of cls_BedarfsMeldung)(Assert.Single(f.MdiParent.MdiChildren.OfType(Of frmBMbearbeitung)), "myBM").Nummer)
+        ' the panel's link raises another one, opened in a window of its own, and then counts both
+        JaAntworten = 1
+        Rufe(c, "lbl_Materialbedarf_LinkClicked", Nothing, Nothing)
+        Pumpe(300)
+        Dim oFenster = Application.OpenForms.OfType(Of frmBMbearbeitung).Where(Function(x) x.MdiParent Is Nothing).Single
+        lFenster.Add(oFenster)
+        Assert.Equal(clsFunctions.getBedarfsMeldungMAXID(), Feld(Of cls_BedarfsMeldung)(oFenster, "myBM").ID)
+        Assert.StartsWith("2 Bedarfsmeldung(en)", Feld(Of LinkLabel)(c, "lbl_Materialbedarf").Text)
+    End Sub
+
+    ' E4: the work timer is started, paused and ended; the time is duplicated to a colleague and both
+    ' times become positions of the order.
+    <Fact>
+    Public Sub Arbeitszeiten_TimerDuplizierenInPositionen()
+        Assert.True(clsFunctions.insertMonteur(New cls_Monteur With {.PersonalNr = 102, .Name = "Beispiel, Eva", .PersArtikelNr = ""}))
+        Dim iID = NeuerAuftrag("MA-E4D")
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Arbeitszeit")
+        Dim lStatus As New List(Of Integer)
+        For Each sKey In {"AZt_Aktion_ArbBeginnen", "AZt_Aktion_ArbPausieren", "AZt_Aktion_ArbBeginnen", "AZt_Aktion_ArbBeenden"}
+            Befehl(f, "Cont_AZt_Aktionen", sKey)
+            lStatus.Add(clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+        Next
+        Assert.Equal({100, 200, 100, 300}, lStatus)
+        Dim iEigene As Integer = clsFunctions.getAuftragAZten(iID, 0, 0).Count
+        Assert.True(iEigene > 0)
+
+        DialogAktion = Sub(d)
+                           Dim gm As C1FlexGrid = Feld(Of C1FlexGrid)(d, "Grid_VerfügbareMonteure")
+                           gm.SetData(Enumerable.Range(1, gm.Rows.Count - 1).First(Function(r) CInt(gm.GetData(r, "PersonalNr")) = 102), "Auswahl", True)
+                           Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Bearb_AZt", "Bea_AZt_Duplizieren")
+        Dim lAZt As List(Of cls_Arbeitszeit) = clsFunctions.getAuftragAZten(iID, 0, 0)
+        Assert.Equal(iEigene, lAZt.Where(Function(a) a.PersonalNr = 102).Count)
+
+        DialogAktion = Sub(d) Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+        Befehl(f, "Cont_Bearb_AZt", "Bea_AZt_InPosition")
+        Dim lPos As List(Of cls_Position) = clsFunctions.getAuftragPositionen("MA-E4D", 0, 0).oPositionen
+        Assert.Equal(2 * iEigene, lPos.Count)
+        Assert.Contains(lPos, Function(p) p.PosText1 = "Arbeitszeit Beispiel, Eva")
+        Assert.Equal({"frmArbZtDuplizieren", "frmArbZtInPosition"}, lDialoge)
+    End Sub
+
+    ' E2: a flat-rate article whose text holds a placeholder asks for its value (frmPosPlatzhalter);
+    ' the position is then deleted.
+    <Fact>
+    Public Sub Positionen_PlatzhalterUndLoeschen()
+        objSettings.PSCPauschalartikelliste.lPauschalartikel.Add(New clsMOBPauschalartikel With {.iArt = 0, .sBezeichnung = "Kabel",
+            .sManArtikelKurztext1 = "Kabel {[5;Meter]} m verlegt", .sManArtikelEinheit = "Stk"})
+        Dim f = Oeffnen(NeuerAuftrag("MA-E2X"))
+        Reiter(f, "TabPage_Materialverbrauch")
+        DialogAktion = Sub(d)
+                           Feld(Of C1FlexGrid)(d, "Grid_Artikel").SetData(1, "OK", True)
+                           Geschachtelt(Sub(p) Feld(Of TextBox)(p, "tb_Platzhalter").Text = "12",
+                                        Sub() Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty))
+                       End Sub
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Pauschal")
+        Pumpe(300)
+        Assert.Equal("Kabel 12 m verlegt", Assert.Single(clsFunctions.getAuftragPositionen("MA-E2X", 0, 0).oPositionen).PosText1)
+
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Material")
+        g.Select(1, g.Cols("Menge").Index)
+        JaAntworten = 1
+        Befehl(f, "Cont_Bearb_Mat", "Bea_Mat_Löschen")
+        Assert.Empty(clsFunctions.getAuftragPositionen("MA-E2X", 0, 0).oPositionen)
+        Assert.Equal({"frmPauschalartikelInPosition", "frmPosPlatzhalter"}, lDialoge)
+    End Sub
+
+    ' E12: an order with its "work done" answer is closed (positions locked) and reopened.
+    <Fact>
+    Public Sub Abschliessen_UndWiedereroeffnen()
+        objSettings.AllgArbeitErledigtPflichtfeld = 1
+        Dim iID = NeuerAuftrag("MA-E12B")
+        Assert.True(clsFunctions.updateAuftragSonstiges(iID, 1, "", "Heizung gewartet", 0, 0, 0, ""))
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Abschluss")
+        JaAntworten = 1
+        Rufe(f, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+        Pumpe(300)
+        Assert.Equal(400, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+        Assert.False(Feld(Of Control)(f, "but_Mat_Neu").Enabled)
+
+        JaAntworten = 1
+        Rufe(f, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+        Pumpe(300)
+        Assert.Equal(300, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+        Assert.True(Feld(Of Control)(f, "but_Mat_Neu").Enabled)
+    End Sub
+
+    ' E14: the address's order history opens from the header, and the long appointment text opens read-only
+    ' in the text window over the order (opened in the main window).
+    <Fact>
+    Public Sub Historie_UndTermintext()
+        Dim oAdr As New cls_Adresse With {.AdrNrGes = "K10001", .Name = "Muster"}
+        oAdr.MontJournHistoryItemsContainer = {New cls_Auftrag With {.Montageauftragsnummer = "MA-ALT", .AdrNrGes = "K10001", .Betreff = "Brenner getauscht",
+            .Termin = Date.Today.AddDays(-40), .AuftrAusgefArb = "Brenner ersetzt"}}
+        Assert.True(clsFunctions.insertAdresse(oAdr))
+        Dim sText As String = "Kunde ist erst ab 9 Uhr da. " & New String("x"c, 100)
+        Assert.True(clsFunctions.insertTermin(New cls_Termin With {.TerminID = 77, .TerminVon = Date.Today.AddHours(9), .TerminBis = Date.Today.AddHours(11), .Beschreibung = sText,
+            .TerminPersItemContainer = New cls_TerminPers() {}}))
+        Dim iID = NeuerAuftrag("MA-E14T")
+        Assert.True(clsFunctions.updateAuftragTerminVerknuepfung(iID, 77, 0, 0))
+        Dim f = ImHauptfenster(iID)
+        Assert.StartsWith("1 Einsatz an diesem Ort in den letzten 2 Monaten", Feld(Of LinkLabel)(f, "llbl_AdressMontJournHistory").Text)
+
+        Dim sHistorie As String = Nothing, sTermin As String = Nothing
+        DialogAktion = Sub(d) sHistorie = AlleTexte(d)
+        Rufe(f, "llbl_AdressMontJournHistory_LinkClicked", Nothing, Nothing)
+        DialogAktion = Sub(d) sTermin = AlleTexte(d)
+        Rufe(f, "lbl_TermintextHeader_LinkClicked", Nothing, Nothing)
+        Assert.Contains("Brenner ersetzt", sHistorie)
+        Assert.Contains(sText, sTermin)
+        Assert.Equal({"frmAuftragsHistorie", "frmTextbearbeitung"}, lDialoge)
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+    End Sub
+
 End Class
