@@ -542,10 +542,14 @@ Public Class AuftragsbearbeitungTests
         Assert.Equal({"frmArbZtDuplizieren", "frmArbZtInPosition"}, lDialoge)
     End Sub
 
-    ' E2: a flat-rate article whose text holds a placeholder asks for its value (frmPosPlatzhalter);
-    ' the position is then deleted.
+    ' E2: placeholders ask for their value (frmPosPlatzhalter) in a flat-rate article's text and in a text block
+    ' taken into a text line (frmPosTextbearbeitung, number helper); a position is deleted.
     <Fact>
     Public Sub Positionen_PlatzhalterUndLoeschen()
+        Using k As New frmTextbausteinpflege(objSettings, objConnector)
+            k.Show()
+            Rufe(k, "but_UebertrageTextbausteine_Click", Nothing, EventArgs.Empty)
+        End Using
         objSettings.PSCPauschalartikelliste.lPauschalartikel.Add(New clsMOBPauschalartikel With {.iArt = 0, .sBezeichnung = "Kabel",
             .sManArtikelKurztext1 = "Kabel {[5;Meter]} m verlegt", .sManArtikelEinheit = "Stk"})
         Dim f = Oeffnen(NeuerAuftrag("MA-E2X"))
@@ -556,15 +560,27 @@ Public Class AuftragsbearbeitungTests
                                         Sub() Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty))
                        End Sub
         Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Pauschal")
+        DialogAktion = Sub(d)
+                           Rufe(d, "but_Textbaustein_Click", Nothing, EventArgs.Empty)
+                           Dim tb = Application.OpenForms.OfType(Of ALVEDOR.MOB.bnMOBTextbausteine.frmTextbausteine).Single()
+                           Dim tv = Feld(Of TreeView)(tb, "tv_Struktur")
+                           tv.SelectedNode = tv.Nodes.Find("TX:TB-0004", True).Single()
+                           Geschachtelt(Sub(p) Feld(Of Object)(p, "NumericEditBox1").Value = 7,
+                                        Sub() Rufe(tb, "but_Übernahme_Click", Nothing, EventArgs.Empty))
+                           tb.Close()
+                           Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Text")
         Pumpe(300)
-        Assert.Equal("Kabel 12 m verlegt", Assert.Single(clsFunctions.getAuftragPositionen("MA-E2X", 0, 0).oPositionen).PosText1)
+        Dim lPos As List(Of cls_Position) = clsFunctions.getAuftragPositionen("MA-E2X", 0, 0).oPositionen
+        Assert.Equal({"Kabel 12 m verlegt", "Leitung 7 m verlegt."}, {lPos(0).PosText1, lPos(1).PosLText})
 
         Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Material")
         g.Select(1, g.Cols("Menge").Index)
         JaAntworten = 1
         Befehl(f, "Cont_Bearb_Mat", "Bea_Mat_Löschen")
-        Assert.Empty(clsFunctions.getAuftragPositionen("MA-E2X", 0, 0).oPositionen)
-        Assert.Equal({"frmPauschalartikelInPosition", "frmPosPlatzhalter"}, lDialoge)
+        Assert.Equal("B", Assert.Single(clsFunctions.getAuftragPositionen("MA-E2X", 0, 0).oPositionen).PosSaKZ)
+        Assert.Equal({"frmPauschalartikelInPosition", "frmPosPlatzhalter", "frmPosTextbearbeitung", "frmPosPlatzhalter"}, lDialoge)
     End Sub
 
     ' E12: an order with its "work done" answer is closed (positions locked) and reopened.

@@ -193,7 +193,8 @@ INSERT INTO KategorienVerzeichnisStrukturTextbausteine VALUES (1, 0, 'ALLG', 'AL
 INSERT INTO Textbausteine VALUES
  ('TB-0001', 'Arbeit erledigt', 'Die Arbeiten wurden vollständig ausgeführt.', 'A', NULL, 0, 1, 'BU', '2025-01-01 00:00:00', 'BU', '2025-01-01 00:00:00'),
  ('TB-0002', 'Wartung ohne Befund', 'Wartung durchgeführt, Anlage ohne Befund.', 'A', NULL, 2, 2, 'BU', '2025-01-01 00:00:00', 'BU', '2025-01-01 00:00:00'),
- ('TB-0003', 'Folgeauftrag nötig', 'Ersatzteil bestellt, Folgetermin erforderlich.', 'A', NULL, 0, 1, 'BU', '2025-01-01 00:00:00', 'BU', '2025-01-01 00:00:00');
+ ('TB-0003', 'Folgeauftrag nötig', 'Ersatzteil bestellt, Folgetermin erforderlich.', 'A', NULL, 0, 1, 'BU', '2025-01-01 00:00:00', 'BU', '2025-01-01 00:00:00'),
+ ('TB-0004', 'Leitung verlegt', 'Leitung {[4;Länge ~(2#3,1)~]} m verlegt.', 'A', NULL, 0, 1, 'BU', '2025-01-01 00:00:00', 'BU', '2025-01-01 00:00:00');
 
 INSERT INTO BuBos VALUES ('6f1a3c2e-0d4b-4b1a-9f00-000000000001', 'FIRMA1', 1, 'P-2025-001', 'Baustelle EFH Schmidt', 'K10002', '2025-10-01 00:00:00', 'BU', 'BU'),
  ('6f1a3c2e-0d4b-4b1a-9f00-000000000002', 'FIRMA1', 4, '', 'Allgemeine Infos', '', '2025-01-01 00:00:00', 'BU', 'BU');
