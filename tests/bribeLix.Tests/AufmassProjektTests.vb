@@ -122,22 +122,7 @@ Public Class AufmassProjektTests
 
     ''' <summary>Acts in the window of type T once it shows (also inside its ShowDialog loop); closes it if it stays open.</summary>
     Private Shared Sub BeiFenster(Of T As Form)(ByVal Aktion As Action(Of T))
-        Dim oTimer As New Windows.Forms.Timer With {.Interval = 100}
-        Dim dtEnde As Date = Now.AddSeconds(30)
-        AddHandler oTimer.Tick, Sub()
-                                    Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
-                                    If f Is Nothing AndAlso Now < dtEnde Then Return
-                                    oTimer.Dispose()
-                                    If f Is Nothing Then Return
-                                    Try
-                                        Aktion(f)
-                                    Catch ex As Exception
-                                        Meldungen.Enqueue(ex.ToString())
-                                    Finally
-                                        If f.Visible Then f.Close()
-                                    End Try
-                                End Sub
-        oTimer.Start()
+        TestDatenbanken.BeiFenster(GetType(T).Name, Sub(f) Aktion(CType(f, T)))
     End Sub
 
     ' P5: the project found on the server lands in its own database with header, LV, addenda,

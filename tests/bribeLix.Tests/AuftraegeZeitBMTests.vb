@@ -37,30 +37,6 @@ Public Class AuftraegeZeitBMTests
         Throw New MissingMemberException(o.GetType().Name, sName)
     End Function
 
-    ''' <summary>
-    ''' Handelt in einem Fenster des Typs sTyp, sobald es offen ist (auch in seiner ShowDialog-Schleife), wie der
-    ''' Nutzer es täte; bleibt es danach offen, wird es geschlossen, damit kein Test hängt.
-    ''' </summary>
-    Private Shared Sub BeiFenster(ByVal sTyp As String, ByVal Aktion As Action(Of Form))
-        Dim oTimer As New Windows.Forms.Timer With {.Interval = 100}
-        Dim dtEnde As DateTime = DateTime.Now.AddSeconds(60)
-        AddHandler oTimer.Tick, Sub()
-                                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = sTyp AndAlso x.Visible)
-                                    If f Is Nothing AndAlso DateTime.Now < dtEnde Then Return
-                                    oTimer.Dispose()
-                                    If f Is Nothing Then Return
-                                    Try
-                                        Aktion(f)
-                                    Catch ex As Exception
-                                        ' kein Fehlerdialog in der Nachrichtenschleife; die Prüfungen des Tests schlagen dann fehl
-                                        Meldungen.Enqueue(sTyp & ": " & ex.ToString())
-                                    Finally
-                                        If f.Visible Then f.Close()
-                                    End Try
-                                End Sub
-        oTimer.Start()
-    End Sub
-
     ''' <summary>Meldet monteur1 über frmLogin an (wie Sub Main) und gibt die geholten Einstellungen zurück.</summary>
     Private Function Anmelden(ByVal sPasswort As String, ByRef oLogin As Form) As clsSettings
         Dim oSettings As clsSettings = oServer.Einstellungen("monteur1", "")

@@ -244,24 +244,6 @@ Public Class LagerKatalogPinSupportTests
         End Using
     End Sub
 
-    ''' <summary>Handelt im nächsten (modalen) Fenster des Typs sTyp wie der Nutzer; danach wird es geschlossen.</summary>
-    Private Shared Sub BeiFenster(ByVal sTyp As String, ByVal Aktion As Action(Of Form))
-        Dim oTimer As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler oTimer.Tick, Sub()
-                                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = sTyp AndAlso x.Visible)
-                                    If f Is Nothing Then Return
-                                    oTimer.Dispose()
-                                    Try
-                                        Aktion(f)
-                                    Catch ex As Exception
-                                        Meldungen.Enqueue(sTyp & ": " & ex.ToString())
-                                    Finally
-                                        If f.Visible Then f.Close()
-                                    End Try
-                                End Sub
-        oTimer.Start()
-    End Sub
-
     ''' <summary>Öffnet frmSupport wie der Nutzer: Hauptfenster, Menü Extras -> Support, Kennwort eintippen.</summary>
     Private Function SupportAusHauptfenster(ByVal oMain As frmMainForm) As frmSupport
         ' angemeldet wie in Sub Main (frmLogin holt die Stammdaten, u. a. die Monteure)

@@ -49,6 +49,30 @@ Public Module TestDatenbanken
         Loop
     End Sub
 
+    ''' <summary>
+    ''' Handelt in einem Fenster des Typs sTyp, sobald es offen ist (auch in seiner ShowDialog-Schleife), wie der
+    ''' Nutzer es täte; bleibt es danach offen, wird es geschlossen, damit kein Test hängt.
+    ''' </summary>
+    Public Sub BeiFenster(ByVal sTyp As String, ByVal Aktion As Action(Of Form))
+        Dim oTimer As New Windows.Forms.Timer With {.Interval = 100}
+        Dim dtEnde As DateTime = DateTime.Now.AddSeconds(60)
+        AddHandler oTimer.Tick, Sub()
+                                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = sTyp AndAlso x.Visible)
+                                    If f Is Nothing AndAlso DateTime.Now < dtEnde Then Return
+                                    oTimer.Dispose()
+                                    If f Is Nothing Then Return
+                                    Try
+                                        Aktion(f)
+                                    Catch ex As Exception
+                                        ' kein Fehlerdialog in der Nachrichtenschleife; die Prüfungen des Tests schlagen dann fehl
+                                        Meldungen.Enqueue(sTyp & ": " & ex.ToString())
+                                    Finally
+                                        If f.Visible Then f.Close()
+                                    End Try
+                                End Sub
+        oTimer.Start()
+    End Sub
+
     Private sLetzteKopie As String
 
     ''' <summary>
