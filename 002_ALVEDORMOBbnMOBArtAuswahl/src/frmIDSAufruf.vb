@@ -278,7 +278,7 @@ Public Class frmIDSAufruf
                     Dim myTempFileName = System.IO.Path.GetTempPath & "\idshtml.htm"
                     Try
                         File.WriteAllText(myTempFileName, myRequestHTML)
-                        modSystembrowser.Oeffnen(myTempFileName)
+                        bnMOBBasis.modSystembrowser.Oeffnen(myTempFileName)
                         timer_Polling.Start()
                         Threading.Thread.Sleep(300)
                         Me.Refresh()
@@ -312,7 +312,7 @@ Public Class frmIDSAufruf
                     Dim myTempFileName = System.IO.Path.GetTempPath & "\idshtml.htm"
                     Try
                         File.WriteAllText(myTempFileName, myRequestHTML)
-                        modSystembrowser.Oeffnen(myTempFileName)
+                        bnMOBBasis.modSystembrowser.Oeffnen(myTempFileName)
                         timer_Polling.Start()
                         Threading.Thread.Sleep(300)
                         Me.Refresh()

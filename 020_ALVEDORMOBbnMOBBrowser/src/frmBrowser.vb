@@ -68,7 +68,7 @@ Public Class frmBrowser
         If bBnAppNutzung = True And sBnAppURL <> "" Then
             ' Processes pending window messages before and after starting the external process.
             Application.DoEvents()
-            modSystembrowser.Oeffnen(sBnAppURL)
+            bnMOBBasis.modSystembrowser.Oeffnen(sBnAppURL)
             Application.DoEvents()
             Me.Close()
         End If

@@ -39,18 +39,6 @@ Public Class AufmassProjektTests
         Throw New MissingMethodException(o.GetType().Name, sMethode)
     End Function
 
-    Private Shared Function Feld(Of T)(ByVal o As Object, ByVal sName As String) As T
-        Dim t0 As Type = o.GetType()
-        While t0 IsNot Nothing
-            Dim p = t0.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If p IsNot Nothing Then Return CType(p.GetValue(o), T)
-            Dim f = t0.GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If f IsNot Nothing Then Return CType(f.GetValue(o), T)
-            t0 = t0.BaseType
-        End While
-        Throw New MissingMemberException(o.GetType().Name, sName)
-    End Function
-
     ''' <summary>
     ''' P5 as the main window's project search does it: the header (what frmProjektAuswahl stores),
     ''' then the whole project into &lt;ProjNr&gt;.mdb.

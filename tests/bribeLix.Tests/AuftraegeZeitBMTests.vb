@@ -25,18 +25,6 @@ Public Class AuftraegeZeitBMTests
         o.GetType().GetMethod(sMethode, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
     End Sub
 
-    Private Shared Function Feld(Of T)(ByVal o As Object, ByVal sName As String) As T
-        Dim t0 As Type = o.GetType()
-        While t0 IsNot Nothing
-            Dim f = t0.GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-            If f IsNot Nothing Then Return CType(f.GetValue(o), T)
-            Dim p = t0.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If p IsNot Nothing Then Return CType(p.GetValue(o), T)
-            t0 = t0.BaseType
-        End While
-        Throw New MissingMemberException(o.GetType().Name, sName)
-    End Function
-
     ''' <summary>Meldet monteur1 über frmLogin an (wie Sub Main) und gibt die geholten Einstellungen zurück.</summary>
     Private Function Anmelden(ByVal sPasswort As String, ByRef oLogin As Form) As clsSettings
         Dim oSettings As clsSettings = oServer.Einstellungen("monteur1", "")

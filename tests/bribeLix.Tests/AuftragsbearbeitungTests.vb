@@ -63,18 +63,6 @@ Public Class AuftragsbearbeitungTests
         Loop While Date.Now < t
     End Sub
 
-    Private Shared Function Feld(Of T)(o As Object, sName As String) As T
-        Dim ty As Type = o.GetType()
-        While ty IsNot Nothing
-            Dim pi = ty.GetProperty(sName, BF Or BindingFlags.DeclaredOnly)
-            If pi IsNot Nothing Then Return CType(pi.GetValue(o, Nothing), T)
-            Dim fi = ty.GetField(sName, BF Or BindingFlags.DeclaredOnly)
-            If fi IsNot Nothing Then Return CType(fi.GetValue(o), T)
-            ty = ty.BaseType
-        End While
-        Throw New MissingMemberException(o.GetType().Name, sName)
-    End Function
-
     Private Shared Sub Rufe(o As Object, sName As String, ParamArray a() As Object)
         o.GetType().GetMethod(sName, BF).Invoke(o, a)
     End Sub

@@ -26,18 +26,6 @@ Public Class KatalogTextLagerTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Function Feld(Of T)(ByVal o As Object, ByVal sName As String) As T
-        Dim t0 As Type = o.GetType()
-        While t0 IsNot Nothing
-            Dim f = t0.GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If f IsNot Nothing Then Return CType(f.GetValue(o), T)
-            Dim p = t0.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If p IsNot Nothing Then Return CType(p.GetValue(o), T)
-            t0 = t0.BaseType
-        End While
-        Throw New MissingMemberException(o.GetType().Name, sName)
-    End Function
-
     Private Shared Function Spalte(ByVal g As C1FlexGrid, ByVal sSpalte As String) As List(Of String)
         Dim l As New List(Of String)
         For i As Integer = g.Rows.Fixed To g.Rows.Count - 1

@@ -23,18 +23,6 @@ Public Class LagerKatalogPinSupportTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Function Feld(Of T)(ByVal o As Object, ByVal sName As String) As T
-        Dim t0 As Type = o.GetType()
-        While t0 IsNot Nothing
-            Dim f = t0.GetField(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If f IsNot Nothing Then Return CType(f.GetValue(o), T)
-            Dim p = t0.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If p IsNot Nothing Then Return CType(p.GetValue(o), T)
-            t0 = t0.BaseType
-        End While
-        Throw New MissingMemberException(o.GetType().Name, sName)
-    End Function
-
     Private Function Einstellungen() As clsSettings
         Dim o = oServer.Einstellungen("monteur1", "geheim1")
         o.ALVEDORUserID = "MM"

@@ -73,6 +73,19 @@ Public Module TestDatenbanken
         oTimer.Start()
     End Sub
 
+    ''' <summary>Ein (privates) Feld oder eine Eigenschaft eines Objekts, auch aus seinen Basistypen.</summary>
+    Public Function Feld(Of T)(ByVal o As Object, ByVal sName As String) As T
+        Dim t0 As Type = o.GetType()
+        While t0 IsNot Nothing
+            Dim p = t0.GetProperty(sName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return CType(p.GetValue(o), T)
+            Dim f = t0.GetField(sName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return CType(f.GetValue(o), T)
+            t0 = t0.BaseType
+        End While
+        Throw New MissingMemberException(o.GetType().Name, sName)
+    End Function
+
     Private sLetzteKopie As String
 
     ''' <summary>

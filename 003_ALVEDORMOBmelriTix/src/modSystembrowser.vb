@@ -2,9 +2,9 @@
 ''' Übergibt eine Adresse (oder Datei) dem Standardbrowser des Systems. Unter Mono geht sie an xdg-open;
 ''' ist xdg-open nicht vorhanden, wird die Adresse nur protokolliert.
 ''' </summary>
-Friend Module modSystembrowser
+Public Module modSystembrowser
 
-    Friend Sub Oeffnen(ByVal sURL As String)
+    Public Sub Oeffnen(ByVal sURL As String)
         If Type.GetType("Mono.Runtime") Is Nothing Then
             System.Diagnostics.Process.Start(sURL)
             Exit Sub
