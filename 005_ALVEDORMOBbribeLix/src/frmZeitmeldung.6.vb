@@ -29,13 +29,13 @@ Partial Public Class frmZeitmeldung
                 'einfügen
                 .Rows(NewRowIndex).Height = CInt(1.3 * .Rows.DefaultSize)
                 myZtAZMS = New bnMOBBasis.cls_ZeitErfassung
-                myZtAZMS.Datum = dt_ErfassungTag.Value
+                myZtAZMS.Datum = dt_ErfassungTagBelege.Value
                 myZtAZMS.PersonalNr = objSettings.ALVEDORMonteurPersonalNr
                 myZtAZMS.Name = objSettings.ALVEDORMonteurName
                 ' Von and Bis both take the chosen day's value, so the default record spans no
                 ' time, and StdBzwAnzahl starts at 1.
-                myZtAZMS.Von = dt_ErfassungTag.Value
-                myZtAZMS.Bis = dt_ErfassungTag.Value
+                myZtAZMS.Von = dt_ErfassungTagBelege.Value
+                myZtAZMS.Bis = dt_ErfassungTagBelege.Value
                 myZtAZMS.StdBzwAnzahl = 1.0
                 myZtAZMS.ErmBetrag = 0D
                 myZtAZMS.Lohnart = bnMOBBasis.clsFunctions.getLohnartDefault(objSettings, objSettings.ZMLAInAuswahl, True).LohnartID

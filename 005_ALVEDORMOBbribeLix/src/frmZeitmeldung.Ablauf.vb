@@ -155,10 +155,14 @@ Partial Public Class frmZeitmeldung
 
     ''' <summary>
     ''' Lädt die Zeiten des Erfassungstages; bOnline holt vorher die übertragenen Zeiten vom
-    ''' Hauptsystem (Prüfung). Nur eigene Erfassungen (Herkunft 0) sind bearbeitbar.
+    ''' Hauptsystem (Prüfung); erst eine gelungene Prüfung gibt Versenden und weitere Erfassung frei.
+    ''' Nur eigene Erfassungen (Herkunft 0) sind bearbeitbar.
     ''' </summary>
     Private Sub aktGrid_Arbeitszeit(ByVal bOnline As Boolean)
-        If bOnline Then AktualisiereZeitCachesOnline(dt_ErfassungTag.Value.Date, dt_ErfassungTag.Value.Date, False)
+        If bOnline Then
+            Akt_AZt_Versenden.Enabled = If(AktualisiereZeitCachesOnline(dt_ErfassungTag.Value.Date, dt_ErfassungTag.Value.Date, False), Janus.Windows.UI.InheritableBoolean.True, Janus.Windows.UI.InheritableBoolean.False)
+            Akt_AZt_Erfassen.Enabled = Akt_AZt_Versenden.Enabled
+        End If
         GridComplete = False
         Dim lErf As List(Of cls_ZeitErfassung) = Nothing, lCache As List(Of cls_ZeitCache) = Nothing, lAuftr As List(Of cls_Arbeitszeit) = Nothing
         LadeTag(dt_ErfassungTag.Value.Date, lErf, lCache, lAuftr)
@@ -463,13 +467,34 @@ Partial Public Class frmZeitmeldung
         aktSonstigeSummen()
     End Sub
 
+    ''' <summary>
+    ''' Die Konten beginnen bei den Jahreswerten des Hauptsystems (Einstellung "ZEITPJWMonteur"): Urlaub
+    ''' mit Vortrag und Anspruch abzüglich der genommenen Urlaubsstunden, Gleitzeit mit ihrem Vortrag
+    ''' zuzüglich Mehrstunden und abzüglich Ausgleich.
+    ''' </summary>
     Private Sub aktSonstigeSummen()
         Dim lZC As List(Of cls_ZeitCache) = getZeitCaches(_iPersonalNr, New Date(Date.Today.Year, 1, 1), Date.Today)
-        Dim lUrlaub As IEnumerable(Of cls_ZeitCache) = lZC.Where(Function(z) z.LohnMerker = "U")
-        Dim lGleitzeit As IEnumerable(Of cls_ZeitCache) = lZC.Where(Function(z) z.LohnMerker = "G")
-        tb_Sonst_Urlaub.Text = lUrlaub.Sum(Function(z) z.StdBzwAnzahl).ToString("0.00")
-        tb_Sonst_Gleitzeit.Text = lGleitzeit.Sum(Function(z) z.StdBzwAnzahl).ToString("0.00")
+        Dim lUrlaub As IEnumerable(Of cls_ZeitCache) = lZC.Where(Function(z) SonstigesKonto(z) = "U")
+        Dim lGleitzeit As IEnumerable(Of cls_ZeitCache) = lZC.Where(Function(z) SonstigesKonto(z) = "G")
+        Dim sPJW As String = getGrdFeld("ZEITPJWMonteur").GrdInhalt
+        Dim oPJW As cls_PersonalJahreswert = If(sPJW = "", Nothing, New clsSettingsManager().DeSerializePersonalJahreswerte(sPJW)?.FirstOrDefault(Function(p) p.PersonalNummer = _iPersonalNr AndAlso p.Jahreszahl = Date.Today.Year))
+        If oPJW Is Nothing Then oPJW = New cls_PersonalJahreswert With {.EBUrlaub = 0, .UrlaubsAnspruch = 0, .EBGleitzeit = 0}
+        tb_Sonst_Urlaub.Text = (oPJW.EBUrlaub + oPJW.UrlaubsAnspruch - lUrlaub.Sum(Function(z) CDec(z.StdBzwAnzahl))).ToString("0.00")
+        tb_Sonst_Gleitzeit.Text = (oPJW.EBGleitzeit + lGleitzeit.Sum(Function(z) If(getLohnartVerarbMerker(z.LohnArt.ToString) = "7", -1D, 1D) * CDec(z.StdBzwAnzahl))).ToString("0.00")
     End Sub
+
+    ''' <summary>
+    ''' Konto einer Zeit vom Hauptsystem nach dem Verarbeitungsmerker ihrer Lohnart (die Gruppen, die
+    ''' AktualisiereZeitSonstigeCachesOnline abfragt): 5 Urlaubsstunden = U, 4 Mehrstunden und
+    ''' 7 Gleitzeit-Ausgleichstage = G.
+    ''' </summary>
+    Private Function SonstigesKonto(z As cls_ZeitCache) As String
+        Select Case getLohnartVerarbMerker(z.LohnArt.ToString)
+            Case "5" : Return "U"
+            Case "4", "7" : Return "G"
+            Case Else : Return ""
+        End Select
+    End Function
 
     Private Sub but_Sonstiges_DetailsUrlaub_Click(sender As Object, e As EventArgs) Handles but_Sonstiges_DetailsUrlaub.Click
         ZeigeSonstigeDetails("U")
@@ -478,10 +503,12 @@ Partial Public Class frmZeitmeldung
         ZeigeSonstigeDetails("G")
     End Sub
 
-    ''' <summary>Zeigt die Einzelbuchungen eines Kontos (LohnMerker U = Urlaub, G = Gleitzeit) im Detail-Grid.</summary>
-    Private Sub ZeigeSonstigeDetails(sLohnMerker As String)
+    ''' <summary>Zeigt die Einzelbuchungen eines Kontos (U = Urlaub, G = Gleitzeit) im Detail-Grid.</summary>
+    Private Sub ZeigeSonstigeDetails(sKonto As String)
         Grid_Sonst_Details.Rows.Count = Grid_Sonst_Details.Rows.Fixed
-        For Each z As cls_ZeitCache In getZeitCaches(_iPersonalNr, New Date(Date.Today.Year, 1, 1), Date.Today).Where(Function(c) c.LohnMerker = sLohnMerker).OrderBy(Function(c) c.Datum)
+        Grid_Sonst_Details.Visible = True
+        Grid_Sonst_Details.BringToFront()
+        For Each z As cls_ZeitCache In getZeitCaches(_iPersonalNr, New Date(Date.Today.Year, 1, 1), Date.Today).Where(Function(c) SonstigesKonto(c) = sKonto).OrderBy(Function(c) c.Datum)
             Dim r As Row = Grid_Sonst_Details.Rows.Add()
             Grid_Sonst_Details.SetData(r.Index, "Datum", z.Datum)
             Grid_Sonst_Details.SetData(r.Index, "Anzahl", z.StdBzwAnzahl)

@@ -8,10 +8,11 @@ INSERT INTO Benutzer (ID, Login, Passwort, UserID, UserName, UserRights, MemberI
 INSERT INTO Monteure (PersonalNr, Name, AdrKuerzel, Eintritt, Austritt, BenutzerID, PersArtikelNr, mobDeviceID, MobMonteurLager) VALUES
  (101, 'Mustermann, Max', 'MM', '2015-04-01 00:00:00', '2099-12-31 00:00:00', 'MM', 'LOHN-MM', '', 'Fahrzeug MM'),
  (102, 'Beispiel, Erika', 'EB', '2019-09-01 00:00:00', '2099-12-31 00:00:00', 'EB', 'LOHN-EB', '', 'Fahrzeug EB');
--- VerarbMerker: 0 hours, 1 amount, 2 hours/day, 3 flat rate, 4 extra-pay hours, 5 reduced-pay hours
+-- VerarbMerker: 0 hours, 1 amount, 2 hours/day, 3 flat rate, 4 extra-pay hours, 5 leave hours, 7 flexitime compensation days
 INSERT INTO Lohnarten VALUES (1, 'Normalstunden', 0, 'Stunden', 1.0, 0, 0, 0), (2, 'Überstunden 25 %', 4, 'Mehrlohnstunden', 1.25, 0, 0, 0),
  (3, 'Fahrzeit', 0, 'Stunden', 1.0, 0, 1, 0), (4, 'Urlaub', 2, 'Stunden/Tag', 1.0, 0, 1, 0), (5, 'Krank', 2, 'Stunden/Tag', 1.0, 0, 1, 0),
  (6, 'Auslöse', 1, 'Betrag', 1.0, 0, 1, 0);
+INSERT INTO Lohnarten VALUES (7, 'Urlaubsstunden', 5, 'Urlaubsstunden', 1.0, 0, 1, 0), (8, 'Gleitzeitausgleich', 7, 'Gleitzeit-Ausgleichstage', 1.0, 0, 1, 0);
 INSERT INTO ErlGrp VALUES (10, 'Heizung'), (20, 'Sanitär'), (30, 'Elektro');
 INSERT INTO Feiertage VALUES (1, '01.01.2026', 'Neujahr', '2026-01-01 00:00:00', '2026-01-01 23:59:00', 0),
  (2, '03.04.2026', 'Karfreitag', '2026-04-03 00:00:00', '2026-04-03 23:59:00', 0),
