@@ -136,7 +136,7 @@ Partial Public Class frmProjektdetails
         Dim pProj As New ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline
         pProj.init(objSettings, objConnector)
         Me.Cursor = Cursors.WaitCursor
-        Dim bOK As Boolean = pProj.loadProjektOnlineExtended(myProjekt.ProjNr, False, Me)
+        Dim bOK As Boolean = pProj.loadProjektOnline(myProjekt.ProjNr, False, Me) AndAlso pProj.loadProjektOnlineExtended(myProjekt.ProjNr, False, Me)
         Me.Cursor = Cursors.Default
         If Not bOK Then Exit Sub
         myProjekt = clsFunctions.getProjekt(myProjekt.ProjNr)
@@ -319,6 +319,7 @@ Partial Public Class frmProjektdetails
     End Sub
 
     Private Sub cb_AufmassAnzeigefilter_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cb_AufmassAnzeigefilter.SelectedIndexChanged
+        but_AufmassHistoryReset.Visible = cb_AufmassAnzeigefilter.SelectedIndex > 0
         If myProjekt IsNot Nothing Then AktualisiereGridAufmasse()
     End Sub
 
