@@ -407,10 +407,6 @@ Partial Public Class frmZeitmeldung
         oState.Message = ""
         oState.state = True
 
-        ' Once the service has reported True, this form does not ask again; a False answer is
-        ' asked again on each refresh.
-        If Not bWv2Aktiv Then bWv2Aktiv = objConnector.objService.CheckW2Aktiv(objConnector.objAuth, oState)
-
         If SilentMode = False Then
             bnStatusProgressText = "Suche nach übertragenen Zeitmeldungen"
             Application.DoEvents()
@@ -421,6 +417,9 @@ Partial Public Class frmZeitmeldung
         Dim objZCSteuer() As de.velvoro.mob.MobZeitCache = Nothing
 
         Try
+            ' Once the service has reported True, this form does not ask again; a False answer is
+            ' asked again on each refresh.
+            If Not bWv2Aktiv Then bWv2Aktiv = objConnector.objService.CheckW2Aktiv(objConnector.objAuth, oState)
             objConnector.objService.Timeout = objSettings.Timeout_MontJournDownload
             If _Aufruf = eAufrufart.Personenbezogen Then
                 AktualisiereZeitCachesOnline = objConnector.objService.GetZeitCachePerson(objConnector.objAuth, oState, _iPersonalNr, DatumVon, DatumBis, False, objZC, objZCSteuer)

@@ -19,6 +19,7 @@ Partial Public Class frmZeitmeldung
     Private DruckVon As Date
     Private DruckBis As Date
     Private DruckTitel As String = ""
+    Private dGeprueftTag As Date
 
     ''' <summary>
     ''' Aufruf Personenbezogen: Zeiten der eigenen Person; Vorgangsbezogen: Zeiten zu VorgangsArt/-Nr
@@ -155,14 +156,13 @@ Partial Public Class frmZeitmeldung
 
     ''' <summary>
     ''' Lädt die Zeiten des Erfassungstages; bOnline holt vorher die übertragenen Zeiten vom
-    ''' Hauptsystem (Prüfung); erst eine gelungene Prüfung gibt Versenden und weitere Erfassung frei.
-    ''' Nur eigene Erfassungen (Herkunft 0) sind bearbeitbar.
+    ''' Hauptsystem (Prüfung); erst eine gelungene Prüfung des Tages gibt Versenden und weitere
+    ''' Erfassung frei. Nur eigene Erfassungen (Herkunft 0) sind bearbeitbar.
     ''' </summary>
     Private Sub aktGrid_Arbeitszeit(ByVal bOnline As Boolean)
-        If bOnline Then
-            Akt_AZt_Versenden.Enabled = If(AktualisiereZeitCachesOnline(dt_ErfassungTag.Value.Date, dt_ErfassungTag.Value.Date, False), Janus.Windows.UI.InheritableBoolean.True, Janus.Windows.UI.InheritableBoolean.False)
-            Akt_AZt_Erfassen.Enabled = Akt_AZt_Versenden.Enabled
-        End If
+        If bOnline Then dGeprueftTag = If(AktualisiereZeitCachesOnline(dt_ErfassungTag.Value.Date, dt_ErfassungTag.Value.Date, False), dt_ErfassungTag.Value.Date, Date.MinValue)
+        Akt_AZt_Versenden.Enabled = If(dGeprueftTag = dt_ErfassungTag.Value.Date, Janus.Windows.UI.InheritableBoolean.True, Janus.Windows.UI.InheritableBoolean.False)
+        Akt_AZt_Erfassen.Enabled = Akt_AZt_Versenden.Enabled
         GridComplete = False
         Dim lErf As List(Of cls_ZeitErfassung) = Nothing, lCache As List(Of cls_ZeitCache) = Nothing, lAuftr As List(Of cls_Arbeitszeit) = Nothing
         LadeTag(dt_ErfassungTag.Value.Date, lErf, lCache, lAuftr)
