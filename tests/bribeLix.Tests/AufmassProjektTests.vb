@@ -63,6 +63,14 @@ Public Class AufmassProjektTests
         End While
     End Sub
 
+    ''' <summary>The project file as the main window opens it, once its background count has finished.</summary>
+    Private Shared Function Projektakte(ByVal oMain As frmMainForm) As frmProjektdetails
+        oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmProjektdetails, "", PNR, -1, -1)
+        Dim f = Assert.Single(oMain.MdiChildren.OfType(Of frmProjektdetails))
+        WarteAufZaehler(f)
+        Return f
+    End Function
+
     ''' <summary>A5: a new measurement for the project through frmAufmassNeu; returns the sheet.</summary>
     Private Function NeuesAufmass() As cls_Auftrag
         Using f As New frmAufmassNeu(oSettings, oCon, "", clsFunctions.getProjekt(PNR))
@@ -146,10 +154,38 @@ Public Class AufmassProjektTests
             Assert.Equal(2, g.Rows.Count)
             Assert.Equal(oAufmass.ID, CInt(g.GetData(1, "ID")))
             Assert.Equal(2, CInt(g.GetData(1, "AufmassNr")))
-            ' "already transferred" lists the history file, which holds none
-            Feld(Of ComboBox)(f, "cb_AufmassAnzeigefilter").SelectedIndex = 1
+            ' "already transferred" lists the history file, which holds none; "Zurücksetzen" goes back to the first filter
+            Dim cb = Feld(Of ComboBox)(f, "cb_AufmassAnzeigefilter")
+            Dim oReset = Feld(Of Button)(f, "but_AufmassHistoryReset")
+            Assert.False(oReset.Visible)
+            cb.SelectedIndex = 1
             Assert.Equal(1, g.Rows.Count)
+            Assert.True(oReset.Visible)
+            oReset.PerformClick()
+            Assert.Equal(0, cb.SelectedIndex)
+            Assert.Equal(2, g.Rows.Count)
+            Assert.False(oReset.Visible)
         End Using
+    End Sub
+
+    ' P1: "Aktualisieren" on the project file's online tab takes the header the office changed on the server (info,
+    ' client) into the local project and shows it.
+    <Fact>
+    Public Sub P1_Projekt_aktualisieren_holt_Kopfdaten()
+        Assert.True(ProjektHolen())
+        Dim oMain As frmMainForm = Hauptfenster()
+        Try
+            Dim f As frmProjektdetails = Projektakte(oMain)
+            Feld(Of TabControl)(f, "TabControl_Projektdetails").SelectedTab = Feld(Of TabPage)(f, "tab_Projekt")
+            oServer.Aendere("UPDATE Projekte SET Info1=@p0, Auftraggeber=@p1 WHERE ProjNr=@p2", "Zufahrt nur über Hof", "Schmidt, Anna und Paul", PNR)
+            Feld(Of Button)(f, "but_ProjektAktualisieren").PerformClick()
+            WarteAufZaehler(f)
+            Assert.Equal("Zufahrt nur über Hof", clsFunctions.getProjekt(PNR).Info1)
+            Assert.Equal("Info 1-3: Zufahrt nur über Hof /  / ", Feld(Of Label)(f, "lbl_ProjektInfos123").Text)
+            Assert.Equal("Schmidt, Anna und Paul", Feld(Of TextBox)(f, "tb_Auftraggeber").Text)
+        Finally
+            oMain.Close()
+        End Try
     End Sub
 
     ' P2: the bill of quantities (in the LV position picker that hosts it) lists a title's positions;
@@ -381,6 +417,30 @@ Public Class AufmassProjektTests
         End Try
     End Sub
 
+    ' P4: leftover material taken from the site stock's accumulated list gets the quantity typed into its row,
+    ' stored for the project.
+    <Fact>
+    Public Sub P4_Baustellenlager_unverbautes_Material_mit_Menge()
+        Assert.True(ProjektHolen())
+        oSettings.ALVEDORUserRights &= "|LVBstLabRead=1"
+        Using f As New frmProjektdetails(oSettings, oCon, PNR, "")
+            f.Show()
+            WarteAufZaehler(f)
+            Feld(Of TabControl)(f, "TabControl_Projektdetails").SelectedTab = Feld(Of TabPage)(f, "tab_Baustellenlager")
+            Dim c As Object = Feld(Of Object)(f, "Ctrl_Baustellenlager1")
+            Feld(Of TabControl)(c, "Tab_Bstlager").SelectedTab = Feld(Of TabPage)(c, "tabpage_unverbaut")
+            Feld(Of Button)(c, "but_UnverbautNeu").PerformClick()
+            Dim gk = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_KumuliertesMaterial")
+            gk.Select(gk.FindRow("CU-15", 1, gk.Cols("ArtNr").Index, True, True, False), 1)
+            Feld(Of Button)(c, "but_InUnverbautUebernehmen").PerformClick()
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Unverbaut")
+            Assert.True(g.StartEditing(1, g.Cols.IndexOf("Menge")))
+            g.Editor.Text = (12.5).ToString(Globalization.CultureInfo.CurrentCulture)
+            g.FinishEditing(False)
+        End Using
+        Assert.Contains("<dMengeUnverbaut>12.5</dMengeUnverbaut>", clsFunctions.getGrdFeld("UM-" & PNR).GrdInhalt)
+    End Sub
+
     ' A5: an external line from the site stock's bill of quantities lands in the open measurement with
     ' a new explanation, which is kept for the project.
     <Fact>
@@ -450,9 +510,7 @@ Public Class AufmassProjektTests
         Assert.True(ProjektHolen())
         Dim oMain As frmMainForm = Hauptfenster()
         Try
-            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmProjektdetails, "", PNR, -1, -1)
-            Dim f = Assert.Single(oMain.MdiChildren.OfType(Of frmProjektdetails))
-            WarteAufZaehler(f)
+            Dim f As frmProjektdetails = Projektakte(oMain)
             Feld(Of TabControl)(f, "TabControl_Projektdetails").SelectedTab = Feld(Of TabPage)(f, "tab_Aktionen")
             Feld(Of TabControl)(f, "TabControl_Aktionen").SelectedTab = Feld(Of TabPage)(f, "TabAktion_Lieferbuchung")
             Feld(Of TabControl)(f, "TabControl_Lieferungen").SelectedTab = Feld(Of TabPage)(f, "tab_Lieferungen_Uebersicht")

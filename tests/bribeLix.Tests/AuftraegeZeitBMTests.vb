@@ -408,8 +408,7 @@ Public Class AuftraegeZeitBMTests
         Using oMain As New frmMainForm
             oMain.Init(oSettings, New clsConnector(oSettings))
             oMain.Show()
-            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmZeitmeldungPersoenlich, "", "", -1, -1)
-            Dim oZm As frmZeitmeldung = oMain.MdiChildren.OfType(Of frmZeitmeldung).Single
+            Dim oZm As frmZeitmeldung = ZeitmeldungPersoenlich(oMain)
             Feld(Of DateTimePicker)(oZm, "dt_DruckTag").Value = New Date(2026, 12, 9)
             Dim Pdf = Function(sArt As String) As String
                           Dim dtVor As DateTime = DateTime.Now.AddSeconds(-1)
@@ -429,6 +428,97 @@ Public Class AuftraegeZeitBMTests
             Assert.Contains("Zeitmeldung.SummeStunden: 6.5", sMonat.Replace(",", "."))
             oMain.Close()
         End Using
+    End Sub
+
+    ''' <summary>Das Fenster "Zeitmeldung persönlich", wie das Hauptfenster es öffnet.</summary>
+    Private Shared Function ZeitmeldungPersoenlich(ByVal oMain As frmMainForm) As frmZeitmeldung
+        oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmZeitmeldungPersoenlich, "", "", -1, -1)
+        Return oMain.MdiChildren.OfType(Of frmZeitmeldung).Single
+    End Function
+
+    ''' <summary>Öffnet ein Janus-Kontextmenü des Fensters und gibt den Eintrag des Befehls zurück, wie der Nutzer ihn sieht.</summary>
+    Private Shared Function Menuepunkt(ByVal oFenster As Control, ByVal sMenue As String, ByVal sKey As String) As ToolStripMenuItem
+        Dim oStrip As ContextMenuStrip = Feld(Of ContextMenuStrip)(Feld(Of Object)(oFenster, sMenue), "Strip")
+        oStrip.Show(oFenster, Point.Empty)
+        Dim oItem = oStrip.Items.OfType(Of ToolStripMenuItem).First(Function(i) CType(i.Tag, Janus.Windows.UI.CommandBars.UICommand).Key = sKey)
+        oStrip.Close()
+        Return oItem
+    End Function
+
+    ' Z1: from the main window a technician enters leave hours and overtime for today; sending stays off until the
+    ' day's check succeeded (another day is unchecked), then the server holds the hours. The time accounts start
+    ' from the server's year values (seed: 101 in 2026, leave 3 + 30, flexitime 12.5) and list their bookings.
+    <Fact>
+    Public Sub Zeitmeldung_PruefenVersendenUndZeitkonten()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim oMain As frmMainForm = Hauptfenster(oSettings)
+        Try
+            Dim oZm As frmZeitmeldung = ZeitmeldungPersoenlich(oMain)
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
+            For Each t In {(3.0, "7"), (2.5, "2")}
+                Menuepunkt(oZm, "Cont_Neu_AZt", "Neu_AZt_Manuell").PerformClick()
+                Dim r As Integer = oGrid.Row
+                oGrid.Editor.Text = t.Item1.ToString(Globalization.CultureInfo.CurrentCulture)
+                oGrid.FinishEditing(False)
+                oGrid.Select(r, oGrid.Cols.IndexOf("Lohnart"))
+                oGrid.StartEditing(r, oGrid.Cols.IndexOf("Lohnart"))
+                Dim cbLohnart = CType(oGrid.Editor, ComboBox)
+                cbLohnart.SelectedItem = cbLohnart.Items.Cast(Of String).First(Function(i) i.StartsWith(t.Item2 & vbTab))
+                oGrid.FinishEditing(False)
+            Next
+            Assert.Equal({7, 2}, clsFunctions.getZeitErfassungen(101, Date.Today, Date.Today).Select(Function(z) z.Lohnart))
+            Assert.False(Menuepunkt(oZm, "Cont_Aktionen_AZt", "Akt_AZt_Versenden").Enabled)
+            Menuepunkt(oZm, "Cont_Aktionen_AZt", "AKt_AZt_Prüfen").PerformClick()
+            Assert.True(Menuepunkt(oZm, "Cont_Aktionen_AZt", "Akt_AZt_Erfassen").Enabled)
+            Rufe(oZm, "but_Erf_DatumWeiter_Click", Nothing, EventArgs.Empty)
+            Assert.False(Menuepunkt(oZm, "Cont_Aktionen_AZt", "Akt_AZt_Versenden").Enabled)
+            Rufe(oZm, "but_Erf_DatumZurück_Click", Nothing, EventArgs.Empty)
+            JaAntworten = 1
+            Menuepunkt(oZm, "Cont_Aktionen_AZt", "Akt_AZt_Versenden").PerformClick()
+            Assert.Empty(clsFunctions.getZeitErfassungen(101, Date.Today, Date.Today))
+            Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+            Dim oAuftraege() As de.velvoro.mob.MobZeitCache = Nothing, oZeiten() As de.velvoro.mob.MobZeitCache = Nothing
+            Assert.True(oCon.objService.GetZeitCachePerson(oCon.objAuth, New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}, 101, Date.Today, Date.Today, False, oAuftraege, oZeiten))
+            Assert.Equal(5.5D, If(oAuftraege, {}).Concat(If(oZeiten, {})).Sum(Function(z) z.StdBzwAnzahl))
+
+            ' die Jahreswerte führt die Zentrale für das laufende Jahr
+            oServer.Aendere("UPDATE PersonalJahreswerte SET Jahreszahl=@p0 WHERE PersonalNummer=101", Date.Today.Year)
+            Feld(Of Janus.Windows.UI.Tab.UITab)(oZm, "UiTab1").SelectedTab = Feld(Of Janus.Windows.UI.Tab.UITabPage)(oZm, "UiTabPage5")
+            Feld(Of Button)(oZm, "but_Sonstiges_Aktualisieren").PerformClick()
+            Assert.Equal((3 + 30 - 3).ToString("0.00"), Feld(Of TextBox)(oZm, "tb_Sonst_Urlaub").Text)
+            Assert.Equal((12.5 + 2.5).ToString("0.00"), Feld(Of TextBox)(oZm, "tb_Sonst_Gleitzeit").Text)
+            Dim oDetails = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Sonst_Details")
+            For Each t In {("but_Sonstiges_DetailsUrlaub", 3.0), ("but_Sonstiges_DetailsGleitzeit", 2.5)}
+                Feld(Of Button)(oZm, t.Item1).PerformClick()
+                Assert.True(oDetails.Visible)
+                Assert.Equal(2, oDetails.Rows.Count)
+                Assert.Equal(t.Item2, CDbl(oDetails.GetData(1, "Anzahl")))
+            Next
+        Finally
+            oMain.Close()
+        End Try
+    End Sub
+
+    ' Z1: a receipt row made on the receipts tab for the day shown there is stored under that day, not under the
+    ' hours tab's day, and is listed again when the tab comes back to it.
+    <Fact>
+    Public Sub Zeitmeldung_NeueBelegzeile_amTagDerBelege()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim oMain As frmMainForm = Hauptfenster(oSettings)
+        Try
+            Dim oZm As frmZeitmeldung = ZeitmeldungPersoenlich(oMain)
+            Dim dGestern As Date = Date.Today.AddDays(-1)
+            Rufe(oZm, "but_Erf_DatumZurückBelege_Click", Nothing, EventArgs.Empty)
+            Menuepunkt(oZm, "Cont_Neu_AZtBelege", "Neu_AZt_ManuellBelege").PerformClick()
+            Assert.Single(clsFunctions.getZeitErfassungen(101, dGestern, dGestern))
+            Assert.Empty(clsFunctions.getZeitErfassungen(101, Date.Today, Date.Today))
+            Rufe(oZm, "but_Erf_DatumWeiterBelege_Click", Nothing, EventArgs.Empty)
+            Rufe(oZm, "but_Erf_DatumZurückBelege_Click", Nothing, EventArgs.Empty)
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_ArbeitszeitBelege")
+            Assert.Equal(1, Enumerable.Range(oGrid.Rows.Fixed, oGrid.Rows.Count - oGrid.Rows.Fixed).Count(Function(r) oGrid.GetData(r, "ID") IsNot Nothing))
+        Finally
+            oMain.Close()
+        End Try
     End Sub
 
     ' B1: a request made in frmBMNeu (without subject it is refused) is edited in frmBMbearbeitung

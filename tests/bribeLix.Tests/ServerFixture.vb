@@ -92,6 +92,17 @@ Public Class ServerFixture
         IO.File.Delete(IO.Path.Combine(sSite, "App_Data", "MobServer.db"))
     End Sub
 
+    ''' <summary>Ändert den Speicher des Servers, wie die Zentrale es täte (Werte als @p0, @p1, ...).</summary>
+    Public Sub Aendere(ByVal sSql As String, ParamArray args() As Object)
+        Using oCon As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & IO.Path.Combine(sSite, "App_Data", "MobServer.db") & ";Version=3"), oCmd As New Mono.Data.Sqlite.SqliteCommand(sSql, oCon)
+            For i As Integer = 0 To args.Length - 1
+                oCmd.Parameters.AddWithValue("@p" & i, args(i))
+            Next
+            oCon.Open()
+            oCmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
     ''' <summary>Einstellungen eines Geräts, dessen Serveradressen auf diesen Server zeigen; das Passwort verschlüsselt wie gespeichert.</summary>
     Public Function Einstellungen(ByVal sBenutzer As String, ByVal sPasswort As String) As clsSettings
         Dim o As New clsSettings With {.Benutzername = sBenutzer, .DeviceID = "TESTGERAET-" & sBenutzer, .OverrideDefaultMobServiceURI = True,
