@@ -112,6 +112,9 @@ Public Class frmArtAuswahl
 
     Private Function getAuswahl() As ArtAuswahlEventArgs
         Dim e As New ArtAuswahlEventArgs
+        ' die getippte Menge zuerst übernehmen: unter Mono liest Value die erste Eingabe nach einer Übernahme nicht
+        Dim dMenge As Decimal
+        If Decimal.TryParse(num_Menge.Text, dMenge) Then num_Menge.Value = Math.Min(Math.Max(dMenge, num_Menge.Minimum), num_Menge.Maximum)
         For Each r As DataGridViewRow In Grid_Artikel.SelectedRows
             Dim oAuswahl As New cls_ArtikelAuswahl
             oAuswahl.Artikel = CType(r.Tag, cls_Artikel)

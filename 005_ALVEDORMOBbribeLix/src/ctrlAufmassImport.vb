@@ -221,16 +221,15 @@ Public Class ctrlAufmassImport
     Private Sub but_CSVExportPath_Click(sender As System.Object, e As System.EventArgs) Handles but_CSVExportPath.Click
 
         Dim oDirInfo As System.IO.DirectoryInfo
-        Dim oDirSecurity As System.Security.AccessControl.DirectorySecurity
 
         Dim oFileInfo As FileInfo
 
         If fbd_CSVExport.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
                 oDirInfo = New System.IO.DirectoryInfo(fbd_CSVExport.SelectedPath)
-                ' GetAccessControl throws when the folder cannot be accessed. That exception
-                ' serves as the check before the path is accepted.
-                oDirSecurity = oDirInfo.GetAccessControl()
+                ' Listing the folder throws when it cannot be accessed. That exception serves as
+                ' the check before the path is accepted (GetAccessControl is not supported by Mono).
+                oDirInfo.GetFileSystemInfos()
                 tb_CSVExportPath.Text = fbd_CSVExport.SelectedPath
 
                 ' Must match the name built in WriteCSV. Dots are removed from the PlanStunden
@@ -280,6 +279,8 @@ Public Class ctrlAufmassImport
         ' While, because errors are caught inside the loop.
         grid_Zeilen.Redraw = False
         ClearGrid(grid_Zeilen)
+        ' only the lines of this file are pending
+        lNewAufmasszeilen = Nothing : lNewErläuterungen = Nothing : lNewErläuterungenDic = Nothing
 
         i = 0
         bRowValidator = True
@@ -311,6 +312,8 @@ Public Class ctrlAufmassImport
                     lbl_CSVImportValidierung01.ForeColor = Color.Red
                     lbl_CSVImportValidierung02.Text = "Fehler (mind. 1) beim Validieren der Datenzeilen. Siehe Details."
                     but_CSVImportStart.Enabled = False
+                    ' the header row's success branch disabled it: a corrected file can be chosen
+                    but_CSVImportFile.Enabled = True
                 Else
                     lbl_CSVImportValidierung01.Text = "Validierung erfolgreich - Import kann gestartet werden"
                     lbl_CSVImportValidierung01.ForeColor = Color.Green
@@ -326,6 +329,7 @@ Public Class ctrlAufmassImport
                 tb_CSVImportValidierungsdetails.Text &= "Fehler bei Verarbeitung der Dateiinhalte: " & vbNewLine
                 tb_CSVImportValidierungsdetails.Text &= ex.Message
                 but_CSVImportStart.Enabled = False
+                but_CSVImportFile.Enabled = True
                 Exit While
             End Try
         End While
@@ -812,6 +816,8 @@ Public Class ctrlAufmassImport
                 oAMZ.Position = oPos.PosNr
                 oAMZ.UPosition = oPos.PosUNr
                 oAMZ.Erlaeuterung = sErlNeu
+                If indZeilentextNr > -1 Then oAMZ.TextNr = currentRow(indZeilentextNr)
+                If indZeilentext > -1 Then oAMZ.Text = currentRow(indZeilentext)
 
                 If lNewAufmasszeilen Is Nothing Then lNewAufmasszeilen = New List(Of cls_ProjektAufmass)
                 lNewAufmasszeilen.Add(oAMZ)

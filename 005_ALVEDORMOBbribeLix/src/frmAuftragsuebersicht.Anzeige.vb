@@ -370,13 +370,17 @@ Partial Public Class frmAuftragsuebersicht
         AktualisiereLokaleAufträge()
     End Sub
 
-    ''' <summary>Parkt einen Wartungsauftrag (Status 410): er wird ohne Abschluss zurückgegeben.</summary>
+    ''' <summary>
+    ''' Parkt einen Wartungsauftrag (Status 410): er ist dann gesperrt, der Statusabgleich des nächsten
+    ''' Datenabgleichs meldet ihn dem Hauptsystem als geparkt. Zurückübertragen werden nur abgeschlossene
+    ''' Aufträge (400); der geparkte bleibt auf dem Gerät, bis das Hauptsystem ihn entzieht.
+    ''' </summary>
     Private Sub but_AuftragParken_Click(sender As Object, e As EventArgs) Handles but_AuftragParken.Click
         If Grid_LokalAufträge.RowSel < 1 Then Exit Sub
         Dim iAuftragId As Integer = Integer.Parse(Grid_LokalAufträge.GetData(Grid_LokalAufträge.RowSel, "ID").ToString)
         Dim objAuftrag As cls_Auftrag = getAuftrag(iAuftragId, iMontageauftragsART, iHistoryDaten)
         If objAuftrag.VorgangsArt = enuAuftragsArt.Wartung AndAlso (objAuftrag.MOBStatus = 0 Or objAuftrag.MOBStatus = 300 Or objAuftrag.MOBStatus = 301 Or objAuftrag.MOBStatus = 302) Then
-            If MessageBox.Show("Wollen Sie den Wartungsauftrag '" & objAuftrag.Montageauftragsnummer & "' parken ? Er wird dann ohne Abschluss beim nächsten Datenabgleich zurückübertragen.",
+            If MessageBox.Show("Wollen Sie den Wartungsauftrag '" & objAuftrag.Montageauftragsnummer & "' parken ? Er wird dann gesperrt und beim nächsten Datenabgleich dem Hauptsystem als geparkt gemeldet; auf dem Gerät bleibt er, bis das Hauptsystem ihn entzieht.",
                                "Auftrag parken ?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                 insertAuftragLog(objAuftrag.ID, MontAuftragLogArt._410_Parken, objAuftrag.MOBStatus, objSettings.ALVEDORUserID, True, objAuftrag.MontageauftragsART, iHistoryDaten)
             End If

@@ -47,6 +47,8 @@ Public Class frmBstLagerInPosition
         Grid_Buchungen.SetBounds(8, 32, 680, 330)
         Grid_Buchungen.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
         Grid_Buchungen.Cols.Count = 8
+        ' ohne feste Spalte: "Auswahl" ist die erste Spalte und muss anklickbar sein
+        Grid_Buchungen.Cols.Fixed = 0
         Grid_Buchungen.Rows.Count = 1
         Dim sSpalten() As String = {"Auswahl", "ID", "BelegNr", "Datum", "ArtNr", "Kurztext", "Menge", "Einheit"}
         For i As Integer = 0 To sSpalten.Length - 1
