@@ -275,8 +275,9 @@ Public Class AufmassProjektTests
         Assert.Equal(7.5, z.Ergebnis)
     End Sub
 
-    ' A3: CSV exported and imported again; a line with a multiplier passes the import's check of
-    ' formula against result.
+    ' A3: in the measurement window's CSV view the sheet goes to a folder chosen in its dialog; after a file
+    ' with a row on a position the LV lacks, the file button takes the corrected file, whose lines keep their
+    ' line texts (a line with a multiplier passes the import's check of formula against result).
     <Fact>
     Public Sub A3_CSV_Export_und_Reimport()
         Assert.True(ProjektHolen())
@@ -286,22 +287,44 @@ Public Class AufmassProjektTests
         oHost.Close()
         Dim sOrdner As String = IO.Path.Combine(IO.Path.GetTempPath(), "AufmassCSV_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(sOrdner)
-        Using ci As New ctrlAufmassImport
-            ci.InitConnector(oSettings, oCon)
-            ci.InitAufmass(oAufmass, 0)
-            Feld(Of TextBox)(ci, "tb_CSVExportPath").Text = sOrdner
-            Rufe(ci, "but_CSVExportStart_Click", Nothing, EventArgs.Empty)
+        Dim oMain As frmMainForm = Hauptfenster()
+        Try
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmMontageAuftrag, "PROJDETAILS=TRUE|PROJNR=" & PNR & "|PROJAUFMASS=TRUE", "", oAufmass.ID, 4)
+            Dim f = Assert.Single(oMain.MdiChildren.OfType(Of frmAuftragsbearbeitung))
+            Feld(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1").SelectedTab = Feld(Of Janus.Windows.UI.Tab.UITabPage)(f, "UiTabPage8")
+            Feld(Of Button)(f, "but_Aufmass_CSVImport").PerformClick()
+            Dim ci = Feld(Of ctrlAufmassImport)(f, "myCtrlAufmassImport")
+            Feld(Of TabControl)(ci, "tab_CSVFunktion").SelectedTab = Feld(Of TabPage)(ci, "tab_CSVExport")
+            Dim fbd = Feld(Of FolderBrowserDialog)(ci, "fbd_CSVExport")
+            fbd.SelectedPath = sOrdner
+            TestDatenbanken.BeiFenster("DialogForm", Sub(d) Feld(Of Button)(fbd, "okButton").PerformClick())
+            Feld(Of Button)(ci, "but_CSVExportPath").PerformClick()
+            Feld(Of Button)(ci, "but_CSVExportStart").PerformClick()
             Dim sDatei As String = Assert.Single(IO.Directory.GetFiles(sOrdner, "*.csv"))
-            Using rd As New Microsoft.VisualBasic.FileIO.TextFieldParser(sDatei)
-                rd.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
-                rd.SetDelimiters(";")
-                Rufe(ci, "doCSVVerarbeitung", rd)
-            End Using
-            Assert.Equal("", Feld(Of TextBox)(ci, "tb_CSVImportValidierungsdetails").Text.Trim)
-            Rufe(ci, "but_CSVImportStart_Click", Nothing, EventArgs.Empty)
-        End Using
-        Dim l = Zeilen(oAufmass)
-        Assert.Equal(2, l.Count)
+            Dim lZeilen = IO.File.ReadAllLines(sDatei).ToList()
+            Dim sFelder() As String = lZeilen(1).Split(";"c)
+            sFelder(8) = "Z1" : sFelder(9) = "Vorwand links"
+            lZeilen(1) = String.Join(";", sFelder)
+            IO.File.WriteAllLines(sDatei, lZeilen)
+            sFelder(3) = "0099"
+            IO.File.WriteAllLines(sDatei & ".fehler.csv", lZeilen.Concat({String.Join(";", sFelder)}))
+
+            Feld(Of TabControl)(ci, "tab_CSVFunktion").SelectedTab = Feld(Of TabPage)(ci, "tab_CSVImport")
+            Dim ofd = Feld(Of OpenFileDialog)(ci, "ofd_CSVImport")
+            For Each sImport In {sDatei & ".fehler.csv", sDatei}
+                TestDatenbanken.BeiFenster("DialogForm", Sub(d)
+                                              Feld(Of ComboBox)(ofd, "fileNameComboBox").Text = sImport
+                                              Feld(Of Button)(ofd, "openSaveButton").PerformClick()
+                                          End Sub)
+                Feld(Of Button)(ci, "but_CSVImportFile").PerformClick()
+            Next
+            Assert.Contains("existiert nicht im LV", Feld(Of TextBox)(ci, "tb_CSVImportValidierungsdetails").Text)
+            Feld(Of Button)(ci, "but_CSVImportStart").PerformClick()
+        Finally
+            oMain.Close()
+        End Try
+        Dim l = Zeilen(oAufmass).OrderBy(Function(z) z.ZeileInt).ToList()
+        Assert.Equal({"|", "Z1|Vorwand links"}, l.Select(Function(z) z.TextNr & "|" & z.Text))
         Assert.All(l, Sub(z) Assert.Equal(24.0, z.Ergebnis))
     End Sub
 

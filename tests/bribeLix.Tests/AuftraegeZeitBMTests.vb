@@ -222,6 +222,37 @@ Public Class AuftraegeZeitBMTests
         Assert.Single(c.ArbeitszeitenItemsContainer)
     End Sub
 
+    ' O3: a maintenance order parked in the overview is locked (410) and stays on the device; the next sync's
+    ' status step reports it to the server as parked, as the question said. A project order can't be parked.
+    <Fact>
+    Public Sub Auftragsuebersicht_ParkenMeldetWartungsauftragAlsGeparkt()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim iMontJournID As Integer
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            oUeb.Show()
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
+            Dim oParken = Feld(Of Control)(oUeb, "but_AuftragParken")
+            Dim Zeile = Function(sNr As String) Enumerable.Range(1, oGrid.Rows.Count - 1).First(Function(r) CStr(oGrid.GetData(r, "Auftragsnummer")) = sNr)
+            oGrid.Select(Zeile("MA-1002"), 1)
+            Assert.False(oParken.Enabled)
+            oGrid.Select(Zeile("MA-1001"), 1)
+            Assert.True(oParken.Enabled)
+            Dim iID As Integer = CInt(oGrid.GetData(oGrid.RowSel, "ID"))
+            iMontJournID = clsFunctions.getAuftrag(iID, 0, 0).MontJournID
+            JaAntworten = 1
+            Rufe(oUeb, "but_AuftragParken_Click", Nothing, EventArgs.Empty)
+            Assert.Contains(Meldungen, Function(m) m.Contains("beim nächsten Datenabgleich dem Hauptsystem als geparkt gemeldet"))
+            Assert.False(oParken.Enabled)
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(410, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+        End Using
+        Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+        Dim oStatus As New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}
+        Dim c = Assert.Single(oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, iMontJournID).MobAuftragContainerItemsContainer)
+        Assert.Equal(410, c.myAuftrag.MOBStatus)
+    End Sub
+
     ' O5: a manual order takes its address from the server's address search and its plant from the server's
     ' plant search (which brings the plant's address along).
     <Fact>

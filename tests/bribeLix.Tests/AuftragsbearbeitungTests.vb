@@ -198,7 +198,8 @@ Public Class AuftragsbearbeitungTests
         Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
     End Sub
 
-    ' E2: the catalogues are downloaded with their search index; the order's catalogue picker finds an article and hands it over.
+    ' E2: the catalogues are downloaded with their search index; the order's catalogue picker finds an article and
+    ' hands it over twice, each time with the quantity typed into its field before "Übernehmen".
     <Fact>
     Public Sub Positionen_AusKatalog()
         clsFunctions.Path2App_Index = sPfad & "App_Index" & Path.DirectorySeparatorChar
@@ -220,11 +221,17 @@ Public Class AuftragsbearbeitungTests
         Feld(Of TextBox)(a, "tb_Suche").Text = "kupfer"
         Rufe(a, "but_Suche_Click", Nothing, EventArgs.Empty)
         Feld(Of DataGridView)(a, "Grid_Artikel").Rows(0).Selected = True
-        Feld(Of NumericUpDown)(a, "num_Menge").Value = 3
-        Rufe(a, "but_Übernahme_Click", Nothing, EventArgs.Empty)
-        Pumpe()
-        Dim oPos As cls_Position = Assert.Single(clsFunctions.getAuftragPositionen("MA-E2K", 0, 0).oPositionen)
-        Assert.Equal(("GHNDCU-15", 3D), (oPos.PosArtNr, oPos.PosMenge))
+        Dim oMenge As NumericUpDown = Feld(Of NumericUpDown)(a, "num_Menge")
+        Dim oUebernahme As Button = Feld(Of Button)(a, "but_Übernahme")
+        For Each sMenge In {"5", "7"}
+            oMenge.Focus()
+            oMenge.Controls.OfType(Of TextBox).Single.Text = sMenge
+            oUebernahme.Focus()
+            oUebernahme.PerformClick()
+            Pumpe()
+        Next
+        Dim lPos As List(Of cls_Position) = clsFunctions.getAuftragPositionen("MA-E2K", 0, 0).oPositionen
+        Assert.Equal({"GHNDCU-15|5", "GHNDCU-15|7"}, lPos.Select(Function(p) p.PosArtNr & "|" & p.PosMenge.ToString("0.##")))
         Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
     End Sub
 
@@ -263,8 +270,9 @@ Public Class AuftragsbearbeitungTests
         DialogAktion = Sub(d)
                            Dim gb As C1FlexGrid = Feld(Of C1FlexGrid)(d, "Grid_Buchungen")
                            Assert.Equal(2, gb.Rows.Count)
-                           gb.SetData(1, "Auswahl", True)
-                           gb.SetData(1, "Menge", 12.5)
+                           ' ticked and its quantity changed in the grid as the user does
+                           Assert.True(gb.StartEditing(1, gb.Cols("Auswahl").Index))
+                           Eingabe(gb, 1, "Menge", 12.5)
                            Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
                        End Sub
         Befehl(f, "Cont_Bearb_Mat", "Bea_Mat_Lagerabgleich")
