@@ -78,7 +78,6 @@ Public Class frmMainForm
         Next
 
         Dim oForm As Form = Nothing
-        ' Fenster, deren Dateien noch nicht im Build sind, kommen mit ihnen hinzu (siehe Bericht zu Issue 6).
         Select Case eForm
             Case clsFunctions.bribeLixForms.frmEinstellungen
                 oForm = New frmEinstellungen(objSettings, objConnector)
