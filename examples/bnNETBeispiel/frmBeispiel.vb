@@ -32,8 +32,11 @@ Public Class frmBeispiel
         MyBase.New()
         Me.Text = "bnNET-Beispiel"
         Me.ClientSize = New Size(930, 500)
-        For Each sText In {"Monteure:", "Menge/Einheit:", "Notiz:", "Status:"}
-            Me.Controls.Add(New Label With {.Text = sText, .Location = New Point(10, 14 + Me.Controls.OfType(Of Label).Count * 36), .AutoSize = True})
+        ' each label beside its control (the base form brings labels of its own)
+        Dim aTexte() As String = {"Monteure:", "Menge/Einheit:", "Notiz:", "Status:"}
+        Dim aBeschriftet() As Control = {ctlMonteure, numMenge, txtNotiz, ctlStatus}
+        For i As Integer = 0 To aTexte.Length - 1
+            Me.Controls.Add(New Label With {.Text = aTexte(i), .Location = New Point(10, aBeschriftet(i).Top + 4), .AutoSize = True})
         Next
         grdLayout.ColumnInfo = "3,0,1,1,0,18,Columns:0{Name:""Spalte1"";Caption:""Spalte 1"";Width:120;}	1{Name:""Spalte2"";Caption:""Spalte 2"";Width:120;}	2{Name:""Spalte3"";Caption:""Spalte 3"";Width:120;}	"
         btnUnterschrift.StandardButton = clsBnNETButton.enuStandardButton.Speichern
