@@ -16,18 +16,17 @@ Partial Friend Class ucLockScreenMessage
     Private m_nStatusProgress As enuStatusProgress = enuStatusProgress.None
 
     ''' <summary>
-    ''' Randloses Fenster mit ctrl_SpinningProgress über der Meldung. Es läuft mit eigener
-    ''' Nachrichtenschleife in einem eigenen Thread, damit es sich weiter dreht, während der
-    ''' UI-Thread des Formulars arbeitet. Zugriffe von hier aus gehen über Invoke/BeginInvoke.
+    ''' Randloses Fenster mit ctrl_SpinningProgress über der Meldung, im UI-Thread des Formulars; es
+    ''' dreht sich, sooft das Formular Nachrichten verarbeitet (DoEvents). Ein eigener UI-Thread geht
+    ''' unter Mono nicht: dessen X11-Treiber teilt Timer zwischen den Threads, und ein DoEvents des
+    ''' Formulars warf dann mitten im Abgleich (ArgumentNullException in KillTimer).
     ''' </summary>
     Private m_oSpinningFenster As Form
     Private Const nSpinningGröße As Integer = 48
 
     Private Sub SpinningFensterSchließen()
         If m_oSpinningFenster Is Nothing Then Exit Sub
-        Dim oErgebnis As IAsyncResult = Schließen()
-        ' Wartet, bis das Fenster in seinem Thread geschlossen ist, bevor es vergessen wird.
-        If oErgebnis IsNot Nothing Then oErgebnis.AsyncWaitHandle.WaitOne(2000)
+        Schließen()
         m_oSpinningFenster = Nothing
     End Sub
 
@@ -35,30 +34,18 @@ Partial Friend Class ucLockScreenMessage
         If m_oSpinningFenster.InvokeRequired Then
             Return m_oSpinningFenster.BeginInvoke(New CloseDelegate(AddressOf Schließen))
         End If
-        ' Im Thread des Fensters: Close beendet dessen Application.Run und damit den Thread.
         m_oSpinningFenster.Close()
         Return Nothing
     End Function
 
     Private Sub SpinnigFensterZeigen()
         If m_oSpinningFenster IsNot Nothing Then Exit Sub
-        Dim pOrt As Point = SpinningPosition()
-        Dim oBereit As New System.Threading.ManualResetEvent(False)
-        Dim oThread As New System.Threading.Thread(New System.Threading.ThreadStart(
-            Sub()
-                Dim f As New Form With {.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None, .ShowInTaskbar = False,
-                    .StartPosition = FormStartPosition.Manual, .Location = pOrt, .BackColor = Me.BackColor,
-                    .Size = New Size(nSpinningGröße, nSpinningGröße)}
-                f.Controls.Add(New ctrl_SpinningProgress With {.Dock = DockStyle.Fill})
-                AddHandler f.Load, Sub() oBereit.Set()
-                m_oSpinningFenster = f
-                Application.Run(f)
-            End Sub))
-        oThread.IsBackground = True
-        oThread.SetApartmentState(System.Threading.ApartmentState.STA)
-        oThread.Start()
-        ' Erst wenn das Fenster sein Handle hat, gehen BeginInvoke und Schließen.
-        oBereit.WaitOne()
+        Dim f As New Form With {.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None, .ShowInTaskbar = False,
+            .StartPosition = FormStartPosition.Manual, .Location = SpinningPosition(), .BackColor = Me.BackColor,
+            .Size = New Size(nSpinningGröße, nSpinningGröße)}
+        f.Controls.Add(New ctrl_SpinningProgress With {.Dock = DockStyle.Fill})
+        m_oSpinningFenster = f
+        f.Show()
         GanzOben(True)
     End Sub
 
