@@ -11,4 +11,5 @@ until curl -s -o /dev/null http://127.0.0.1:8095/MobService2.asmx; do
   sleep 1
 done
 [ -n "$DISPLAY" ] || X="xvfb-run -a"
-cd "$(dirname "$APP")" && MONO_IOMAP=all temp=/tmp $X mono ALVEDORMOBbribeLix.exe
+# a German program: Mono takes the culture (dates 15.12.2026, decimal comma) from LANG
+cd "$(dirname "$APP")" && LANG=de_DE.UTF-8 MONO_IOMAP=all temp=/tmp $X mono ALVEDORMOBbribeLix.exe

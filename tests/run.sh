@@ -4,6 +4,8 @@
 # hung (15 minutes) runs again (3 tries).
 cd "$(dirname "$0")/.." || exit 1
 export MONO_IOMAP=all temp=/tmp TEMP=/tmp MONO_WINFORMS_XIM_STYLE=disabled
+# the tests run in the users' culture (Mono takes it from LANG); dotnet's own output stays English for the greps below
+export LANG=de_DE.UTF-8 DOTNET_CLI_UI_LANGUAGE=en
 dotnet build bribeLix.slnx -nologo -v q || exit 1
 bestanden=0; fehlgeschlagen=0; rc=0
 for klasse in $(grep -l "<Fact>" tests/bribeLix.Tests/*.vb | xargs -n1 basename | sed 's/\.vb$//'); do
