@@ -12,7 +12,7 @@ Public Class AufmassProjektTests
     Implements IClassFixture(Of ServerFixture)
 
     Private Const PNR As String = "P-2025-001"
-    Private Const POS_ROHR As String = "P-2025-001-01-0020"
+    Private Shared ReadOnly POS_ROHR As String = clsFunctions.getPosKey(PNR, "01.0020")
     Private ReadOnly oServer As ServerFixture
     Private ReadOnly oSettings As clsSettings
     Private ReadOnly oCon As clsConnector
@@ -192,10 +192,36 @@ Public Class AufmassProjektTests
         Assert.Equal(0.5D, CDec(g.GetData(r, "Rest")))
     End Sub
 
+    ' P3: the project's booked hours against its measured work: the hours the time cache brings down (time report
+    ' by process, month checked on the server: 6 h + 4 h) and the measured time of the booked measurement
+    ' (18.5 m x 0.3 h), with the rights the technician signs in with.
+    <Fact>
+    Public Sub P3_Projektstand_StundenGegenAufmass()
+        Anmeldung(oSettings, "geheim1")
+        Assert.True(ProjektHolen())
+        Dim oMain = Hauptfenster()
+        oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmZeitmeldungVorgangsbezogen, "", PNR, 1, -1)
+        Dim oZm As frmZeitmeldung = oMain.MdiChildren.OfType(Of frmZeitmeldung).Single
+        Feld(Of NumericUpDown)(oZm, "num_Ueb_Jahr").Value = 2026
+        Feld(Of ComboBox)(oZm, "cb_Ueb_Monat").SelectedIndex = 0
+        Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Aktionen_Ueb"), Feld(Of Control)(oZm, "but_Ueb_Aktionen"), "Ueb_AZt_Prüfen")
+        oMain.Close()
+        Using f As New frmProjektdetails(oSettings, oCon, PNR, "")
+            f.Show()
+            WarteAufZaehler(f)
+            Feld(Of TabControl)(f, "TabControl_Projektdetails").SelectedTab = Feld(Of TabPage)(f, "tab_Projektstand")
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(Feld(Of Control)(f, "CtrlProjektBegleitkalkulationZeit1"), "grid_Zeilen")
+            Dim Summe = Function(sSpalte As String) Enumerable.Range(1, g.Rows.Count - 1).Sum(Function(r) If(g.GetData(r, sSpalte) Is Nothing, 0, CDbl(g.GetData(r, sSpalte))))
+            Assert.Equal((10.0, 5.55), (Math.Round(Summe("StdGesamt"), 2), Math.Round(Summe("hAufmass"), 2)))
+        End Using
+    End Sub
+
     ' P4: a site-stock booking is assigned to the LV position the assistant proposes (same article)
-    ' on the server, as ctrl_Baustellenlager sends it; the reloaded project shows the assignment.
+    ' on the server, as ctrl_Baustellenlager sends it; the reloaded project's site stock shows it under
+    ' "LV Zuordnungen" at that position with its quantity.
     <Fact>
     Public Sub P4_Baustellenlager_Buchung_einer_Position_zuordnen()
+        Anmeldung(oSettings, "geheim1")
         Assert.True(ProjektHolen())
         Dim lBuchungen = clsFunctions.getProjektBstLagerBuchungUndBeleg(PNR)
         Dim oBuchung = lBuchungen.Find(Function(b) b.oBuchung.ArtNr = "HK-22-600")
@@ -205,12 +231,21 @@ Public Class AufmassProjektTests
             Assert.True(d.DoAnalyseAutomatic() > 0)
             Rufe(d, "but_Zuordnen_Click", Nothing, EventArgs.Empty)
             Assert.True(d.bPosSelected)
-            Assert.Equal("P-2025-001-01-0010", d.PosSelected.PosKey)
             Dim oStatus As New de.velvoro.mob.MobStateInfo With {.state = True, .Message = ""}
             Assert.True(oCon.objService.UpdateBstLagerBuchungWithPosNr(oCon.objAuth, oStatus, clsFunctions.CastMOBBstLagerBelegBuchung(oBuchung.oBuchung), clsFunctions.CastMOBPosition(d.PosSelected), oSettings.ALVEDORUserID, "", ""))
         End Using
         Assert.True(ProjektHolen())
-        Assert.Equal("P-2025-001-01-0010", clsFunctions.getProjektBstLagerBuchungUndBeleg(PNR).Find(Function(b) b.oBuchung.ArtNr = "HK-22-600").oBuchung.PosKey)
+        Using f As New frmProjektdetails(oSettings, oCon, PNR, "")
+            f.Show()
+            WarteAufZaehler(f)
+            Feld(Of TabControl)(f, "TabControl_Projektdetails").SelectedTab = Feld(Of TabPage)(f, "tab_Baustellenlager")
+            Dim c = Feld(Of Control)(f, "Ctrl_Baustellenlager1")
+            Feld(Of TabControl)(c, "Tab_Bstlager").SelectedTab = Feld(Of TabPage)(c, "tabpage_leistungsverzeichnis")
+            Feld(Of ComboBox)(c, "cb_Titel").SelectedIndex = 1 ' alle Positionen
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Positionen")
+            Dim r = Enumerable.Range(1, g.Rows.Count - 1).Single(Function(i) Convert.ToString(g.GetData(i, "PosKey")).StartsWith("BU-"))
+            Assert.Equal(("01.0010", 6D), (CStr(g.GetData(r, "PosNr")), CDec(g.GetData(r, "Buchungsmenge"))))
+        End Using
     End Sub
 
     ' A1: a line from a formula times multiplier, then edited, then deleted.

@@ -25,20 +25,15 @@ Public Class AuftraegeZeitBMTests
         o.GetType().GetMethod(sMethode, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
     End Sub
 
-    ''' <summary>Meldet monteur1 über frmLogin an (wie Sub Main) und gibt die geholten Einstellungen zurück.</summary>
-    Private Function Anmelden(ByVal sPasswort As String, ByRef oLogin As Form) As clsSettings
-        Dim oSettings As clsSettings = oServer.Einstellungen("monteur1", "")
-        Dim oCon As New clsConnector(oSettings)
-        oLogin = CType(Activator.CreateInstance(oAsm.GetType("ALVEDOR.MOB.bribeLix.frmLogin"), oSettings, oCon), Form)
-        Feld(Of TextBox)(oLogin, "tb_Benutzername").Text = "monteur1"
-        Feld(Of TextBox)(oLogin, "tb_Passwort").Text = sPasswort
-        Rufe(oLogin, "but_OK_Click", Nothing, EventArgs.Empty)
+    ''' <summary>Meldet sBenutzer über frmLogin an (wie Sub Main) und gibt die geholten Einstellungen zurück.</summary>
+    Private Function Anmelden(ByVal sPasswort As String, ByRef oLogin As Form, Optional ByVal sBenutzer As String = "monteur1") As clsSettings
+        oLogin = Anmeldung(oServer.Einstellungen(sBenutzer, ""), sPasswort)
         Return Feld(Of clsSettings)(oLogin, "objSettings")
     End Function
 
-    Private Function Angemeldet() As clsSettings
+    Private Function Angemeldet(Optional ByVal sBenutzer As String = "monteur1", Optional ByVal sPasswort As String = "geheim1") As clsSettings
         Dim oLogin As Form = Nothing
-        Dim oSettings As clsSettings = Anmelden("geheim1", oLogin)
+        Dim oSettings As clsSettings = Anmelden(sPasswort, oLogin, sBenutzer)
         Assert.True(Feld(Of Boolean)(oLogin, "bLoginOK"))
         ' Rückfragen (Termin anpassen) stellt der Test nicht
         oSettings.AllgTerminDurchAZtAktionAnpassen = 0
@@ -222,12 +217,35 @@ Public Class AuftraegeZeitBMTests
         Assert.Single(c.ArbeitszeitenItemsContainer)
     End Sub
 
+    ' O6: a manual order goes to the server with the overview's sync and keeps the appointment made for it: the
+    ' same appointment id on the device and in the server's order, and no error box.
+    <Fact>
+    Public Sub Abgleich_NeuerAuftragBehaeltSeinenTermin()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oNeu As New frmAuftragNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Heizung prüfen"
+            Feld(Of TextBox)(oNeu, "tb_Name").Text = "Neukunde"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim iID As Integer = clsFunctions.getAuftragMaxID(0, 0)
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            oUeb.Show()
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+        End Using
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
+        Dim oAuftrag As cls_Auftrag = clsFunctions.getAuftrag(iID, 0, 0)
+        Assert.True(oAuftrag.TerminId > 0)
+        Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+        Dim oStatus As New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}
+        Assert.Equal(oAuftrag.TerminId, oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, oAuftrag.MontJournID).MobAuftragContainerItemsContainer.Single.myAuftrag.TerminId)
+    End Sub
+
     ' O5: a manual order takes its address from the server's address search and its plant from the server's
     ' plant search (which brings the plant's address along).
     <Fact>
     Public Sub NeuerAuftrag_mitAdresseUndAnlageVomServer()
         Dim oSettings As clsSettings = Angemeldet()
-        oSettings.ALVEDORUserRights &= "|Recht_Wartung_Rechte_Lesen=1" ' das Seed gibt monteur1 kein Leserecht auf Anlagen
         Using oNeu As New frmAuftragNeu(oSettings, New clsConnector(oSettings), "")
             oNeu.Show()
             BeiFenster("frmAdressAuswahl", Sub(f)
@@ -238,6 +256,7 @@ Public Class AuftraegeZeitBMTests
                                              End Sub)
             Rufe(oNeu, "but_AdressRecherche_Click", Nothing, EventArgs.Empty)
             Assert.Equal("Müller Haustechnik GmbH", Feld(Of TextBox)(oNeu, "tb_Name").Text)
+            Assert.Equal(("12345", "Musterstadt"), (Feld(Of TextBox)(oNeu, "tb_PLZ").Text, Feld(Of TextBox)(oNeu, "tb_Ort").Text))
             BeiFenster("frmWartungV2Auswahl", Sub(f)
                                                     Feld(Of TextBox)(f, "tb_Suche").Text = "W2-2002"
                                                     Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
@@ -284,7 +303,7 @@ Public Class AuftraegeZeitBMTests
                                                      g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "PersonalNr")) = "102"), 0)
                                                      Rufe(f, "but_Delegieren_Click", Nothing, EventArgs.Empty)
                                                  End Sub)
-            Rufe(oUeb, "ContMen_Abgleich_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Abgleich_Delegieren")))
+            Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oUeb, "ContMen_Abgleich"), Feld(Of Control)(oUeb, "but_Datenabgleich"), "Abgleich_Delegieren")
             Assert.Null(clsFunctions.getAuftrag(iID, 0, 0))
             Dim oCon2 As clsConnector = oServer.Connector("monteur2", "geheim2")
             Assert.Contains(oCon2.objService.GetNewAuftragNext(oCon2.objAuth, oStatus, 102).MobAuftragContainerItemsContainer, Function(c) c.myAuftrag.MontJournID = iMontJournID)
@@ -535,7 +554,7 @@ Public Class AuftraegeZeitBMTests
             BeiFenster("frmProjektLVPositionsauswahl", Sub(f)
                                                            Dim oLV As Object = Feld(Of Object)(f, "Ctrl_Leistungsverzeichnis1")
                                                            Feld(Of ComboBox)(oLV, "cb_Titel").SelectedIndex = 1
-                                                           Waehle(oLV, "Grid_Positionen", "PosKey", "P-2025-001-01-0010")
+                                                           Waehle(oLV, "Grid_Positionen", "PosKey", clsFunctions.getPosKey("P-2025-001", "01.0010"))
                                                            Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
                                                        End Sub)
             Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusLV")))
@@ -544,7 +563,7 @@ Public Class AuftraegeZeitBMTests
         Dim lPos = clsFunctions.getBedarfsPositionen(oBM.ID)
         Assert.Equal({"GHNDHK-22-600", "GHNDHK-22-600", "GHNDKONS-HK"}, lPos.Select(Function(p) p.Katalog & p.ArtNr))
         Assert.Equal({3.0, 6.0, 72.0}, lPos.Select(Function(p) p.Bedarf))
-        Assert.Equal("P-2025-001-01-0010", lPos(1).LVPos)
+        Assert.Equal(clsFunctions.getPosKey("P-2025-001", "01.0010"), lPos(1).LVPos)
     End Sub
 
     ' B1: a request made from the main window's entry opens for editing; material from the catalogue (downloaded
@@ -648,9 +667,7 @@ Public Class AuftraegeZeitBMTests
     ' header to the server (UpdateMontageauftragKopfdatenV2: edited by the technician).
     <Fact>
     Public Sub Auftrag_AnlagentauschSchicktKopfdaten()
-        Dim oSettings As clsSettings = oServer.Einstellungen("monteur2", "geheim2")
-        oSettings.ALVEDORUserID = "EB" : oSettings.ALVEDORMonteurPersonalNr = 102 : oSettings.AllgTerminDurchAZtAktionAnpassen = 0
-        oSettings.ALVEDORUserRights = "Auftragsverwaltung_Wartungsaufträge=2"
+        Dim oSettings As clsSettings = Angemeldet("monteur2", "geheim2")
         Dim oCon As New clsConnector(oSettings)
         Dim oJou As New ALVEDOR.MOB.bnMOBMontJournOnline.clsMontJournOnline
         Assert.True(oJou.init(oSettings, oCon))
@@ -671,7 +688,8 @@ Public Class AuftraegeZeitBMTests
                                                   g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "AnlagenNr")) = "W2-2003"), 1)
                                                   Rufe(d, "but_Uebernahme_Click", Nothing, EventArgs.Empty)
                                               End Sub)
-            Rufe(Feld(Of Object)(f, "myCtrlWartungV2"), "Cont_Anlagedaten_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Anlagedaten_Anlagentausch")))
+            Dim oKarte = Feld(Of Control)(f, "myCtrlWartungV2")
+            Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oKarte, "Cont_Anlagedaten"), Feld(Of Control)(oKarte, "but_Aktionen"), "Anlagedaten_Anlagentausch")
         End Using
         Assert.Equal("W2-2003", clsFunctions.getAuftrag(oAuftrag.ID, 0, 0).WAnlagenNr)
         Dim oStatus As New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}

@@ -237,7 +237,7 @@ Public Class AuftragsbearbeitungTests
         DialogAktion = Sub(d)
                            Dim gl As C1FlexGrid = Feld(Of C1FlexGrid)(Feld(Of Control)(d, "Ctrl_Leistungsverzeichnis1"), "Grid_Positionen")
                            Feld(Of ComboBox)(Feld(Of Control)(d, "Ctrl_Leistungsverzeichnis1"), "cb_Titel").SelectedIndex = 1 ' "Alle Positionen"
-                           gl.Select(Enumerable.Range(1, gl.Rows.Count - 1).First(Function(r) Convert.ToString(gl.GetData(r, "PosKey")) = "P-2025-001-01-0020"), 1)
+                           gl.Select(Enumerable.Range(1, gl.Rows.Count - 1).First(Function(r) Convert.ToString(gl.GetData(r, "PosKey")) = clsFunctions.getPosKey("P-2025-001", "01.0020")), 1)
                            Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
                        End Sub
         Befehl(f, "Cont_Neu_Mat", "Neu_Mat_AusLV")

@@ -73,6 +73,28 @@ Public Module TestDatenbanken
         oTimer.Start()
     End Sub
 
+    ''' <summary>
+    ''' Meldet den Benutzer der Einstellungen mit sPasswort über frmLogin an, wie Sub Main es tut (die Einstellungen
+    ''' nehmen auf, was der Server für ihn hat: Rechte, Personalnummer, Vorgaben); gibt das Anmeldefenster zurück.
+    ''' </summary>
+    Public Function Anmeldung(ByVal oSettings As clsSettings, ByVal sPasswort As String) As Form
+        Dim oLogin = CType(Activator.CreateInstance(GetType(ALVEDOR.MOB.bribeLix.frmMainForm).Assembly.GetType("ALVEDOR.MOB.bribeLix.frmLogin"), oSettings, New clsConnector(oSettings)), Form)
+        Feld(Of TextBox)(oLogin, "tb_Benutzername").Text = oSettings.Benutzername
+        Feld(Of TextBox)(oLogin, "tb_Passwort").Text = sPasswort
+        oLogin.GetType().GetMethod("but_OK_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(oLogin, {Nothing, EventArgs.Empty})
+        Return oLogin
+    End Function
+
+    ''' <summary>Öffnet das Menü, wie sein Knopf es tut, und klickt seinen Eintrag sKey; der Eintrag muss freigegeben sein.</summary>
+    Public Sub Menuepunkt(ByVal oMenue As Janus.Windows.UI.CommandBars.UIContextMenu, ByVal oKnopf As Control, ByVal sKey As String)
+        oMenue.Show(oKnopf, Point.Empty)
+        Dim oStrip = Feld(Of ContextMenuStrip)(oMenue, "Strip")
+        Dim oEintrag = oStrip.Items.OfType(Of ToolStripMenuItem).Single(Function(i) CType(i.Tag, Janus.Windows.UI.CommandBars.UICommand).Key = sKey)
+        Assert.True(oEintrag.Enabled, sKey & " ist gesperrt")
+        oEintrag.PerformClick()
+        oStrip.Close()
+    End Sub
+
     ''' <summary>Ein (privates) Feld oder eine Eigenschaft eines Objekts, auch aus seinen Basistypen.</summary>
     Public Function Feld(Of T)(ByVal o As Object, ByVal sName As String) As T
         Dim t0 As Type = o.GetType()

@@ -56,6 +56,11 @@ Namespace Global.MobServer
         Private Function Adressen(ByVal sSql As String, ByVal ParamArray p() As Object) As MobAdresse()
             Dim l = Speicher.Lade(Of MobAdresse)(sSql, p)
             For Each a In l
+                ' Ids der Nachschlagewerte, wie das Gerät sie in seine Tabellen schreibt: eine je Ort (PLZ, Ort, Land) und
+                ' je Anrede; der Speicher führt keine Postfachadressen (-1: keine).
+                a.OrtId = CInt(Speicher.Wert("SELECT MIN(rowid) FROM Adressen WHERE IFNULL(PLZ,'')=@p0 AND IFNULL(Ort,'')=@p1 AND IFNULL(Land,'')=@p2", a.PLZ, a.Ort, a.Land))
+                a.AnredeId = CInt(Speicher.Wert("SELECT MIN(rowid) FROM Adressen WHERE IFNULL(Anrede,'')=@p0", a.Anrede))
+                a.OrtPstfId = -1
                 a.KontakteItemsContainer = Speicher.Lade(Of MobKontakt)("SELECT * FROM Kontakte WHERE AdrNrGes=@p0 ORDER BY KontaktId", a.AdrNrGes)
                 a.AnsprechpartnerItemsContainer = Speicher.Lade(Of MobAnsprechpartner)("SELECT * FROM Ansprechpartner WHERE AdrNrGes=@p0 ORDER BY AnsprechpartnerID", a.AdrNrGes)
                 a.MontJournHistoryItemsContainer = Speicher.Lade(Of MobAuftrag)("SELECT * FROM Auftraege WHERE AdrNrGes=@p0 AND Geloescht=0 ORDER BY Termin DESC LIMIT 20", a.AdrNrGes)

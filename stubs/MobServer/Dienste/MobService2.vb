@@ -224,7 +224,7 @@ Namespace Global.MobServer
             If c.myAuftrag Is Nothing Then Return Nothing
             c.PositionenItemsContainer = Speicher.Lade(Of MobPosition)("SELECT * FROM Positionen WHERE MontJournID=@p0 ORDER BY ID", iMontJournID)
             c.Termin = Speicher.LadeEins(Of MobTermin)("SELECT * FROM Termine WHERE MontJournID=@p0 OR TerminID=@p1 ORDER BY TerminID", iMontJournID, c.myAuftrag.TerminId)
-            If c.Termin IsNot Nothing Then c.Termin.TerminPersItemContainer = Speicher.Lade(Of MobTerminPers)("SELECT * FROM TerminPers WHERE fkTerminId=@p0", c.Termin.TerminID)
+            If c.Termin IsNot Nothing Then c.Termin.TerminPersItemContainer = TerminPersonal(c.Termin.TerminID)
             c.ArbeitszeitenItemsContainer = Speicher.Lade(Of MobArbeitszeit)("SELECT *, MontJournID AS fk_MontAuftragID FROM Arbeitszeiten WHERE MontJournID=@p0 ORDER BY ID", iMontJournID)
             c.AuftragLogItemsContainer = New MobAuftragLog() {}
             c.Base64ItemsContainer = New MobBase64Item() {}
@@ -535,10 +535,16 @@ Namespace Global.MobServer
             Return bAlle
         End Function
 
+        ''' <summary>Das Personal eines Termins (wie der Termin es mitführt: Download und neu angelegte Termine).</summary>
+        Private Shared Function TerminPersonal(ByVal iTerminID As Integer) As MobTerminPers()
+            Return Speicher.Lade(Of MobTerminPers)("SELECT * FROM TerminPers WHERE fkTerminId=@p0", iTerminID)
+        End Function
+
         Private Function NeuerTermin(ByVal t As MobTermin, ByVal iMontJournID As Integer, ByVal iPersonalNr As Integer) As Integer
             Dim iID = Speicher.Einfuegen("Termine", t, "TerminID", Nothing, "MontJournID", iMontJournID, "Createuser", Login, "Createdate", Date.Now)
             Speicher.Ausfuehren("INSERT INTO TerminPers (fkTerminId, PersNr, PersArt) VALUES (@p0,@p1,0)", iID, iPersonalNr.ToString())
             t.TerminID = iID
+            t.TerminPersItemContainer = TerminPersonal(iID)
             Return iID
         End Function
 

@@ -75,7 +75,7 @@ CREATE TABLE ProjektAdressen (AdressId INTEGER PRIMARY KEY, ProjNr TEXT, AdrNrGe
 CREATE TABLE ProjektInfos (ProjInfoID TEXT PRIMARY KEY, ProjNr TEXT, InfoType TEXT, Info TEXT);
 CREATE TABLE ProjektPositionen (PosKey TEXT PRIMARY KEY, PosProj TEXT, PosSaNT INTEGER, PosMenge DOUBLE, PosAufmMenge DOUBLE,
   PosEP DOUBLE, PosGP DOUBLE, PosKoArt INTEGER, PosTitel TEXT, PosNr TEXT, PosUNr TEXT, PosSaKZ TEXT, PosArtNr TEXT, PosEinh TEXT,
-  PosText1 TEXT, PosText2 TEXT, PosLText TEXT, PosAZt DOUBLE);
+  PosText1 TEXT, PosText2 TEXT, PosLText TEXT, PosAZt DOUBLE, PosAZtEH TEXT);
 CREATE TABLE ProjektPosMat (PosMatID INTEGER PRIMARY KEY, PosKey TEXT, ArtNr TEXT, PosArt TEXT, Menge DOUBLE, MengeNetto DOUBLE,
   NettoMat DOUBLE, KoArt INTEGER, ProjNr TEXT, Einheit TEXT, SatzSZ TEXT DEFAULT '');
 CREATE TABLE ProjektNachtraege (ProjNachtragID TEXT PRIMARY KEY, ProjNr TEXT, Nachtrag INTEGER, Status INTEGER, Bemerkung TEXT);

@@ -2,8 +2,8 @@
 
 -- UserRights: "Recht=Stufe|..." (clsSettings.BenutzerRecht); MemberIn: the user's group ids "1|2" (GumvGruppen.Rechte)
 INSERT INTO Benutzer (ID, Login, Passwort, UserID, UserName, UserRights, MemberIn, Adresse, PersonalNr, FirmenId, IstMaster, RegelarbeitszeitEigeneID) VALUES
- (1, 'monteur1', 'geheim1', 'MM', 'Max Mustermann', 'GUMV_ALLG_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_AN_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=2|bn_MOB_LagerOnline_Eigen=2|bn_MOB_LagerOnline_Andere=1|AufmassLagerBuchung=2|AufmassLagerEntnahmeBearbeiten=2|AufmassLagerInventurBearbeiten=2|AufmassLagerUmbuchungBearbeiten=2|MaJ_Auftraege=2|MaJDelegieren=2|MaJRuecktrans=2|MaJArbeitsVorratLesen=1|DelegierenAllgemein=2|LVBstLabRead=1|LVPosZuordnen=2|WartungOnline_Geraetedaten=3|Wartungen_Messdaten=2|Wartung_Auftrags_History=1|Recht_Adressverwaltung_Rechte_Lesen=1|Recht_Wartung_Rechte_Lesen=1', '1|2', 'MM', 101, 'FIRMA1', 0, 1),
- (2, 'monteur2', 'geheim2', 'EB', 'Erika Beispiel', 'GUMV_ALLG_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_AN_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=2|bn_MOB_LagerOnline_Eigen=2|AufmassLagerBuchung=2|AufmassLagerEntnahmeBearbeiten=2|MaJ_Auftraege=2|MaJRuecktrans=2|WartungOnline_Geraetedaten=3|Wartungen_Messdaten=2|Wartung_Auftrags_History=1|Recht_Wartung_Rechte_Lesen=1', '1', 'EB', 102, 'FIRMA1', 0, 1),
+ (1, 'monteur1', 'geheim1', 'MM', 'Max Mustermann', 'GUMV_ALLG_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_AN_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=2|bn_MOB_LagerOnline_Eigen=2|bn_MOB_LagerOnline_Andere=1|AufmassLagerBuchung=2|AufmassLagerEntnahmeBearbeiten=2|AufmassLagerInventurBearbeiten=2|AufmassLagerUmbuchungBearbeiten=2|MaJ_Auftraege=2|MaJDelegieren=2|MaJRuecktrans=2|MaJArbeitsVorratLesen=1|DelegierenAllgemein=2|LVBstLabRead=1|LVPosZuordnen=2|WartungOnline_Geraetedaten=3|Wartungen_Messdaten=2|Wartung_Auftrags_History=1|Recht_Adressverwaltung_Rechte_Lesen=1|Recht_Wartung_Rechte_Lesen=1|MontageauftragAbgleichTechnikerDelegieren=2|MontageauftragAbgleichRegiepositionenMarkieren=2|Auftragsverwaltung_Wartungsaufträge=2|BecoArbeitszeit_ANZEIGE=1', '1|2', 'MM', 101, 'FIRMA1', 0, 1),
+ (2, 'monteur2', 'geheim2', 'EB', 'Erika Beispiel', 'GUMV_ALLG_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_AN_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=2|bn_MOB_LagerOnline_Eigen=2|AufmassLagerBuchung=2|AufmassLagerEntnahmeBearbeiten=2|MaJ_Auftraege=2|MaJRuecktrans=2|WartungOnline_Geraetedaten=3|Wartungen_Messdaten=2|Wartung_Auftrags_History=1|Recht_Wartung_Rechte_Lesen=1|MontageauftragAbgleichTechnikerDelegieren=2|MontageauftragAbgleichRegiepositionenMarkieren=2|Auftragsverwaltung_Wartungsaufträge=2|BecoArbeitszeit_ANZEIGE=1', '1', 'EB', 102, 'FIRMA1', 0, 1),
  (3, 'buero', 'buero1', 'BU', 'Bernd Büro', 'GUMV_ALLG_SCHREIBEN=3|GUMV_GERAETE_BESITZ_UMBUCHEN_AN_SCHREIBEN=3|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=3|bn_MOB_LagerOnline_Eigen=3|bn_MOB_LagerOnline_Andere=3|AufmassLagerEntnahmeBearbeitenAndFremd=3|AufmassLagerInventurBearbeitenAndFremd=3|AufmassLagerUmbuchungBearbeitenAndFremd=3|MaJ_Auftraege=3|MaJArbeitsVorratLesen=3|MaJDelegieren=3|DelegierenAllgemein=3|MontageauftragAbgleichTechnikerDelegieren=3', '1|2|3', 'BU', NULL, 'FIRMA1', 1, 1);
 INSERT INTO Monteure (PersonalNr, Name, AdrKuerzel, Eintritt, Austritt, BenutzerID, PersArtikelNr, mobDeviceID, MobMonteurLager) VALUES
  (101, 'Mustermann, Max', 'MM', '2015-04-01 00:00:00', '2099-12-31 00:00:00', 'MM', 'LOHN-MM', '', 'Fahrzeug MM'),
@@ -34,7 +34,7 @@ INSERT INTO Einstellungen (Name, Wert) VALUES
  ('AllgTerminAnpassungDurchAZtAktion', '0'), ('AllgArbeitErledigtPflichtfeld', '1'), ('AllgLagerbuchungAktiv', '1'),
  ('AllgWartMessdatenDruckLetzte', '1'), ('AllgVorabKundenUnterschrift', '0'), ('AllgSynchMAErweitert', '1'),
  ('KatZugriffsbeschraenkung', ''), ('TxtZugriffsbeschraenkung', ''),
- ('ArbZtKoArtAuswahlErlauben', '1'), ('ArbZtKoArtDefault', '1'), ('ArbZtRunden', '1'), ('ArbZtRundenAuf', '15'), ('ArbZtGleichVerrechZeit', '1'),
+ ('ArbZtKoArtAuswahlErlauben', '1'), ('ArbZtKoArtDefault', '0'), ('ArbZtRunden', '1'), ('ArbZtRundenAuf', '0'), ('ArbZtGleichVerrechZeit', '1'),
  ('ArbZtFehlenVorAbschlussAktion', '1'), ('ArbZtNurEineLaufend', '1'), ('ArbZtErfassungNurHeute', '0'), ('ArbZtLoAPosListeInaktiv', ''),
  ('ArbZtTätigkeitenVerwenden', '1'), ('ArbZtAuswahlErlauben', '1'), ('FahZtAuswahlErlauben', '1'), ('ArbZtenInAuswahl', '1;2'), ('FahZtenInAuswahl', '3'),
  ('ArbZtAWAktiv', '0'), ('ArbZtAWFaktor', '1'),
@@ -45,7 +45,8 @@ INSERT INTO Einstellungen (Name, Wert) VALUES
  ('ZMLAAuswahlErlauben', '1'), ('ZMLAInAuswahl', '1;2;3;4;5;6'), ('AutoDruckAuchOhneKdUnterschrift', '0'),
  ('PRO_Benutzerauswahl', '1'), ('PROLV_Benutzerauswahl', '1'), ('PROLV_EPGP', '1'), ('PROLV_ZInfo', '1'), ('PROLV_AZt', '1'), ('PROLV_AZTKorrektur', '1'),
  ('PROTB_Benutzerauswahl', '1'), ('PROAUFM_Benutzerauswahl', '1'), ('PROAUFM_ZusatztextAllgemein', '1'), ('PROAUFM_MultiplikatorAllgemein', '1'),
- ('PSCPauschalartikelliste', 'PA-ANFAHRT;PA-KLEINMAT'), ('BSTLBenutzerfeldCaptions', ''), ('ArbZtLoArtSplit', ''), ('ArbZtPausenautomatik', ''),
+ ('PSCPauschalartikelliste', '<clsMOBPauschalartikelListe><lPauschalartikel><clsMOBPauschalartikel><sBezeichnung>Anfahrt</sBezeichnung><iArt>0</iArt><iAktionBeiFehlen>0</iAktionBeiFehlen><sArtikelnr>EIGNPA-ANFAHRT</sArtikelnr></clsMOBPauschalartikel>' ||
+ '<clsMOBPauschalartikel><sBezeichnung>Kleinmaterial</sBezeichnung><iArt>0</iArt><iAktionBeiFehlen>0</iAktionBeiFehlen><sArtikelnr>EIGNPA-KLEINMAT</sArtikelnr></clsMOBPauschalartikel></lPauschalartikel></clsMOBPauschalartikelListe>'), ('BSTLBenutzerfeldCaptions', ''), ('ArbZtLoArtSplit', ''), ('ArbZtPausenautomatik', ''),
  ('WARTBF01', 'Brenner'), ('WARTBF02', 'Kessel'),
  -- the areas switched on per user above (…_Benutzerauswahl = 1) list their users: one "USER[:list]" per line; MA a ";" list
  ('BM_Benutzereinschraenkung', 'MM' || char(10) || 'EB'), ('MA_Benutzereinschraenkung', 'MM;EB'), ('PRO_Benutzereinschraenkung', 'MM' || char(10) || 'EB'),
@@ -97,25 +98,28 @@ INSERT INTO TerminPers (fkTerminId, PersNr, PersArt) VALUES (501, '101', 0), (50
 INSERT INTO TerminVerschiebungen (fkTerminID, fkMontJournID, Hauptmonteur, TerminVonAlt, TerminBisAlt, TerminVonNeu, TerminBisNeu, Beschreibung, Createuser, Createdate) VALUES
  (502, 1002, 101, '2026-01-14 07:30:00', '2026-01-14 15:30:00', '2026-01-16 07:30:00', '2026-01-16 15:30:00', 'Kundin erst ab 16.01. da', 'BU', '2026-01-05 08:00:00');
 INSERT INTO Arbeitszeiten (MontJournID, Datum, PersonalNr, Name, StdBzwAnzahl, Lohnart, Bemerkung, KoArt, Von, Bis, VorgangsArt, VorgangsNr, Createuser, Createdate) VALUES
- (NULL, '2026-01-05 00:00:00', 101, 'Mustermann, Max', 8, 1, 'Werkstatt', 1, '07:00', '15:30', 0, '', 'MM', '2026-01-05 16:00:00');
+ (NULL, '2026-01-05 00:00:00', 101, 'Mustermann, Max', 8, 1, 'Werkstatt', 1, '07:00', '15:30', 0, '', 'MM', '2026-01-05 16:00:00'),
+ -- hours on project P-2025-001 (its time cache: booked hours against the measured work)
+ (NULL, '2026-01-08 00:00:00', 101, 'Mustermann, Max', 6, 1, 'Rohrleitung Keller und EG', 0, '07:00', '13:00', 1, 'P-2025-001', 'MM', '2026-01-08 16:00:00'),
+ (NULL, '2026-01-09 00:00:00', 102, 'Beispiel, Erika', 4, 1, 'Heizkörper montiert', 0, '07:00', '11:00', 1, 'P-2025-001', 'EB', '2026-01-09 16:00:00');
 
 INSERT INTO Projekte (ProjNr, ProjAnlage, ProjBezeichnung, ProjAdr, RechAdr, KoArt, Beginn, FertigStellung, AuftragStatus, CheckDate, AbtNr, Waehrung, AuftragsNr, SachBearb, Auftraggeber, Kategorie, Info1) VALUES
  ('P-2025-001', '2025-10-01 00:00:00', 'Neubau EFH Schmidt - Heizung', 'K10002', 'K10002', '1', '2025-11-01 00:00:00', '2026-03-31 00:00:00', 1, '2026-01-02 00:00:00', 10, 'EUR', 'AB-4711', 'BU', 'Schmidt, Anna', 'Neubau', 'Zufahrt über Gartenweg'),
  ('P-2025-002', '2025-12-01 00:00:00', 'Sanierung Bäder Wohnbau', 'K10003', 'K10003', '1', '2026-02-01 00:00:00', '2026-06-30 00:00:00', 0, '2026-01-02 00:00:00', 20, 'EUR', '', 'BU', 'Wohnbau AG', 'Sanierung', '');
 INSERT INTO ProjektAdressen (ProjNr, AdrNrGes, Bemerkung) VALUES ('P-2025-001', 'K10002', 'Bauherrin'), ('P-2025-001', 'L20001', 'Lieferant'), ('P-2025-002', 'K10003', 'Bauherr');
 INSERT INTO ProjektInfos VALUES ('PI-1', 'P-2025-001', 'Hinweis', 'Baustrom am Hausanschluss');
-INSERT INTO ProjektPositionen (PosKey, PosProj, PosSaNT, PosMenge, PosAufmMenge, PosEP, PosGP, PosKoArt, PosTitel, PosNr, PosUNr, PosSaKZ, PosArtNr, PosEinh, PosText1, PosText2, PosLText, PosAZt) VALUES
- ('P-2025-001-01', 'P-2025-001', 0, 0, 0, 0, 0, 0, '01', '', '', 'T', '', '', 'Heizflächen', '', '', 0),
- ('P-2025-001-01-0010', 'P-2025-001', 1, 6, 0, 289, 1734, 2, '01', '0010', '', 'P', 'HK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm', 'Liefern und montieren, inkl. Konsolen', 1.5),
- ('P-2025-001-01-0020', 'P-2025-001', 1, 24, 0, 12.4, 297.6, 2, '01', '0020', '', 'P', 'CU-15', 'm', 'Kupferrohr 15 mm', '', 'verlegen inkl. Formteile', 0.3),
- ('P-2025-001-02', 'P-2025-001', 0, 0, 0, 0, 0, 0, '02', '', '', 'T', '', '', 'Wärmeerzeuger', '', '', 0),
- ('P-2025-001-02-0010', 'P-2025-001', 1, 1, 0, 6900, 6900, 2, '02', '0010', '', 'P', 'WP-8KW', 'Stk', 'Luft-Wasser-Wärmepumpe 8 kW', '', 'inkl. Inbetriebnahme', 16);
+INSERT INTO ProjektPositionen (PosKey, PosProj, PosSaNT, PosMenge, PosAufmMenge, PosEP, PosGP, PosKoArt, PosTitel, PosNr, PosUNr, PosSaKZ, PosArtNr, PosEinh, PosText1, PosText2, PosLText, PosAZt, PosAZtEH) VALUES
+ ('P-2025-001     01', 'P-2025-001', 0, 0, 0, 0, 0, 0, '01', '', '', 'T', '', '', 'Heizflächen', '', '', 0, ''),
+ ('P-2025-001     01.0010', 'P-2025-001', 1, 6, 0, 289, 1734, 2, '01', '0010', '', 'P', 'HK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm', 'Liefern und montieren, inkl. Konsolen', 1.5, 'Stunden'),
+ ('P-2025-001     01.0020', 'P-2025-001', 1, 24, 0, 12.4, 297.6, 2, '01', '0020', '', 'P', 'CU-15', 'm', 'Kupferrohr 15 mm', '', 'verlegen inkl. Formteile', 0.3, 'Stunden'),
+ ('P-2025-001     02', 'P-2025-001', 0, 0, 0, 0, 0, 0, '02', '', '', 'T', '', '', 'Wärmeerzeuger', '', '', 0, ''),
+ ('P-2025-001     02.0010', 'P-2025-001', 1, 1, 0, 6900, 6900, 2, '02', '0010', '', 'P', 'WP-8KW', 'Stk', 'Luft-Wasser-Wärmepumpe 8 kW', '', 'inkl. Inbetriebnahme', 16, 'Stunden');
 INSERT INTO ProjektPosMat (PosKey, ArtNr, PosArt, Menge, MengeNetto, NettoMat, KoArt, ProjNr, Einheit) VALUES
- ('P-2025-001-01-0010', 'GHNDHK-22-600', 'A', 6, 6, 178, 2, 'P-2025-001', 'Stk'), ('P-2025-001-01-0010', 'GHNDKONS-HK', 'Z', 12, 12, 6.5, 2, 'P-2025-001', 'Stk');
+ ('P-2025-001     01.0010', 'GHNDHK-22-600', 'A', 6, 6, 178, 2, 'P-2025-001', 'Stk'), ('P-2025-001     01.0010', 'GHNDKONS-HK', 'Z', 12, 12, 6.5, 2, 'P-2025-001', 'Stk');
 INSERT INTO ProjektNachtraege VALUES ('PN-1', 'P-2025-001', 1, 0, 'Zusätzlicher Heizkörper Bad');
 INSERT INTO Aufmasse (AufmassKey, ProjektNr, Nummer, Blatt, ZwBlatt, Menge, Ergebnis, ErstDatum, Summe, PosKey, Zeile, PosAnzeige, Titel, Position, Erlaeuterung, RechenAnsatz, Formel, Text, BearbeiterErst) VALUES
- ('A1-1', 'P-2025-001', 1, 1, 0, 1, 12.5, '2026-01-08 00:00:00', 12.5, 'P-2025-001-01-0020', '1', '01.0020', '01', '0020', 'Keller', '12.5', 'a', 'Vorlauf Keller', 'MM'),
- ('A1-2', 'P-2025-001', 1, 1, 0, 2, 6, '2026-01-08 00:00:00', 18.5, 'P-2025-001-01-0020', '2', '01.0020', '01', '0020', 'EG', '3', 'a*m', 'Anbindung HK', 'MM');
+ ('A1-1', 'P-2025-001', 1, 1, 0, 1, 12.5, '2026-01-08 00:00:00', 12.5, 'P-2025-001     01.0020', '1', '01.0020', '01', '0020', 'Keller', '12.5', 'a', 'Vorlauf Keller', 'MM'),
+ ('A1-2', 'P-2025-001', 1, 1, 0, 2, 6, '2026-01-08 00:00:00', 18.5, 'P-2025-001     01.0020', '2', '01.0020', '01', '0020', 'EG', '3', 'a*m', 'Anbindung HK', 'MM');
 INSERT INTO Aufmasse (AufmassKey, ProjektNr, Nummer, Blatt, ZwBlatt, Menge, Ergebnis, ErstDatum, Summe, PosKey, Zeile, Text, BearbeiterErst, HeaderMK) VALUES
  ('A1', 'P-2025-001', 1, 0, 0, 0, 0, '2026-01-08 00:00:00', 0, '', '0', 'Aufmass 1 Heizung', 'MM', 'H');
 INSERT INTO BstLagerBelege (ProjektBeleg, ProjNr, BelegNr, BelegBez, BelegDatum, LieferantAdr, Bezeichnung1, Herkunft, DatumErfasst, UserErfasst) VALUES
