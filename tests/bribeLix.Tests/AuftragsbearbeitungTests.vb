@@ -161,11 +161,27 @@ Public Class AuftragsbearbeitungTests
         Assert.Contains("frmPosTextbearbeitung", lDialoge)
     End Sub
 
-    ' E2: a flat-rate article and a position of another order become positions of the order.
+    ''' <summary>The catalogues downloaded as Katalogspflege does it (all of them, with their search index).</summary>
+    Private Sub KatalogeHolen()
+        clsFunctions.Path2App_Index = sPfad & "App_Index" & Path.DirectorySeparatorChar
+        objSettings.ALVEDORFirmenID = "FIRMA1"
+        Using k As New frmKatalogspflege(objSettings, objConnector)
+            k.Show()
+            Rufe(k, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
+            Dim gk As C1FlexGrid = Feld(Of C1FlexGrid)(k, "Grid_OnlineKataloge")
+            For i As Integer = 1 To gk.Rows.Count - 1
+                gk.SetData(i, "Auswahl", True)
+            Next
+            Rufe(k, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
+        End Using
+    End Sub
+
+    ' E2: a flat-rate article of the list the server's settings give at sign-in (an article of its catalogues)
+    ' and a position of another order become positions of the order.
     <Fact>
     Public Sub Positionen_PauschalartikelUndAusAnderemAuftrag()
-        objSettings.PSCPauschalartikelliste.lPauschalartikel.Add(New clsMOBPauschalartikel With {.iArt = 0, .sBezeichnung = "Anfahrt",
-            .sManArtikelKurztext1 = "Anfahrtspauschale", .sManArtikelEinheit = "Stk"})
+        Anmeldung(objSettings, "geheim1")
+        KatalogeHolen()
         Dim iQuelle = NeuerAuftrag("MA-E2Q")
         Assert.True(clsFunctions.insertAuftragPosition(New cls_Position(cls_Position.enPosArt.Material) With {.PosProj = "MA-E2Q", .PosNr = "001",
             .PosKey = clsFunctions.getPosKey("MA-E2Q", "001"), .PosSaKZ = "P", .PosSaSZ = "N", .PosMenge = 4, .PosText1 = "Kupferrohr 15 mm"}, 0, 0))
@@ -178,7 +194,7 @@ Public Class AuftragsbearbeitungTests
                            ga.SetData(1, "Menge", 2)
                            Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
                        End Sub
-        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Pauschal")
+        Menuepunkt(Feld(Of UIContextMenu)(f, "Cont_Neu_Mat"), f, "Neu_Mat_Pauschal")
         Pumpe(300)
         ' the other order is chosen on the order tab, its position taken over on the positions tab
         DialogAktion = Sub(d)
@@ -201,17 +217,7 @@ Public Class AuftragsbearbeitungTests
     ' E2: the catalogues are downloaded with their search index; the order's catalogue picker finds an article and hands it over.
     <Fact>
     Public Sub Positionen_AusKatalog()
-        clsFunctions.Path2App_Index = sPfad & "App_Index" & Path.DirectorySeparatorChar
-        objSettings.ALVEDORFirmenID = "FIRMA1"
-        Using k As New frmKatalogspflege(objSettings, objConnector)
-            k.Show()
-            Rufe(k, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
-            Dim gk As C1FlexGrid = Feld(Of C1FlexGrid)(k, "Grid_OnlineKataloge")
-            For i As Integer = 1 To gk.Rows.Count - 1
-                gk.SetData(i, "Auswahl", True)
-            Next
-            Rufe(k, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
-        End Using
+        KatalogeHolen()
         Dim f = Oeffnen(NeuerAuftrag("MA-E2K"))
         Reiter(f, "TabPage_Materialverbrauch")
         Befehl(f, "Cont_Neu_Mat", "Neu_Mat_AusKatalog")
