@@ -329,6 +329,36 @@ Public Class AuftragsbearbeitungTests
         Assert.Contains(Meldungen, Function(m) m.Contains("vergangener Tage"))
     End Sub
 
+    ' E4/E12: with the settings the server gives at sign-in, two work times entered by hand count as work time:
+    ' they go into positions as work time (the technician's wage article), each rounded up to the quarter hour
+    ' (1.1 h), and the order closes without asking for a work time.
+    <Fact>
+    Public Sub Arbeitszeiten_ManuellInPositionenUndAbschluss()
+        Anmeldung(objSettings, "geheim1")
+        KatalogeHolen()
+        Dim iID = NeuerAuftrag("MA-E4M")
+        Assert.True(clsFunctions.updateAuftragSonstiges(iID, 1, "", "Heizung gewartet", 0, 0, 0, ""))
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Arbeitszeit")
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Arbeitszeit")
+        Befehl(f, "Cont_Neu_AZt", "Neu_AZt_Manuell")
+        Befehl(f, "Cont_Neu_AZt", "Neu_AZt_Manuell")
+        For Each r In Enumerable.Range(1, g.Rows.Count - 1).Where(Function(i) g.GetData(i, "ID") IsNot Nothing).ToList()
+            Eingabe(g, r, "Arbeitszeit", 1.1D)
+        Next
+        DialogAktion = Sub(d) Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+        Befehl(f, "Cont_Bearb_AZt", "Bea_AZt_InPosition")
+        Assert.Equal({"Arbeitszeit Mustermann, Max|1.25", "Arbeitszeit Mustermann, Max|1.25"},
+                     clsFunctions.getAuftragPositionen("MA-E4M", 0, 0).oPositionen.Select(Function(p) p.PosText1 & "|" & p.PosMenge.ToString(Globalization.CultureInfo.InvariantCulture)))
+
+        Reiter(f, "TabPage_Abschluss")
+        JaAntworten = 1
+        Rufe(f, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+        Pumpe(300)
+        Assert.Equal(400, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+        Assert.DoesNotContain(Meldungen, Function(m) m.Contains("keine Arbeitszeit"))
+    End Sub
+
     ' E5: the work done and the done flag written on the "Sonstiges" tab are stored with the order.
     <Fact>
     Public Sub AusgefuehrteArbeiten_WerdenGespeichert()

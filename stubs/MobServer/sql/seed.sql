@@ -6,8 +6,8 @@ INSERT INTO Benutzer (ID, Login, Passwort, UserID, UserName, UserRights, MemberI
  (2, 'monteur2', 'geheim2', 'EB', 'Erika Beispiel', 'GUMV_ALLG_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_AN_SCHREIBEN=2|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=2|bn_MOB_LagerOnline_Eigen=2|AufmassLagerBuchung=2|AufmassLagerEntnahmeBearbeiten=2|MaJ_Auftraege=2|MaJRuecktrans=2|WartungOnline_Geraetedaten=3|Wartungen_Messdaten=2|Wartung_Auftrags_History=1|Recht_Wartung_Rechte_Lesen=1|MontageauftragAbgleichTechnikerDelegieren=2|MontageauftragAbgleichRegiepositionenMarkieren=2|Auftragsverwaltung_Wartungsaufträge=2|BecoArbeitszeit_ANZEIGE=1', '1', 'EB', 102, 'FIRMA1', 0, 1),
  (3, 'buero', 'buero1', 'BU', 'Bernd Büro', 'GUMV_ALLG_SCHREIBEN=3|GUMV_GERAETE_BESITZ_UMBUCHEN_AN_SCHREIBEN=3|GUMV_GERAETE_BESITZ_UMBUCHEN_VON_SCHREIBEN=3|bn_MOB_LagerOnline_Eigen=3|bn_MOB_LagerOnline_Andere=3|AufmassLagerEntnahmeBearbeitenAndFremd=3|AufmassLagerInventurBearbeitenAndFremd=3|AufmassLagerUmbuchungBearbeitenAndFremd=3|MaJ_Auftraege=3|MaJArbeitsVorratLesen=3|MaJDelegieren=3|DelegierenAllgemein=3|MontageauftragAbgleichTechnikerDelegieren=3', '1|2|3', 'BU', NULL, 'FIRMA1', 1, 1);
 INSERT INTO Monteure (PersonalNr, Name, AdrKuerzel, Eintritt, Austritt, BenutzerID, PersArtikelNr, mobDeviceID, MobMonteurLager) VALUES
- (101, 'Mustermann, Max', 'MM', '2015-04-01 00:00:00', '2099-12-31 00:00:00', 'MM', 'LOHN-MM', '', 'Fahrzeug MM'),
- (102, 'Beispiel, Erika', 'EB', '2019-09-01 00:00:00', '2099-12-31 00:00:00', 'EB', 'LOHN-EB', '', 'Fahrzeug EB');
+ (101, 'Mustermann, Max', 'MM', '2015-04-01 00:00:00', '2099-12-31 00:00:00', 'MM', 'EIGNLOHN-MM', '', 'Fahrzeug MM'),
+ (102, 'Beispiel, Erika', 'EB', '2019-09-01 00:00:00', '2099-12-31 00:00:00', 'EB', 'EIGNLOHN-EB', '', 'Fahrzeug EB');
 -- VerarbMerker: 0 hours, 1 amount, 2 hours/day, 3 flat rate, 4 extra-pay hours, 5 reduced-pay hours
 INSERT INTO Lohnarten VALUES (1, 'Normalstunden', 0, 'Stunden', 1.0, 0, 0, 0), (2, 'Überstunden 25 %', 4, 'Mehrlohnstunden', 1.25, 0, 0, 0),
  (3, 'Fahrzeit', 0, 'Stunden', 1.0, 0, 1, 0), (4, 'Urlaub', 2, 'Stunden/Tag', 1.0, 0, 1, 0), (5, 'Krank', 2, 'Stunden/Tag', 1.0, 0, 1, 0),
@@ -187,10 +187,13 @@ INSERT INTO ARTSATZA (Schluessel, Bereich, Artikelnummer, Kurztext1, Kurztext2, 
  ('GHNDCU-15', 'GHND', 'CU-15', 'Kupferrohr 15 mm', 'Stange 5 m', 'm', 'Rohr', 'CU-15', '4000000000028'),
  ('GHNDKONS-HK', 'GHND', 'KONS-HK', 'Konsole Heizkörper', 'Bohrkonsole', 'Stk', 'Heizkörper', '', ''),
  ('EIGNPA-ANFAHRT', 'EIGN', 'PA-ANFAHRT', 'Anfahrtspauschale', '', 'Pausch', 'Pauschalen', '', ''),
- ('EIGNPA-KLEINMAT', 'EIGN', 'PA-KLEINMAT', 'Kleinmaterial', '', 'Pausch', 'Pauschalen', '', '');
+ ('EIGNPA-KLEINMAT', 'EIGN', 'PA-KLEINMAT', 'Kleinmaterial', '', 'Pausch', 'Pauschalen', '', ''),
+ -- the technicians' wage articles (Monteure.PersArtikelNr): work time into positions
+ ('EIGNLOHN-MM', 'EIGN', 'LOHN-MM', 'Arbeitszeit [MONTEURNAME]', 'am DD.MM.YYYY', 'Std', 'Lohn', '', ''),
+ ('EIGNLOHN-EB', 'EIGN', 'LOHN-EB', 'Arbeitszeit [MONTEURNAME]', 'am DD.MM.YYYY', 'Std', 'Lohn', '', '');
 INSERT INTO ARTSATZB (Schluessel, NettoPreis, BruttoPreis, Preiseinheit, Kostenart, Mwst, Rabattgruppe) VALUES
  ('GHNDHK-22-600', 178, 289, 1, 2, 19, 'HK'), ('GHNDCU-15', 6.2, 12.4, 1, 2, 19, 'CU'), ('GHNDKONS-HK', 6.5, 9.9, 1, 2, 19, 'HK'),
- ('EIGNPA-ANFAHRT', 39, 39, 1, 90, 19, ''), ('EIGNPA-KLEINMAT', 12, 12, 1, 90, 19, '');
+ ('EIGNPA-ANFAHRT', 39, 39, 1, 90, 19, ''), ('EIGNPA-KLEINMAT', 12, 12, 1, 90, 19, ''), ('EIGNLOHN-MM', 58, 58, 1, 19, 19, ''), ('EIGNLOHN-EB', 58, 58, 1, 19, 19, '');
 INSERT INTO LANGTEXT VALUES ('GHNDTHK-22-600', 'Flachheizkörper Typ 22, 600 x 1000 mm, mit Befestigungsset, weiß RAL 9016.'),
  ('GHNDTCU-15', 'Kupferrohr 15 x 1 mm, halbhart, DVGW, Stange 5 m.');
 INSERT INTO ArtVerzeichnisStruktur VALUES (1, 0, 'Heizung', 'GHND'), (2, 1, 'Heizkörper', 'GHND'), (3, 0, 'Pauschalen', 'EIGN');
