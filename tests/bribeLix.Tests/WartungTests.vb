@@ -196,8 +196,9 @@ Public Class WartungTests
         Assert.Contains(oAnlage.WartGerätItemsContainer, Function(g) g.Geraetedaten.StartsWith("Ausdehnungsgefäß;"))
     End Sub
 
-    ' W3: V2 plant card: intervals and logbook from the server, a field edit (call name), a measurement, a new
-    ' device level with a device in it; all of it reaches the server with the order's sync.
+    ' W3: V2 plant card: intervals and logbook from the server, a field edit (call name), a measurement, the info
+    ' text of a device (info-cell editor), a new device level with a device in it; all of it reaches the server
+    ' with the order's sync.
     <Fact>
     Public Sub W3_V2Karte_AnzeigenBearbeitenUndMitDemAuftragZurueck()
         Dim oSettings As clsSettings = Nothing
@@ -224,9 +225,15 @@ Public Class WartungTests
             Bearbeite(ctrl, "Grid_Messdaten_Bestehende", gm.Rows.Count - 2, "Messwert01", "61")
 
             ZeigeTab(ctrl, "TabPage_Geraetedaten")
+            Dim gg = Feld(Of C1FlexGrid)(ctrl, "Grid_Gerätedaten_Bestehende")
+            gg.Select(Enumerable.Range(1, gg.Rows.Count - 1).First(Function(r) CStr(gg.GetData(r, "Bauteil")) = "Zirkulationspumpe"), gg.Cols("Info").Index)
+            Bediene("frmCellTextbearbeitung", Sub(f)
+                                                  Feld(Of Control)(f, "RTF_Box").Text = "Pumpe getauscht"
+                                                  Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                              End Sub)
+            Rufe(ctrl, "Grid_Gerätedaten_Bestehende_BeforeDoubleClick", gg, New BeforeMouseDownEventArgs(New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
             Eingabe("Technikraum")
             Rufe(ctrl, "but_AddEbene_Click", Nothing, EventArgs.Empty)   ' the new level is selected
-            Dim gg = Feld(Of C1FlexGrid)(ctrl, "Grid_Gerätedaten_Bestehende")
             Rufe(ctrl, "Cont_Gerätedaten_CommandClick", Nothing, Befehl(ctrl, "Cont_Gerätedaten", "Gerätedaten_NeueZeile"))
             Bearbeite(ctrl, "Grid_Gerätedaten_Bestehende", gg.Rows.Count - 2, "Bauteil", "Enthärtungsanlage")
             frm.Close()
@@ -238,6 +245,7 @@ Public Class WartungTests
         Assert.Contains(oAnlage.WartMessdaten, Function(m) m.Messwert01 = "61")
         Dim oEbene = Assert.Single(oAnlage.WartGeräteEbenen, Function(e) e.Bezeichnung = "Technikraum")
         Assert.Contains(oAnlage.WartGeräte, Function(g) g.Bauteil = "Enthärtungsanlage" AndAlso g.fkEbeneId = oEbene.Id)
+        Assert.Equal("Pumpe getauscht", oAnlage.WartGeräte.Single(Function(g) g.Bauteil = "Zirkulationspumpe").Info)
     End Sub
 
     ' ---------------------------------------------------------------- rules
