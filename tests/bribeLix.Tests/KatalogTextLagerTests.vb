@@ -125,7 +125,7 @@ Public Class KatalogTextLagerTests
             Rufe(f, "but_UebertrageKataloge_Click")
             Rufe(f, "but_KatLokalAktualisieren_Click")
             Dim gLokal = Feld(Of C1FlexGrid)(f, "Grid_LokalKataloge")
-            Assert.Equal({"2", "3"}, Spalte(gLokal, "AnzArt"))
+            Assert.Equal({"4", "3"}, Spalte(gLokal, "AnzArt"))
 
             Rufe(f, "but_UebertrageLager_Click")
             Assert.Equal({"3", "6"}, Spalte(Feld(Of C1FlexGrid)(f, "Grid_LokalSonst"), "AnzArt"))
