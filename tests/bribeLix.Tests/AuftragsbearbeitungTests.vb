@@ -161,11 +161,27 @@ Public Class AuftragsbearbeitungTests
         Assert.Contains("frmPosTextbearbeitung", lDialoge)
     End Sub
 
-    ' E2: a flat-rate article and a position of another order become positions of the order.
+    ''' <summary>The catalogues downloaded as Katalogspflege does it (all of them, with their search index).</summary>
+    Private Sub KatalogeHolen()
+        clsFunctions.Path2App_Index = sPfad & "App_Index" & Path.DirectorySeparatorChar
+        objSettings.ALVEDORFirmenID = "FIRMA1"
+        Using k As New frmKatalogspflege(objSettings, objConnector)
+            k.Show()
+            Rufe(k, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
+            Dim gk As C1FlexGrid = Feld(Of C1FlexGrid)(k, "Grid_OnlineKataloge")
+            For i As Integer = 1 To gk.Rows.Count - 1
+                gk.SetData(i, "Auswahl", True)
+            Next
+            Rufe(k, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
+        End Using
+    End Sub
+
+    ' E2: a flat-rate article of the list the server's settings give at sign-in (an article of its catalogues)
+    ' and a position of another order become positions of the order.
     <Fact>
     Public Sub Positionen_PauschalartikelUndAusAnderemAuftrag()
-        objSettings.PSCPauschalartikelliste.lPauschalartikel.Add(New clsMOBPauschalartikel With {.iArt = 0, .sBezeichnung = "Anfahrt",
-            .sManArtikelKurztext1 = "Anfahrtspauschale", .sManArtikelEinheit = "Stk"})
+        Anmeldung(objSettings, "geheim1")
+        KatalogeHolen()
         Dim iQuelle = NeuerAuftrag("MA-E2Q")
         Assert.True(clsFunctions.insertAuftragPosition(New cls_Position(cls_Position.enPosArt.Material) With {.PosProj = "MA-E2Q", .PosNr = "001",
             .PosKey = clsFunctions.getPosKey("MA-E2Q", "001"), .PosSaKZ = "P", .PosSaSZ = "N", .PosMenge = 4, .PosText1 = "Kupferrohr 15 mm"}, 0, 0))
@@ -178,7 +194,7 @@ Public Class AuftragsbearbeitungTests
                            ga.SetData(1, "Menge", 2)
                            Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
                        End Sub
-        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Pauschal")
+        Menuepunkt(Feld(Of UIContextMenu)(f, "Cont_Neu_Mat"), f, "Neu_Mat_Pauschal")
         Pumpe(300)
         ' the other order is chosen on the order tab, its position taken over on the positions tab
         DialogAktion = Sub(d)
@@ -202,17 +218,7 @@ Public Class AuftragsbearbeitungTests
     ' hands it over twice, each time with the quantity typed into its field before "Übernehmen".
     <Fact>
     Public Sub Positionen_AusKatalog()
-        clsFunctions.Path2App_Index = sPfad & "App_Index" & Path.DirectorySeparatorChar
-        objSettings.ALVEDORFirmenID = "FIRMA1"
-        Using k As New frmKatalogspflege(objSettings, objConnector)
-            k.Show()
-            Rufe(k, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
-            Dim gk As C1FlexGrid = Feld(Of C1FlexGrid)(k, "Grid_OnlineKataloge")
-            For i As Integer = 1 To gk.Rows.Count - 1
-                gk.SetData(i, "Auswahl", True)
-            Next
-            Rufe(k, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
-        End Using
+        KatalogeHolen()
         Dim f = Oeffnen(NeuerAuftrag("MA-E2K"))
         Reiter(f, "TabPage_Materialverbrauch")
         Befehl(f, "Cont_Neu_Mat", "Neu_Mat_AusKatalog")
@@ -244,7 +250,7 @@ Public Class AuftragsbearbeitungTests
         DialogAktion = Sub(d)
                            Dim gl As C1FlexGrid = Feld(Of C1FlexGrid)(Feld(Of Control)(d, "Ctrl_Leistungsverzeichnis1"), "Grid_Positionen")
                            Feld(Of ComboBox)(Feld(Of Control)(d, "Ctrl_Leistungsverzeichnis1"), "cb_Titel").SelectedIndex = 1 ' "Alle Positionen"
-                           gl.Select(Enumerable.Range(1, gl.Rows.Count - 1).First(Function(r) Convert.ToString(gl.GetData(r, "PosKey")) = "P-2025-001-01-0020"), 1)
+                           gl.Select(Enumerable.Range(1, gl.Rows.Count - 1).First(Function(r) Convert.ToString(gl.GetData(r, "PosKey")) = clsFunctions.getPosKey("P-2025-001", "01.0020")), 1)
                            Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
                        End Sub
         Befehl(f, "Cont_Neu_Mat", "Neu_Mat_AusLV")
@@ -329,6 +335,36 @@ Public Class AuftragsbearbeitungTests
         Eingabe(g, iRowAZt1, "Datum", Date.Today.AddDays(-1))
         Assert.Equal(Date.Today, clsFunctions.getAuftragAZt(iAZt1, 0, 0).Datum.Date)
         Assert.Contains(Meldungen, Function(m) m.Contains("vergangener Tage"))
+    End Sub
+
+    ' E4/E12: with the settings the server gives at sign-in, two work times entered by hand count as work time:
+    ' they go into positions as work time (the technician's wage article), each rounded up to the quarter hour
+    ' (1.1 h), and the order closes without asking for a work time.
+    <Fact>
+    Public Sub Arbeitszeiten_ManuellInPositionenUndAbschluss()
+        Anmeldung(objSettings, "geheim1")
+        KatalogeHolen()
+        Dim iID = NeuerAuftrag("MA-E4M")
+        Assert.True(clsFunctions.updateAuftragSonstiges(iID, 1, "", "Heizung gewartet", 0, 0, 0, ""))
+        Dim f = Oeffnen(iID)
+        Reiter(f, "TabPage_Arbeitszeit")
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Arbeitszeit")
+        Befehl(f, "Cont_Neu_AZt", "Neu_AZt_Manuell")
+        Befehl(f, "Cont_Neu_AZt", "Neu_AZt_Manuell")
+        For Each r In Enumerable.Range(1, g.Rows.Count - 1).Where(Function(i) g.GetData(i, "ID") IsNot Nothing).ToList()
+            Eingabe(g, r, "Arbeitszeit", 1.1D)
+        Next
+        DialogAktion = Sub(d) Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+        Befehl(f, "Cont_Bearb_AZt", "Bea_AZt_InPosition")
+        Assert.Equal({"Arbeitszeit Mustermann, Max|1.25", "Arbeitszeit Mustermann, Max|1.25"},
+                     clsFunctions.getAuftragPositionen("MA-E4M", 0, 0).oPositionen.Select(Function(p) p.PosText1 & "|" & p.PosMenge.ToString(Globalization.CultureInfo.InvariantCulture)))
+
+        Reiter(f, "TabPage_Abschluss")
+        JaAntworten = 1
+        Rufe(f, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+        Pumpe(300)
+        Assert.Equal(400, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+        Assert.DoesNotContain(Meldungen, Function(m) m.Contains("keine Arbeitszeit"))
     End Sub
 
     ' E5: the work done and the done flag written on the "Sonstiges" tab are stored with the order.
