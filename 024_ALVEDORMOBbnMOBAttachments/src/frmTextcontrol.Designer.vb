@@ -156,6 +156,7 @@ Partial Class frmTextcontrol
         '
         'tb_Body
         '
+        Me.tb_Body.ContextMenuStrip = Me.ContextMenu_Text
         Me.tb_Body.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tb_Body.Font = New System.Drawing.Font("Arial", 10.0!)
         Me.tb_Body.Location = New System.Drawing.Point(0, 82)

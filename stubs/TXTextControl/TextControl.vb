@@ -201,11 +201,17 @@ Public Class TextControl
         Dim optionen As RichTextBoxFinds = RichTextBoxFinds.None
         If flags.HasFlag(FindFlags.MatchCase) Then optionen = optionen Or RichTextBoxFinds.MatchCase
         If flags.HasFlag(FindFlags.WholeWord) Then optionen = optionen Or RichTextBoxFinds.WholeWord
+        Dim pos As Integer
         If flags.HasFlag(FindFlags.Up) Then
-            Return MyBase.Find(text, 0, Math.Max(start, 0), optionen Or RichTextBoxFinds.Reverse)
+            pos = MyBase.Find(text, 0, Math.Max(start, 0), optionen Or RichTextBoxFinds.Reverse)
+        ElseIf start >= TextLength Then
+            Return -1
+        Else
+            pos = MyBase.Find(text, start, optionen)
         End If
-        If start >= TextLength Then Return -1
-        Return MyBase.Find(text, start, optionen)
+        ' Mono's RichTextBox.Find gives the position without selecting it
+        If pos >= 0 Then [Select](pos, text.Length)
+        Return pos
     End Function
 
     ''' <summary>Asks for a text and its replacement and replaces every occurrence.</summary>
@@ -214,11 +220,11 @@ Public Class TextControl
         If suche = "" Then Return
         Dim ersatz As String = InputBox("Ersetzen durch:", "Ersetzen")
         Dim anzahl As Integer = 0
-        Dim pos As Integer = MyBase.Find(suche, 0, RichTextBoxFinds.None)
+        Dim pos As Integer = Find(suche, 0, FindFlags.None)
         While pos >= 0
             SelectedText = ersatz
             anzahl += 1
-            pos = If(pos + ersatz.Length >= TextLength, -1, MyBase.Find(suche, pos + ersatz.Length, RichTextBoxFinds.None))
+            pos = Find(suche, pos + ersatz.Length, FindFlags.None)
         End While
         MessageBox.Show(anzahl & " Ersetzung(en).", "Ersetzen")
     End Sub

@@ -244,17 +244,23 @@ Public Class AnhaengeMedienTests
         Assert.True(Meldungen.All(Function(s) s.StartsWith("Es wurde(n) 2 Datei(en) erfolgreich abgespeichert.")), String.Join(vbLf, Meldungen))
     End Sub
 
-    ' E8: a text attachment opened in the internal editor: Übernehmen writes the edited text back; Verwerfen after
-    ' an edit asks first, and the attachment stays as it was. A new text document from "Neu" becomes an attachment.
-    <Fact>
-    Public Sub E8_Textanhang_UebernehmenUndVerwerfen()
-        IO.File.WriteAllText(sDateien & "Notiz.txt", "Anfang")
+    ''' <summary>A text attachment of the order (internal editor on), listed and selected in the attachment control.</summary>
+    Private Function Textanhang(sInhalt As String) As ctrlAttachments
+        IO.File.WriteAllText(sDateien & "Notiz.txt", sInhalt)
         Assert.True(clsFunctions.insertAuftragBase64ItemAddToAttachments(New IO.FileInfo(sDateien & "Notiz.txt"), oAuftrag.ID, "Anhang", 5, "MO", 2, 0))
         objSettings.Anhang_TXT_Intern = True
         Dim oAnh = Gehostet(Of ctrlAttachments)()
         oAnh.Init(objSettings, Nothing, oAuftrag, 0)
+        Teil(Of ListView)(oAnh, "ListView_Dateien").Items(0).Selected = True
+        Return oAnh
+    End Function
+
+    ' E8: a text attachment opened in the internal editor: Übernehmen writes the edited text back; Verwerfen after
+    ' an edit asks first, and the attachment stays as it was. A new text document from "Neu" becomes an attachment.
+    <Fact>
+    Public Sub E8_Textanhang_UebernehmenUndVerwerfen()
+        Dim oAnh = Textanhang("Anfang")
         Dim lv = Teil(Of ListView)(oAnh, "ListView_Dateien")
-        lv.Items(0).Selected = True
 
         oFenster.Enqueue(Sub(f)
                              Dim tb = Editor(f)
@@ -290,6 +296,42 @@ Public Class AnhaengeMedienTests
         Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Neu"), "Neu_TXT")
         Assert.Equal("Neues Dokument", Inhalt(Items(5).Single(Function(i) i.ID <> oItem.ID AndAlso i.ItemEndung = "txt")))
         Assert.Equal(2, lv.Items.Count)
+    End Sub
+
+    ' E8: in the internal editor Bearbeiten → Ersetzen replaces every hit and the editor goes on, Suchen selects the
+    ' hit, and the text's context menu inserts a table; Übernehmen stores the text.
+    <Fact>
+    Public Sub E8_Textanhang_ErsetzenSuchenTabelle()
+        Dim oAnh = Textanhang("Kessel prüfen, Kessel reinigen")
+        ' the answer typed into the next input box
+        Dim Eingabe = Sub(sText As String) oFenster.Enqueue(Sub(d)
+                                                               d.Controls.OfType(Of TextBox).Single().Text = sText
+                                                               CType(d.AcceptButton, Button).PerformClick()
+                                                           End Sub)
+        Dim iZeilen As Integer
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             Eingabe("Kessel") : Eingabe("Therme")
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Replace").PerformClick()
+                             Assert.Equal("Therme prüfen, Therme reinigen", tb.Text)
+                             tb.Select(0, 0)
+                             Eingabe("reinigen")
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Find").PerformClick()
+                             Assert.Equal((22, "reinigen"), (tb.SelectionStart, tb.SelectedText))
+                             tb.Select(tb.TextLength, 0)
+                             iZeilen = tb.Lines.Length
+                             ' right click in the text
+                             tb.ContextMenuStrip.Show(tb, Point.Empty)
+                             tb.ContextMenuStrip.Close()
+                             Eingabe("2x2")
+                             Teil(Of ToolStripMenuItem)(f, "ContextMenu_Text_InsertTable").PerformClick()
+                             iZeilen = tb.Lines.Length - iZeilen
+                             Knopf(f, "but_Uebernehmen").PerformClick()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Assert.Contains("2 Ersetzung(en).", Meldungen)
+        Assert.True(iZeilen >= 2, "Tabellenzeilen: " & iZeilen)
+        Assert.StartsWith("Therme prüfen, Therme reinigen", Inhalt(Assert.Single(Items(5))))
     End Sub
 
     ' Rules of the detail fields in notes and photos: a new name is cleaned while typing, enables saving of the
