@@ -10,7 +10,7 @@ CREATE TABLE Referenzen (
 );
 
 CREATE TABLE hptl_Lagerorte (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER PRIMARY KEY,
   AngelegtAm DATETIME,
   AngelegtDurch TEXT(255),
   Besitzer INTEGER,
@@ -22,7 +22,7 @@ CREATE TABLE hptl_Lagerorte (
 );
 
 CREATE TABLE hptl_LagerArtikelQuantifikation (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER PRIMARY KEY,
   BewertPreis DOUBLE,
   BuchWert DOUBLE,
   DateLastIn DATETIME,
@@ -61,7 +61,7 @@ CREATE TABLE hptl_LagerArtikelQualifikation (
 );
 
 CREATE TABLE hptl_LagerBestand (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER PRIMARY KEY,
   LagerID INTEGER,
   LagerNr TEXT(255),
   MaxBestand DOUBLE,

@@ -163,13 +163,16 @@ Public Class KatalogTextLagerTests
     End Sub
 
     ' K4: a basket from the wholesaler's shop (IDS) comes back as a choice of articles; the stock of a
-    ' catalogue article is asked for on the server.
+    ' catalogue article is asked for on the server and named by the locations of the stock download (twice).
     <Fact>
     Public Sub Grosshaendler_Warenkorb_und_Lagerbestand()
         Dim zurueck = AdressenUmleiten(GetType(ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl).Assembly, "ALVEDOR.MOB.bnMOBArtAuswahl")
         Try
             Anmelden()
-            KatalogeLaden().Dispose()
+            Using k = KatalogeLaden()
+                Rufe(k, "but_UebertrageLager_Click")
+                Rufe(k, "but_UebertrageLager_Click")
+            End Using
             Using f = Zeige(New ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl(oSettings, oConnector, True))
                 Dim cb = Feld(Of ComboBox)(f, "cb_Katalog")
                 cb.SelectedIndex = cb.Items.Cast(Of KeyValuePair(Of String, String)).ToList.FindIndex(Function(kv) kv.Key = "GHND")
@@ -194,6 +197,7 @@ Public Class KatalogTextLagerTests
                 Assert.Equal(("GHNDCU-15", 3D, "m"), (oPos.Artikel.Schluessel, CDec(oPos.Menge), oPos.Artikel.Mengeneinheit))
 
                 Dim dMenge As Object = Nothing
+                Dim lOrte As List(Of String) = Nothing
                 Dim oAuswahl As New ALVEDOR.MOB.bnMOBArtAuswahl.ArtAuswahlEventArgs
                 oAuswahl.ArtikelAuswahl.Add(New cls_ArtikelAuswahl With {.Artikel = clsFunctions.getArtikel("CU-15", "GHND"), .Menge = 1})
                 MitDialog(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmArtLagerbestandsabfrage)(
@@ -211,9 +215,11 @@ Public Class KatalogTextLagerTests
                             Application.DoEvents()
                         End While
                         dMenge = g.GetData(1, "Lagermenge")
+                        lOrte = Spalte(Feld(Of C1FlexGrid)(d, "Grid_Lagerorte"), "Lagerort")
                         d.Close()
                     End Sub)
                 Assert.Equal(340.0, CDbl(dMenge))
+                Assert.Equal({"\Hauptlager\", "\Fahrzeug MM\"}, lOrte)
             End Using
         Finally
             zurueck()
