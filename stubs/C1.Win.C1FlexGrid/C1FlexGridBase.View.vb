@@ -183,11 +183,16 @@ Namespace C1.Win.C1FlexGrid
                 ' still worked out so that the cell area is right once shown
             End If
             Dim b = BorderWidth
-            Dim sw = ScrollWidth(), sh = ScrollHeight()
+            Dim sh = ScrollHeight()
             Dim fw = FixedWidth(), fh = FixedHeight()
             Dim availW = ClientSize.Width - 2 * b, availH = ClientSize.Height - 2 * b
             Dim needV = fh + sh > availH
-            Dim needH = Not _extendLastCol AndAlso fw + sw > availW - If(needV, _vScroll.Width, 0)
+            ' ExtendLastCol only fills free space: the columns' own widths decide the horizontal bar
+            Dim ownW = 0
+            For j = 0 To _cols.Count - 1
+                If _cols(j).Visible Then ownW += _cols(j).WidthDisplay
+            Next
+            Dim needH = ownW > availW - If(needV, _vScroll.Width, 0)
             If needH AndAlso Not needV Then needV = fh + sh > availH - _hScroll.Height
             _vOn = needV : _vScroll.Visible = needV
             _hOn = needH : _hScroll.Visible = needH
@@ -195,7 +200,7 @@ Namespace C1.Win.C1FlexGrid
             _vScroll.SetBounds(ClientSize.Width - b - _vScroll.Width, b, _vScroll.Width, area.Height)
             _hScroll.SetBounds(b, ClientSize.Height - b - _hScroll.Height, area.Width, _hScroll.Height)
             Dim maxY = Math.Max(0, sh - (area.Height - fh))
-            Dim maxX = Math.Max(0, sw - (area.Width - fw))
+            Dim maxX = Math.Max(0, ScrollWidth() - (area.Width - fw))
             _vScroll.Minimum = 0 : _vScroll.SmallChange = Math.Max(1, _rows.DefaultSize)
             _vScroll.LargeChange = Math.Max(1, area.Height - fh)
             _vScroll.Maximum = maxY + _vScroll.LargeChange - 1
@@ -676,23 +681,18 @@ Namespace C1.Win.C1FlexGrid
             Dim shift = (ModifierKeys And Keys.Shift) = Keys.Shift
             Dim ctrl = (ModifierKeys And Keys.Control) = Keys.Control
             If SelectionMode = SelectionModeEnum.ListBox Then
+                ' the rows are marked only after BeforeSelChange, and not when its handler cancels
+                Dim ok As Boolean
                 If ctrl Then
-                    _rows(r).Selected = Not _rows(r).Selected
-                    SelectCore(r, c, r, c, True)
+                    ok = SelectCore(r, c, r, c, True, Sub() _rows(r).Selected = Not _rows(r).Selected)
                 ElseIf shift AndAlso _row >= _rows.Fixed Then
                     Dim a = Math.Min(_row, r), b = Math.Max(_row, r)
-                    For Each x In _rows._list
-                        x.Selected = (x._index >= a AndAlso x._index <= b)
-                    Next
-                    SelectCore(_row, c, r, c, True)
+                    ok = SelectCore(_row, c, r, c, True, Sub() MarkRows(a, b))
                 Else
-                    For Each x In _rows._list
-                        x.Selected = (x._index = r)
-                    Next
-                    SelectCore(r, c, r, c, True)
-                    OnSelChange(EventArgs.Empty)
+                    ok = SelectCore(r, c, r, c, True, Sub() MarkRows(r, r))
                 End If
                 Invalidate()
+                If Not ok Then Return
             ElseIf shift AndAlso _row >= 0 AndAlso (SelectionMode = SelectionModeEnum.Default OrElse SelectionMode = SelectionModeEnum.CellRange OrElse SelectionMode = SelectionModeEnum.RowRange OrElse SelectionMode = SelectionModeEnum.ColumnRange) Then
                 SelectCore(_row, _col, r, c, True)
             ElseIf Not SelectCore(r, c, r, c, True) Then
@@ -895,14 +895,16 @@ Namespace C1.Win.C1FlexGrid
             If extend AndAlso SelectionMode <> SelectionModeEnum.Cell AndAlso SelectionMode <> SelectionModeEnum.Row Then
                 SelectCore(_row, _col, r, c, False)
             Else
-                If SelectionMode = SelectionModeEnum.ListBox Then
-                    For Each x In _rows._list
-                        x.Selected = (x._index = r)
-                    Next
-                End If
-                SelectCore(r, c, r, c, True)
+                SelectCore(r, c, r, c, True, If(SelectionMode = SelectionModeEnum.ListBox, Sub() MarkRows(r, r), Nothing))
             End If
             ShowCell(r, c)
+        End Sub
+
+        ' list-box mode: the rows a to b are the marked ones
+        Private Sub MarkRows(a As Integer, b As Integer)
+            For Each x In _rows._list
+                x.Selected = (x._index >= a AndAlso x._index <= b)
+            Next
         End Sub
 
         Private Function NextRow(r As Integer) As Integer
@@ -1084,8 +1086,8 @@ Namespace C1.Win.C1FlexGrid
             AddHandler ed.Leave, AddressOf EditorLeave
             AddHandler ed.TextChanged, AddressOf EditorTextChanged
             If Not String.IsNullOrEmpty(list) AndAlso list.EndsWith("...") Then
-                _editButton = New Button With {.Text = "…", .FlatStyle = FlatStyle.System, .TabStop = False}
-                AddHandler _editButton.Click, Sub() OnCellButtonClick(New RowColEventArgs(_editRow, _editCol))
+                _editButton = New EditButton With {.Text = "…", .FlatStyle = FlatStyle.System, .TabStop = False}
+                AddHandler _editButton.Click, AddressOf EditButtonClick
                 Controls.Add(_editButton)
             End If
             ShowCell(row, col)
@@ -1192,8 +1194,21 @@ Namespace C1.Win.C1FlexGrid
             End Select
         End Sub
 
+        ''' <summary>The "…" beside the editor: the edit ends (its value into the cell), then CellButtonClick, so what the handler sets stays.</summary>
+        Private Sub EditButtonClick(sender As Object, e As EventArgs)
+            Dim r = _editRow, c = _editCol
+            If FinishEditing(False) Then OnCellButtonClick(New RowColEventArgs(r, c))
+        End Sub
+
+        ''' <summary>The "…" button takes no focus, so pressing it leaves the editor open until its click.</summary>
+        Private Class EditButton
+            Inherits Button
+            Public Sub New()
+                SetStyle(ControlStyles.Selectable, False)
+            End Sub
+        End Class
+
         Private Sub EditorLeave(sender As Object, e As EventArgs)
-            If _editButton IsNot Nothing AndAlso _editButton.Focused Then Return
             If _editor IsNot Nothing AndAlso Not _finishing Then FinishEditing(False)
         End Sub
 
@@ -1269,9 +1284,15 @@ Namespace C1.Win.C1FlexGrid
                 ed.Dispose()
             End If
             If _editButton IsNot Nothing Then
-                Controls.Remove(_editButton)
-                _editButton.Dispose()
+                ' the button may be inside its own click (EditButtonClick): it goes once that has returned
+                Dim btn = _editButton
                 _editButton = Nothing
+                btn.Visible = False
+                Dim weg As MethodInvoker = Sub()
+                                               Controls.Remove(btn)
+                                               btn.Dispose()
+                                           End Sub
+                If IsHandleCreated Then BeginInvoke(weg) Else weg()
             End If
             If hadFocus Then Focus()
             Invalidate()

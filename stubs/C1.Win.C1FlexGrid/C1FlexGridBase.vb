@@ -566,12 +566,13 @@ Namespace C1.Win.C1FlexGrid
             If show Then ShowCell(row, col)
         End Sub
 
-        Friend Function SelectCore(row As Integer, col As Integer, rowSel As Integer, colSel As Integer, byUser As Boolean) As Boolean
+        ''' <summary>markRows (list-box mode) marks the rows once BeforeSelChange has let the change pass.</summary>
+        Friend Function SelectCore(row As Integer, col As Integer, rowSel As Integer, colSel As Integer, byUser As Boolean, Optional markRows As Action = Nothing) As Boolean
             row = Math.Min(Math.Max(row, -1), _rows.Count - 1)
             rowSel = Math.Min(Math.Max(rowSel, -1), _rows.Count - 1)
             col = Math.Min(Math.Max(col, -1), _cols.Count - 1)
             colSel = Math.Min(Math.Max(colSel, -1), _cols.Count - 1)
-            If row = _row AndAlso col = _col AndAlso rowSel = _rowSel AndAlso colSel = _colSel Then Return True
+            If markRows Is Nothing AndAlso row = _row AndAlso col = _col AndAlso rowSel = _rowSel AndAlso colSel = _colSel Then Return True
             If _editor IsNot Nothing AndAlso Not FinishEditing(False) Then Return False
             Dim oldRange = New CellRange(Me, _row, _col, _rowSel, _colSel)
             Dim newRange = New CellRange(Me, row, col, rowSel, colSel)
@@ -585,6 +586,7 @@ Namespace C1.Win.C1FlexGrid
                 If e2.Cancel Then Return False
             End If
             _row = row : _col = col : _rowSel = rowSel : _colSel = colSel
+            If markRows IsNot Nothing Then markRows()
             If SelectionMode = SelectionModeEnum.ListBox AndAlso Not byUser Then
                 For Each r In _rows._list
                     r.Selected = (r._index >= Math.Min(row, rowSel) AndAlso r._index <= Math.Max(row, rowSel) AndAlso r._index >= _rows.Fixed)
@@ -612,17 +614,22 @@ Namespace C1.Win.C1FlexGrid
             Return res
         End Function
 
-        ' keeps the cursor inside the rows after rows were added or removed
+        ' keeps the cursor inside the rows after rows were added or removed (without scrollable rows
+        ' there is none); a grid without a cursor row that gets rows puts it on the first scrollable row
         Private Sub ClampSelection()
             Dim maxRow = _rows.Count - 1
             If _row > maxRow OrElse _rowSel > maxRow OrElse _col > _cols.Count - 1 Then
                 Dim r = Math.Min(_row, maxRow)
                 If r < _rows.Fixed Then r = -1
-                Dim c = Math.Min(_col, _cols.Count - 1)
+                Dim c = If(r < 0, -1, Math.Min(_col, _cols.Count - 1))
                 _row = r : _rowSel = r : _col = c : _colSel = c
-                OnRowColChange(EventArgs.Empty)
-                OnSelChange(EventArgs.Empty)
+            ElseIf _row < _rows.Fixed AndAlso maxRow >= _rows.Fixed Then
+                _row = _rows.Fixed : _rowSel = _row
+            Else
+                Return
             End If
+            OnRowColChange(EventArgs.Empty)
+            OnSelChange(EventArgs.Empty)
         End Sub
 #End Region
 

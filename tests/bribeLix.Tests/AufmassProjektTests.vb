@@ -239,6 +239,24 @@ Public Class AufmassProjektTests
         Assert.Empty(Zeilen(oAufmass))
     End Sub
 
+    ' A1: with the multi-select toggle on, a click on a position adds it to the selection: two positions
+    ' clicked are both selected.
+    <Fact>
+    Public Sub A1_Mehrfachauswahl_zweier_Positionen()
+        Assert.True(ProjektHolen())
+        Dim oHost As Form = Nothing
+        Dim c As Object = Erfassung(NeuesAufmass(), oHost)
+        Feld(Of Button)(c, "but_PositionMehrfachauswahl").PerformClick()
+        Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Positionen")
+        Dim lPos = {"P-2025-001-01-0010", POS_ROHR}
+        For Each sPos As String In lPos
+            Dim rc As Rectangle = g.GetCellRect(g.FindRow(sPos, 1, g.Cols.IndexOf("PosKey"), True, True, False), g.Cols.IndexOf("PosText"))
+            GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, rc.X + 5, rc.Y + 5, 0)})
+        Next
+        Assert.Equal(lPos, g.Rows.Selected.Cast(Of C1.Win.C1FlexGrid.Row).Select(Function(x) CStr(g.GetData(x.Index, "PosKey"))))
+        oHost.Close()
+    End Sub
+
     ' A2: an explanation added in its dialog is offered in the capture and stored with the line; the
     ' keypad with the formula editor writes the formula.
     <Fact>

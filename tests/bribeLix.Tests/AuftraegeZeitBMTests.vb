@@ -381,6 +381,40 @@ Public Class AuftraegeZeitBMTests
         End Using
     End Sub
 
+    ' Z1: on a row of Art "Projekt" the "…" beside the Vorgang cell's editor opens the recent projects; the one
+    ' picked there lands in the row and in the local record.
+    <Fact>
+    Public Sub Zeitmeldung_LetzteProjekte_ueberZellknopf()
+        Dim oSettings As clsSettings = Angemeldet()
+        clsFunctions.setGrdFeld("ZMPersProj", "P-2025-002|Sanierung|k.A.#P-2025-001|Neubau EFH Schmidt - Heizung|k.A.")
+        Using oZm As New frmZeitmeldung(oSettings, New clsConnector(oSettings), eAufrufart.Personenbezogen)
+            oZm.Show()
+            Feld(Of Janus.Windows.UI.Tab.UITab)(oZm, "UiTab1").SelectedIndex = 1
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
+            Dim dtTag As Date = Feld(Of DateTimePicker)(oZm, "dt_ErfassungTag").Value.Date
+            Dim r As Integer = oGrid.Rows.Fixed
+            Rufe(oZm, "Cont_Neu_AZt_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_AZt_Manuell")))
+            oGrid.FinishEditing(False)
+            oGrid.StartEditing(r, oGrid.Cols.IndexOf("VorgangsArt"))
+            oGrid.Editor.Text = "Projekt"
+            oGrid.FinishEditing(False)
+            oGrid.StartEditing(r, oGrid.Cols.IndexOf("VorgangsNr"))
+            BeiFenster("frmZeitmeldungLetzteProjekte", Sub(d)
+                                                             Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "Grid_Projekte").Select(2, 0)
+                                                             Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
+                                                         End Sub)
+            ' the user presses the "…" (mouse down and up on the button)
+            Dim oKnopf As Button = oGrid.Controls.OfType(Of Button).Single(Function(b) b.Visible)
+            Dim oWndProc = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+            For Each iMsg As Integer In {&H201, &H202}
+                oWndProc.Invoke(oKnopf, {Message.Create(oKnopf.Handle, iMsg, New IntPtr(If(iMsg = &H201, 1, 0)), New IntPtr(&H50005))})
+            Next
+            Application.DoEvents()
+            Assert.Equal("P-2025-001", CStr(oGrid.GetData(r, "VorgangsNr")))
+            Assert.Equal("P-2025-001", clsFunctions.getZeitErfassungen(101, dtTag, dtTag).Single.VorgangsNr)
+        End Using
+    End Sub
+
     ' Z1: the month overview sums the day's hours of the person.
     <Fact>
     Public Sub Zeitmeldung_Uebersicht_summiertMonat()

@@ -271,7 +271,13 @@ Public Class KatalogTextLagerTests
             Rufe(f, "but_Weiter_Click")
             Dim g = Feld(Of C1FlexGrid)(f, "Grid_Inventur")
             Assert.Equal({"CU-15", "DICHT-SET", "HK-22-600", "KART-35"}, Spalte(g, "Lagernummer"))
-            g.SetData(1, "Inventur", 17)
+            ' "Inventur neu" lies right of the grid's width: scrolled to, the count is typed in and stays in view
+            Dim c As Integer = g.Cols.IndexOf("Inventur")
+            g.ShowCell(1, c)
+            g.StartEditing(1, c)
+            g.Editor.Text = "17"
+            g.FinishEditing(False)
+            Assert.True(g.GetCellRect(1, c).Right <= g.ClientSize.Width, "Inventur neu liegt außerhalb")
             JaAntworten = 2
             Rufe(f, "but_WKSenden_Click")
             Assert.Contains(Meldungen, Function(s) s.StartsWith("Der Versand des Warenkorbes für die 'INVENTUR' war erfolgreich."))

@@ -86,7 +86,7 @@ Public Class LagerKatalogPinSupportTests
         End Using
     End Sub
 
-    ' L1: an article search lists the stock articles, and the selected one shows its stock per location.
+    ' L1: an article search lists the stock articles, and the first hit (the grid's cursor) shows its stock per location.
     <Fact>
     Public Sub Lagerclient_Suche_und_Bestand_je_Lagerort()
         Using f As New frmLagerClient(Einstellungen(), oServer.Connector("monteur1", "geheim1"))
@@ -96,8 +96,6 @@ Public Class LagerKatalogPinSupportTests
             Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
             Dim gArtikel = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Artikel")
             Assert.Equal({"CU-15"}, Zeilen(gArtikel, "Lagernummer"))
-            gArtikel.Select(1, 0)
-            Application.DoEvents()
             Dim gBestand = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_OrtBestand")
             Assert.True(gBestand.Rows.Count > 1)
             Assert.StartsWith("Lagerbestand gesamt: ", Feld(Of Label)(f, "lbl_BestandGesamt").Text)
