@@ -520,15 +520,6 @@ Public Class AuftraegeZeitBMTests
         Return oMain.MdiChildren.OfType(Of frmZeitmeldung).Single
     End Function
 
-    ''' <summary>Öffnet ein Janus-Kontextmenü des Fensters und gibt den Eintrag des Befehls zurück, wie der Nutzer ihn sieht.</summary>
-    Private Shared Function Menuepunkt(ByVal oFenster As Control, ByVal sMenue As String, ByVal sKey As String) As ToolStripMenuItem
-        Dim oStrip As ContextMenuStrip = Feld(Of ContextMenuStrip)(Feld(Of Object)(oFenster, sMenue), "Strip")
-        oStrip.Show(oFenster, Point.Empty)
-        Dim oItem = oStrip.Items.OfType(Of ToolStripMenuItem).First(Function(i) CType(i.Tag, Janus.Windows.UI.CommandBars.UICommand).Key = sKey)
-        oStrip.Close()
-        Return oItem
-    End Function
-
     ' Z1: from the main window a technician enters leave hours and overtime for today; sending stays off until the
     ' day's check succeeded (another day is unchecked), then the server holds the hours. The time accounts start
     ' from the server's year values (seed: 101 in 2026, leave 3 + 30, flexitime 12.5) and list their bookings.
@@ -540,7 +531,7 @@ Public Class AuftraegeZeitBMTests
             Dim oZm As frmZeitmeldung = ZeitmeldungPersoenlich(oMain)
             Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
             For Each t In {(3.0, "7"), (2.5, "2")}
-                Menuepunkt(oZm, "Cont_Neu_AZt", "Neu_AZt_Manuell").PerformClick()
+                Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Neu_AZt"), oZm, "Neu_AZt_Manuell")
                 Dim r As Integer = oGrid.Row
                 oGrid.Editor.Text = t.Item1.ToString(Globalization.CultureInfo.CurrentCulture)
                 oGrid.FinishEditing(False)
@@ -551,14 +542,14 @@ Public Class AuftraegeZeitBMTests
                 oGrid.FinishEditing(False)
             Next
             Assert.Equal({7, 2}, clsFunctions.getZeitErfassungen(101, Date.Today, Date.Today).Select(Function(z) z.Lohnart))
-            Assert.False(Menuepunkt(oZm, "Cont_Aktionen_AZt", "Akt_AZt_Versenden").Enabled)
-            Menuepunkt(oZm, "Cont_Aktionen_AZt", "AKt_AZt_Prüfen").PerformClick()
-            Assert.True(Menuepunkt(oZm, "Cont_Aktionen_AZt", "Akt_AZt_Erfassen").Enabled)
+            Assert.False(Menueeintrag(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Aktionen_AZt"), oZm, "Akt_AZt_Versenden").Enabled)
+            Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Aktionen_AZt"), oZm, "AKt_AZt_Prüfen")
+            Assert.True(Menueeintrag(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Aktionen_AZt"), oZm, "Akt_AZt_Erfassen").Enabled)
             Rufe(oZm, "but_Erf_DatumWeiter_Click", Nothing, EventArgs.Empty)
-            Assert.False(Menuepunkt(oZm, "Cont_Aktionen_AZt", "Akt_AZt_Versenden").Enabled)
+            Assert.False(Menueeintrag(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Aktionen_AZt"), oZm, "Akt_AZt_Versenden").Enabled)
             Rufe(oZm, "but_Erf_DatumZurück_Click", Nothing, EventArgs.Empty)
             JaAntworten = 1
-            Menuepunkt(oZm, "Cont_Aktionen_AZt", "Akt_AZt_Versenden").PerformClick()
+            Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Aktionen_AZt"), oZm, "Akt_AZt_Versenden")
             Assert.Empty(clsFunctions.getZeitErfassungen(101, Date.Today, Date.Today))
             Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
             Dim oAuftraege() As de.velvoro.mob.MobZeitCache = Nothing, oZeiten() As de.velvoro.mob.MobZeitCache = Nothing
@@ -593,7 +584,7 @@ Public Class AuftraegeZeitBMTests
             Dim oZm As frmZeitmeldung = ZeitmeldungPersoenlich(oMain)
             Dim dGestern As Date = Date.Today.AddDays(-1)
             Rufe(oZm, "but_Erf_DatumZurückBelege_Click", Nothing, EventArgs.Empty)
-            Menuepunkt(oZm, "Cont_Neu_AZtBelege", "Neu_AZt_ManuellBelege").PerformClick()
+            Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Neu_AZtBelege"), oZm, "Neu_AZt_ManuellBelege")
             Assert.Single(clsFunctions.getZeitErfassungen(101, dGestern, dGestern))
             Assert.Empty(clsFunctions.getZeitErfassungen(101, Date.Today, Date.Today))
             Rufe(oZm, "but_Erf_DatumWeiterBelege_Click", Nothing, EventArgs.Empty)

@@ -85,14 +85,20 @@ Public Module TestDatenbanken
         Return oLogin
     End Function
 
-    ''' <summary>Öffnet das Menü, wie sein Knopf es tut, und klickt seinen Eintrag sKey; der Eintrag muss freigegeben sein.</summary>
-    Public Sub Menuepunkt(ByVal oMenue As Janus.Windows.UI.CommandBars.UIContextMenu, ByVal oKnopf As Control, ByVal sKey As String)
+    ''' <summary>Öffnet das Menü, wie sein Knopf es tut, und gibt seinen Eintrag sKey zurück, wie der Nutzer ihn sieht.</summary>
+    Public Function Menueeintrag(ByVal oMenue As Janus.Windows.UI.CommandBars.UIContextMenu, ByVal oKnopf As Control, ByVal sKey As String) As ToolStripMenuItem
         oMenue.Show(oKnopf, Point.Empty)
         Dim oStrip = Feld(Of ContextMenuStrip)(oMenue, "Strip")
         Dim oEintrag = oStrip.Items.OfType(Of ToolStripMenuItem).Single(Function(i) CType(i.Tag, Janus.Windows.UI.CommandBars.UICommand).Key = sKey)
+        oStrip.Close()
+        Return oEintrag
+    End Function
+
+    ''' <summary>Klickt den Eintrag sKey des Menüs, wie der Nutzer es tut; der Eintrag muss freigegeben sein.</summary>
+    Public Sub Menuepunkt(ByVal oMenue As Janus.Windows.UI.CommandBars.UIContextMenu, ByVal oKnopf As Control, ByVal sKey As String)
+        Dim oEintrag = Menueeintrag(oMenue, oKnopf, sKey)
         Assert.True(oEintrag.Enabled, sKey & " ist gesperrt")
         oEintrag.PerformClick()
-        oStrip.Close()
     End Sub
 
     ''' <summary>Ein (privates) Feld oder eine Eigenschaft eines Objekts, auch aus seinen Basistypen.</summary>
