@@ -319,7 +319,7 @@ Public Class AufmassProjektTests
         Dim c As Object = Erfassung(NeuesAufmass(), oHost)
         Feld(Of Button)(c, "but_PositionMehrfachauswahl").PerformClick()
         Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Positionen")
-        Dim lPos = {"P-2025-001-01-0010", POS_ROHR}
+        Dim lPos = {clsFunctions.getPosKey(PNR, "01.0010"), POS_ROHR}
         For Each sPos As String In lPos
             Dim rc As Rectangle = g.GetCellRect(g.FindRow(sPos, 1, g.Cols.IndexOf("PosKey"), True, True, False), g.Cols.IndexOf("PosText"))
             GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, rc.X + 5, rc.Y + 5, 0)})
