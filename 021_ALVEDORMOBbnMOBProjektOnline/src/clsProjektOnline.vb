@@ -24,6 +24,7 @@ Public Class clsProjektOnline
     Dim MeBase As bnMOBForm.bnMOBForm = Nothing
 
     Private WithEvents myFrmProjektAuswahl As frmProjektAuswahl
+    Private myUebernommen As ProjektAuswahlOnlineEventArgs = Nothing
 
 
     Public Enum Auswahlmodus
@@ -489,7 +490,8 @@ ExitToIntroSub:
 
     ''' <summary>
     ''' The dialog form is created once and reused. ShowDialog hides the form when it closes instead
-    ''' of disposing it, so it can be shown again. DisposeItems releases it.
+    ''' of disposing it, so it can be shown again. DisposeItems releases it. The project taken over in
+    ''' the dialog is handed on once ShowDialog has returned.
     ''' </summary>
     Public Sub ShowProjektAuswahl(ByVal eAuswahlmodus As Auswahlmodus, ByVal bModal As Boolean)
         If myFrmProjektAuswahl Is Nothing Then
@@ -499,7 +501,7 @@ ExitToIntroSub:
             myFrmProjektAuswahl.Activate()
             myFrmProjektAuswahl.ShowDialog()
         End If
-
+        If myUebernommen IsNot Nothing Then RaiseEvent OnProjektUebernommen(myUebernommen) : myUebernommen = Nothing
     End Sub
 
     ''' <summary>
@@ -516,16 +518,17 @@ ExitToIntroSub:
             myFrmProjektAuswahl.setVorauswahl(lEinschraenkung)
             myFrmProjektAuswahl.ShowDialog()
         End If
+        If myUebernommen IsNot Nothing Then RaiseEvent OnProjektUebernommen(myUebernommen) : myUebernommen = Nothing
     End Sub
 
 
 #Region "Events and Eventfunctions of frmProjektAuswahl"
     ''' <summary>
     ''' Handles works through the WithEvents field, so the event is forwarded only while
-    ''' myFrmProjektAuswahl holds the form that raised it.
+    ''' myFrmProjektAuswahl holds the form that raised it; ShowProjektAuswahl forwards it after the dialog.
     ''' </summary>
     Private Sub myFrmProjektAuswahl_AuswahlUebernommen(e As ProjektAuswahlOnlineEventArgs) Handles myFrmProjektAuswahl.OnProjektUebernommen
-        RaiseEvent OnProjektUebernommen(e)
+        myUebernommen = e
     End Sub
 #End Region
 

@@ -389,10 +389,9 @@ Friend Class frmProjektAuswahl
 
         Me.bnStatusProgress = enuStatusProgress.klKeinStatus
         Application.DoEvents()
-        ' The form is closed and disposed before the event. Handlers get only the project number
-        ' and must not rely on this form's controls.
+        ' The form is closed (hidden, so that its ShowDialog returns) before the event. Handlers
+        ' get only the project number and must not rely on this form's controls.
         Me.Close()
-        Me.Dispose()
         Application.DoEvents()
 
         RaiseEvent OnProjektUebernommen(New ProjektAuswahlOnlineEventArgs(lMobProjekt.ProjNr))
