@@ -119,7 +119,7 @@ Public Class frmVersionskontrolle
 
     Private Sub but_Download_Click(sender As System.Object, e As System.EventArgs) Handles but_Download.Click
         If sDownloadLinkProgrammversion.Contains("://") Or sDownloadLinkProgrammversion.Contains(":\") Or sDownloadLinkProgrammversion.StartsWith("\\") Then
-            System.Diagnostics.Process.Start(sDownloadLinkProgrammversion)
+            modSystembrowser.Oeffnen(sDownloadLinkProgrammversion)
         Else
             MessageBox.Show("Der verfügbare Downloadlink " + vbNewLine + vbNewLine + sDownloadLinkProgrammversion + vbNewLine + vbNewLine + "ist ungültig. Bitte kontaktieren Sie Ihren Administrator.", "Ungültiger Downloadlink", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         End If
@@ -140,18 +140,18 @@ Public Class frmVersionskontrolle
     End Sub
 
     Private Sub llbl_SP16_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles llbl_SP16.LinkClicked
-        System.Diagnostics.Process.Start("https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP16.pdf")
+        modSystembrowser.Oeffnen("https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP16.pdf")
     End Sub
 
     Private Sub llbl_SP17_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles llbl_SP17.LinkClicked
-        System.Diagnostics.Process.Start("https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP17.pdf")
+        modSystembrowser.Oeffnen("https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP17.pdf")
     End Sub
 
     Private Sub llbl_SP18_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles llbl_SP18.LinkClicked
-        System.Diagnostics.Process.Start("https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP18.pdf")
+        modSystembrowser.Oeffnen("https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP18.pdf")
     End Sub
 
     Private Sub llbl_SP19_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles llbl_SP19.LinkClicked
-        System.Diagnostics.Process.Start("https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP19.pdf")
+        modSystembrowser.Oeffnen("https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP19.pdf")
     End Sub
 End Class
