@@ -275,7 +275,7 @@ Public Class frmIDSAufruf
 
                     lbl_PollingTimer.Text = iTimerValueSeconds.ToString & " Sekunden"
 
-                    Dim myTempFileName = System.IO.Path.GetTempPath & "\idshtml.htm"
+                    Dim myTempFileName = System.IO.Path.Combine(System.IO.Path.GetTempPath, "idshtml.htm")
                     Try
                         File.WriteAllText(myTempFileName, myRequestHTML)
                         bnMOBBasis.modSystembrowser.Oeffnen(myTempFileName)
@@ -309,7 +309,7 @@ Public Class frmIDSAufruf
 
                     lbl_PollingTimer.Text = iTimerValueSeconds.ToString & " Sekunden"
 
-                    Dim myTempFileName = System.IO.Path.GetTempPath & "\idshtml.htm"
+                    Dim myTempFileName = System.IO.Path.Combine(System.IO.Path.GetTempPath, "idshtml.htm")
                     Try
                         File.WriteAllText(myTempFileName, myRequestHTML)
                         bnMOBBasis.modSystembrowser.Oeffnen(myTempFileName)
