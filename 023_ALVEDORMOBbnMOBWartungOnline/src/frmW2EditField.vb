@@ -38,7 +38,9 @@ Public Class frmW2EditField
             System.Threading.Thread.Sleep(250)
             Me.Refresh() 'Zeit vergehen lassen, ansonsten wird der Mauszeiger nicht als warteanimation gezeigt/bewegt...
             Threading.Thread.Sleep(250)
-            Me.openArtAuswahl()
+            ' Shown kommt unter Mono, bevor die modale Schleife alle anderen offenen Fenster sperrt; erst in
+            ' der Schleife geöffnet, nimmt die Artikelauswahl Eingaben an.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.openArtAuswahl))
         End If
 
     End Sub
