@@ -49,6 +49,15 @@ Public Class frmMainForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' Schließt ein maximiertes Fenster, maximiert Mono das nächste, auch die Übersicht. Sie füllt das
+    ''' Hauptfenster über Dock; maximiert setzten Dock und MDI ihre Größe ohne Ende gegeneinander, und das
+    ''' Hauptfenster antwortete nicht mehr. Die Übersicht bleibt daher nie maximiert.
+    ''' </summary>
+    Private Sub frmUeb_Resize(sender As Object, e As EventArgs) Handles frmUeb.Resize
+        If frmUeb.WindowState = FormWindowState.Maximized Then frmUeb.WindowState = FormWindowState.Normal
+    End Sub
+
     ''' <summary>Lädt die Kacheln neu, sofern gerade kein Neuladen läuft.</summary>
     Private Sub AktualisiereUebersicht()
         If bBeenden OrElse frmUeb Is Nothing OrElse frmUeb.IsDisposed Then Exit Sub
