@@ -40,6 +40,8 @@ Public Class frmMainForm
             frmUeb = New frmUebersicht(objSettings, objConnector)
             frmUeb.MdiParent = Me
             frmUeb.Dock = DockStyle.Fill
+            ' Schließt ein Fenster, holt Mono das nächste in Tab-Reihenfolge nach vorn: ein anderes offenes, nicht die Übersicht.
+            frmUeb.TabStop = False
             frmUeb.Show()
             frmUeb.AktualisiereAnzeige()
         Else
