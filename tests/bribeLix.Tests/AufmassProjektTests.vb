@@ -125,6 +125,35 @@ Public Class AufmassProjektTests
         Assert.NotNull(clsFunctions.getProjektAustauschinfo(PNR))
     End Sub
 
+    ' P5 from the main window's menu: the search takes a project over and its project file opens once the
+    ' dialog is closed; closing the file brings the search back, and the next project opens in turn.
+    <Fact>
+    Public Sub P5_Projektsuche_aus_dem_Menue_oeffnet_Projektakte()
+        Dim Uebernimm = Sub(sSuche As String) TestDatenbanken.BeiFenster("frmProjektAuswahl",
+            Sub(f)
+                Feld(Of ComboBox)(f, "cb_SuchStatus").SelectedIndex = 0
+                Feld(Of TextBox)(f, "tb_Suche").Text = sSuche
+                Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
+                Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Projektauswahl").Select(1, 0)
+                Rufe(f, "but_Uebernahme_Click", Nothing, EventArgs.Empty)
+            End Sub)
+        Dim oMain As frmMainForm = Hauptfenster()
+        Try
+            Uebernimm("2025-001")
+            Dim oProjekte = Feld(Of MenuStrip)(oMain, "MenuStrip1").Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Projekte")
+            oProjekte.DropDownItems.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Projektübersicht").PerformClick()
+            Dim f = Assert.Single(oMain.MdiChildren.OfType(Of frmProjektdetails))
+            Assert.Equal("Projekt: " & PNR, f.Text)
+            WarteAufZaehler(f)
+            Uebernimm("Wohnbau")
+            Rufe(f, "but_Schliessen_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Projekt: P-2025-002", Assert.Single(oMain.MdiChildren.OfType(Of frmProjektdetails), Function(x) Not x.IsDisposed).Text)
+            Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(x) x.GetType().Name = "frmProjektAuswahl" AndAlso x.Visible)
+        Finally
+            oMain.Close()
+        End Try
+    End Sub
+
     ' P1: the project file as the main window opens it: every tab loads, the addenda list and the
     ' list of the project's measurements show what is there.
     <Fact>

@@ -114,7 +114,8 @@ Public Class AuftraegeZeitBMTests
     End Sub
 
     ' S5: the dashboard shows a head-office message until it is confirmed in the version window, which shows
-    ' the version the server offers.
+    ' the version the server offers and hands the download of a released version and a change history to the
+    ' system browser.
     <Fact>
     Public Sub Dashboard_NachrichtDerZentrale_bisZurBestaetigung()
         Dim oSettings As clsSettings = Angemeldet()
@@ -123,6 +124,10 @@ Public Class AuftraegeZeitBMTests
         End Using
         clsFunctions.setGrdFeld("AccBenachrichtigung", "Bitte Lager prüfen")
         clsFunctions.setGrdFeld("AccBenachrichtigungB", Date.Now.AddDays(1).ToString)
+        clsFunctions.setGrdFeld("AccOffVersOverride", "2099.1.0.0")
+        clsFunctions.setGrdFeld("AccOffVersOverrideDL", oServer.BaseUrl & "download/bribeLix.exe")
+        Dim sProtokoll As String = Nothing
+        Dim PfadZurueck = Systembrowser(sProtokoll)
         Using oDash As New frmUebersicht(oSettings, New clsConnector(oSettings))
             oDash.Show()
             Dim oHinweis = Feld(Of Label)(oDash, "lbl_Versionskontrolle")
@@ -132,15 +137,52 @@ Public Class AuftraegeZeitBMTests
             BeiFenster("frmVersionskontrolle", Sub(f)
                                                      sServerVersion = Feld(Of TextBox)(f, "tb_VersionServer").Text
                                                      Rufe(f, "but_NachrichtBestätigen_Click", Nothing, EventArgs.Empty)
+                                                     Rufe(f, "but_Download_Click", Nothing, EventArgs.Empty)
+                                                     Rufe(f, "llbl_SP18_LinkClicked", Nothing, Nothing)
                                                  End Sub)
             Rufe(oDash, "lbl_Versionskontrolle_Click", Nothing, EventArgs.Empty)
+            PfadZurueck()
             Assert.Equal("1.0.0", sServerVersion)
+            Assert.Equal({oServer.BaseUrl & "download/bribeLix.exe", "https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP18.pdf"}, Adressen(sProtokoll, 2))
             Rufe(oDash, "aktualisiereVersionskontrolle")
             Assert.DoesNotContain("Nachricht", oHinweis.Text)
             Dim oAnzeige = Feld(Of ComponentModel.BackgroundWorker)(oDash, "bgw_frmUebersicht_AktAnzeige")
             While oAnzeige.IsBusy
                 Application.DoEvents()
             End While
+        End Using
+    End Sub
+
+    ' Maximised windows closed in the main window (Einstellungen over the order overview): the window below
+    ' comes back to the front maximised, and after the last one the docked dashboard comes back to its place
+    ' and rests (Mono brought the dashboard to the front and maximised it; maximised and docked it was resized
+    ' without end, the main window answered no more).
+    <Fact>
+    Public Sub Hauptfenster_antwortet_nachdem_maximierte_Fenster_schliessen()
+        Using oMain As frmMainForm = Hauptfenster(Angemeldet())
+            Dim oUeb = Feld(Of Form)(oMain, "frmUeb")
+            Dim iGroessen As Integer = 0
+            AddHandler oUeb.Resize, Sub()
+                                        iGroessen += 1
+                                        If iGroessen > 50 Then oUeb.Dock = DockStyle.None ' sonst hinge der Test
+                                    End Sub
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmAuftragsübersicht, "", "", -1, -1)
+            Dim oAuftraege = oMain.MdiChildren.OfType(Of frmAuftragsuebersicht).Single
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmEinstellungen, "", "", -1, -1)
+            Dim oEinstellungen = oMain.MdiChildren.OfType(Of frmEinstellungen).Single
+            oEinstellungen.WindowState = FormWindowState.Maximized
+            Rufe(oEinstellungen, "but_Abbrechen_Click", Nothing, EventArgs.Empty)
+            Assert.Same(oAuftraege, oMain.ActiveMdiChild)
+            Assert.Equal(FormWindowState.Maximized, oAuftraege.WindowState)
+            iGroessen = 0
+            Rufe(oAuftraege, "but_Schliessen_Click", Nothing, EventArgs.Empty)
+            Dim dtEnde = Date.Now.AddSeconds(2)
+            While Date.Now < dtEnde
+                Application.DoEvents()
+            End While
+            Assert.Equal(FormWindowState.Normal, oUeb.WindowState)
+            Assert.InRange(iGroessen, 0, 10)
+            oMain.Close()
         End Using
     End Sub
 

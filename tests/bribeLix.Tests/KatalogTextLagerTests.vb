@@ -162,11 +162,13 @@ Public Class KatalogTextLagerTests
         End Using
     End Sub
 
-    ' K4: a basket from the wholesaler's shop (IDS) comes back as a choice of articles; the stock of a
-    ' catalogue article is asked for on the server.
+    ' K4: the wholesaler's shop page (IDS) opens in the system browser; a basket from the shop comes back as a
+    ' choice of articles; the stock of a catalogue article is asked for on the server.
     <Fact>
     Public Sub Grosshaendler_Warenkorb_und_Lagerbestand()
         Dim zurueck = AdressenUmleiten(GetType(ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl).Assembly, "ALVEDOR.MOB.bnMOBArtAuswahl")
+        Dim sProtokoll As String = Nothing
+        Dim PfadZurueck = Systembrowser(sProtokoll)
         Try
             Anmelden()
             KatalogeLaden().Dispose()
@@ -175,6 +177,7 @@ Public Class KatalogTextLagerTests
                 cb.SelectedIndex = cb.Items.Cast(Of KeyValuePair(Of String, String)).ToList.FindIndex(Function(kv) kv.Key = "GHND")
                 Feld(Of TextBox)(f, "tb_Suche").Text = "Kupfer"
                 Dim lAuswahl As List(Of cls_ArtikelAuswahl) = Nothing
+                Dim sAdressen As String() = Nothing
                 AddHandler f.ArtikelAuswahlRückgabe, Sub(o, e) lAuswahl = e.ArtikelAuswahl
                 MitDialog(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmIDSAufruf)(
                     Sub() Rufe(f, "but_IDS_Click"),
@@ -182,7 +185,8 @@ Public Class KatalogTextLagerTests
                         Feld(Of TextBox)(d, "tb_Kundennummer").Text = "KD-4711"
                         Feld(Of TextBox)(d, "tb_Passwort").Text = "shop1"
                         Rufe(d, "but_Start_Click")
-                        ' der Nutzer bestellt im Shop (die Seite, die der Browser zeigt) 3 m Kupferrohr
+                        ' der Browser bekommt die geschriebene Seite; der Nutzer bestellt dort 3 m Kupferrohr
+                        sAdressen = Adressen(sProtokoll, 1)
                         Dim sSeite = IO.File.ReadAllText(IO.Path.Combine(IO.Path.GetTempPath, "idshtml.htm"))
                         Dim Wert = Function(sMuster As String) Text.RegularExpressions.Regex.Match(sSeite, sMuster).Groups(1).Value
                         Using wc As New Net.WebClient
@@ -190,6 +194,7 @@ Public Class KatalogTextLagerTests
                                 {"RequestId", Wert("name=""RequestId"" value=""(\d+)""")}, {"RequestPassword", Wert("name=""RequestPassword"" value=""([^""]+)""")}, {"m_CU-15", "3"}})
                         End Using
                     End Sub)
+                Assert.Equal({IO.Path.Combine(IO.Path.GetTempPath, "idshtml.htm")}, sAdressen)
                 Dim oPos = Assert.Single(lAuswahl)
                 Assert.Equal(("GHNDCU-15", 3D, "m"), (oPos.Artikel.Schluessel, CDec(oPos.Menge), oPos.Artikel.Mengeneinheit))
 
@@ -217,6 +222,7 @@ Public Class KatalogTextLagerTests
             End Using
         Finally
             zurueck()
+            PfadZurueck()
         End Try
     End Sub
 
@@ -279,26 +285,16 @@ Public Class KatalogTextLagerTests
     <Fact>
     Public Sub Portal_gibt_Adresse_an_den_Systembrowser()
         Anmelden()
-        Dim sOrdner = IO.Path.Combine(clsFunctions.Path2App_Data, "bin")
-        IO.Directory.CreateDirectory(sOrdner)
-        Dim sProtokoll = IO.Path.Combine(sOrdner, "xdg.txt")
-        IO.File.WriteAllText(IO.Path.Combine(sOrdner, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & sProtokoll & """" & vbLf)
-        Process.Start("chmod", "+x """ & IO.Path.Combine(sOrdner, "xdg-open") & """").WaitForExit()
-        Dim sPfad = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", sOrdner & IO.Path.PathSeparator & sPfad)
+        Dim sProtokoll As String = Nothing
+        Dim PfadZurueck = Systembrowser(sProtokoll)
         Try
             Dim oBrowser As New ALVEDOR.MOB.bnMOBBrowser.clsBrowser
             oBrowser.init(oSettings, oConnector)
             Assert.True(oBrowser.openAndNavigateModal(ALVEDOR.MOB.bnMOBBrowser.clsBrowser.elogintarget.Terminverwaltung_Benutzerkalender_04, ""))
             oBrowser.Dispose()
-            Dim dtEnde = Date.Now.AddSeconds(10)
-            While Not IO.File.Exists(sProtokoll) AndAlso Date.Now < dtEnde
-                Threading.Thread.Sleep(100)
-            End While
-            Threading.Thread.Sleep(100)
-            Assert.Equal(oServer.BaseUrl & "relay/MOB/pwa/bnapp/#/home/benutzerkalender/desktop", IO.File.ReadAllText(sProtokoll).Trim)
+            Assert.Equal({oServer.BaseUrl & "relay/MOB/pwa/bnapp/#/home/benutzerkalender/desktop"}, Adressen(sProtokoll, 1))
         Finally
-            Environment.SetEnvironmentVariable("PATH", sPfad)
+            PfadZurueck()
         End Try
     End Sub
 

@@ -73,6 +73,32 @@ Public Module TestDatenbanken
         oTimer.Start()
     End Sub
 
+    ''' <summary>
+    ''' Stand-in for the system browser: an xdg-open ahead in PATH that writes each address handed to it as a
+    ''' line into sProtokoll. The returned action puts PATH back.
+    ''' </summary>
+    Public Function Systembrowser(ByRef sProtokoll As String) As Action
+        Dim sOrdner = IO.Path.Combine(clsFunctions.Path2App_Data, "xdg")
+        IO.Directory.CreateDirectory(sOrdner)
+        sProtokoll = IO.Path.Combine(sOrdner, "adressen.txt")
+        IO.File.WriteAllText(IO.Path.Combine(sOrdner, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & sProtokoll & """" & vbLf)
+        Process.Start("chmod", "+x """ & IO.Path.Combine(sOrdner, "xdg-open") & """").WaitForExit()
+        Dim sPfad = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", sOrdner & IO.Path.PathSeparator & sPfad)
+        Return Sub() Environment.SetEnvironmentVariable("PATH", sPfad)
+    End Function
+
+    ''' <summary>The addresses the browser stand-in got, as soon as there are iAnzahl of them (at most 10 s).</summary>
+    Public Function Adressen(ByVal sProtokoll As String, ByVal iAnzahl As Integer) As String()
+        Dim dtEnde As DateTime = DateTime.Now.AddSeconds(10)
+        Dim a As String() = {}
+        Do
+            If IO.File.Exists(sProtokoll) Then a = IO.File.ReadAllLines(sProtokoll)
+            If a.Length >= iAnzahl OrElse DateTime.Now > dtEnde Then Return a
+            Threading.Thread.Sleep(100)
+        Loop
+    End Function
+
     ''' <summary>Ein (privates) Feld oder eine Eigenschaft eines Objekts, auch aus seinen Basistypen.</summary>
     Public Function Feld(Of T)(ByVal o As Object, ByVal sName As String) As T
         Dim t0 As Type = o.GetType()

@@ -240,6 +240,35 @@ Public Class WartungTests
         Assert.Contains(oAnlage.WartGeräte, Function(g) g.Bauteil = "Enthärtungsanlage" AndAlso g.fkEbeneId = oEbene.Id)
     End Sub
 
+    ' W3: the V2 card's extra articles are picked in the catalogue that the field editor opens; the picker
+    ' takes input while the editor is modal (Mono locks, for input, every window open before its modal loop).
+    <Fact>
+    Public Sub W3_Zusatzartikel_Katalog_nimmt_Eingaben_an()
+        Dim oSettings As clsSettings = Nothing
+        Dim oCon = Verbinde("monteur2", "geheim2", 102, oSettings)
+        Dim ow As New clsWartungOnline
+        ow.init(oSettings, oCon)
+        Assert.True(ow.W2AnlageNachladenEinzeln("W2-2001", New ALVEDOR.MOB.bnMOBForm.bnMOBForm(), 2))
+        Dim ctrl = ow.initAndGetCtrlWartungV2Handle(oSettings, oCon, "W2-2001", "MA-X", 2)
+        Dim bEingabe As Boolean = False
+        Using frm = Karte(ctrl)
+            Bediene("frmW2EditField", Sub(f)
+                                          Dim dtEnde = Date.Now.AddSeconds(10)
+                                          Dim oKatalog As Form = Nothing
+                                          While oKatalog Is Nothing AndAlso Date.Now < dtEnde
+                                              Application.DoEvents()
+                                              oKatalog = Application.OpenForms.OfType(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl).FirstOrDefault(Function(x) x.Visible)
+                                          End While
+                                          Dim oXplatUI = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+                                          bEingabe = CBool(oXplatUI.GetMethod("IsEnabled", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, {oKatalog.Handle}))
+                                          oKatalog.Close()
+                                      End Sub)
+            Rufe(ctrl, "but_EditEinsatzinfosArtikel_Click", Nothing, EventArgs.Empty)
+            frm.Close()
+        End Using
+        Assert.True(bEingabe)
+    End Sub
+
     ' ---------------------------------------------------------------- rules
 
     ' Reloading: a plant the server does not know, and no access at all, each end in False with their message
