@@ -20,16 +20,24 @@ Namespace Global.MobServer
         Public Shared Function Mit(Of T)(ByVal sAktion As Func(Of SqliteConnection, T)) As T
             SyncLock oSperre
                 Dim sDb = IO.Path.Combine(Ordner, "MobServer.db")
-                Dim bNeu = Not IO.File.Exists(sDb)
                 Using con As New SqliteConnection("Data Source=" & sDb & ";Version=3;")
                     con.Open()
+                    ' a store without tables (new, or its making was broken off) is made in one transaction
+                    Dim bNeu As Boolean
+                    Using cmd = con.CreateCommand()
+                        cmd.CommandText = "SELECT COUNT(*) FROM sqlite_master"
+                        bNeu = CLng(cmd.ExecuteScalar()) = 0
+                    End Using
                     If bNeu Then
-                        For Each sDatei In {"schema.sql", "seed.sql"}
-                            Using cmd = con.CreateCommand()
-                                cmd.CommandText = IO.File.ReadAllText(IO.Path.Combine(Ordner, sDatei))
-                                cmd.ExecuteNonQuery()
-                            End Using
-                        Next
+                        Using tr = con.BeginTransaction()
+                            For Each sDatei In {"schema.sql", "seed.sql"}
+                                Using cmd = con.CreateCommand()
+                                    cmd.CommandText = IO.File.ReadAllText(IO.Path.Combine(Ordner, sDatei))
+                                    cmd.ExecuteNonQuery()
+                                End Using
+                            Next
+                            tr.Commit()
+                        End Using
                     End If
                     Return sAktion(con)
                 End Using
