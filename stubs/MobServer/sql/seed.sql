@@ -226,3 +226,8 @@ INSERT INTO GumvGeraete (Geraetenummer, Geraetename, Kurztext2, Anschaffungsdatu
 -- a second V2 plant at the address of W2-2001: an order in work is relinked only to plants at its address
 INSERT INTO W2Anlagen (AnlagenNr, Art, Abteilungsnummer, Bemerkung, Bezeichnung, AdresseEigentuemer, AdresseRechnung, AdresseAnlage, ErfasstDatum, ErfasstUser, InfoText, Monteur) VALUES
  ('W2-2003', 2, 20, '', 'Heizungsanlage Am Markt 3', 'K10003', 'K10003', 'K10003', '2023-03-01 00:00:00', 'BU', '', 'EB');
+-- a maintenance order on the V2 plant W2-2001 for technician 102: its download brings the plant down and switches V2 on
+INSERT INTO Auftraege (MontJournID, Montageauftragsnummer, VorgangsNr, VorgangsArt, Betreff, Termin, TerminBis, AdrNrGes, Name, Strasse, PLZ, Ort,
+  AuftrGeber, Kategorie, AbtNr, WAnlagenNr, Anlagenart, Status, CreateUser, CreateDate, MOBStatus, MontageauftragsART, RechAdrNrGes, Hauptmonteur) VALUES
+ (1004, 'MA-1004', 'WA-5002', 2, 'Jährliche Trinkwasserprüfung', '2026-02-02 08:00:00', '2026-02-02 10:00:00', 'K10003', 'Wohnbau AG', 'Am Markt 3', '23456', 'Beispielheim',
+  'Wohnbau AG', 'Wartung', 20, 'W2-2001', 2, 1, 'BU', '2026-01-20 09:00:00', -1, 0, 'K10003', 102);
