@@ -23,7 +23,8 @@ Partial Public Class frmAuftragsuebersicht
         objListAdressen = getAdressen(objListAufträge.Where(Function(a) a.AdrNrGes <> "").Select(Function(a) a.AdrNrGes).Distinct.ToList)
         Dim lAnlagenNr As List(Of String) = objListAufträge.Where(Function(a) a.WAnlagenNr <> "").Select(Function(a) a.WAnlagenNr).Distinct.ToList
         If objSettings.AllgWWv2WurdeAktiviert = 1 Then
-            objListW2Anlagen = getW2Anlagen(lAnlagenNr, -1)
+            objListW2Anlagen = getW2Anlagen(lAnlagenNr, 2) ' Einzelanlagen
+            objListW2Anlagen.AddRange(getW2Anlagen(lAnlagenNr, 1)) ' Rahmenanlagen
         Else
             objListWAnlagen = getWartungsanlagen(lAnlagenNr)
         End If
