@@ -707,7 +707,8 @@ Namespace C1.Win.C1FlexGrid
                 Else
                     StartEditing(r, c)
                 End If
-            ElseIf wasCurrent AndAlso Not shift AndAlso Not ctrl Then
+            ElseIf wasCurrent AndAlso Not shift AndAlso Not ctrl AndAlso e.Clicks = 1 Then
+                ' the press of a double click leaves the editor to OnDoubleClick, after BeforeDoubleClick
                 StartEditing(r, c)
             End If
         End Sub
