@@ -6,7 +6,7 @@ Imports C1.Win.C1FlexGrid
 ' Issue 17, jobs W1-W3: maintenance plants V1/V2 of part 023, driven as frmAuftragsbearbeitung hosts them
 ' (clsWartungOnline, its dialogs and plant cards), against the company-server stand-in; the order sync of
 ' part 004 uploads what the cards recorded. Seed: V1 plant W-1001 (order MA-1001 of monteur1), V2 plants
-' W2-2001 (order MA-1003 of monteur2) and W2-2002.
+' W2-2001 (Regie order MA-1003 and maintenance order MA-1004 of monteur2) and W2-2002.
 <Collection("MobServer")>
 Public Class WartungTests
 
@@ -275,6 +275,54 @@ Public Class WartungTests
             frm.Close()
         End Using
         Assert.True(bEingabe)
+    End Sub
+
+    ' W3 from the program's start: monteur2's sync in the order overview brings the maintenance order MA-1004 with
+    ' its V2 plant (V2 switches on, the overview reads the V2 plants of its orders); the order opens from the
+    ' overview with the V2 card, and a device info written in the info-cell editor, opened by a double-click on the
+    ' Info cell as the grid gets it from the mouse, reaches the server with the closed order.
+    <Fact>
+    Public Sub W3_Wartungsauftrag_ausDemAbgleich_InfoZelle_bisZumServer()
+        Dim oSettings = Feld(Of clsSettings)(Anmeldung(oServer.Einstellungen("monteur2", ""), "geheim2"), "objSettings")
+        Dim oForms As Object = GetType(ALVEDOR.MOB.bribeLix.frmMainForm).Assembly.GetType("ALVEDOR.MOB.bribeLix.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+        Using oMain = CType(oForms.GetType().GetProperty("frmMainForm").GetValue(oForms), ALVEDOR.MOB.bribeLix.frmMainForm)
+            oMain.Init(oSettings, New clsConnector(oSettings))
+            oMain.Show()
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmAuftragsübersicht, "", "", -1, -1)
+            Dim oUeb = oMain.MdiChildren.OfType(Of ALVEDOR.MOB.bribeLix.frmAuftragsuebersicht).Single()
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+            Assert.DoesNotContain(TestDatenbanken.Meldungen, Function(s) s.Contains("W2-Anlagedaten"))
+            Dim gu = Feld(Of C1FlexGrid)(oUeb, "Grid_LokalAufträge")
+            gu.Select(Enumerable.Range(1, gu.Rows.Count - 1).Single(Function(r) CStr(gu.GetData(r, "Auftragsnummer")) = "MA-1004"), 1)
+            Rufe(oUeb, "Grid_LokalAufträge_DoubleClick", gu, EventArgs.Empty)
+            Dim f = oMain.MdiChildren.OfType(Of ALVEDOR.MOB.bribeLix.frmAuftragsbearbeitung).Single()
+            Dim oTab = Feld(Of Janus.Windows.UI.Tab.UITab)(f, "UiTab1")
+            oTab.SelectedTab = oTab.TabPages("TabPage_WartungV2")
+            Application.DoEvents()
+            Dim ctrl = Feld(Of Control)(f, "myCtrlWartungV2")
+            ZeigeTab(ctrl, "TabPage_Geraetedaten")
+            Dim gg = Feld(Of C1FlexGrid)(ctrl, "Grid_Gerätedaten_Bestehende")
+            Dim Zeile = Function(s As String) Enumerable.Range(1, gg.Rows.Count - 1).First(Function(r) CStr(gg.GetData(r, "Bauteil")) = s)
+            gg.ShowCell(Zeile("Zirkulationspumpe"), gg.Cols("Info").Index)
+            Dim pt = gg.GetCellRect(Zeile("Zirkulationspumpe"), gg.Cols("Info").Index).Location + New Size(3, 3)
+            Dim Maus = Sub(sEreignis As String, iKlicks As Integer) GetType(Control).GetMethod(sEreignis, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                           Invoke(gg, {New MouseEventArgs(MouseButtons.Left, iKlicks, pt.X, pt.Y, 0)})
+            Bediene("frmCellTextbearbeitung", Sub(d)
+                                                  Feld(Of Control)(d, "RTF_Box").Text = "Pumpe getauscht"
+                                                  Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                              End Sub)
+            ' the double-click as Mono hands it on: press, release, second press, double-click, release
+            Maus("OnMouseDown", 1) : Maus("OnMouseUp", 1) : Maus("OnMouseDown", 2) : Maus("OnDoubleClick", 2) : Maus("OnMouseUp", 2)
+            gg.Select(Zeile("Frischwasserstation"), gg.Cols("Bauteil").Index)   ' the user goes on to the next device
+            f.Close()
+        End Using
+
+        Dim oJou As New ALVEDOR.MOB.bnMOBMontJournOnline.clsMontJournOnline
+        Assert.True(oJou.init(oSettings, New clsConnector(oSettings)))
+        oJou.initForm(New ALVEDOR.MOB.bnMOBForm.bnMOBForm())
+        Zurueckgeben(oJou, clsFunctions.getAuftrag("MA-1004", 0, 0))
+        Dim oCon = oServer.Connector("monteur2", "geheim2")
+        Assert.Equal("Pumpe getauscht", oCon.objService.GetW2Anlage(oCon.objAuth, Status(), "W2-2001", True, 2).WartGeräte.Single(Function(g) g.Bauteil = "Zirkulationspumpe").Info)
     End Sub
 
     ' ---------------------------------------------------------------- rules
