@@ -183,8 +183,22 @@ Public Class frmMainForm
             AddHandler oMOBForm.getBribeLixInformationBoolean, AddressOf Child_getBribeLixInformationBoolean
         End If
         AddHandler oForm.FormClosed, AddressOf Child_FormClosed
+        Dim oEntwurf As Size = oForm.Size
         oForm.MdiParent = Me
         oForm.Show()
+        ' Mono nimmt die Anker verborgener Steuerelemente (z. B. Warenkorb des Lager-Clients) beim ersten Anzeigen
+        ' gegen die schon geänderte Größe auf (gespeicherte Größe; maximiert, auch unter einem maximierten Fenster):
+        ' eingeblendet stünden sie an ihrer Stelle im Entwurf. Sie werden daher in der Entwurfsgröße neu aufgenommen.
+        If oForm.Size <> oEntwurf Then
+            Dim eZustand As FormWindowState = oForm.WindowState
+            oForm.WindowState = FormWindowState.Normal
+            Dim oGroesse As Size = oForm.Size
+            oForm.Size = oEntwurf
+            oForm.SuspendLayout()
+            oForm.ResumeLayout(False)
+            oForm.Size = oGroesse
+            oForm.WindowState = eZustand
+        End If
         oForm.BringToFront()
     End Sub
 

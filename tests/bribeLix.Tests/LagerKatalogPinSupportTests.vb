@@ -103,6 +103,28 @@ Public Class LagerKatalogPinSupportTests
         End Using
     End Sub
 
+    ' L1 from the main window's menu under the maximised settings window: the stock client opens maximised, and
+    ' its basket (hidden until a booking is begun) shows at the right edge, not at its unmaximised place under the
+    ' article list.
+    <Fact>
+    Public Sub Lagerclient_maximiert_zeigt_Warenkorb_am_rechten_Rand()
+        Dim oSettings = Feld(Of clsSettings)(Anmeldung(oServer.Einstellungen("monteur1", ""), "geheim1"), "objSettings")
+        Using oMain As New frmMainForm
+            oMain.Init(oSettings, New clsConnector(oSettings))
+            oMain.Show()
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmEinstellungen, "", "", -1, -1)
+            oMain.ActiveMdiChild.WindowState = FormWindowState.Maximized
+            oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmLagerMaterialausgabe, "", "", -1, -1)
+            Dim f = oMain.MdiChildren.OfType(Of frmLagerClient).Single
+            Assert.Equal(FormWindowState.Maximized, f.WindowState)
+            Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(f, "con_WKNeu"), Feld(Of Control)(f, "but_Neu"), "MaterialAusgabe")
+            Dim pan = Feld(Of Panel)(f, "pan_Warenkorb")
+            Assert.True(pan.Visible)
+            Assert.InRange(pan.Left, Feld(Of Control)(f, "Grid_Artikel").Right, f.ClientSize.Width - pan.Width)
+            oMain.Close()
+        End Using
+    End Sub
+
     ' K3: a catalogue set is packed into a zip with its info note and restored from it.
     <Fact>
     Public Sub Katalogsatz_Export_und_Import()
