@@ -10,6 +10,6 @@ until curl -s -o /dev/null http://127.0.0.1:8095/MobService2.asmx; do
   kill -0 $SERVER_PID 2>/dev/null || { cat /tmp/MobServer.log; exit 1; }
   sleep 1
 done
-[ -n "$DISPLAY" ] || X="xvfb-run -a"
+[ -n "$DISPLAY" ] || X="xvfb-run -a -s -noreset" # see tests/run.sh
 # a German program: Mono takes the culture (dates 15.12.2026, decimal comma) from LANG
 cd "$(dirname "$APP")" && LANG=de_DE.UTF-8 MONO_IOMAP=all temp=/tmp $X mono ALVEDORMOBbribeLix.exe

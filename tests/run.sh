@@ -1,7 +1,8 @@
 #!/bin/sh
 # Builds the solution and runs the tests one test class per test host under Xvfb. Mono's WinForms can
 # crash a test host natively (SIGSEGV) after many windows, or leave it hanging; a class whose host crashed or
-# hung (15 minutes) runs again (3 tries).
+# hung (15 minutes) runs again (3 tries). Xvfb runs with -noreset: libgdiplus opens and closes the display once
+# before WinForms opens it, and a resetting Xvfb refuses that second connection now and then ("Could not open display").
 cd "$(dirname "$0")/.." || exit 1
 export MONO_IOMAP=all temp=/tmp TEMP=/tmp MONO_WINFORMS_XIM_STYLE=disabled
 # the tests run in the users' culture (Mono takes it from LANG); dotnet's own output stays English for the greps below
@@ -10,7 +11,7 @@ dotnet build bribeLix.slnx -nologo -v q || exit 1
 bestanden=0; fehlgeschlagen=0; rc=0
 for klasse in $(grep -l "<Fact>" tests/bribeLix.Tests/*.vb | xargs -n1 basename | sed 's/\.vb$//'); do
   for versuch in 1 2 3; do
-    aus=$(timeout -k 30 900 xvfb-run -a dotnet test tests/bribeLix.Tests --no-build --filter "FullyQualifiedName~bribeLix.Tests.$klasse." 2>&1)
+    aus=$(timeout -k 30 900 xvfb-run -a -s -noreset dotnet test tests/bribeLix.Tests --no-build --filter "FullyQualifiedName~bribeLix.Tests.$klasse." 2>&1)
     [ $? = 124 ] && aus="Test host process crashed (timeout)"
     echo "$aus" | grep -q "Test host process crashed" || break
     echo "$klasse: test host crashed (try $versuch)"
