@@ -138,7 +138,8 @@ Public Class AuftraegeZeitBMTests
             Rufe(oDash, "lbl_Versionskontrolle_Click", Nothing, EventArgs.Empty)
             PfadZurueck()
             Assert.Equal("1.0.0", sServerVersion)
-            Assert.Equal({oServer.BaseUrl & "download/bribeLix.exe", "https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP18.pdf"}, Adressen(sProtokoll, 2))
+            ' zwei Browser-Aufrufe laufen nebeneinander: ihre Reihenfolge im Protokoll ist offen
+            Assert.Equal({oServer.BaseUrl & "download/bribeLix.exe", "https://www.service-portal.example/MobilerMonteur/Aenderungshistorie_SP18.pdf"}, Adressen(sProtokoll, 2).OrderBy(Function(s) s, StringComparer.Ordinal))
             Rufe(oDash, "aktualisiereVersionskontrolle")
             Assert.DoesNotContain("Nachricht", oHinweis.Text)
             Dim oAnzeige = Feld(Of ComponentModel.BackgroundWorker)(oDash, "bgw_frmUebersicht_AktAnzeige")
