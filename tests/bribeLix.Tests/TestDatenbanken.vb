@@ -30,7 +30,8 @@ Public Module TestDatenbanken
         Do
             Threading.Thread.Sleep(100)
             Try
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                ' this thread reads the list while the UI thread changes it: a removal can leave an empty slot in the copy
+                For Each f As Form In Application.OpenForms.OfType(Of Form).ToArray()
                     If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.Tag Is Nothing Then
                         f.Tag = "zu"
                         Meldungen.Enqueue(CStr(oFeld?.GetValue(f)))
@@ -44,7 +45,7 @@ Public Module TestDatenbanken
                         End If
                     End If
                 Next
-            Catch ex As InvalidOperationException
+            Catch ex As Exception ' the watcher must outlive a round that raced the UI thread; the next round closes the box
             End Try
         Loop
     End Sub
