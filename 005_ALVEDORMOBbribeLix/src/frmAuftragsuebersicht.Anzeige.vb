@@ -38,6 +38,7 @@ Partial Public Class frmAuftragsuebersicht
         Grid_LokalAufträge.Redraw = False
         Grid_LokalAufträge.Rows.Count = Grid_LokalAufträge.Rows.Fixed
         For Each objAuftrag As cls_Auftrag In objListAufträge
+            AdresseAusListe(objAuftrag)
             Dim dVon As Date = objAuftrag.Termin
             Dim dBis As Date = objAuftrag.TerminBis
             If objAuftrag.TerminId > 0 Then
@@ -232,6 +233,7 @@ Partial Public Class frmAuftragsuebersicht
     ''' <summary>Adressfelder: Index 0 die Auftrags-(Liefer-)adresse mit Kontakten, Index 1 die Rechnungsadresse.</summary>
     Private Sub aktAdressdetails(iAdresseArt As Integer, objAuftrag As cls_Auftrag)
         If objAuftrag Is Nothing Then Exit Sub
+        AdresseAusListe(objAuftrag)
         Dim bLiefer As Boolean = iAdresseArt <> 1
         tb_Name.Text = If(bLiefer, objAuftrag.Name, objAuftrag.RechName)
         tb_Vorname.Text = If(bLiefer, objAuftrag.Vorname, objAuftrag.RechVorname)
@@ -248,6 +250,18 @@ Partial Public Class frmAuftragsuebersicht
         llbl_AdrNrGes.Text = If(bLiefer, objAuftrag.AdrNrGes, objAuftrag.RechAdrNrGes)
         Dim iAP As Integer = If(bLiefer, objAuftrag.fkAnsprechpartnerIDLieferAdr, objAuftrag.fkAnsprechpartnerIDRechAdr)
         llbl_AdrNrGesAP.Text = If(iAP > 0, "AP " & iAP.ToString, "")
+    End Sub
+
+    ''' <summary>Ein Auftrag, der nur seine Adressnummer hält (manuell angelegt), zeigt die Adresse dazu aus objListAdressen.</summary>
+    Private Sub AdresseAusListe(objAuftrag As cls_Auftrag)
+        Dim oAdr As cls_Adresse = getAdresseFromList(objAuftrag.AdrNrGes)
+        If oAdr Is Nothing OrElse objAuftrag.Name & objAuftrag.Strasse & objAuftrag.Ort <> "" Then Exit Sub
+        objAuftrag.Name = oAdr.Name
+        objAuftrag.Vorname = oAdr.Vorname
+        objAuftrag.Zusatz = oAdr.Zusatz
+        objAuftrag.Strasse = oAdr.Strasse
+        objAuftrag.PLZ = oAdr.PLZ
+        objAuftrag.Ort = oAdr.Ort
     End Sub
 
 #End Region

@@ -316,7 +316,7 @@ Public Class AuftraegeZeitBMTests
     End Sub
 
     ' O5: a manual order takes its address from the server's address search and its plant from the server's
-    ' plant search (which brings the plant's address along).
+    ' plant search (which brings the plant's address along); O1: the overview shows that address.
     <Fact>
     Public Sub NeuerAuftrag_mitAdresseUndAnlageVomServer()
         Dim oSettings As clsSettings = Angemeldet()
@@ -346,6 +346,13 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal("W2-2002", oAuftrag.WAnlagenNr)
         Assert.Equal("K10002", oAuftrag.AdrNrGes)
         Assert.Equal("Schmidt", clsFunctions.getAdresse("K10002").Name)
+        ' O1: the overview shows the address of the order that holds only its address number, in the list and on its tab
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            oUeb.Show()
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
+            Assert.Equal({"Schmidt Anna", "Gartenweg 7", "12347 Musterstadt"}, {"Name", "Strasse", "Ort"}.Select(Function(c) CStr(oGrid.GetData(1, c))))
+            Assert.Equal(("Schmidt", "Musterstadt"), (Feld(Of TextBox)(oUeb, "tb_Name").Text, Feld(Of TextBox)(oUeb, "tb_Ort").Text))
+        End Using
     End Sub
 
     ' O7: the remark edited in the overview reaches the server; a delegated order goes to the other technician.
