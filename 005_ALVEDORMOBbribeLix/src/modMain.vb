@@ -50,6 +50,8 @@ Module modMain
 
         ' die bei der Anmeldung geholten Benutzer-, Monteur- und Programmeinstellungen behalten
         objSettingsManager.SaveSettings(objSettings)
+        ' die Anmeldung setzt nur objAuth: das Hauptfenster bekommt eine Verbindung mit dem angemeldeten Benutzer (auch objAuthBuBo, Pinnwände)
+        objConnector = New clsConnector(objSettings)
 
         frmMainForm.Init(objSettings, objConnector)
         Application.Run(frmMainForm)

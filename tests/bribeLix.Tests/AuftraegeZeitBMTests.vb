@@ -108,6 +108,29 @@ Public Class AuftraegeZeitBMTests
         Assert.False(Splash())
     End Sub
 
+    ' S1/PI1: after the first sign-in on a new settings file (no user yet) the main window's connector holds the
+    ' signed-in user, so "Meine aktiven Pinnwände" shows the seeded board.
+    <Fact>
+    Public Sub Programmstart_ErsteAnmeldung_zeigtPinnwand()
+        Dim oManager As New clsSettingsManager
+        oManager.SaveSettings(oServer.Einstellungen("", ""))
+        Dim iPinnwaende As Integer = -1
+        BeiFenster("frmLogin", Sub(f)
+                                   NeueDatenbanken() ' Sub Main zeigt auf das App_Data der Testausgabe; die Anmeldung schreibt in eine frische Kopie
+                                   Feld(Of TextBox)(f, "tb_Benutzername").Text = "monteur1"
+                                   Feld(Of TextBox)(f, "tb_Passwort").Text = "geheim1"
+                                   Rufe(f, "but_OK_Click", Nothing, EventArgs.Empty)
+                               End Sub)
+        BeiFenster("frmMainForm", Sub(f)
+                                      Feld(Of clsConnector)(f, "objConnector").objServiceBuBo.Url = oServer.BaseUrl & "BuBoService.asmx"
+                                      CType(f, frmMainForm).OpenMdiForm(clsFunctions.bribeLixForms.frmPinÜbersicht, "", "", -1, -1)
+                                      iPinnwaende = Feld(Of FlowLayoutPanel)(f.MdiChildren.OfType(Of frmPinÜbersicht).Single, "pan_AktivePinnwände").Controls.Count
+                                  End Sub)
+        oAsm.GetType("ALVEDOR.MOB.bribeLix.modMain").GetMethod("Main").Invoke(Nothing, Nothing)
+        IO.File.Delete(AppDomain.CurrentDomain.BaseDirectory & "Einstellungen.xml")
+        Assert.Equal(1, iPinnwaende)
+    End Sub
+
     ' S5: the dashboard shows a head-office message until it is confirmed in the version window, which shows
     ' the version the server offers and hands the download of a released version and a change history to the
     ' system browser.
