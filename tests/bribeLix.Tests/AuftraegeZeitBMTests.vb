@@ -108,6 +108,29 @@ Public Class AuftraegeZeitBMTests
         Assert.False(Splash())
     End Sub
 
+    ' S1/PI1: after the first sign-in on a new settings file (no user yet) the main window's connector holds the
+    ' signed-in user, so "Meine aktiven Pinnwände" shows the seeded board.
+    <Fact>
+    Public Sub Programmstart_ErsteAnmeldung_zeigtPinnwand()
+        Dim oManager As New clsSettingsManager
+        oManager.SaveSettings(oServer.Einstellungen("", ""))
+        Dim iPinnwaende As Integer = -1
+        BeiFenster("frmLogin", Sub(f)
+                                   NeueDatenbanken() ' Sub Main zeigt auf das App_Data der Testausgabe; die Anmeldung schreibt in eine frische Kopie
+                                   Feld(Of TextBox)(f, "tb_Benutzername").Text = "monteur1"
+                                   Feld(Of TextBox)(f, "tb_Passwort").Text = "geheim1"
+                                   Rufe(f, "but_OK_Click", Nothing, EventArgs.Empty)
+                               End Sub)
+        BeiFenster("frmMainForm", Sub(f)
+                                      Feld(Of clsConnector)(f, "objConnector").objServiceBuBo.Url = oServer.BaseUrl & "BuBoService.asmx"
+                                      CType(f, frmMainForm).OpenMdiForm(clsFunctions.bribeLixForms.frmPinÜbersicht, "", "", -1, -1)
+                                      iPinnwaende = Feld(Of FlowLayoutPanel)(f.MdiChildren.OfType(Of frmPinÜbersicht).Single, "pan_AktivePinnwände").Controls.Count
+                                  End Sub)
+        oAsm.GetType("ALVEDOR.MOB.bribeLix.modMain").GetMethod("Main").Invoke(Nothing, Nothing)
+        IO.File.Delete(AppDomain.CurrentDomain.BaseDirectory & "Einstellungen.xml")
+        Assert.Equal(1, iPinnwaende)
+    End Sub
+
     ' S5: the dashboard shows a head-office message until it is confirmed in the version window, which shows
     ' the version the server offers and hands the download of a released version and a change history to the
     ' system browser.
@@ -316,7 +339,7 @@ Public Class AuftraegeZeitBMTests
     End Sub
 
     ' O5: a manual order takes its address from the server's address search and its plant from the server's
-    ' plant search (which brings the plant's address along).
+    ' plant search (which brings the plant's address along); O1: the overview shows that address.
     <Fact>
     Public Sub NeuerAuftrag_mitAdresseUndAnlageVomServer()
         Dim oSettings As clsSettings = Angemeldet()
@@ -346,6 +369,13 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal("W2-2002", oAuftrag.WAnlagenNr)
         Assert.Equal("K10002", oAuftrag.AdrNrGes)
         Assert.Equal("Schmidt", clsFunctions.getAdresse("K10002").Name)
+        ' O1: the overview shows the address of the order that holds only its address number, in the list and on its tab
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            oUeb.Show()
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
+            Assert.Equal({"Schmidt Anna", "Gartenweg 7", "12347 Musterstadt"}, {"Name", "Strasse", "Ort"}.Select(Function(c) CStr(oGrid.GetData(1, c))))
+            Assert.Equal(("Schmidt", "Musterstadt"), (Feld(Of TextBox)(oUeb, "tb_Name").Text, Feld(Of TextBox)(oUeb, "tb_Ort").Text))
+        End Using
     End Sub
 
     ' O7: the remark edited in the overview reaches the server; a delegated order goes to the other technician.
