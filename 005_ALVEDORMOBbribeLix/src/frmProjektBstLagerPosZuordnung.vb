@@ -122,7 +122,7 @@ Public Class frmProjektBstLagerPosZuordnung
         For Each p As cls_Position In oPositionen.oPositionen
             If p.PosSaKZ = "T" OrElse p.PosSaKZ = "B" OrElse p.PosSaKZ = "Z" Then Continue For
             Dim iPunkte As Integer = 0
-            If b.ArtNr <> "" AndAlso p.PosArtNr = b.ArtNr Then iPunkte += 100
+            If b.ArtNr <> "" AndAlso p.PosArtNr = b.Katalog & b.ArtNr Then iPunkte += 100
             Dim hPos As HashSet(Of String) = Wörter(p.PosText1 & " " & p.PosText2)
             hPos.IntersectWith(hBuchung)
             iPunkte += 10 * hPos.Count

@@ -241,10 +241,13 @@ Public Class AuftragsbearbeitungTests
         Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
     End Sub
 
-    ' E2: the order's project is fetched from the server and a position of its LV taken over.
+    ' E2: the order's project is fetched from the server and a position of its LV taken over; it shows the LV's
+    ' catalogue and article number, and a material request raised from the order takes it with that catalogue's
+    ' supplier (B1).
     <Fact>
     Public Sub Positionen_AusProjektLV()
-        Dim f = Oeffnen(NeuerAuftrag("MA-E2L", sVorgangsNr:="P-2025-001"))
+        KatalogeHolen()
+        Dim f = ImHauptfenster(NeuerAuftrag("MA-E2L", sVorgangsNr:="P-2025-001"))
         Reiter(f, "TabPage_Materialverbrauch")
         JaAntworten = 1
         DialogAktion = Sub(d)
@@ -259,6 +262,22 @@ Public Class AuftragsbearbeitungTests
         Assert.Equal(("Kupferrohr 15 mm", 24D), (oPos.PosText1, oPos.PosMenge))
         Assert.Equal({"frmProjektLVPositionsauswahl"}, lDialoge)
         Assert.Single(Meldungen)
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Material")
+        Assert.Equal(("GHND", "CU-15"), (CStr(g.GetData(1, "Katalog")), CStr(g.GetData(1, "Artikelnummer"))))
+
+        Reiter(f, "TabPage_Sonstiges")
+        Rufe(f, "but_Sonstiges_Arbeiten_Click", Nothing, EventArgs.Empty)
+        JaAntworten = 1
+        Rufe(Feld(Of Control)(f, "myAuftragAusgefuehrteArbeiten"), "but_Bedarfsmeldung_Click", Nothing, EventArgs.Empty)
+        Pumpe(300)
+        Dim oBM As frmBMbearbeitung = Assert.Single(f.MdiParent.MdiChildren.OfType(Of frmBMbearbeitung))
+        DialogAktion = Sub(d)
+                           Feld(Of C1FlexGrid)(d, "Grid_Material").Rows(1).Selected = True
+                           Rufe(d, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                       End Sub
+        Befehl(oBM, "Cont_Neu_Mat", "Neu_Mat_AusAuftrag")
+        Dim oBP As cls_BedarfsPosition = Assert.Single(clsFunctions.getBedarfsPositionen(Feld(Of cls_BedarfsMeldung)(oBM, "myBM").ID))
+        Assert.Equal(("GHND", "CU-15", "L20001"), (oBP.Katalog, oBP.ArtNr, oBP.Lieferant))
     End Sub
 
     ' E3: goods withdrawn from the project's site store become a position through frmBstLagerInPosition;

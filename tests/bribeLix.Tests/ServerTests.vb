@@ -60,7 +60,7 @@ Public Class ServerTests
         Dim s = oCon.objService
         Dim c = Assert.Single(s.GetNewAuftragNext(oCon.objAuth, Status(), 101).MobAuftragContainerItemsContainer)
         Assert.Equal("MA-1001", c.myAuftrag.Montageauftragsnummer)
-        Assert.Equal({"WART-GAS", "DICHT-SET"}, c.PositionenItemsContainer.Select(Function(p) p.PosArtNr))
+        Assert.Equal({"EIGNWART-GAS", "GHNDDICHT-SET"}, c.PositionenItemsContainer.Select(Function(p) p.PosArtNr))
         Dim oStatus = Status()
         Assert.True(s.ConfirmNewAufträge(oCon.objAuth, oStatus, {c.myAuftrag.MontJournID}, "MM", "Auftrag an mobiles Gerät übertragen", -1, 0))
         Assert.True(oStatus.state)

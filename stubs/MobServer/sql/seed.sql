@@ -86,10 +86,10 @@ INSERT INTO Auftraege (MontJournID, Montageauftragsnummer, VorgangsNr, VorgangsA
   '0234 98765', 'Wohnbau AG', '', 'Regie', 20, 'W2-2001', 2, 'Wohnung 3, 2. OG', 1, 'BU', '2026-01-04 11:00:00', -1, 0, 1,
   'K10003', 'Wohnbau AG', 'Am Markt 3', '23456', 'Beispielheim', 102, '');
 INSERT INTO Positionen (MontJournID, PosKey, PosSaNT, PosMenge, PosEP, PosGP, PosKoArt, PosProj, PosTitel, PosNr, PosSaKZ, PosArtNr, PosEinh, PosText1, PosText2) VALUES
- (1001, 'MA-1001-1', 1, 1, 149, 149, 1, 'MA-1001', '', '1', 'A', 'WART-GAS', 'Pausch', 'Wartung Gas-Brennwertgerät', 'inkl. Abgasmessung'),
- (1001, 'MA-1001-2', 1, 1, 18.5, 18.5, 2, 'MA-1001', '', '2', 'A', 'DICHT-SET', 'Stk', 'Dichtungssatz Brenner', ''),
+ (1001, 'MA-1001-1', 1, 1, 149, 149, 1, 'MA-1001', '', '1', 'A', 'EIGNWART-GAS', 'Pausch', 'Wartung Gas-Brennwertgerät', 'inkl. Abgasmessung'),
+ (1001, 'MA-1001-2', 1, 1, 18.5, 18.5, 2, 'MA-1001', '', '2', 'A', 'GHNDDICHT-SET', 'Stk', 'Dichtungssatz Brenner', ''),
  (1002, 'MA-1002-1', 1, 3, 289, 867, 2, 'MA-1002', '01', '0010', 'A', 'GHNDHK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm'),
- (1003, 'MA-1003-1', 1, 1, 35, 35, 2, 'MA-1003', '', '1', 'A', 'KART-35', 'Stk', 'Kartusche 35 mm', '');
+ (1003, 'MA-1003-1', 1, 1, 35, 35, 2, 'MA-1003', '', '1', 'A', 'GHNDKART-35', 'Stk', 'Kartusche 35 mm', '');
 INSERT INTO Termine (TerminID, MontJournID, Art, Typ, Status, Kurzbezeichnung, Beschreibung, Adresse, TerminVon, TerminBis, Createuser, Createdate) VALUES
  (501, 1001, 'M', 'Montage', '1', 'Wartung Müller', 'Jährliche Heizungswartung', 'K10001', '2026-01-15 08:00:00', '2026-01-15 10:00:00', 'BU', '2026-01-02 09:00:00'),
  (502, 1002, 'M', 'Montage', '1', 'HK Schmidt', 'Heizkörper montieren EG', 'K10002', '2026-01-16 07:30:00', '2026-01-16 15:30:00', 'BU', '2026-01-03 10:00:00'),
@@ -111,10 +111,10 @@ INSERT INTO ProjektAdressen (ProjNr, AdrNrGes, Bemerkung) VALUES ('P-2025-001', 
 INSERT INTO ProjektInfos VALUES ('PI-1', 'P-2025-001', 'Hinweis', 'Baustrom am Hausanschluss');
 INSERT INTO ProjektPositionen (PosKey, PosProj, PosSaNT, PosMenge, PosAufmMenge, PosEP, PosGP, PosKoArt, PosTitel, PosNr, PosUNr, PosSaKZ, PosArtNr, PosEinh, PosText1, PosText2, PosLText, PosAZt, PosAZtEH) VALUES
  ('P-2025-001     01', 'P-2025-001', 0, 0, 0, 0, 0, 0, '01', '', '', 'T', '', '', 'Heizflächen', '', '', 0, ''),
- ('P-2025-001     01.0010', 'P-2025-001', 1, 6, 0, 289, 1734, 2, '01', '0010', '', 'P', 'HK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm', 'Liefern und montieren, inkl. Konsolen', 1.5, 'Stunden'),
- ('P-2025-001     01.0020', 'P-2025-001', 1, 24, 0, 12.4, 297.6, 2, '01', '0020', '', 'P', 'CU-15', 'm', 'Kupferrohr 15 mm', '', 'verlegen inkl. Formteile', 0.3, 'Stunden'),
+ ('P-2025-001     01.0010', 'P-2025-001', 1, 6, 0, 289, 1734, 2, '01', '0010', '', 'P', 'GHNDHK-22-600', 'Stk', 'Flachheizkörper Typ 22', '600 x 1000 mm', 'Liefern und montieren, inkl. Konsolen', 1.5, 'Stunden'),
+ ('P-2025-001     01.0020', 'P-2025-001', 1, 24, 0, 12.4, 297.6, 2, '01', '0020', '', 'P', 'GHNDCU-15', 'm', 'Kupferrohr 15 mm', '', 'verlegen inkl. Formteile', 0.3, 'Stunden'),
  ('P-2025-001     02', 'P-2025-001', 0, 0, 0, 0, 0, 0, '02', '', '', 'T', '', '', 'Wärmeerzeuger', '', '', 0, ''),
- ('P-2025-001     02.0010', 'P-2025-001', 1, 1, 0, 6900, 6900, 2, '02', '0010', '', 'P', 'WP-8KW', 'Stk', 'Luft-Wasser-Wärmepumpe 8 kW', '', 'inkl. Inbetriebnahme', 16, 'Stunden');
+ ('P-2025-001     02.0010', 'P-2025-001', 1, 1, 0, 6900, 6900, 2, '02', '0010', '', 'P', 'GHNDWP-8KW', 'Stk', 'Luft-Wasser-Wärmepumpe 8 kW', '', 'inkl. Inbetriebnahme', 16, 'Stunden');
 INSERT INTO ProjektPosMat (PosKey, ArtNr, PosArt, Menge, MengeNetto, NettoMat, KoArt, ProjNr, Einheit) VALUES
  ('P-2025-001     01.0010', 'GHNDHK-22-600', 'A', 6, 6, 178, 2, 'P-2025-001', 'Stk'), ('P-2025-001     01.0010', 'GHNDKONS-HK', 'Z', 12, 12, 6.5, 2, 'P-2025-001', 'Stk');
 INSERT INTO ProjektNachtraege VALUES ('PN-1', 'P-2025-001', 1, 0, 'Zusätzlicher Heizkörper Bad');
