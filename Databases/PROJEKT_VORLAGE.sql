@@ -59,7 +59,7 @@ CREATE TABLE BstLagerBeleg (
 );
 
 CREATE TABLE BstLagerBuchung (
-  ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  ID INTEGER PRIMARY KEY,
   ArtNr TEXT(255),
   BelegNr TEXT(255),
   BemerkungIntern TEXT(255),

@@ -97,8 +97,8 @@ Partial Public Class ctrl_Baustellenlager
         ' All four grids share this flag. It stays False while any of them is being filled.
         isGridInitialized = False
 
-        ' Created once and kept across refreshes.
-        If oLVPosMitBstLagerBuchung Is Nothing Then oLVPosMitBstLagerBuchung = New Dictionary(Of String, List(Of cls_ProjektBstLagerBuchungUndBeleg))
+        ' Built anew on each refresh, so a booking shows once under its position.
+        oLVPosMitBstLagerBuchung = New Dictionary(Of String, List(Of cls_ProjektBstLagerBuchungUndBeleg))
 
         ' Date.MinValue marks "no booking seen yet".
         Dim dLetzteBuchung As Date = Date.MinValue

@@ -281,36 +281,44 @@ Public Class AufmassProjektTests
         End Using
     End Sub
 
-    ' P4: a site-stock booking is assigned to the LV position the assistant proposes (same article)
-    ' on the server, as ctrl_Baustellenlager sends it; the reloaded project's site stock shows it under
-    ' "LV Zuordnungen" at that position with its quantity.
+    ' P4: in the project file opened from the main window, the site stock's assistant assigns 30 m of the copper
+    ' pipe to 01.0020 and then the heaters to 01.0010, each the position it proposes first (same article); after
+    ' "Aktualisieren" the server's bookings stand each at its own position (under "LV Zuordnungen").
     <Fact>
-    Public Sub P4_Baustellenlager_Buchung_einer_Position_zuordnen()
+    Public Sub P4_Baustellenlager_Buchungen_Positionen_zuordnen()
         Anmeldung(oSettings, "geheim1")
         Assert.True(ProjektHolen())
-        Dim lBuchungen = clsFunctions.getProjektBstLagerBuchungUndBeleg(PNR)
-        Dim oBuchung = lBuchungen.Find(Function(b) b.oBuchung.ArtNr = "HK-22-600")
-        Dim oPos = clsFunctions.getProjektPositionen(PNR, -1)
-        Using d As New frmProjektBstLagerPosZuordnung(oSettings, oCon, oBuchung, clsFunctions.getProjekt(PNR), lBuchungen, oPos)
-            d.SetLabels()
-            Assert.True(d.DoAnalyseAutomatic() > 0)
-            Rufe(d, "but_Zuordnen_Click", Nothing, EventArgs.Empty)
-            Assert.True(d.bPosSelected)
-            Dim oStatus As New de.velvoro.mob.MobStateInfo With {.state = True, .Message = ""}
-            Assert.True(oCon.objService.UpdateBstLagerBuchungWithPosNr(oCon.objAuth, oStatus, clsFunctions.CastMOBBstLagerBelegBuchung(oBuchung.oBuchung), clsFunctions.CastMOBPosition(d.PosSelected), oSettings.ALVEDORUserID, "", ""))
-        End Using
-        Assert.True(ProjektHolen())
-        Using f As New frmProjektdetails(oSettings, oCon, PNR, "")
-            f.Show()
-            WarteAufZaehler(f)
+        Dim oMain As frmMainForm = Hauptfenster()
+        Try
+            Dim f As frmProjektdetails = Projektakte(oMain)
             Feld(Of TabControl)(f, "TabControl_Projektdetails").SelectedTab = Feld(Of TabPage)(f, "tab_Baustellenlager")
             Dim c = Feld(Of Control)(f, "Ctrl_Baustellenlager1")
+            Dim Zuordnen = Sub(sArtNr As String, sPosNr As String, dTeilmenge As Decimal)
+                               Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Materialverzeichnis")
+                               g.Select(g.FindRow(sArtNr, 1, g.Cols("ArtNr").Index, True, True, False), 1)
+                               BeiFenster(Of frmProjektBstLagerPosZuordnung)(Sub(d)
+                                                                                 Dim gv = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(d, "Grid_Vorschläge")
+                                                                                 Assert.Equal((clsFunctions.getPosKey(PNR, sPosNr), True), (CStr(gv.GetData(gv.RowSel, "PosKey")), CInt(gv.GetData(gv.RowSel, "Treffer")) >= 100))
+                                                                                 Feld(Of CheckBox)(d, "cb_OptionTeilmenge").Checked = dTeilmenge > 0
+                                                                                 If dTeilmenge > 0 Then Feld(Of NumericUpDown)(d, "num_Menge").Value = dTeilmenge
+                                                                                 Feld(Of Button)(d, "but_Zuordnen").PerformClick()
+                                                                             End Sub)
+                               Assert.True(Feld(Of LinkLabel)(c, "llbl_BstLagerPosZuordnungsAssistent").Enabled)
+                               Rufe(c, "llbl_BstLagerPosZuordnungsAssistent_LinkClicked", Nothing, Nothing)
+                           End Sub
+            Zuordnen("CU-15", "01.0020", 30)
+            Zuordnen("HK-22-600", "01.0010", 0)
+            ' the project as "Aktualisieren" reloads it from the server: its site stock shows each booking at its position
+            Rufe(f, "but_ProjektAktualisieren_Click", Nothing, EventArgs.Empty)
             Feld(Of TabControl)(c, "Tab_Bstlager").SelectedTab = Feld(Of TabPage)(c, "tabpage_leistungsverzeichnis")
             Feld(Of ComboBox)(c, "cb_Titel").SelectedIndex = 1 ' alle Positionen
-            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Positionen")
-            Dim r = Enumerable.Range(1, g.Rows.Count - 1).Single(Function(i) Convert.ToString(g.GetData(i, "PosKey")).StartsWith("BU-"))
-            Assert.Equal(("01.0010", 6D), (CStr(g.GetData(r, "PosNr")), CDec(g.GetData(r, "Buchungsmenge"))))
-        End Using
+            Dim gp = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Positionen")
+            Assert.Equal({"01.0010 GHNDHK-22-600 6", "01.0020 GHNDCU-15 30"}, Enumerable.Range(1, gp.Rows.Count - 1).Where(Function(i) Convert.ToString(gp.GetData(i, "PosKey")).StartsWith("BU-")).Select(
+                         Function(i) gp.GetData(i, "PosNr") & " " & gp.GetData(i, "Artikelnummer") & " " & gp.GetData(i, "Buchungsmenge")))
+        Finally
+            oMain.Close()
+        End Try
+        Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
     End Sub
 
     ' A1: a line from a formula times multiplier, then edited, then deleted.
