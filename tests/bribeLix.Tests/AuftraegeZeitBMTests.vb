@@ -617,6 +617,35 @@ Public Class AuftraegeZeitBMTests
         End Try
     End Sub
 
+    ' Z1: the times of day of two rows sent to the server come back in the day's check; a new row goes on from there.
+    <Fact>
+    Public Sub Zeitmeldung_UhrzeitenKommenAusDerPruefungZurueck()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim oMain As frmMainForm = Hauptfenster(oSettings)
+        Try
+            Dim oZm As frmZeitmeldung = ZeitmeldungPersoenlich(oMain)
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
+            Dim oAktionen = Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Aktionen_AZt")
+            For Each t In {({7, 0}, {11, 30}), ({12, 0}, {15, 15})}
+                Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Neu_AZt"), oZm, "Neu_AZt_Manuell")
+                oGrid.FinishEditing(False)
+                AuftragsbearbeitungTests.Eingabe(oGrid, oGrid.Row, "Von", Date.Today.AddHours(t.Item1(0)).AddMinutes(t.Item1(1)))
+                AuftragsbearbeitungTests.Eingabe(oGrid, oGrid.Row, "Bis", Date.Today.AddHours(t.Item2(0)).AddMinutes(t.Item2(1)))
+            Next
+            Menuepunkt(oAktionen, oZm, "AKt_AZt_Prüfen")
+            JaAntworten = 1
+            Menuepunkt(oAktionen, oZm, "Akt_AZt_Versenden")
+            Menuepunkt(oAktionen, oZm, "AKt_AZt_Prüfen")
+            Assert.Empty(clsFunctions.getZeitErfassungen(101, Date.Today, Date.Today))
+            Assert.Equal({"07:00-11:30", "12:00-15:15"}, Enumerable.Range(oGrid.Rows.Fixed, oGrid.Rows.Count - oGrid.Rows.Fixed).Where(Function(r) oGrid.GetData(r, "Von") IsNot Nothing).
+                         Select(Function(r) CDate(oGrid.GetData(r, "Von")).ToString("HH:mm") & "-" & CDate(oGrid.GetData(r, "Bis")).ToString("HH:mm")))
+            Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Neu_AZt"), oZm, "Neu_AZt_Manuell")
+            Assert.Equal(Date.Today.AddHours(15.25), clsFunctions.getZeitErfassungen(101, Date.Today, Date.Today).Single.Von)
+        Finally
+            oMain.Close()
+        End Try
+    End Sub
+
     ' Z1: a receipt row made on the receipts tab for the day shown there is stored under that day, not under the
     ' hours tab's day, and is listed again when the tab comes back to it.
     <Fact>

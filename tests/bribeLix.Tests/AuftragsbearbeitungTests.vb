@@ -85,7 +85,7 @@ Public Class AuftragsbearbeitungTests
     End Sub
 
     ''' <summary>Enters oWert in the cell's editor and ends the edit, as the user does.</summary>
-    Private Shared Sub Eingabe(g As C1FlexGrid, iRow As Integer, sSpalte As String, oWert As Object)
+    Friend Shared Sub Eingabe(g As C1FlexGrid, iRow As Integer, sSpalte As String, oWert As Object)
         g.Select(iRow, g.Cols(sSpalte).Index)
         Assert.True(g.StartEditing(iRow, g.Cols(sSpalte).Index))
         If TypeOf g.Editor Is DateTimePicker Then

@@ -570,7 +570,8 @@ Namespace Global.MobServer
         Private Sub Zeiten(ByVal sWo As String, ByVal p() As Object, ByRef lAuftraege() As MobZeitCache, ByRef lZeitmeldungen() As MobZeitCache)
             Const sSelect = "SELECT z.ID, z.MontJournID AS fk_HerkunftID, a.MontageauftragsART AS fk_HerkunftArt, a.Montageauftragsnummer AS fk_HerkunftBeleg, " &
                             "z.PersonalNr, z.Name, z.StdBzwAnzahl, z.Lohnart AS LohnArt, z.Datum, z.VorgangsArt, z.VorgangsNr, z.WAnlagenNr, z.KoArt, z.KTR, z.KST, " &
-                            "z.Bemerkung, z.PosKey, z.Createuser AS UserErfasst, z.Createdate AS DatumErfasst, CAST(ROUND(z.StdBzwAnzahl*60) AS INTEGER) AS Minuten " &
+                            "z.Bemerkung, z.PosKey, z.Createuser AS UserErfasst, z.Createdate AS DatumErfasst, CAST(ROUND(z.StdBzwAnzahl*60) AS INTEGER) AS Minuten, " &
+                            "datetime(date(z.Datum) || ' ' || z.Von) AS ZeitVon, datetime(date(z.Datum) || ' ' || z.Bis) AS ZeitBis " &
                             "FROM Arbeitszeiten z LEFT JOIN Auftraege a ON a.MontJournID=z.MontJournID WHERE "
             lAuftraege = Speicher.Lade(Of MobZeitCache)(sSelect & "z.MontJournID>0 AND COALESCE(a.MontageauftragsART,0)=0 AND " & sWo & " ORDER BY z.Datum, z.ID", p)
             lZeitmeldungen = Speicher.Lade(Of MobZeitCache)(sSelect & "(COALESCE(z.MontJournID,0)=0 OR COALESCE(a.MontageauftragsART,0)<>0) AND " & sWo & " ORDER BY z.Datum, z.ID", p)

@@ -334,7 +334,9 @@ Namespace Global.MobServer
             If c.ArbeitszeitenItemsContainer IsNot Nothing Then
                 Speicher.Ausfuehren("DELETE FROM Arbeitszeiten WHERE MontJournID=@p0", iID)
                 For Each z In c.ArbeitszeitenItemsContainer
-                    Speicher.Einfuegen("Arbeitszeiten", z, "ID", Nothing, "MontJournID", iID, "VorgangsArt", a.VorgangsArt, "VorgangsNr", a.VorgangsNr, "WAnlagenNr", a.WAnlagenNr)
+                    ' das Gerät schickt die Uhrzeiten als AutoLogDatumVon/-Bis; Von/Bis ("HH:mm") liest es beim Auftragsabruf
+                    Speicher.Einfuegen("Arbeitszeiten", z, "ID", Nothing, "MontJournID", iID, "VorgangsArt", a.VorgangsArt, "VorgangsNr", a.VorgangsNr, "WAnlagenNr", a.WAnlagenNr,
+                                       "Von", z.AutoLogDatumVon.ToString("HH:mm", Globalization.CultureInfo.InvariantCulture), "Bis", z.AutoLogDatumBis.ToString("HH:mm", Globalization.CultureInfo.InvariantCulture))
                 Next
                 t._04_EingefuegteArbeitszeiten = c.ArbeitszeitenItemsContainer.Length
             End If
