@@ -348,7 +348,8 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal("Schmidt", clsFunctions.getAdresse("K10002").Name)
     End Sub
 
-    ' O7: the remark edited in the overview reaches the server; a delegated order goes to the other technician.
+    ' O7: the remark edited in the overview reaches the server; a delegated order goes to the other technician, listed
+    ' with "nur Mobile Monteure" ticked (his device is on the server).
     <Fact>
     Public Sub Auftrag_BemerkungUndDelegieren()
         Dim oSettings As clsSettings = Angemeldet()
@@ -372,7 +373,7 @@ Public Class AuftraegeZeitBMTests
             Assert.Contains("MM: Kunde nicht da", oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, iMontJournID).MobAuftragContainerItemsContainer.Single.myAuftrag.Bemerkung)
 
             BeiFenster("frmAuftragDelegieren", Sub(f)
-                                                     Feld(Of CheckBox)(f, "cb_NurMM").Checked = False ' auch Monteure ohne Gerät
+                                                     Assert.True(Feld(Of CheckBox)(f, "cb_NurMM").Checked) ' nur Mobile Monteure: 102 hat ein Gerät
                                                      Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_AusgewählterMonteur")
                                                      g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "PersonalNr")) = "102"), 0)
                                                      Rufe(f, "but_Delegieren_Click", Nothing, EventArgs.Empty)
