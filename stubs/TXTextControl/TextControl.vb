@@ -1,7 +1,9 @@
 ' Stand-in for TX Text Control's TXTextControl.TextControl (vendor assembly that can't be had):
 ' a RichTextBox that edits plain and rich text, raises Changed, and loads/saves what it holds as
 ' RTF, plain text, HTML (as plain text) and PDF (text lines). Word (.docx/.doc) and the internal
-' format are saved as RTF content; a .docx file is read as its paragraphs' text.
+' format are saved as RTF content; a .docx file is read as its paragraphs' text. Tables: Mono's RichTextBox
+' keeps none, so a table row is a paragraph with its cells between tabs; the control keeps which paragraphs
+' are rows and reads and writes them as RTF table rows (Rtf, SelectedRtf).
 Imports System.ComponentModel
 Imports System.Drawing.Printing
 Imports System.IO
@@ -52,6 +54,7 @@ Public Class TextControl
     End Property
 
     Protected Overrides Sub OnTextChanged(e As EventArgs)
+        ZeilenNachfuehren()
         MyBase.OnTextChanged(e)
         RaiseEvent Changed(Me, EventArgs.Empty)
     End Sub
@@ -75,6 +78,7 @@ Public Class TextControl
     End Sub
 
     Public Overloads Sub Load(ByVal data As Byte(), ByVal streamType As StreamType)
+        _zeilen.Clear()
         Select Case streamType
             Case StreamType.PlainText
                 Text = AlsText(data)
@@ -91,6 +95,8 @@ Public Class TextControl
             Case Else
                 LadeRtfOderText(data)
         End Select
+        ' the caret stands at the start of a loaded document (Find searches from it)
+        [Select](0, 0)
         Modified = False
     End Sub
 
@@ -146,6 +152,161 @@ Public Class TextControl
                 Return String.Join(vbLf, absaetze)
             End Using
         End Using
+    End Function
+
+#End Region
+
+#Region "Tabellen"
+
+    ''' <summary>Marks the end of a row for Mono's reader (a private-use character).</summary>
+    Private Const Zeilenmarke As String = "{\uc1\u57344?}"
+    Private Const Zeilenende As Char = ChrW(&HE000)
+    Private Shared ReadOnly RtfToken As New Regex("\\(?<w>[a-zA-Z]+)-?\d* ?|\\'[0-9a-fA-F]{2}|\\.|[{}]|[^\\{}]+", RegexOptions.Singleline)
+    ''' <summary>The paragraphs (split at line feeds) that are table rows, and the paragraphs' texts.</summary>
+    Private _zeilen As New HashSet(Of Integer)
+    Private _absaetze As String() = {""}
+
+    ''' <summary>The text as RTF, table rows as RTF table rows.</summary>
+    Public Shadows Property Rtf As String
+        Get
+            Return TabellenSchreiben(MyBase.Rtf, 0)
+        End Get
+        Set(value As String)
+            ' the last paragraph end is cut off, as Mono writes one behind the last paragraph too
+            Dim rtf As String = TabellenLesen(value, True)
+            MyBase.Rtf = rtf.Replace(Zeilenmarke, "")
+            _zeilen.Clear()
+            ZeilenNachfuehren()
+            Using tmp As New RichTextBox With {.Rtf = rtf}
+                Dim absaetze As String() = tmp.Text.Split(ChrW(10))
+                _zeilen.UnionWith(Enumerable.Range(0, absaetze.Length).Where(Function(i) absaetze(i).EndsWith(Zeilenende)))
+            End Using
+        End Set
+    End Property
+
+    ''' <summary>The selection as RTF, table rows as RTF table rows; set, it replaces the selection.</summary>
+    Public Shadows Property SelectedRtf As String
+        Get
+            Return TabellenSchreiben(MyBase.SelectedRtf, Absatz(SelectionStart))
+        End Get
+        Set(value As String)
+            Dim iRest As Integer = TextLength - SelectionStart - SelectionLength
+            Dim zeilen As New List(Of Integer)
+            Using tmp As New RichTextBox With {.Font = Font, .Rtf = TabellenLesen(value, False)}
+                Dim absaetze As String() = tmp.Text.Split(ChrW(10))
+                ' a table begins in a paragraph of its own
+                MyBase.SelectedText = If(absaetze(0).EndsWith(Zeilenende) AndAlso SelectionStart > 0 AndAlso MyBase.Text(SelectionStart - 1) <> vbLf, vbLf, "")
+                Dim iAbsatz As Integer = Absatz(TextLength - iRest), iPos As Integer = 0
+                ' Mono's RichTextBox puts the paragraphs of RTF wrongly (behind the rest of the line) and loses the caret
+                ' after them (NullReferenceException at the end of a line): one paragraph at a time, their ends typed.
+                For i As Integer = 0 To absaetze.Length - 1
+                    [Select](TextLength - iRest, 0)
+                    If i > 0 Then MyBase.SelectedText = vbLf : [Select](TextLength - iRest, 0)
+                    Dim bZeile As Boolean = absaetze(i).EndsWith(Zeilenende)
+                    If bZeile Then zeilen.Add(iAbsatz + i)
+                    tmp.Select(iPos, absaetze(i).Length - If(bZeile, 1, 0))
+                    If tmp.SelectionLength > 0 Then MyBase.SelectedRtf = Regex.Replace(tmp.SelectedRtf, "\\par\s*\}\s*$", "}")
+                    iPos += absaetze(i).Length + 1
+                Next
+            End Using
+            [Select](TextLength - iRest, 0)
+            _zeilen.UnionWith(zeilen)
+        End Set
+    End Property
+
+    Private Function Absatz(ByVal iPos As Integer) As Integer
+        Return MyBase.Text.Substring(0, iPos).Count(Function(c) c = vbLf)
+    End Function
+
+    ''' <summary>Keeps the row marks on their paragraphs while the text changes: the paragraphs before and after the
+    ''' changed ones keep theirs, and so does a single changed paragraph (typing in a cell).</summary>
+    Private Sub ZeilenNachfuehren()
+        Dim alt As String() = _absaetze, neu As String() = MyBase.Text.Split(ChrW(10))
+        Dim n As Integer = Math.Min(alt.Length, neu.Length), vorn As Integer = 0, hinten As Integer = 0
+        While vorn < n AndAlso alt(vorn) = neu(vorn) : vorn += 1 : End While
+        While hinten < n - vorn AndAlso alt(alt.Length - 1 - hinten) = neu(neu.Length - 1 - hinten) : hinten += 1 : End While
+        Dim bEinAbsatz As Boolean = alt.Length - vorn - hinten = 1 AndAlso neu.Length - vorn - hinten = 1
+        _zeilen = New HashSet(Of Integer)(_zeilen.Where(Function(z) z < vorn OrElse z >= alt.Length - hinten OrElse bEinAbsatz).
+                                          Select(Function(z) If(z >= alt.Length - hinten, z + neu.Length - alt.Length, z)))
+        _absaetze = neu
+    End Sub
+
+    ''' <summary>Text, a character or a tab: what stands in a paragraph.</summary>
+    Private Shared Function Inhalt(ByVal m As Match) As Boolean
+        Dim t As String = m.Value, w As String = m.Groups("w").Value
+        If w <> "" Then Return w = "tab" OrElse w = "u"
+        If t = "{" OrElse t = "}" OrElse t = "\*" Then Return False
+        Return t.StartsWith("\") OrElse t.Trim(ChrW(13), ChrW(10)) <> ""
+    End Function
+
+    ''' <summary>RTF for Mono's reader: each table row becomes a paragraph with its cells between tabs, its end
+    ''' marked; bOhneEnde cuts off a paragraph end at the RTF's end.</summary>
+    Private Shared Function TabellenLesen(ByVal rtf As String, ByVal bOhneEnde As Boolean) As String
+        Dim sb As New StringBuilder
+        Dim bZelle As Boolean = False, iEnde As Integer = -1, iEndeLaenge As Integer = 0
+        For Each m As Match In RtfToken.Matches(rtf)
+            Dim t As String = m.Value, w As String = m.Groups("w").Value
+            If w = "cell" Then
+                If bZelle Then sb.Append("\tab ")
+                bZelle = True
+                Continue For
+            ElseIf w = "row" Then
+                bZelle = False
+                sb.Append(Zeilenmarke)
+                t = "\par " : w = "par"
+            ElseIf bZelle AndAlso Inhalt(m) Then
+                sb.Append("\tab ") : bZelle = False
+            End If
+            If w = "par" Then
+                iEnde = sb.Length : iEndeLaenge = t.Length
+            ElseIf Inhalt(m) Then
+                iEnde = -1
+            End If
+            sb.Append(t)
+        Next
+        If bOhneEnde AndAlso iEnde >= 0 Then sb.Remove(iEnde, iEndeLaenge)
+        Return sb.ToString()
+    End Function
+
+    ''' <summary>Mono's RTF with the row paragraphs written as table rows; iAbsatz is the paragraph of its first one.</summary>
+    Private Function TabellenSchreiben(ByVal rtf As String, ByVal iAbsatz As Integer) As String
+        Dim sb As New StringBuilder
+        Dim iTiefe As Integer = 0, bText As Boolean = False, bZeile As Boolean = False, bKopf As Boolean = False
+        For Each m As Match In RtfToken.Matches(rtf)
+            Dim t As String = m.Value, w As String = m.Groups("w").Value
+            If t = "{" Then
+                iTiefe += 1
+            ElseIf t = "}" Then
+                If iTiefe = 1 AndAlso bZeile AndAlso Not bKopf Then sb.Append("\cell\row ")
+                iTiefe -= 1
+            ElseIf iTiefe = 1 AndAlso bText Then
+                ' a row's head comes with its first content, so no empty row follows the last paragraph end
+                If bKopf AndAlso (w = "par" OrElse Inhalt(m)) Then sb.Append(Zeilenkopf(iAbsatz)) : bKopf = False
+                If w = "par" Then
+                    If bZeile Then t = "\cell\row\pard "
+                    iAbsatz += 1
+                    bZeile = _zeilen.Contains(iAbsatz) : bKopf = bZeile
+                ElseIf bZeile Then
+                    t = If(w = "tab", "\cell ", t.Replace(vbTab, "\cell "))
+                End If
+            ElseIf iTiefe = 1 AndAlso w = "pard" Then
+                bText = True
+                bZeile = _zeilen.Contains(iAbsatz)
+                If bZeile Then t &= Zeilenkopf(iAbsatz)
+            End If
+            sb.Append(t)
+        Next
+        Return sb.ToString()
+    End Function
+
+    ''' <summary>Row definition (cells of equal width, framed) and table paragraph of a row paragraph.</summary>
+    Private Function Zeilenkopf(ByVal iAbsatz As Integer) As String
+        Dim iSpalten As Integer = _absaetze(iAbsatz).Split(ChrW(9)).Length
+        Dim sb As New StringBuilder("\trowd\trgaph70")
+        For s As Integer = 1 To iSpalten
+            sb.Append("\clbrdrt\brdrs\clbrdrl\brdrs\clbrdrb\brdrs\clbrdrr\brdrs\cellx" & (s * 9000 \ iSpalten))
+        Next
+        Return sb.Append("\intbl ").ToString()
     End Function
 
 #End Region

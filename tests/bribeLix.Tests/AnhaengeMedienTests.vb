@@ -245,10 +245,10 @@ Public Class AnhaengeMedienTests
     End Sub
 
     ''' <summary>A text attachment of the order (internal editor on), listed and selected in the attachment control.</summary>
-    Private Function Textanhang(sInhalt As String) As ctrlAttachments
-        IO.File.WriteAllText(sDateien & "Notiz.txt", sInhalt)
-        Assert.True(clsFunctions.insertAuftragBase64ItemAddToAttachments(New IO.FileInfo(sDateien & "Notiz.txt"), oAuftrag.ID, "Anhang", 5, "MO", 2, 0))
-        objSettings.Anhang_TXT_Intern = True
+    Private Function Textanhang(sInhalt As String, Optional sDatei As String = "Notiz.txt") As ctrlAttachments
+        IO.File.WriteAllText(sDateien & sDatei, sInhalt)
+        Assert.True(clsFunctions.insertAuftragBase64ItemAddToAttachments(New IO.FileInfo(sDateien & sDatei), oAuftrag.ID, "Anhang", 5, "MO", 2, 0))
+        objSettings.Anhang_TXT_Intern = True : objSettings.Anhang_RTF_Intern = True
         Dim oAnh = Gehostet(Of ctrlAttachments)()
         oAnh.Init(objSettings, Nothing, oAuftrag, 0)
         Teil(Of ListView)(oAnh, "ListView_Dateien").Items(0).Selected = True
@@ -298,40 +298,92 @@ Public Class AnhaengeMedienTests
         Assert.Equal(2, lv.Items.Count)
     End Sub
 
-    ' E8: in the internal editor Bearbeiten → Ersetzen replaces every hit and the editor goes on, Suchen selects the
-    ' hit, and the text's context menu inserts a table; Übernehmen stores the text.
+    ''' <summary>The answer typed into the next input box.</summary>
+    Private Sub Eingabe(sText As String)
+        oFenster.Enqueue(Sub(d)
+                             d.Controls.OfType(Of TextBox).Single().Text = sText
+                             CType(d.AcceptButton, Button).PerformClick()
+                         End Sub)
+    End Sub
+
+    ' E8: in the internal editor Suchen right after opening an RTF attachment selects the first hit, Bearbeiten →
+    ' Ersetzen replaces every hit and the editor goes on; Übernehmen stores the text.
     <Fact>
-    Public Sub E8_Textanhang_ErsetzenSuchenTabelle()
-        Dim oAnh = Textanhang("Kessel prüfen, Kessel reinigen")
-        ' the answer typed into the next input box
-        Dim Eingabe = Sub(sText As String) oFenster.Enqueue(Sub(d)
-                                                               d.Controls.OfType(Of TextBox).Single().Text = sText
-                                                               CType(d.AcceptButton, Button).PerformClick()
-                                                           End Sub)
-        Dim iZeilen As Integer
+    Public Sub E8_Textanhang_SuchenErsetzen()
+        Dim oAnh = Textanhang("{\rtf1 Kessel pruefen, Kessel reinigen\par}", "Notiz.rtf")
         oFenster.Enqueue(Sub(f)
                              Dim tb = Editor(f)
+                             Eingabe("Kessel")
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Find").PerformClick()
+                             Assert.Equal((0, "Kessel"), (tb.SelectionStart, tb.SelectedText))
                              Eingabe("Kessel") : Eingabe("Therme")
                              Teil(Of ToolStripMenuItem)(f, "mnuEdit_Replace").PerformClick()
-                             Assert.Equal("Therme prüfen, Therme reinigen", tb.Text)
-                             tb.Select(0, 0)
-                             Eingabe("reinigen")
-                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Find").PerformClick()
-                             Assert.Equal((22, "reinigen"), (tb.SelectionStart, tb.SelectedText))
-                             tb.Select(tb.TextLength, 0)
-                             iZeilen = tb.Lines.Length
-                             ' right click in the text
-                             tb.ContextMenuStrip.Show(tb, Point.Empty)
-                             tb.ContextMenuStrip.Close()
-                             Eingabe("2x2")
-                             Teil(Of ToolStripMenuItem)(f, "ContextMenu_Text_InsertTable").PerformClick()
-                             iZeilen = tb.Lines.Length - iZeilen
+                             Assert.Equal("Therme pruefen, Therme reinigen", tb.Text)
                              Knopf(f, "but_Uebernehmen").PerformClick()
                          End Sub)
         Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
-        Assert.Contains("2 Ersetzung(en).", Meldungen)
-        Assert.True(iZeilen >= 2, "Tabellenzeilen: " & iZeilen)
-        Assert.StartsWith("Therme prüfen, Therme reinigen", Inhalt(Assert.Single(Items(5))))
+        Assert.Equal({"2 Ersetzung(en)."}, Meldungen)
+        Assert.Contains("Therme pruefen, Therme reinigen\par", Inhalt(Assert.Single(Items(5))))
+    End Sub
+
+    ''' <summary>Right click into the text at iPos, Tabelle einfügen with 3 rows and 2 columns.</summary>
+    Private Sub Tabelle3x2(f As Form, tb As TextBoxBase, iPos As Integer)
+        tb.Select(iPos, 0)
+        tb.ContextMenuStrip.Show(tb, Point.Empty)
+        tb.ContextMenuStrip.Close()
+        Eingabe("3x2")
+        Teil(Of ToolStripMenuItem)(f, "ContextMenu_Text_InsertTable").PerformClick()
+    End Sub
+
+    ''' <summary>Puts the caret at iPos, clicks the Tabelle menu's entry and gives what it selected.</summary>
+    Private Function Markiert(f As Form, tb As TextBoxBase, iPos As Integer, sEintrag As String) As String
+        tb.Select(iPos, 0)
+        Teil(Of ToolStripMenuItem)(f, sEintrag).PerformClick()
+        Return tb.SelectedText
+    End Function
+
+    ' E8: the text context menu inserts a 3x2 table at the end of the last line and in the middle of a line of an RTF
+    ' attachment and into a new empty document: rows of cells between tabs, which Tabelle → Markieren selects as cell,
+    ' row and table; saved and opened again the rows are still the table's.
+    <Fact>
+    Public Sub E8_Textanhang_Tabelle()
+        Dim oAnh = Textanhang("{\rtf1 Kessel pruefen\par Therme reinigen\par}", "Notiz.rtf")
+        Dim sText As String = "Kessel" & vbLf & "Wand" & vbTab & "Boden" & vbLf & vbTab & vbLf & vbTab & vbLf & vbLf & " pruefen" & vbLf & "Therme reinigen" & vbLf & vbTab & vbLf & vbTab & vbLf & vbTab & vbLf & vbLf
+        Dim Zellen = Sub(f As Form, tb As TextBoxBase)
+                         Assert.Equal(sText, tb.Text)
+                         Assert.Equal("Wand", Markiert(f, tb, 9, "mnuTable_Select_Cell"))
+                         Assert.Equal("Wand" & vbTab & "Boden", Markiert(f, tb, 14, "mnuTable_Select_Row"))
+                         Assert.Equal("Wand" & vbTab & "Boden" & vbLf & vbTab & vbLf & vbTab, Markiert(f, tb, 7, "mnuTable_Select_Table"))
+                         Assert.Equal(vbTab & vbLf & vbTab & vbLf & vbTab, Markiert(f, tb, sText.LastIndexOf(vbTab), "mnuTable_Select_Table"))
+                     End Sub
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             Tabelle3x2(f, tb, tb.TextLength)
+                             Tabelle3x2(f, tb, 6)
+                             tb.Select(7, 0) : tb.SelectedText = "Wand"
+                             tb.Select(12, 0) : tb.SelectedText = "Boden"
+                             Zellen(f, tb)
+                             Knopf(f, "but_Uebernehmen").PerformClick()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Assert.Matches("\\intbl\s*Wand(\\f\d+|\\fs\d+|\s)*\\cell Boden\s*\\cell\\row", Inhalt(Assert.Single(Items(5))))
+        oFenster.Enqueue(Sub(f)
+                             Zellen(f, Editor(f))
+                             f.Close()
+                         End Sub)
+        Teil(Of ListView)(oAnh, "ListView_Dateien").Items(0).Selected = True
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = CType(f.Controls.Find("tb_Body", True)(0), TextBoxBase)
+                             Tabelle3x2(f, tb, 0)
+                             Assert.Equal(vbTab & vbLf & vbTab & vbLf & vbTab & vbLf & vbLf, tb.Text)
+                             Assert.Equal(vbTab & vbLf & vbTab & vbLf & vbTab, Markiert(f, tb, 0, "mnuTable_Select_Table"))
+                             Knopf(f, "but_Uebernehmen").PerformClick()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Neu"), "Neu_RTF")
+        Dim sNeu As String = Inhalt(Items(5).Single(Function(i) i.ItemDateiname.StartsWith("Dokument")))
+        Assert.Equal((3, 3), (sNeu.Split({"\intbl"}, 0).Length - 1, sNeu.Split({"\cell\row"}, 0).Length - 1))
     End Sub
 
     ' Rules of the detail fields in notes and photos: a new name is cleaned while typing, enables saving of the
