@@ -8,6 +8,9 @@ export MONO_IOMAP=all temp=/tmp TEMP=/tmp MONO_WINFORMS_XIM_STYLE=disabled
 # the tests run in the users' culture (Mono takes it from LANG); dotnet's own output stays English for the greps below
 export LANG=de_DE.UTF-8 DOTNET_CLI_UI_LANGUAGE=en
 dotnet build bribeLix.slnx -nologo -v q || exit 1
+# the test hosts get a home of their own: Mono's file dialogs keep their last folder in ~/.mono/mwf_config, and a
+# user's "Desktop://" there makes the dialog ignore the full path a test types as file name
+HOME=$(mktemp -d) || exit 1; export HOME
 bestanden=0; fehlgeschlagen=0; rc=0
 for klasse in $(grep -l "<Fact>" tests/bribeLix.Tests/*.vb | xargs -n1 basename | sed 's/\.vb$//'); do
   for versuch in 1 2 3; do
