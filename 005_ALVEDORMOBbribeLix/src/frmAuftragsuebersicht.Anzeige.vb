@@ -449,7 +449,8 @@ Partial Public Class frmAuftragsuebersicht
     Private Function BemerkungOnlineUebernehmen(ByVal iIDAuftrag As Integer, ByRef sBemerkung As String) As Boolean
         Dim oAuftrag As cls_Auftrag = getAuftrag(iIDAuftrag, Me.iMontageauftragsART, Me.iHistoryDaten)
         If oAuftrag Is Nothing OrElse oAuftrag.MontJournID <= 0 Then Return True
-        oAuftrag.Bemerkung = sBemerkung
+        ' der Dialog erhält die Bemerkung, wie der Server sie hält (Zeilenumbruch LF); er macht daraus CRLF
+        oAuftrag.Bemerkung = sBemerkung.Replace(vbCrLf, vbLf)
         Using oDialog As New bnMOBMontJournOnline.frmAuftragBemerkungEditieren
             oDialog.initForm(New de.velvoro.mob.MobAuftragContainer With {.myAuftrag = CastMOBAuftrag(oAuftrag)}, objSettings.ALVEDORUserID)
             oDialog.ShowDialog(Me)

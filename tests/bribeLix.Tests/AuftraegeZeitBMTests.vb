@@ -378,8 +378,8 @@ Public Class AuftraegeZeitBMTests
         End Using
     End Sub
 
-    ' O7: the remark edited in the overview reaches the server; a delegated order goes to the other technician, listed
-    ' with "nur Mobile Monteure" ticked (his device is on the server).
+    ' O7: the remark edited in the overview (three times) reaches the server without empty lines; a delegated order
+    ' goes to the other technician, listed with "nur Mobile Monteure" ticked (his device is on the server).
     <Fact>
     Public Sub Auftrag_BemerkungUndDelegieren()
         Dim oSettings As clsSettings = Angemeldet()
@@ -392,15 +392,21 @@ Public Class AuftraegeZeitBMTests
             Dim iID As Integer = CInt(oGrid.GetData(oGrid.RowSel, "ID"))
             Dim iMontJournID As Integer = clsFunctions.getAuftrag(iID, 0, 0).MontJournID
 
-            BeiFenster("frmAuftragBemerkungEditieren", Sub(f)
-                                                             Feld(Of RadioButton)(f, "rb_BemerkungAdd").Checked = True
-                                                             Feld(Of TextBox)(f, "tb_BemerkungAdd02").Text = "Kunde nicht da"
-                                                             Rufe(f, "but_Delegieren_Click", Nothing, EventArgs.Empty)
-                                                         End Sub)
-            Rufe(oUeb, "but_BemerkungSpeichern_Click", Nothing, EventArgs.Empty)
-            Assert.Contains("MM: Kunde nicht da", clsFunctions.getAuftrag(iID, 0, 0).Bemerkung)
+            For Each sNotiz In {"Kunde nicht da", "Termin neu", "Teil bestellt"}
+                BeiFenster("frmAuftragBemerkungEditieren", Sub(f)
+                                                                 Feld(Of RadioButton)(f, "rb_BemerkungAdd").Checked = True
+                                                                 Feld(Of TextBox)(f, "tb_BemerkungAdd02").Text = sNotiz
+                                                                 Rufe(f, "but_Delegieren_Click", Nothing, EventArgs.Empty)
+                                                             End Sub)
+                Rufe(oUeb, "but_BemerkungSpeichern_Click", Nothing, EventArgs.Empty)
+            Next
+            Dim sLokal As String = clsFunctions.getAuftrag(iID, 0, 0).Bemerkung
+            Assert.Contains("MM: Kunde nicht da", sLokal)
+            Assert.DoesNotContain(vbCr & vbCr, sLokal)
             Dim oStatus As New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}
-            Assert.Contains("MM: Kunde nicht da", oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, iMontJournID).MobAuftragContainerItemsContainer.Single.myAuftrag.Bemerkung)
+            Dim sServer As String = oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, iMontJournID).MobAuftragContainerItemsContainer.Single.myAuftrag.Bemerkung
+            Assert.Equal(4, sServer.Split({vbCrLf, vbLf}, StringSplitOptions.None).Length)
+            Assert.Contains("MM: Kunde nicht da", sServer)
 
             BeiFenster("frmAuftragDelegieren", Sub(f)
                                                      Assert.True(Feld(Of CheckBox)(f, "cb_NurMM").Checked) ' nur Mobile Monteure: 102 hat ein Gerät
