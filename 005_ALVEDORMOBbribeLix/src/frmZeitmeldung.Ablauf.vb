@@ -182,6 +182,8 @@ Partial Public Class frmZeitmeldung
             Grid_Arbeitszeit_FillRow(r.Index, o)
             r.AllowEditing = False
         Next
+        ' die Zeilen des Tages nach ihrer Anfangszeit, so dass die letzte Zeile die späteste ist (Neue Zeile beginnt an ihrem Ende)
+        Grid_Arbeitszeit.Sort(SortFlags.Ascending, Grid_Arbeitszeit.Cols.IndexOf("Von"))
         aktProtokollAnzeige(dt_ErfassungTag.Value.Date, tb_Erf_LetztePrüfung, tb_Erf_LetzterVersand)
         aktLblSumme()
         GridComplete = True

@@ -654,7 +654,8 @@ Public Class AuftraegeZeitBMTests
         End Try
     End Sub
 
-    ' Z1: the times of day of two rows sent to the server come back in the day's check; a new row goes on from there.
+    ' Z1: the times of day of two rows sent to the server come back in the day's check; a new row goes on from there,
+    ' also after the day is loaded again.
     <Fact>
     Public Sub Zeitmeldung_UhrzeitenKommenAusDerPruefungZurueck()
         Dim oSettings As clsSettings = Angemeldet()
@@ -678,6 +679,13 @@ Public Class AuftraegeZeitBMTests
                          Select(Function(r) CDate(oGrid.GetData(r, "Von")).ToString("HH:mm") & "-" & CDate(oGrid.GetData(r, "Bis")).ToString("HH:mm")))
             Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Neu_AZt"), oZm, "Neu_AZt_Manuell")
             Assert.Equal(Date.Today.AddHours(15.25), clsFunctions.getZeitErfassungen(101, Date.Today, Date.Today).Single.Von)
+            ' after a day back and forth the rows stand in the order of their start, so the next row starts at 16:45
+            oGrid.FinishEditing(False)
+            AuftragsbearbeitungTests.Eingabe(oGrid, oGrid.Row, "Bis", Date.Today.AddHours(16.75))
+            Rufe(oZm, "but_Erf_DatumZurück_Click", Nothing, EventArgs.Empty)
+            Rufe(oZm, "but_Erf_DatumWeiter_Click", Nothing, EventArgs.Empty)
+            Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Neu_AZt"), oZm, "Neu_AZt_Manuell")
+            Assert.Equal({15.25, 16.75}, clsFunctions.getZeitErfassungen(101, Date.Today, Date.Today).Select(Function(z) (z.Von - Date.Today).TotalHours).OrderBy(Function(h) h))
         Finally
             oMain.Close()
         End Try
