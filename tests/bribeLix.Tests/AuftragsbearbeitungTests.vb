@@ -161,6 +161,20 @@ Public Class AuftragsbearbeitungTests
         Assert.Contains("frmPosTextbearbeitung", lDialoge)
     End Sub
 
+    ' E2: text as a quantity is refused, in a new manual line and in an existing one; the window goes on.
+    <Fact>
+    Public Sub Positionen_TextAlsMengeAbgewiesen()
+        Dim f = Oeffnen(NeuerAuftrag("MA-E2M"))
+        Reiter(f, "TabPage_Materialverbrauch")
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Material")
+        Befehl(f, "Cont_Neu_Mat", "Neu_Mat_Manuell")
+        g.Editor.Text = "abc" : g.FinishEditing(False) : Pumpe()
+        Eingabe(g, 1, "Menge", "2")
+        Eingabe(g, 1, "Menge", "abc")
+        Assert.Equal(2D, g.GetData(1, "Menge"))
+        Assert.Equal(2D, Assert.Single(clsFunctions.getAuftragPositionen("MA-E2M", 0, 0).oPositionen).PosMenge)
+    End Sub
+
     ''' <summary>The catalogues downloaded as Katalogspflege does it (all of them, with their search index).</summary>
     Private Sub KatalogeHolen()
         clsFunctions.Path2App_Index = sPfad & "App_Index" & Path.DirectorySeparatorChar
