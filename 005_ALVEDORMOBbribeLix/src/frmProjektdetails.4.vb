@@ -242,7 +242,7 @@ Partial Public Class frmProjektdetails
                     bgw_frmUebersicht_AktAnzeige.RunWorkerAsync()
                     b0Aktionen = True
                 End If
-            Case "tab_Adressen"
+            Case "tab_Adresse"
                 If b1Adressen = False Then
                     ' Adressen ergänzen
                     Dim projektAdressen As List(Of cls_ProjektAdresse) = clsFunctions.getProjektAdressen(myProjekt.ProjNr)

@@ -197,6 +197,19 @@ Public Class AufmassProjektTests
         End Using
     End Sub
 
+    ' P1: the project file's "Adressen" tab lists the project's addresses from the server.
+    <Fact>
+    Public Sub P1_Projektakte_Adressen()
+        Assert.True(ProjektHolen())
+        Using f As New frmProjektdetails(oSettings, oCon, PNR, "")
+            f.Show()
+            WarteAufZaehler(f)
+            Feld(Of TabControl)(f, "TabControl_Projektdetails").SelectedTab = Feld(Of TabPage)(f, "tab_Adresse")
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_AdressenZusatz")
+            Assert.Equal({"K10002 Bauherrin", "L20001 Lieferant"}, Enumerable.Range(0, g.Rows.Count).Select(Function(r) g.GetData(r, "AdrNrGes") & " " & g.GetData(r, "Bemerkung")))
+        End Using
+    End Sub
+
     ' P1: "Aktualisieren" on the project file's online tab takes the header the office changed on the server (info,
     ' client) into the local project and shows it.
     <Fact>
