@@ -297,8 +297,8 @@ Partial Public Class ctrl_Baustellenlager
                 Case _02TitelAlle
                     oPosInAnzeige = oPositionen.oPositionen
                 Case _03TitelOhne
-                    ' An empty title number selects positions that belong to no title.
-                    oPosInAnzeige = oPositionen.oPositionenInTitel("")
+                    ' "*" selects the positions that belong to no title.
+                    oPosInAnzeige = oPositionen.oPositionenInTitel("*")
                 Case Else
                     Dim cTitelnummer As String
                     ' The title number is the text before the first ":". For example, "01.02:

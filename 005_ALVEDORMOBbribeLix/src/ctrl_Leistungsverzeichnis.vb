@@ -929,7 +929,7 @@ Friend Class ctrl_Leistungsverzeichnis
                 Case _02TitelAlle
                     oPositionenAnzeige = oPositionen.oPositionen
                 Case _03TitelOhne
-                    oPositionenAnzeige = oPositionen.oPositionenInTitel("")
+                    oPositionenAnzeige = oPositionen.oPositionenInTitel("*")
                 Case Else
                     'jetzt kommt der Titel als String mit 3 Zahlen im Text
                     Dim sPosNr As String = cb_Titel.SelectedItem.Split(":")(0)

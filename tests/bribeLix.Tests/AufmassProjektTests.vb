@@ -210,6 +210,30 @@ Public Class AufmassProjektTests
         End Using
     End Sub
 
+    ' P2, P4: "Positionen ohne Titel" in the project file's LV and in its site stock lists none of the project's
+    ' positions (each stands under title 01 or 02), while "Alle Positionen" lists them.
+    <Fact>
+    Public Sub P2_P4_Positionen_ohne_Titel()
+        Assert.True(ProjektHolen())
+        Using f As New frmProjektdetails(oSettings, oCon, PNR, "")
+            f.Show()
+            WarteAufZaehler(f)
+            Dim tc = Feld(Of TabControl)(f, "TabControl_Projektdetails")
+            Dim bl = Feld(Of Control)(f, "Ctrl_Baustellenlager1")
+            tc.SelectedTab = Feld(Of TabPage)(f, "tab_LV")
+            tc.SelectedTab = Feld(Of TabPage)(f, "tab_Baustellenlager")
+            Feld(Of TabControl)(bl, "Tab_Bstlager").SelectedTab = Feld(Of TabPage)(bl, "tabpage_leistungsverzeichnis")
+            For Each c As Control In {Feld(Of Control)(f, "Ctrl_Leistungsverzeichnis1"), bl}
+                Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(c, "Grid_Positionen")
+                Feld(Of ComboBox)(c, "cb_Titel").SelectedIndex = 1
+                Assert.True(g.Rows.Count > 5, c.Name)
+                Feld(Of ComboBox)(c, "cb_Titel").SelectedIndex = 2
+                Assert.Equal("Positionen ohne Titel", Feld(Of ComboBox)(c, "cb_Titel").Text)
+                Assert.Equal(1, g.Rows.Count)
+            Next
+        End Using
+    End Sub
+
     ' P1: "Aktualisieren" on the project file's online tab takes the header the office changed on the server (info,
     ' client) into the local project and shows it.
     <Fact>
