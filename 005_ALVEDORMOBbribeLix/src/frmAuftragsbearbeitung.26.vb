@@ -444,6 +444,18 @@ Partial Public Class frmAuftragsbearbeitung
                     MessageBox.Show("In diesem Vorgang wurde mit Titeln gearbeitet. Vor der Erfassung neuer Positionen muss daher einer der vorhandenen Titel gewählt werden.", "Untertitel vorhanden", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                     Exit Sub
                 End If
+                ' Prüfung, ob das Projekt bereits geladen ist (wie bei der Übernahme aus dem Projekt-LV) ...
+                If getProjektCheckFileExists(myAuftrag.VorgangsNr) = False Then        ' der Checkfile existiert NICHT
+                    If MessageBox.Show("Bis dato wurde das Projekt '" & myAuftrag.VorgangsNr & "' noch nicht geladen. Es wird nun versucht das Projekt initial über Ihre Online-Verbindung nachzuladen.",
+                                   "Projekt noch nicht geladen", MessageBoxButtons.OKCancel) <> Windows.Forms.DialogResult.OK Then Exit Sub
+                    Dim objProjektOnline As New bnMOBProjektOnline.clsProjektOnline
+                    Dim bGeladen As Boolean = objProjektOnline.init(objSettings, objConnector) AndAlso objProjektOnline.loadProjektOnlineExtended(myAuftrag.VorgangsNr, False, Me, "*")
+                    objProjektOnline.DisposeItems()
+                    If bGeladen = False Then
+                        MessageBox.Show("Leider war das Laden des Projektes nicht möglich - damit ist auch kein Zugriff auf das Baustellenlager möglich.", "Laden nicht möglich", System.Windows.Forms.MessageBoxButtons.OK)
+                        Exit Sub
+                    End If
+                End If
                 myFrmBstLagerInPosition = New frmBstLagerInPosition(objSettings, objConnector, myAuftrag, myPosTitelAktuell)
                 myFrmBstLagerInPosition.ShowDialog()
                 myFrmBstLagerInPosition.Dispose()

@@ -323,6 +323,24 @@ Public Class AuftragsbearbeitungTests
         Assert.Equal({"10|12.5", "30|2.5", "40|1"}, clsFunctions.getAuftragPositionLagerinfos(oPos.PosKey, 0, 0).Select(Function(l) l.BuchungsArt & "|" & l.BuchungsMenge.ToString(Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
+    ' E3: "Entnommene Lagerware abgleichen" in an order of a project not loaded yet offers to load the project
+    ' (answered OK) and then lists its site-stock bookings from the server.
+    <Fact>
+    Public Sub Lagerware_ProjektWirdErstGeladen()
+        Dim f = ImHauptfenster(NeuerAuftrag("MA-E3P", sVorgangsNr:="P-2025-001"))
+        Reiter(f, "TabPage_Materialverbrauch")
+        JaAntworten = 1
+        Dim lBuchungen As New List(Of String)
+        DialogAktion = Sub(d)
+                           Dim gb As C1FlexGrid = Feld(Of C1FlexGrid)(d, "Grid_Buchungen")
+                           lBuchungen.AddRange(Enumerable.Range(1, gb.Rows.Count - 1).Select(Function(r) CStr(gb.GetData(r, "BelegNr") & " " & gb.GetData(r, "ArtNr"))))
+                       End Sub
+        Befehl(f, "Cont_Bearb_Mat", "Bea_Mat_Lagerabgleich")
+        Pumpe(300)
+        Assert.StartsWith("Bis dato wurde das Projekt 'P-2025-001' noch nicht geladen", Assert.Single(Meldungen))
+        Assert.Equal({"LS-900 HK-22-600", "LS-900 CU-15"}, lBuchungen)
+    End Sub
+
     ' E4: work times are added by the menu, edited in the grid (hours move the end), overlaps are marked,
     ' and a past day is refused when only today may be entered.
     <Fact>
