@@ -379,7 +379,8 @@ Public Class TextControl
     Public Sub Replace()
         Dim suche As String = InputBox("Suchen nach:", "Ersetzen", SelectedText)
         If suche = "" Then Return
-        Dim ersatz As String = InputBox("Ersetzen durch:", "Ersetzen")
+        Dim ersatz As String = Abfrage("Ersetzen durch:", "Ersetzen")
+        If ersatz Is Nothing Then Return
         Dim anzahl As Integer = 0
         Dim pos As Integer = Find(suche, 0, FindFlags.None)
         While pos >= 0
@@ -389,6 +390,19 @@ Public Class TextControl
         End While
         MessageBox.Show(anzahl & " Ersetzung(en).", "Ersetzen")
     End Sub
+
+    ''' <summary>Asks for a text as InputBox does, but gives Nothing where the prompt is cancelled (InputBox gives ""
+    ''' then, as for an empty answer).</summary>
+    Private Function Abfrage(ByVal prompt As String, ByVal titel As String) As String
+        Using dlg As New Form With {.Text = titel, .FormBorderStyle = FormBorderStyle.FixedDialog, .ClientSize = New Size(330, 90), .StartPosition = FormStartPosition.CenterParent, .MinimizeBox = False, .MaximizeBox = False, .ShowInTaskbar = False},
+              tb As New TextBox With {.Bounds = New Rectangle(10, 30, 310, 20)},
+              ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Bounds = New Rectangle(164, 60, 75, 23)},
+              abbrechen As New Button With {.Text = "Abbrechen", .DialogResult = DialogResult.Cancel, .Bounds = New Rectangle(245, 60, 75, 23)}
+            dlg.Controls.AddRange({New Label With {.Text = prompt, .Bounds = New Rectangle(10, 8, 310, 18)}, tb, ok, abbrechen})
+            dlg.AcceptButton = ok : dlg.CancelButton = abbrechen
+            Return If(dlg.ShowDialog(FindForm()) = DialogResult.OK, tb.Text, Nothing)
+        End Using
+    End Function
 
 #End Region
 

@@ -326,6 +326,25 @@ Public Class AnhaengeMedienTests
         Assert.Contains("Therme pruefen, Therme reinigen\par", Inhalt(Assert.Single(Items(5))))
     End Sub
 
+    ' E8: Abbrechen at "Ersetzen durch:" replaces nothing; an empty replacement given on purpose removes the hits.
+    <Fact>
+    Public Sub E8_Textanhang_ErsetzenAbbrechen()
+        Dim oAnh = Textanhang("{\rtf1 Ventil tauschen, Ventil pruefen\par}", "Notiz.rtf")
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             Eingabe("Ventil")
+                             oFenster.Enqueue(Sub(d) CType(d.CancelButton, Button).PerformClick())
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Replace").PerformClick()
+                             Assert.Equal("Ventil tauschen, Ventil pruefen", tb.Text)
+                             Eingabe("Ventil ") : Eingabe("")
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Replace").PerformClick()
+                             Assert.Equal("tauschen, pruefen", tb.Text)
+                             f.Close()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Assert.Equal({"2 Ersetzung(en)."}, Meldungen)
+    End Sub
+
     ''' <summary>Right click into the text at iPos, Tabelle einfügen with 3 rows and 2 columns.</summary>
     Private Sub Tabelle3x2(f As Form, tb As TextBoxBase, iPos As Integer)
         tb.Select(iPos, 0)
