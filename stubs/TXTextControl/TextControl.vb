@@ -118,7 +118,6 @@ Public Class TextControl
             Case Else
                 data = Encoding.GetEncoding(1252).GetBytes(Rtf)
         End Select
-        Modified = False
     End Sub
 
     Private Sub LadeRtfOderText(ByVal data As Byte())

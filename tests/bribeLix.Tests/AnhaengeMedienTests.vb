@@ -345,6 +345,31 @@ Public Class AnhaengeMedienTests
         Assert.Equal({"2 Ersetzung(en)."}, Meldungen)
     End Sub
 
+    ' E8: Datei → Export writes a copy of the edited text; the attachment stays unsaved, so Verwerfen still asks.
+    <Fact>
+    Public Sub E8_Textanhang_ExportUndVerwerfen()
+        Dim oAnh = Textanhang("Anfang")
+        Dim bOffen As Boolean
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             tb.Select(tb.TextLength, 0) : tb.SelectedText = " und Ende"
+                             oFenster.Enqueue(Sub(d)
+                                                  Dim oDialog As Object = d.GetType().GetField("owner", BF).GetValue(d)
+                                                  Teil(Of ComboBox)(oDialog, "fileNameComboBox").Text = sDateien & "Kopie.txt"
+                                                  Teil(Of Button)(oDialog, "openSaveButton").PerformClick()
+                                              End Sub)
+                             Teil(Of ToolStripMenuItem)(f, "mnuFile_Export").PerformClick()
+                             Knopf(f, "but_Verwerfen").PerformClick()
+                             bOffen = f.Visible
+                             f.Close()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Assert.Equal("Anfang und Ende", IO.File.ReadAllText(sDateien & "Kopie.txt"))
+        Assert.True(bOffen, "Verwerfen (nicht bestätigt) lässt den Editor offen")
+        Assert.Equal("Die Änderungen gehen verloren. Wirklich verwerfen?", Assert.Single(Meldungen))
+        Assert.Equal("Anfang", Inhalt(Assert.Single(Items(5))))
+    End Sub
+
     ''' <summary>Right click into the text at iPos, Tabelle einfügen with 3 rows and 2 columns.</summary>
     Private Sub Tabelle3x2(f As Form, tb As TextBoxBase, iPos As Integer)
         tb.Select(iPos, 0)
