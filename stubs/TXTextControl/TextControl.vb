@@ -55,6 +55,7 @@ Public Class TextControl
 
     Protected Overrides Sub OnTextChanged(e As EventArgs)
         ZeilenNachfuehren()
+        SchrittMerken()
         MyBase.OnTextChanged(e)
         RaiseEvent Changed(Me, EventArgs.Empty)
     End Sub
@@ -98,6 +99,7 @@ Public Class TextControl
         ' the caret stands at the start of a loaded document (Find searches from it)
         [Select](0, 0)
         Modified = False
+        _undo.Clear() : _redo.Clear() : _stand = Rtf
     End Sub
 
     Public Overloads Sub Save(ByVal path As String, ByVal streamType As StreamType)
@@ -168,7 +170,10 @@ Public Class TextControl
     ''' <summary>The text as RTF, table rows as RTF table rows.</summary>
     Public Shadows Property Rtf As String
         Get
-            Return TabellenSchreiben(MyBase.Rtf, 0)
+            Dim sRtf As String = TabellenSchreiben(MyBase.Rtf, 0)
+            ' Mono writes no paragraph end behind an empty last line that a deletion left (the setter cuts one off)
+            Dim iFehlend As Integer = MyBase.Text.Count(Function(c) c = vbLf) + 1 - Regex.Matches(sRtf, "\\(par|row)(?![a-z])").Count
+            Return If(iFehlend > 0, sRtf.Insert(sRtf.LastIndexOf("}"), String.Concat(Enumerable.Repeat("\par ", iFehlend))), sRtf)
         End Get
         Set(value As String)
             ' the last paragraph end is cut off, as Mono writes one behind the last paragraph too
@@ -191,6 +196,7 @@ Public Class TextControl
         Set(value As String)
             Dim iRest As Integer = TextLength - SelectionStart - SelectionLength
             Dim zeilen As New List(Of Integer)
+            _iSchritt += 1
             Using tmp As New RichTextBox With {.Font = Font, .Rtf = TabellenLesen(value, False)}
                 Dim absaetze As String() = tmp.Text.Split(ChrW(10))
                 ' a table begins in a paragraph of its own
@@ -210,6 +216,8 @@ Public Class TextControl
             End Using
             [Select](TextLength - iRest, 0)
             _zeilen.UnionWith(zeilen)
+            _iSchritt -= 1
+            SchrittMerken()
         End Set
     End Property
 
@@ -310,6 +318,53 @@ Public Class TextControl
 
 #End Region
 
+#Region "Rückgängig"
+
+    ''' <summary>Mono's RichTextBox garbles the text on undo: the control keeps the RTF as it stood before each change
+    ''' (typing in a row is one change) and after each undone one.</summary>
+    Private ReadOnly _undo As New Stack(Of String), _redo As New Stack(Of String)
+    Private _stand As String = MyBase.Rtf
+    ''' <summary>The next change is typed; the last one was typed; above 0 a change of several steps is being made.</summary>
+    Private _bTippen, _bGetippt As Boolean, _iSchritt As Integer
+
+    Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+        _bTippen = Not Char.IsControl(e.KeyChar) OrElse e.KeyChar = vbBack OrElse e.KeyChar = vbCr
+        MyBase.OnKeyPress(e)
+    End Sub
+
+    ''' <summary>Remembers the text before a change that is done.</summary>
+    Private Sub SchrittMerken()
+        If _iSchritt > 0 Then Return
+        Dim neu As String = Rtf
+        If neu = _stand Then Return
+        If Not (_bTippen AndAlso _bGetippt) Then _undo.Push(_stand)
+        _bGetippt = _bTippen : _bTippen = False
+        _redo.Clear()
+        _stand = neu
+    End Sub
+
+    Public Shadows Sub Undo()
+        Zurueck(_undo, _redo)
+    End Sub
+
+    Public Shadows Sub Redo()
+        Zurueck(_redo, _undo)
+    End Sub
+
+    ''' <summary>Puts back the text on top of von; the text as it stands goes onto nach.</summary>
+    Private Sub Zurueck(ByVal von As Stack(Of String), ByVal nach As Stack(Of String))
+        If von.Count = 0 Then Return
+        nach.Push(_stand)
+        _stand = von.Pop()
+        _iSchritt += 1
+        Rtf = _stand
+        _iSchritt -= 1
+        _bGetippt = False
+        Modified = True
+    End Sub
+
+#End Region
+
 #Region "Drucken, Suchen"
 
     ''' <summary>Prints the text after the print dialog.</summary>
@@ -381,12 +436,15 @@ Public Class TextControl
         Dim ersatz As String = Abfrage("Ersetzen durch:", "Ersetzen")
         If ersatz Is Nothing Then Return
         Dim anzahl As Integer = 0
+        _iSchritt += 1
         Dim pos As Integer = Find(suche, 0, FindFlags.None)
         While pos >= 0
             SelectedText = ersatz
             anzahl += 1
             pos = Find(suche, pos + ersatz.Length, FindFlags.None)
         End While
+        _iSchritt -= 1
+        SchrittMerken()
         MessageBox.Show(anzahl & " Ersetzung(en).", "Ersetzen")
     End Sub
 

@@ -345,6 +345,36 @@ Public Class AnhaengeMedienTests
         Assert.Equal({"2 Ersetzung(en)."}, Meldungen)
     End Sub
 
+    ' E8: after a replace, a cut line and typing, Rückgängig three times gives back each earlier text and Wiederholen
+    ' the replaced one.
+    <Fact>
+    Public Sub E8_Textanhang_RueckgaengigWiederholen()
+        Dim oAnh = Textanhang("{\rtf1 Heizk\'f6rper entl\'fcften.\par Ventil tauschen.\par}", "Notiz.rtf")
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             Dim Menue = Sub(sName As String) Teil(Of ToolStripMenuItem)(f, sName).PerformClick()
+                             Dim sTexte As New List(Of String) From {tb.Text}
+                             Eingabe("Heizkörper") : Eingabe("Radiator")
+                             Menue("mnuEdit_Replace") : sTexte.Add(tb.Text)
+                             tb.Select(tb.Text.IndexOf("Ventil"), "Ventil tauschen.".Length)
+                             Menue("mnuEdit_Cut") : sTexte.Add(tb.Text)
+                             For Each c As Char In "neu"   ' typed: the characters as the keyboard sends them
+                                 GetType(Control).GetMethod("WndProc", BF).Invoke(tb, {Message.Create(tb.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+                             Next
+                             sTexte.Add(tb.Text)
+                             Assert.Equal({"Heizkörper entlüften." & vbLf & "Ventil tauschen.", "Radiator entlüften." & vbLf & "Ventil tauschen.",
+                                           "Radiator entlüften." & vbLf, "Radiator entlüften." & vbLf & "neu"}, sTexte)
+                             For i = 2 To 0 Step -1
+                                 Menue("mnuEdit_Undo")
+                                 Assert.Equal(sTexte(i), tb.Text)
+                             Next
+                             Menue("mnuEdit_Redo")
+                             Assert.Equal(sTexte(1), tb.Text)
+                             f.Close()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+    End Sub
+
     ' E8: Datei → Export writes a copy of the edited text; the attachment stays unsaved, so Verwerfen still asks.
     <Fact>
     Public Sub E8_Textanhang_ExportUndVerwerfen()
