@@ -326,6 +326,80 @@ Public Class AnhaengeMedienTests
         Assert.Contains("Therme pruefen, Therme reinigen\par", Inhalt(Assert.Single(Items(5))))
     End Sub
 
+    ' E8: Abbrechen at "Ersetzen durch:" replaces nothing; an empty replacement given on purpose removes the hits.
+    <Fact>
+    Public Sub E8_Textanhang_ErsetzenAbbrechen()
+        Dim oAnh = Textanhang("{\rtf1 Ventil tauschen, Ventil pruefen\par}", "Notiz.rtf")
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             Eingabe("Ventil")
+                             oFenster.Enqueue(Sub(d) CType(d.CancelButton, Button).PerformClick())
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Replace").PerformClick()
+                             Assert.Equal("Ventil tauschen, Ventil pruefen", tb.Text)
+                             Eingabe("Ventil ") : Eingabe("")
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Replace").PerformClick()
+                             Assert.Equal("tauschen, pruefen", tb.Text)
+                             f.Close()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Assert.Equal({"2 Ersetzung(en)."}, Meldungen)
+    End Sub
+
+    ' E8: after a replace, a cut line and typing, Rückgängig three times gives back each earlier text and Wiederholen
+    ' the replaced one.
+    <Fact>
+    Public Sub E8_Textanhang_RueckgaengigWiederholen()
+        Dim oAnh = Textanhang("{\rtf1 Heizk\'f6rper entl\'fcften.\par Ventil tauschen.\par}", "Notiz.rtf")
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             Dim Menue = Sub(sName As String) Teil(Of ToolStripMenuItem)(f, sName).PerformClick()
+                             Dim sTexte As New List(Of String) From {tb.Text}
+                             Eingabe("Heizkörper") : Eingabe("Radiator")
+                             Menue("mnuEdit_Replace") : sTexte.Add(tb.Text)
+                             tb.Select(tb.Text.IndexOf("Ventil"), "Ventil tauschen.".Length)
+                             Menue("mnuEdit_Cut") : sTexte.Add(tb.Text)
+                             For Each c As Char In "neu"   ' typed: the characters as the keyboard sends them
+                                 GetType(Control).GetMethod("WndProc", BF).Invoke(tb, {Message.Create(tb.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+                             Next
+                             sTexte.Add(tb.Text)
+                             Assert.Equal({"Heizkörper entlüften." & vbLf & "Ventil tauschen.", "Radiator entlüften." & vbLf & "Ventil tauschen.",
+                                           "Radiator entlüften." & vbLf, "Radiator entlüften." & vbLf & "neu"}, sTexte)
+                             For i = 2 To 0 Step -1
+                                 Menue("mnuEdit_Undo")
+                                 Assert.Equal(sTexte(i), tb.Text)
+                             Next
+                             Menue("mnuEdit_Redo")
+                             Assert.Equal(sTexte(1), tb.Text)
+                             f.Close()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+    End Sub
+
+    ' E8: Datei → Export writes a copy of the edited text; the attachment stays unsaved, so Verwerfen still asks.
+    <Fact>
+    Public Sub E8_Textanhang_ExportUndVerwerfen()
+        Dim oAnh = Textanhang("Anfang")
+        Dim bOffen As Boolean
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             tb.Select(tb.TextLength, 0) : tb.SelectedText = " und Ende"
+                             oFenster.Enqueue(Sub(d)
+                                                  Dim oDialog As Object = d.GetType().GetField("owner", BF).GetValue(d)
+                                                  Teil(Of ComboBox)(oDialog, "fileNameComboBox").Text = sDateien & "Kopie.txt"
+                                                  Teil(Of Button)(oDialog, "openSaveButton").PerformClick()
+                                              End Sub)
+                             Teil(Of ToolStripMenuItem)(f, "mnuFile_Export").PerformClick()
+                             Knopf(f, "but_Verwerfen").PerformClick()
+                             bOffen = f.Visible
+                             f.Close()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Assert.Equal("Anfang und Ende", IO.File.ReadAllText(sDateien & "Kopie.txt"))
+        Assert.True(bOffen, "Verwerfen (nicht bestätigt) lässt den Editor offen")
+        Assert.Equal("Die Änderungen gehen verloren. Wirklich verwerfen?", Assert.Single(Meldungen))
+        Assert.Equal("Anfang", Inhalt(Assert.Single(Items(5))))
+    End Sub
+
     ''' <summary>Right click into the text at iPos, Tabelle einfügen with 3 rows and 2 columns.</summary>
     Private Sub Tabelle3x2(f As Form, tb As TextBoxBase, iPos As Integer)
         tb.Select(iPos, 0)
