@@ -734,6 +734,58 @@ Public Class AuftraegeZeitBMTests
         Assert.Single(oAufServer.PositionenItemsContainer)
     End Sub
 
+    ''' <summary>Lädt den ersten Katalog des Servers (Katalogspflege) und baut seinen Suchindex auf.</summary>
+    Private Shared Sub KatalogMitSuchindex(ByVal oSettings As clsSettings)
+        oSettings.KatUebertragungManuell = True
+        clsFunctions.Path2App_Index = clsFunctions.Path2App_Data & "App_Index" & IO.Path.DirectorySeparatorChar
+        Using oPflege As New frmKatalogspflege(oSettings, New clsConnector(oSettings))
+            oPflege.Show()
+            Rufe(oPflege, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oPflege, "Grid_OnlineKataloge")
+            g.SetData(1, "Auswahl", True)
+            Rufe(oPflege, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oIndex As New frmArtikelsucheAufbau(oSettings, New clsConnector(oSettings), True)
+            oIndex.Show()
+            Feld(Of CheckBox)(oIndex, "cb_AlleKatalog").Checked = True
+            Rufe(oIndex, "but_Aufbau_Click", Nothing, EventArgs.Empty)
+        End Using
+    End Sub
+
+    ' B1: the supplier of a catalogue article (L20001 for GHND) stays with the request through the sync: the
+    ' server keeps it, and the local rows that the sync takes back from the server hold it too.
+    <Fact>
+    Public Sub Bedarfsmeldung_LieferantBleibtBeimAbgleich()
+        Dim oSettings As clsSettings = Angemeldet()
+        KatalogMitSuchindex(oSettings)
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Kupferrohr"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim iID As Integer = clsFunctions.getBedarfsMeldungMAXID()
+        Using oBearb As New frmBMbearbeitung(oSettings, New clsConnector(oSettings), iID, "", True)
+            oBearb.Show()
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusKatalog")))
+            Using oKatalog As ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl = Application.OpenForms.OfType(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl).Single
+                Feld(Of TextBox)(oKatalog, "tb_Suche").Text = "kupfer"
+                Rufe(oKatalog, "but_Suche_Click", Nothing, EventArgs.Empty)
+                Rufe(oKatalog, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+            End Using
+            Assert.Equal("L20001", Assert.Single(clsFunctions.getBedarfsPositionen(iID)).Lieferant)
+            JaAntworten = 1
+            Rufe(oBearb, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim oGesendet As cls_BedarfsMeldung = Assert.Single(clsFunctions.getBedarfsMeldungen("> 0", "= 500"))
+        Assert.Equal("L20001", Assert.Single(clsFunctions.getBedarfsPositionen(oGesendet.ID)).Lieferant)
+        Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+        Dim oAufServer = Assert.Single(oCon.objService.GetBedarfsmeldungenCheck2(oCon.objAuth, New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}, {oGesendet.ID_Hauptsystem}).BedarfsmeldungenItemsContainer)
+        Assert.Equal("L20001", Assert.Single(oAufServer.PositionenItemsContainer).Lieferant)
+    End Sub
+
     ''' <summary>Das Hauptfenster, wie Sub Main es zeigt (Standardinstanz, die auch die Fenster über OpenMdiForm aufrufen).</summary>
     Private Shared Function Hauptfenster(ByVal oSettings As clsSettings) As frmMainForm
         Dim oForms As Object = oAsm.GetType("ALVEDOR.MOB.bribeLix.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
@@ -821,20 +873,7 @@ Public Class AuftraegeZeitBMTests
     <Fact>
     Public Sub Bedarfsmeldung_KatalogBearbeitenLoeschenWiedereroeffnen()
         Dim oSettings As clsSettings = Angemeldet()
-        oSettings.KatUebertragungManuell = True
-        clsFunctions.Path2App_Index = clsFunctions.Path2App_Data & "App_Index" & IO.Path.DirectorySeparatorChar
-        Using oPflege As New frmKatalogspflege(oSettings, New clsConnector(oSettings))
-            oPflege.Show()
-            Rufe(oPflege, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
-            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oPflege, "Grid_OnlineKataloge")
-            g.SetData(1, "Auswahl", True)
-            Rufe(oPflege, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
-        End Using
-        Using oIndex As New frmArtikelsucheAufbau(oSettings, New clsConnector(oSettings), True)
-            oIndex.Show()
-            Feld(Of CheckBox)(oIndex, "cb_AlleKatalog").Checked = True
-            Rufe(oIndex, "but_Aufbau_Click", Nothing, EventArgs.Empty)
-        End Using
+        KatalogMitSuchindex(oSettings)
         ' der Menüeintrag "Neue Bedarfsmeldung" des Hauptfensters
         Using oMain As frmMainForm = Hauptfenster(oSettings)
             oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmBMNeu, "AUFTRBEARB=TRUE", "", -1, -1)

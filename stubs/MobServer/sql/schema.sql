@@ -151,7 +151,12 @@ CREATE TABLE Bedarfsmeldungen (BedarfsmeldungID INTEGER PRIMARY KEY, MobileID IN
   ErstelltVon TEXT, ErstelltAm DATETIME, Status INTEGER, VorgangsArt INTEGER, VorgangsNr TEXT, WAnlagenNr TEXT, Liefertermin TEXT,
   AbtNr INTEGER, Herkunft INTEGER, GemeldetAm DATETIME, GemeldetVon TEXT, Kategorie TEXT, Bestaetigt BOOLEAN DEFAULT 0);
 CREATE TABLE Bedarfspositionen (ID INTEGER PRIMARY KEY, fk_IDBedarfsmeldung INTEGER, Katalog TEXT, ArtNr TEXT, Kurztext1 TEXT,
-  Kurztext2 TEXT, EP DOUBLE, EH TEXT, Bedarf DOUBLE, BestMenge DOUBLE, Lagerentnahme DOUBLE, VorgangsArt INTEGER, VorgangsNr TEXT, LVPos TEXT);
+  Kurztext2 TEXT, EP DOUBLE, EH TEXT, Bedarf DOUBLE, BestMenge DOUBLE, Lagerentnahme DOUBLE, VorgangsArt INTEGER, VorgangsNr TEXT, LVPos TEXT,
+  Langtext TEXT, Rohstoff DOUBLE, PreisEH INTEGER, BestKatalog TEXT, BestArtNr TEXT, Lieferant TEXT, Art TEXT, Direkt BOOLEAN, WAnlagenNr TEXT,
+  Liefertermin TEXT, BestellKEY TEXT, Uebergeben BOOLEAN, KA INTEGER, ZuschlagSatz TEXT, BruttoPreis DOUBLE, ZInfo TEXT, LieferTerminInfo TEXT,
+  Ansprechpartner TEXT, PositionsTyp INTEGER, Rabatt1 DOUBLE, RabattMemo1 TEXT, Rabatt2 DOUBLE, RabattMemo2 TEXT, Rabatt3 DOUBLE, RabattMemo3 TEXT,
+  IDPSPositionen TEXT, OrderIndex INTEGER, Herkunft INTEGER, IDBstLagerBuchungUebergeben INTEGER, PosKeyUebergeben TEXT, VorgangsArtUebergeben INTEGER,
+  fi_BestellStatus INTEGER);
 
 -- catalogues (list and content as the LAN data service / QueryDBSelectForDataSet read it)
 CREATE TABLE Kataloge (LNr INTEGER PRIMARY KEY, Ordnungszahl INTEGER, DatName TEXT, Pfad TEXT, KatZ TEXT, KatB TEXT, KatAdr TEXT,
