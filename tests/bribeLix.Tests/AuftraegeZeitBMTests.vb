@@ -786,6 +786,39 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal("L20001", Assert.Single(oAufServer.PositionenItemsContainer).Lieferant)
     End Sub
 
+    ' B1/E2: the project LV's article positions carry their material per unit of the position: 2 x 01.0010 (heater)
+    ' give 2 heaters and 4 brackets, 4 x 01.0020 give 4 m copper pipe.
+    <Fact>
+    Public Sub Bedarfsmeldung_MaterialJeEinheitDerLVPosition()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim oProjekt As New ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline
+        oProjekt.init(oSettings, New clsConnector(oSettings))
+        Assert.True(oProjekt.loadProjektOnlineExtended("P-2025-001", False, New ALVEDOR.MOB.bnMOBForm.bnMOBForm))
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            Feld(Of ComboBox)(oNeu, "cb_Vorgang").SelectedIndex = 0
+            Feld(Of TextBox)(oNeu, "tb_VorgangsNr").Text = "P-2025-001"
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Heizflächen"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim iID As Integer = clsFunctions.getBedarfsMeldungMAXID()
+        Using oBearb As New frmBMbearbeitung(oSettings, New clsConnector(oSettings), iID, "", True)
+            oBearb.Show()
+            BeiFenster("frmProjektLVPositionsauswahl", Sub(f)
+                                                           Dim oLV As Object = Feld(Of Object)(f, "Ctrl_Leistungsverzeichnis1")
+                                                           Feld(Of ComboBox)(oLV, "cb_Titel").SelectedIndex = 1
+                                                           Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oLV, "Grid_Positionen")
+                                                           For Each t In {("01.0010", "2"), ("01.0020", "4")}
+                                                               g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "PosKey")) = clsFunctions.getPosKey("P-2025-001", t.Item1)), 1)
+                                                               Feld(Of TextBox)(f, "num_Menge").Text = t.Item2
+                                                               Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                                           Next
+                                                       End Sub)
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusLV")))
+        End Using
+        Assert.Equal({"HK-22-600 2", "KONS-HK 4", "CU-15 4"}, clsFunctions.getBedarfsPositionen(iID).Select(Function(p) p.ArtNr & " " & p.Bedarf))
+    End Sub
+
     ''' <summary>Das Hauptfenster, wie Sub Main es zeigt (Standardinstanz, die auch die Fenster über OpenMdiForm aufrufen).</summary>
     Private Shared Function Hauptfenster(ByVal oSettings As clsSettings) As frmMainForm
         Dim oForms As Object = oAsm.GetType("ALVEDOR.MOB.bribeLix.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
@@ -863,7 +896,7 @@ Public Class AuftraegeZeitBMTests
         End Using
         Dim lPos = clsFunctions.getBedarfsPositionen(oBM.ID)
         Assert.Equal({"GHNDHK-22-600", "GHNDHK-22-600", "GHNDKONS-HK"}, lPos.Select(Function(p) p.Katalog & p.ArtNr))
-        Assert.Equal({3.0, 6.0, 72.0}, lPos.Select(Function(p) p.Bedarf))
+        Assert.Equal({3.0, 6.0, 12.0}, lPos.Select(Function(p) p.Bedarf))
         Assert.Equal(clsFunctions.getPosKey("P-2025-001", "01.0010"), lPos(1).LVPos)
     End Sub
 

@@ -116,7 +116,8 @@ INSERT INTO ProjektPositionen (PosKey, PosProj, PosSaNT, PosMenge, PosAufmMenge,
  ('P-2025-001     02', 'P-2025-001', 0, 0, 0, 0, 0, 0, '02', '', '', 'T', '', '', 'Wärmeerzeuger', '', '', 0, ''),
  ('P-2025-001     02.0010', 'P-2025-001', 1, 1, 0, 6900, 6900, 2, '02', '0010', '', 'P', 'GHNDWP-8KW', 'Stk', 'Luft-Wasser-Wärmepumpe 8 kW', '', 'inkl. Inbetriebnahme', 16, 'Stunden');
 INSERT INTO ProjektPosMat (PosKey, ArtNr, PosArt, Menge, MengeNetto, NettoMat, KoArt, ProjNr, Einheit) VALUES
- ('P-2025-001     01.0010', 'GHNDHK-22-600', 'A', 6, 6, 178, 2, 'P-2025-001', 'Stk'), ('P-2025-001     01.0010', 'GHNDKONS-HK', 'Z', 12, 12, 6.5, 2, 'P-2025-001', 'Stk');
+ ('P-2025-001     01.0010', 'GHNDHK-22-600', 'A', 1, 1, 178, 2, 'P-2025-001', 'Stk'), ('P-2025-001     01.0010', 'GHNDKONS-HK', 'Z', 2, 2, 6.5, 2, 'P-2025-001', 'Stk'),
+ ('P-2025-001     01.0020', 'GHNDCU-15', 'A', 1, 1, 6.2, 2, 'P-2025-001', 'm'), ('P-2025-001     02.0010', 'GHNDWP-8KW', 'A', 1, 1, 5200, 2, 'P-2025-001', 'Stk');
 INSERT INTO ProjektNachtraege VALUES ('PN-1', 'P-2025-001', 1, 0, 'Zusätzlicher Heizkörper Bad');
 INSERT INTO Aufmasse (AufmassKey, ProjektNr, Nummer, Blatt, ZwBlatt, Menge, Ergebnis, ErstDatum, Summe, PosKey, Zeile, PosAnzeige, Titel, Position, Erlaeuterung, RechenAnsatz, Formel, Text, BearbeiterErst) VALUES
  ('A1-1', 'P-2025-001', 1, 1, 0, 1, 12.5, '2026-01-08 00:00:00', 12.5, 'P-2025-001     01.0020', '1', '01.0020', '01', '0020', 'Keller', '12.5', 'a', 'Vorlauf Keller', 'MM'),
