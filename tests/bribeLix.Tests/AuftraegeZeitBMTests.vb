@@ -505,6 +505,29 @@ Public Class AuftraegeZeitBMTests
         End Using
     End Sub
 
+    ' Z1/Z2/P5: a project or Regie number the server does not know, typed into a time record, gives only the
+    ' program's own message that it could not be validated, and the number is cleared.
+    <Fact>
+    Public Sub Zeitmeldung_UnbekannteVorgangsnummer_nurEigeneMeldung()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oZm As New frmZeitmeldung(oSettings, New clsConnector(oSettings), eAufrufart.Personenbezogen)
+            oZm.Show()
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
+            Rufe(oZm, "Cont_Neu_AZt_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_AZt_Manuell")))
+            oGrid.FinishEditing(False)
+            For Each t In {("Projekt", "P-9999"), ("Regie", "R-9999")}
+                For Each sSpalte As String In {"VorgangsArt", "VorgangsNr"}
+                    oGrid.StartEditing(oGrid.Rows.Fixed, oGrid.Cols.IndexOf(sSpalte))
+                    oGrid.Editor.Text = If(sSpalte = "VorgangsArt", t.Item1, t.Item2)
+                    oGrid.FinishEditing(False)
+                Next
+                Assert.Equal("", CStr(oGrid.GetData(oGrid.Rows.Fixed, "VorgangsNr")))
+            Next
+        End Using
+        Assert.Equal(2, Meldungen.Count)
+        Assert.All(Meldungen, Sub(m) Assert.StartsWith("Die eingegebene Vorgangs-Nummer konnte nicht validiert werden.", m))
+    End Sub
+
     ' Z1: on a row of Art "Projekt" the "…" beside the Vorgang cell's editor opens the recent projects; the one
     ' picked there lands in the row and in the local record.
     <Fact>

@@ -237,8 +237,9 @@ Namespace Global.MobServer
         Public Function GetRegieauftrag(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal sProjNr As String) As MobRegieAuftrag
             If Not Angemeldet(AuthCred, oStateInfo) Then Return Nothing
             Dim r = Speicher.LadeEins(Of MobRegieAuftrag)("SELECT * FROM Regieauftraege WHERE ProjNr=@p0", sProjNr)
+            ' ein unbekannter Regieauftrag kommt als leerer Regieauftrag (ProjNr "") zurück, wie der Client ihn liest
             If r Is Nothing Then Fehler(oStateInfo, "Der Regieauftrag " & sProjNr & " ist nicht bekannt.")
-            Return r
+            Return If(r, New MobRegieAuftrag With {.ProjNr = ""})
         End Function
 
         <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/GetProjekte", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
@@ -276,8 +277,9 @@ Namespace Global.MobServer
         Public Function GetProjekt(ByVal AuthCred As MobCredentials, ByRef oStateInfo As MobStateInfo, ByVal sProjNr As String) As MobProjekt
             If Not Angemeldet(AuthCred, oStateInfo) Then Return Nothing
             Dim p = Speicher.LadeEins(Of MobProjekt)("SELECT * FROM Projekte WHERE ProjNr=@p0", sProjNr)
+            ' ein unbekanntes Projekt kommt als leeres Projekt (ProjNr "") zurück, wie der Client es liest
             If p Is Nothing Then Fehler(oStateInfo, "Das Projekt " & sProjNr & " ist nicht bekannt.")
-            Return p
+            Return If(p, New MobProjekt With {.ProjNr = ""})
         End Function
 
         <WebMethod(), SoapDocumentMethod("http://www.velvoro.de/MobService2/GetProjektExtended3", RequestNamespace:="http://www.velvoro.de/MobService2", ResponseNamespace:="http://www.velvoro.de/MobService2", Use:=SoapBindingUse.Literal, ParameterStyle:=SoapParameterStyle.Wrapped)>
