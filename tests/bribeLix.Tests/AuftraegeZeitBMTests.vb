@@ -511,6 +511,29 @@ Public Class AuftraegeZeitBMTests
         End Using
     End Sub
 
+    ' Z1/Z2/P5: a project or Regie number the server does not know, typed into a time record, gives only the
+    ' program's own message that it could not be validated, and the number is cleared.
+    <Fact>
+    Public Sub Zeitmeldung_UnbekannteVorgangsnummer_nurEigeneMeldung()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oZm As New frmZeitmeldung(oSettings, New clsConnector(oSettings), eAufrufart.Personenbezogen)
+            oZm.Show()
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
+            Rufe(oZm, "Cont_Neu_AZt_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_AZt_Manuell")))
+            oGrid.FinishEditing(False)
+            For Each t In {("Projekt", "P-9999"), ("Regie", "R-9999")}
+                For Each sSpalte As String In {"VorgangsArt", "VorgangsNr"}
+                    oGrid.StartEditing(oGrid.Rows.Fixed, oGrid.Cols.IndexOf(sSpalte))
+                    oGrid.Editor.Text = If(sSpalte = "VorgangsArt", t.Item1, t.Item2)
+                    oGrid.FinishEditing(False)
+                Next
+                Assert.Equal("", CStr(oGrid.GetData(oGrid.Rows.Fixed, "VorgangsNr")))
+            Next
+        End Using
+        Assert.Equal(2, Meldungen.Count)
+        Assert.All(Meldungen, Sub(m) Assert.StartsWith("Die eingegebene Vorgangs-Nummer konnte nicht validiert werden.", m))
+    End Sub
+
     ' Z1: on a row of Art "Projekt" the "…" beside the Vorgang cell's editor opens the recent projects; the one
     ' picked there lands in the row and in the local record.
     <Fact>
@@ -748,6 +771,91 @@ Public Class AuftraegeZeitBMTests
         Assert.Single(oAufServer.PositionenItemsContainer)
     End Sub
 
+    ''' <summary>Lädt den ersten Katalog des Servers (Katalogspflege) und baut seinen Suchindex auf.</summary>
+    Private Shared Sub KatalogMitSuchindex(ByVal oSettings As clsSettings)
+        oSettings.KatUebertragungManuell = True
+        clsFunctions.Path2App_Index = clsFunctions.Path2App_Data & "App_Index" & IO.Path.DirectorySeparatorChar
+        Using oPflege As New frmKatalogspflege(oSettings, New clsConnector(oSettings))
+            oPflege.Show()
+            Rufe(oPflege, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
+            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oPflege, "Grid_OnlineKataloge")
+            g.SetData(1, "Auswahl", True)
+            Rufe(oPflege, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oIndex As New frmArtikelsucheAufbau(oSettings, New clsConnector(oSettings), True)
+            oIndex.Show()
+            Feld(Of CheckBox)(oIndex, "cb_AlleKatalog").Checked = True
+            Rufe(oIndex, "but_Aufbau_Click", Nothing, EventArgs.Empty)
+        End Using
+    End Sub
+
+    ' B1: the supplier of a catalogue article (L20001 for GHND) stays with the request through the sync: the
+    ' server keeps it, and the local rows that the sync takes back from the server hold it too.
+    <Fact>
+    Public Sub Bedarfsmeldung_LieferantBleibtBeimAbgleich()
+        Dim oSettings As clsSettings = Angemeldet()
+        KatalogMitSuchindex(oSettings)
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Kupferrohr"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim iID As Integer = clsFunctions.getBedarfsMeldungMAXID()
+        Using oBearb As New frmBMbearbeitung(oSettings, New clsConnector(oSettings), iID, "", True)
+            oBearb.Show()
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusKatalog")))
+            Using oKatalog As ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl = Application.OpenForms.OfType(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmArtAuswahl).Single
+                Feld(Of TextBox)(oKatalog, "tb_Suche").Text = "kupfer"
+                Rufe(oKatalog, "but_Suche_Click", Nothing, EventArgs.Empty)
+                Rufe(oKatalog, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+            End Using
+            Assert.Equal("L20001", Assert.Single(clsFunctions.getBedarfsPositionen(iID)).Lieferant)
+            JaAntworten = 1
+            Rufe(oBearb, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim oGesendet As cls_BedarfsMeldung = Assert.Single(clsFunctions.getBedarfsMeldungen("> 0", "= 500"))
+        Assert.Equal("L20001", Assert.Single(clsFunctions.getBedarfsPositionen(oGesendet.ID)).Lieferant)
+        Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+        Dim oAufServer = Assert.Single(oCon.objService.GetBedarfsmeldungenCheck2(oCon.objAuth, New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}, {oGesendet.ID_Hauptsystem}).BedarfsmeldungenItemsContainer)
+        Assert.Equal("L20001", Assert.Single(oAufServer.PositionenItemsContainer).Lieferant)
+    End Sub
+
+    ' B1/E2: the project LV's article positions carry their material per unit of the position: 2 x 01.0010 (heater)
+    ' give 2 heaters and 4 brackets, 4 x 01.0020 give 4 m copper pipe.
+    <Fact>
+    Public Sub Bedarfsmeldung_MaterialJeEinheitDerLVPosition()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim oProjekt As New ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline
+        oProjekt.init(oSettings, New clsConnector(oSettings))
+        Assert.True(oProjekt.loadProjektOnlineExtended("P-2025-001", False, New ALVEDOR.MOB.bnMOBForm.bnMOBForm))
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            Feld(Of ComboBox)(oNeu, "cb_Vorgang").SelectedIndex = 0
+            Feld(Of TextBox)(oNeu, "tb_VorgangsNr").Text = "P-2025-001"
+            Feld(Of TextBox)(oNeu, "tb_Betreff").Text = "Heizflächen"
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim iID As Integer = clsFunctions.getBedarfsMeldungMAXID()
+        Using oBearb As New frmBMbearbeitung(oSettings, New clsConnector(oSettings), iID, "", True)
+            oBearb.Show()
+            BeiFenster("frmProjektLVPositionsauswahl", Sub(f)
+                                                           Dim oLV As Object = Feld(Of Object)(f, "Ctrl_Leistungsverzeichnis1")
+                                                           Feld(Of ComboBox)(oLV, "cb_Titel").SelectedIndex = 1
+                                                           Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oLV, "Grid_Positionen")
+                                                           For Each t In {("01.0010", "2"), ("01.0020", "4")}
+                                                               g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "PosKey")) = clsFunctions.getPosKey("P-2025-001", t.Item1)), 1)
+                                                               Feld(Of TextBox)(f, "num_Menge").Text = t.Item2
+                                                               Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                                           Next
+                                                       End Sub)
+            Rufe(oBearb, "Cont_Neu_Mat_CommandClick", Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand("Neu_Mat_AusLV")))
+        End Using
+        Assert.Equal({"HK-22-600 2", "KONS-HK 4", "CU-15 4"}, clsFunctions.getBedarfsPositionen(iID).Select(Function(p) p.ArtNr & " " & p.Bedarf))
+    End Sub
+
     ''' <summary>Das Hauptfenster, wie Sub Main es zeigt (Standardinstanz, die auch die Fenster über OpenMdiForm aufrufen).</summary>
     Private Shared Function Hauptfenster(ByVal oSettings As clsSettings) As frmMainForm
         Dim oForms As Object = oAsm.GetType("ALVEDOR.MOB.bribeLix.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
@@ -825,7 +933,7 @@ Public Class AuftraegeZeitBMTests
         End Using
         Dim lPos = clsFunctions.getBedarfsPositionen(oBM.ID)
         Assert.Equal({"GHNDHK-22-600", "GHNDHK-22-600", "GHNDKONS-HK"}, lPos.Select(Function(p) p.Katalog & p.ArtNr))
-        Assert.Equal({3.0, 6.0, 72.0}, lPos.Select(Function(p) p.Bedarf))
+        Assert.Equal({3.0, 6.0, 12.0}, lPos.Select(Function(p) p.Bedarf))
         Assert.Equal(clsFunctions.getPosKey("P-2025-001", "01.0010"), lPos(1).LVPos)
     End Sub
 
@@ -835,20 +943,7 @@ Public Class AuftraegeZeitBMTests
     <Fact>
     Public Sub Bedarfsmeldung_KatalogBearbeitenLoeschenWiedereroeffnen()
         Dim oSettings As clsSettings = Angemeldet()
-        oSettings.KatUebertragungManuell = True
-        clsFunctions.Path2App_Index = clsFunctions.Path2App_Data & "App_Index" & IO.Path.DirectorySeparatorChar
-        Using oPflege As New frmKatalogspflege(oSettings, New clsConnector(oSettings))
-            oPflege.Show()
-            Rufe(oPflege, "but_KatAktualisieren_Click", Nothing, EventArgs.Empty)
-            Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oPflege, "Grid_OnlineKataloge")
-            g.SetData(1, "Auswahl", True)
-            Rufe(oPflege, "but_UebertrageKataloge_Click", Nothing, EventArgs.Empty)
-        End Using
-        Using oIndex As New frmArtikelsucheAufbau(oSettings, New clsConnector(oSettings), True)
-            oIndex.Show()
-            Feld(Of CheckBox)(oIndex, "cb_AlleKatalog").Checked = True
-            Rufe(oIndex, "but_Aufbau_Click", Nothing, EventArgs.Empty)
-        End Using
+        KatalogMitSuchindex(oSettings)
         ' der Menüeintrag "Neue Bedarfsmeldung" des Hauptfensters
         Using oMain As frmMainForm = Hauptfenster(oSettings)
             oMain.OpenMdiForm(clsFunctions.bribeLixForms.frmBMNeu, "AUFTRBEARB=TRUE", "", -1, -1)
