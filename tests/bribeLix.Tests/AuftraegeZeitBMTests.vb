@@ -823,6 +823,45 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal("L20001", Assert.Single(oAufServer.PositionenItemsContainer).Lieferant)
     End Sub
 
+    ' B1: a direct-delivery request made from order MA-1002 keeps its delivery address (K10002) and clerk (BU)
+    ' through the sync: the server keeps them, and the local copy that the sync takes back from the server too.
+    <Fact>
+    Public Sub Bedarfsmeldung_LieferadresseUndSachbearbeiterBleibenBeimAbgleich()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            AuftraegeHolen(oSettings, oUeb)
+        End Using
+        Dim oProjekt As New ALVEDOR.MOB.bnMOBProjektOnline.clsProjektOnline
+        oProjekt.init(oSettings, New clsConnector(oSettings))
+        Assert.True(oProjekt.loadProjektOnline("P-2025-001", True, New ALVEDOR.MOB.bnMOBForm.bnMOBForm))
+        Using oNeu As New frmBMNeu(oSettings, New clsConnector(oSettings), "")
+            oNeu.Show()
+            BeiFenster("frmAuftragsauswahl", Sub(f)
+                                                 Dim g = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_LokalAufträge")
+                                                 g.Select(Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g.GetData(r, "AuftrNr")) = "MA-1002"), 1)
+                                                 Rufe(f, "but_Übernahme_Click", Nothing, EventArgs.Empty)
+                                             End Sub)
+            Rufe(oNeu, "but_AusMontauftrag_Click", Nothing, EventArgs.Empty)
+            Feld(Of CheckBox)(oNeu, "cb_Direktlieferung").Checked = True
+            Rufe(oNeu, "but_Anlegen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim iID As Integer = clsFunctions.getBedarfsMeldungMAXID()
+        Assert.Equal(("K10002", "BU"), (clsFunctions.getBedarfsMeldung(iID).LieferAdresse, clsFunctions.getBedarfsMeldung(iID).Sachbearbeiter))
+        Using oBearb As New frmBMbearbeitung(oSettings, New clsConnector(oSettings), iID, "", True)
+            oBearb.Show()
+            JaAntworten = 1
+            Rufe(oBearb, "but_Abschluss_Abschliessen_Click", Nothing, EventArgs.Empty)
+        End Using
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+        End Using
+        Dim oGesendet As cls_BedarfsMeldung = Assert.Single(clsFunctions.getBedarfsMeldungen("> 0", "= 500"))
+        Assert.Equal(("K10002", "BU"), (oGesendet.LieferAdresse, oGesendet.Sachbearbeiter))
+        Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+        Dim oAufServer = Assert.Single(oCon.objService.GetBedarfsmeldungenCheck2(oCon.objAuth, New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}, {oGesendet.ID_Hauptsystem}).BedarfsmeldungenItemsContainer)
+        Assert.Equal(("K10002", "BU"), (oAufServer.myBM.LieferAdresse, oAufServer.myBM.Sachbearbeiter))
+    End Sub
+
     ' B1/E2: the project LV's article positions carry their material per unit of the position: 2 x 01.0010 (heater)
     ' give 2 heaters and 4 brackets, 4 x 01.0020 give 4 m copper pipe.
     <Fact>

@@ -149,7 +149,9 @@ CREATE TABLE Buchungsautomat (ID INTEGER PRIMARY KEY, BAXML TEXT, BAErstelltAm D
 -- material requests
 CREATE TABLE Bedarfsmeldungen (BedarfsmeldungID INTEGER PRIMARY KEY, MobileID INTEGER, Nummer TEXT, Bemerkung TEXT, Hinweis TEXT,
   ErstelltVon TEXT, ErstelltAm DATETIME, Status INTEGER, VorgangsArt INTEGER, VorgangsNr TEXT, WAnlagenNr TEXT, Liefertermin TEXT,
-  AbtNr INTEGER, Herkunft INTEGER, GemeldetAm DATETIME, GemeldetVon TEXT, Kategorie TEXT, Bestaetigt BOOLEAN DEFAULT 0);
+  AbtNr INTEGER, Herkunft INTEGER, GemeldetAm DATETIME, GemeldetVon TEXT, Kategorie TEXT, Bestaetigt BOOLEAN DEFAULT 0,
+  GeändertVon TEXT, GeändertAm DATETIME, Sachbearbeiter TEXT, LieferTerminInfo TEXT, LieferAdresse TEXT, KommissionsAdresse TEXT,
+  Ansprechpartner TEXT, GeprueftAm DATETIME, GeprueftVon TEXT, AbschlussArt INTEGER);
 CREATE TABLE Bedarfspositionen (ID INTEGER PRIMARY KEY, fk_IDBedarfsmeldung INTEGER, Katalog TEXT, ArtNr TEXT, Kurztext1 TEXT,
   Kurztext2 TEXT, EP DOUBLE, EH TEXT, Bedarf DOUBLE, BestMenge DOUBLE, Lagerentnahme DOUBLE, VorgangsArt INTEGER, VorgangsNr TEXT, LVPos TEXT,
   Langtext TEXT, Rohstoff DOUBLE, PreisEH INTEGER, BestKatalog TEXT, BestArtNr TEXT, Lieferant TEXT, Art TEXT, Direkt BOOLEAN, WAnlagenNr TEXT,
