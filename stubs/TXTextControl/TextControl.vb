@@ -3,11 +3,13 @@
 ' RTF, plain text, HTML (as plain text) and PDF (text lines). Word (.docx/.doc) and the internal
 ' format are saved as RTF content; a .docx file is read as its paragraphs' text. Tables: Mono's RichTextBox
 ' keeps none, so a table row is a paragraph with its cells between tabs; the control keeps which paragraphs
-' are rows and reads and writes them as RTF table rows (Rtf, SelectedRtf).
+' are rows and reads and writes them as RTF table rows (Rtf, SelectedRtf). Mono's RichTextBox reads a paragraph's
+' alignment (\qc, \qr) but writes none: Rtf writes each paragraph's alignment from Mono's document lines.
 Imports System.ComponentModel
 Imports System.Drawing.Printing
 Imports System.IO
 Imports System.IO.Compression
+Imports System.Reflection
 Imports System.Text
 Imports System.Text.RegularExpressions
 
@@ -167,10 +169,10 @@ Public Class TextControl
     Private _zeilen As New HashSet(Of Integer)
     Private _absaetze As String() = {""}
 
-    ''' <summary>The text as RTF, table rows as RTF table rows.</summary>
+    ''' <summary>The text as RTF, table rows as RTF table rows, each paragraph with its alignment.</summary>
     Public Shadows Property Rtf As String
         Get
-            Dim sRtf As String = TabellenSchreiben(MyBase.Rtf, 0)
+            Dim sRtf As String = TabellenSchreiben(MyBase.Rtf, 0, Ausrichtungen())
             ' Mono writes no paragraph end behind an empty last line that a deletion left (the setter cuts one off)
             Dim iFehlend As Integer = MyBase.Text.Count(Function(c) c = vbLf) + 1 - Regex.Matches(sRtf, "\\(par|row)(?![a-z])").Count
             Return If(iFehlend > 0, sRtf.Insert(sRtf.LastIndexOf("}"), String.Concat(Enumerable.Repeat("\par ", iFehlend))), sRtf)
@@ -275,8 +277,10 @@ Public Class TextControl
         Return sb.ToString()
     End Function
 
-    ''' <summary>Mono's RTF with the row paragraphs written as table rows; iAbsatz is the paragraph of its first one.</summary>
-    Private Function TabellenSchreiben(ByVal rtf As String, ByVal iAbsatz As Integer) As String
+    ''' <summary>Mono's RTF with the row paragraphs written as table rows; iAbsatz is the paragraph of its first one.
+    ''' Each paragraph begins with its entry in ausrichtungen (where given).</summary>
+    Private Function TabellenSchreiben(ByVal rtf As String, ByVal iAbsatz As Integer, Optional ByVal ausrichtungen As String() = Nothing) As String
+        Dim Ausrichtung = Function(i As Integer) If(ausrichtungen IsNot Nothing AndAlso i < ausrichtungen.Length, ausrichtungen(i), "")
         Dim sb As New StringBuilder
         Dim iTiefe As Integer = 0, bText As Boolean = False, bZeile As Boolean = False, bKopf As Boolean = False
         For Each m As Match In RtfToken.Matches(rtf)
@@ -293,17 +297,39 @@ Public Class TextControl
                     If bZeile Then t = "\cell\row\pard "
                     iAbsatz += 1
                     bZeile = _zeilen.Contains(iAbsatz) : bKopf = bZeile
+                    t &= Ausrichtung(iAbsatz)
                 ElseIf bZeile Then
                     t = If(w = "tab", "\cell ", t.Replace(vbTab, "\cell "))
                 End If
             ElseIf iTiefe = 1 AndAlso w = "pard" Then
                 bText = True
                 bZeile = _zeilen.Contains(iAbsatz)
+                t &= Ausrichtung(iAbsatz)
                 If bZeile Then t &= Zeilenkopf(iAbsatz)
             End If
             sb.Append(t)
         Next
         Return sb.ToString()
+    End Function
+
+    ''' <summary>The paragraphs' alignments as RTF (\ql only behind a paragraph that is not left-aligned), read from the
+    ''' lines of Mono's document (a wrapped line belongs to its paragraph); none where the RichTextBox has no such lines.</summary>
+    Private Function Ausrichtungen() As String()
+        Const bf As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim doc As Object = GetType(TextBoxBase).GetField("document", bf)?.GetValue(Me)
+        If doc Is Nothing Then Return Nothing
+        Dim liste As New List(Of String), iVorher As Integer = 0, bNeu As Boolean = True
+        For i As Integer = 1 To CInt(doc.GetType().GetProperty("Lines", bf).GetValue(doc))
+            Dim zeile As Object = doc.GetType().GetMethod("GetLine", bf).Invoke(doc, {i})
+            If bNeu Then
+                Dim iAusrichtung As Integer = CInt(zeile.GetType().GetField("alignment", bf).GetValue(zeile))
+                liste.Add(If(iAusrichtung = 0 AndAlso iVorher = 0, "", {"\ql ", "\qr ", "\qc "}(iAusrichtung)))
+                iVorher = iAusrichtung
+            End If
+            ' LineEnding.Wrap (1): the paragraph goes on in the next line
+            bNeu = CInt(zeile.GetType().GetField("ending", bf).GetValue(zeile)) <> 1
+        Next
+        Return liste.ToArray()
     End Function
 
     ''' <summary>Row definition (cells of equal width, framed) and table paragraph of a row paragraph.</summary>

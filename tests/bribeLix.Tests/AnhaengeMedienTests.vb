@@ -400,6 +400,40 @@ Public Class AnhaengeMedienTests
         Assert.Equal("Anfang", Inhalt(Assert.Single(Items(5))))
     End Sub
 
+    ' E8: line 1 of an RTF attachment centred through the context menu's "Absatz…": Übernehmen stores it with \qc, and
+    ' opened again line 1 is centred, line 2 still left.
+    <Fact>
+    Public Sub E8_Textanhang_AbsatzZentriert()
+        Dim oAnh = Textanhang("{\rtf1 Wartungsbericht\par Kessel gereinigt.\par}", "Notiz.rtf")
+        Dim Ausrichtung = Function(tb As TextBoxBase, iZeile As Integer)
+                              tb.Select(tb.GetFirstCharIndexFromLine(iZeile), 0)
+                              Return CType(tb, RichTextBox).SelectionAlignment
+                          End Function
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             tb.Select(3, 0)
+                             tb.ContextMenuStrip.Show(tb, Point.Empty)
+                             tb.ContextMenuStrip.Close()
+                             oFenster.Enqueue(Sub(d)
+                                                  d.Controls.OfType(Of ComboBox).Single().SelectedItem = "Zentriert"
+                                                  CType(d.AcceptButton, Button).PerformClick()
+                                              End Sub)
+                             Teil(Of ToolStripMenuItem)(f, "ContextMenu_Text_Paragraph").PerformClick()
+                             Knopf(f, "but_Uebernehmen").PerformClick()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Assert.Matches("\\qc (\\f\d+|\\fs\d+|\s)*Wartungsbericht", Inhalt(Assert.Single(Items(5))))
+        Dim aZeilen As HorizontalAlignment() = Nothing
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             aZeilen = {Ausrichtung(tb, 0), Ausrichtung(tb, 1)}
+                             f.Close()
+                         End Sub)
+        Teil(Of ListView)(oAnh, "ListView_Dateien").Items(0).Selected = True
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Assert.Equal({HorizontalAlignment.Center, HorizontalAlignment.Left}, aZeilen)
+    End Sub
+
     ''' <summary>Right click into the text at iPos, Tabelle einfügen with 3 rows and 2 columns.</summary>
     Private Sub Tabelle3x2(f As Form, tb As TextBoxBase, iPos As Integer)
         tb.Select(iPos, 0)
