@@ -365,6 +365,52 @@ Public Class TextControl
 
 #End Region
 
+#Region "Formatieren"
+
+    ' Mono's RichTextBox sets no Modified and raises no TextChanged for a formatting change.
+    Public Shadows Property SelectionFont As Font
+        Get
+            Return MyBase.SelectionFont
+        End Get
+        Set(value As Font)
+            MyBase.SelectionFont = value
+            Formatiert(False)
+        End Set
+    End Property
+
+    Public Shadows Property SelectionColor As Color
+        Get
+            Return MyBase.SelectionColor
+        End Get
+        Set(value As Color)
+            MyBase.SelectionColor = value
+            Formatiert(False)
+        End Set
+    End Property
+
+    Public Shadows Property SelectionAlignment As HorizontalAlignment
+        Get
+            Return MyBase.SelectionAlignment
+        End Get
+        Set(value As HorizontalAlignment)
+            Dim bAnders As Boolean = value <> MyBase.SelectionAlignment
+            MyBase.SelectionAlignment = value
+            Formatiert(bAnders)
+        End Set
+    End Property
+
+    ''' <summary>A formatting change is a change of its own: an undo step; it marks the text modified and raises Changed.</summary>
+    Private Sub Formatiert(ByVal bAnders As Boolean)
+        Dim sVorher As String = _stand
+        _bTippen = False
+        SchrittMerken()
+        If Not bAnders AndAlso _stand = sVorher Then Return
+        Modified = True
+        RaiseEvent Changed(Me, EventArgs.Empty)
+    End Sub
+
+#End Region
+
 #Region "Drucken, Suchen"
 
     ''' <summary>Prints the text after the print dialog.</summary>

@@ -375,6 +375,67 @@ Public Class AnhaengeMedienTests
         Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
     End Sub
 
+    Private Const FormatText As String = "{\rtf1 Kessel pruefen\par Ventil tauschen\par Filter reinigen\par}"
+
+    ''' <summary>Selects sWort and makes it bold through the text context menu's Zeichen… (the font dialog's style Bold).</summary>
+    Private Sub Fett(f As Form, tb As TextBoxBase, sWort As String)
+        tb.Select(tb.Text.IndexOf(sWort), sWort.Length)
+        tb.ContextMenuStrip.Show(tb, Point.Empty)
+        tb.ContextMenuStrip.Close()
+        oFenster.Enqueue(Sub(d)
+                             Dim oDialog As Object = d.GetType().GetField("owner", BF).GetValue(d)
+                             Teil(Of ListBox)(oDialog, "fontstyleListBox").SelectedItem = "Bold"
+                             Teil(Of Button)(oDialog, "okButton").PerformClick()
+                         End Sub)
+        Teil(Of ToolStripMenuItem)(f, "ContextMenu_Text_Character").PerformClick()
+        Assert.True(CType(tb, RichTextBox).SelectionFont.Bold)
+    End Sub
+
+    ' E8: line 2 of an RTF attachment made bold through Zeichen… alone is a change: the title gets " *", Verwerfen asks.
+    <Fact>
+    Public Sub E8_Textanhang_FormatIstAenderung()
+        Dim oAnh = Textanhang(FormatText, "Notiz.rtf")
+        Dim sTitel As String = "", bOffen As Boolean
+        oFenster.Enqueue(Sub(f)
+                             Fett(f, Editor(f), "Ventil tauschen")
+                             sTitel = f.Text
+                             Knopf(f, "but_Verwerfen").PerformClick()
+                             bOffen = f.Visible
+                             f.Close()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+        Assert.EndsWith(" *", sTitel)
+        Assert.True(bOffen, "Verwerfen (nicht bestätigt) lässt den Editor offen")
+        Assert.Equal("Die Änderungen gehen verloren. Wirklich verwerfen?", Assert.Single(Meldungen))
+    End Sub
+
+    ' E8: bold on line 2, then " OK" typed at the end of line 3: Rückgängig once takes back the typing and keeps the
+    ' bold, a second time the bold too.
+    <Fact>
+    Public Sub E8_Textanhang_FormatRueckgaengig()
+        Dim oAnh = Textanhang(FormatText, "Notiz.rtf")
+        oFenster.Enqueue(Sub(f)
+                             Dim tb = Editor(f)
+                             Dim sText As String = tb.Text
+                             Dim Stand = Function() As (String, Boolean)
+                                             tb.Select(sText.IndexOf("Ventil"), 6)
+                                             Return (tb.Text, CType(tb, RichTextBox).SelectionFont.Bold)
+                                         End Function
+                             Fett(f, tb, "Ventil tauschen")
+                             tb.Select(sText.Length, 0)
+                             For Each c As Char In " OK"   ' typed: the characters as the keyboard sends them
+                                 GetType(Control).GetMethod("WndProc", BF).Invoke(tb, {Message.Create(tb.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+                             Next
+                             Assert.Equal((sText & " OK", True), Stand())
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Undo").PerformClick()
+                             Assert.Equal((sText, True), Stand())
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Undo").PerformClick()
+                             Assert.Equal((sText, False), Stand())
+                             f.Close()
+                         End Sub)
+        Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
+    End Sub
+
     ' E8: Datei → Export writes a copy of the edited text; the attachment stays unsaved, so Verwerfen still asks.
     <Fact>
     Public Sub E8_Textanhang_ExportUndVerwerfen()
