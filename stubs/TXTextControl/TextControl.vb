@@ -400,7 +400,7 @@ Public Class TextControl
         End Get
         Set(value As Font)
             MyBase.SelectionFont = value
-            Formatiert(False)
+            Formatiert()
         End Set
     End Property
 
@@ -410,7 +410,7 @@ Public Class TextControl
         End Get
         Set(value As Color)
             MyBase.SelectionColor = value
-            Formatiert(False)
+            Formatiert()
         End Set
     End Property
 
@@ -419,18 +419,17 @@ Public Class TextControl
             Return MyBase.SelectionAlignment
         End Get
         Set(value As HorizontalAlignment)
-            Dim bAnders As Boolean = value <> MyBase.SelectionAlignment
             MyBase.SelectionAlignment = value
-            Formatiert(bAnders)
+            Formatiert()
         End Set
     End Property
 
     ''' <summary>A formatting change is a change of its own: an undo step; it marks the text modified and raises Changed.</summary>
-    Private Sub Formatiert(ByVal bAnders As Boolean)
+    Private Sub Formatiert()
         Dim sVorher As String = _stand
         _bTippen = False
         SchrittMerken()
-        If Not bAnders AndAlso _stand = sVorher Then Return
+        If _stand = sVorher Then Return
         Modified = True
         RaiseEvent Changed(Me, EventArgs.Empty)
     End Sub

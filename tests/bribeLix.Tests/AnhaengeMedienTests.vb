@@ -461,8 +461,8 @@ Public Class AnhaengeMedienTests
         Assert.Equal("Anfang", Inhalt(Assert.Single(Items(5))))
     End Sub
 
-    ' E8: line 1 of an RTF attachment centred through the context menu's "Absatz…": Übernehmen stores it with \qc, and
-    ' opened again line 1 is centred, line 2 still left.
+    ' E8: line 1 of an RTF attachment centred through the context menu's "Absatz…" is a change and an undo step;
+    ' Übernehmen stores it with \qc, and opened again line 1 is centred, line 2 still left.
     <Fact>
     Public Sub E8_Textanhang_AbsatzZentriert()
         Dim oAnh = Textanhang("{\rtf1 Wartungsbericht\par Kessel gereinigt.\par}", "Notiz.rtf")
@@ -480,6 +480,12 @@ Public Class AnhaengeMedienTests
                                                   CType(d.AcceptButton, Button).PerformClick()
                                               End Sub)
                              Teil(Of ToolStripMenuItem)(f, "ContextMenu_Text_Paragraph").PerformClick()
+                             Assert.EndsWith(" *", f.Text)
+                             Assert.Equal(HorizontalAlignment.Center, Ausrichtung(tb, 0))
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Undo").PerformClick()
+                             Assert.Equal(HorizontalAlignment.Left, Ausrichtung(tb, 0))
+                             Teil(Of ToolStripMenuItem)(f, "mnuEdit_Redo").PerformClick()
+                             Assert.Equal(HorizontalAlignment.Center, Ausrichtung(tb, 0))
                              Knopf(f, "but_Uebernehmen").PerformClick()
                          End Sub)
         Befehl(Teil(Of UIContextMenu)(oAnh, "cont_Datei"), "Datei_Öffnen")
