@@ -67,9 +67,10 @@ INSERT INTO Adressen (AdrNrGes, AdrNrA, AdrNrN, AdressArt, Anrede, Name, Vorname
  ('K10002', 'K', 10002, 0, 'Frau', 'Schmidt', 'Anna', '', 'Gartenweg 7', 'Musterstadt', '12347', 'D', '', 50.12, 8.70, '2021-03-02 00:00:00'),
  ('K10003', 'K', 10003, 0, 'Firma', 'Wohnbau AG', '', 'Hausverwaltung', 'Am Markt 3', 'Beispielheim', '23456', 'D', '', 51.05, 7.50, '2019-11-20 00:00:00'),
  ('L20001', 'L', 20001, 1, 'Firma', 'Großhandel Nord KG', '', '', 'Industriestraße 12', 'Musterstadt', '12349', 'D', '', 50.10, 8.60, '2018-05-05 00:00:00');
+-- KontaktArt as the program reads it (cls_Adresse): 0 phone, 1 fax, 2 e-mail, 3 internet, 4 mobile, 5 note
 INSERT INTO Kontakte (KontaktId, AdrNrGes, KontaktArt, Kontakt, KontaktName, Bemerkung, AnsprechpartnerID, KontaktArtTyp) VALUES
- (1, 'K10001', 1, '0123 45678', 'Zentrale', '', 0, 1), (2, 'K10001', 3, 'info@mueller-haustechnik.example', 'E-Mail', '', 0, 3),
- (3, 'K10002', 2, '0171 1234567', 'Mobil', '', 0, 2), (4, 'K10003', 1, '0234 98765', 'Hausverwaltung', '', 1, 1);
+ (1, 'K10001', 0, '0123 45678', 'Zentrale', '', 0, 0), (2, 'K10001', 2, 'info@mueller-haustechnik.example', 'E-Mail', '', 0, 2),
+ (3, 'K10002', 4, '0171 1234567', 'Mobil', '', 0, 4), (4, 'K10003', 0, '0234 98765', 'Hausverwaltung', '', 1, 0);
 INSERT INTO Ansprechpartner VALUES (1, 'K10003', 1, 'Kaiser', 'Klaus', 'Hausmeister');
 
 -- orders: 1001/1002 for technician 101, 1003 for 102; all new (MOBStatus -1)
