@@ -823,8 +823,9 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal("L20001", Assert.Single(oAufServer.PositionenItemsContainer).Lieferant)
     End Sub
 
-    ' B1: a direct-delivery request made from order MA-1002 keeps its delivery address (K10002) and clerk (BU)
-    ' through the sync: the server keeps them, and the local copy that the sync takes back from the server too.
+    ' B1: a direct-delivery request made from order MA-1002 keeps its delivery address (K10002), clerk (BU) and the
+    ' project's builder as commission address through the sync: the server keeps them, and the local copy that the
+    ' sync takes back from the server too.
     <Fact>
     Public Sub Bedarfsmeldung_LieferadresseUndSachbearbeiterBleibenBeimAbgleich()
         Dim oSettings As clsSettings = Angemeldet()
@@ -856,10 +857,10 @@ Public Class AuftraegeZeitBMTests
             Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
         End Using
         Dim oGesendet As cls_BedarfsMeldung = Assert.Single(clsFunctions.getBedarfsMeldungen("> 0", "= 500"))
-        Assert.Equal(("K10002", "BU"), (oGesendet.LieferAdresse, oGesendet.Sachbearbeiter))
+        Assert.Equal(("K10002", "BU", "K10002"), (oGesendet.LieferAdresse, oGesendet.Sachbearbeiter, oGesendet.KommissionsAdresse))
         Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
         Dim oAufServer = Assert.Single(oCon.objService.GetBedarfsmeldungenCheck2(oCon.objAuth, New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}, {oGesendet.ID_Hauptsystem}).BedarfsmeldungenItemsContainer)
-        Assert.Equal(("K10002", "BU"), (oAufServer.myBM.LieferAdresse, oAufServer.myBM.Sachbearbeiter))
+        Assert.Equal(("K10002", "BU", "K10002"), (oAufServer.myBM.LieferAdresse, oAufServer.myBM.Sachbearbeiter, oAufServer.myBM.KommissionsAdresse))
     End Sub
 
     ' B1/E2: the project LV's article positions carry their material per unit of the position: 2 x 01.0010 (heater)

@@ -70,7 +70,7 @@ CREATE TABLE Rueckmeldungen (ID INTEGER PRIMARY KEY, MontJournID INTEGER, Art TE
 CREATE TABLE Projekte (ProjNr TEXT PRIMARY KEY, ProjAnlage DATETIME, ProjBezeichnung TEXT, ProjAdr TEXT, RechAdr TEXT,
   KoArt TEXT, Sperrvermerk TEXT, Beginn DATETIME, FertigStellung DATETIME, AuftragStatus INTEGER, CheckDate DATETIME,
   AbtNr INTEGER, Waehrung TEXT, AuftragsNr TEXT, SachBearb TEXT, doPosition BOOLEAN DEFAULT 1, doAufmass BOOLEAN DEFAULT 1,
-  doBstLager BOOLEAN DEFAULT 1, doPosMat BOOLEAN DEFAULT 1, Auftraggeber TEXT, Kategorie TEXT, Info1 TEXT);
+  doBstLager BOOLEAN DEFAULT 1, doPosMat BOOLEAN DEFAULT 1, Auftraggeber TEXT, Kategorie TEXT, Info1 TEXT, BauHrAdr TEXT);
 CREATE TABLE ProjektAdressen (AdressId INTEGER PRIMARY KEY, ProjNr TEXT, AdrNrGes TEXT, Bemerkung TEXT);
 CREATE TABLE ProjektInfos (ProjInfoID TEXT PRIMARY KEY, ProjNr TEXT, InfoType TEXT, Info TEXT);
 CREATE TABLE ProjektPositionen (PosKey TEXT PRIMARY KEY, PosProj TEXT, PosSaNT INTEGER, PosMenge DOUBLE, PosAufmMenge DOUBLE,
@@ -98,7 +98,7 @@ CREATE TABLE Lieferavise (ID INTEGER PRIMARY KEY, BestellNr TEXT, Bezeichnung TE
 -- Regie orders
 CREATE TABLE Regieauftraege (ProjNr TEXT PRIMARY KEY, ProjAnlage DATETIME, ProjBezeichnung TEXT, ProjAdr TEXT, RechAdr TEXT,
   KoArt TEXT, AbtNr INTEGER, ZuProjNr TEXT, AuftragsNr TEXT, SachBearb TEXT, Auftraggeber TEXT, Kategorie TEXT,
-  AuftragStatus INTEGER, CreateUser TEXT, CreateDate DATETIME);
+  AuftragStatus INTEGER, CreateUser TEXT, CreateDate DATETIME, BauHrAdr TEXT);
 
 -- maintenance V1 and V2
 CREATE TABLE Wartungsanlagen (AnlagenNr TEXT PRIMARY KEY, AnlagenAdr TEXT, EigentuemerAdr TEXT, RechnungsAdr TEXT, Bezeichnung TEXT,

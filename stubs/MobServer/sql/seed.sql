@@ -105,9 +105,9 @@ INSERT INTO Arbeitszeiten (MontJournID, Datum, PersonalNr, Name, StdBzwAnzahl, L
  (NULL, '2026-01-08 00:00:00', 101, 'Mustermann, Max', 6, 1, 'Rohrleitung Keller und EG', 0, '07:00', '13:00', 1, 'P-2025-001', 'MM', '2026-01-08 16:00:00'),
  (NULL, '2026-01-09 00:00:00', 102, 'Beispiel, Erika', 4, 1, 'Heizkörper montiert', 0, '07:00', '11:00', 1, 'P-2025-001', 'EB', '2026-01-09 16:00:00');
 
-INSERT INTO Projekte (ProjNr, ProjAnlage, ProjBezeichnung, ProjAdr, RechAdr, KoArt, Beginn, FertigStellung, AuftragStatus, CheckDate, AbtNr, Waehrung, AuftragsNr, SachBearb, Auftraggeber, Kategorie, Info1) VALUES
- ('P-2025-001', '2025-10-01 00:00:00', 'Neubau EFH Schmidt - Heizung', 'K10002', 'K10002', '1', '2025-11-01 00:00:00', '2026-03-31 00:00:00', 1, '2026-01-02 00:00:00', 10, 'EUR', 'AB-4711', 'BU', 'Schmidt, Anna', 'Neubau', 'Zufahrt über Gartenweg'),
- ('P-2025-002', '2025-12-01 00:00:00', 'Sanierung Bäder Wohnbau', 'K10003', 'K10003', '1', '2026-02-01 00:00:00', '2026-06-30 00:00:00', 0, '2026-01-02 00:00:00', 20, 'EUR', '', 'BU', 'Wohnbau AG', 'Sanierung', '');
+INSERT INTO Projekte (ProjNr, ProjAnlage, ProjBezeichnung, ProjAdr, RechAdr, KoArt, Beginn, FertigStellung, AuftragStatus, CheckDate, AbtNr, Waehrung, AuftragsNr, SachBearb, Auftraggeber, Kategorie, Info1, BauHrAdr) VALUES
+ ('P-2025-001', '2025-10-01 00:00:00', 'Neubau EFH Schmidt - Heizung', 'K10002', 'K10002', '1', '2025-11-01 00:00:00', '2026-03-31 00:00:00', 1, '2026-01-02 00:00:00', 10, 'EUR', 'AB-4711', 'BU', 'Schmidt, Anna', 'Neubau', 'Zufahrt über Gartenweg', 'K10002'),
+ ('P-2025-002', '2025-12-01 00:00:00', 'Sanierung Bäder Wohnbau', 'K10003', 'K10003', '1', '2026-02-01 00:00:00', '2026-06-30 00:00:00', 0, '2026-01-02 00:00:00', 20, 'EUR', '', 'BU', 'Wohnbau AG', 'Sanierung', '', 'K10003');
 INSERT INTO ProjektAdressen (ProjNr, AdrNrGes, Bemerkung) VALUES ('P-2025-001', 'K10002', 'Bauherrin'), ('P-2025-001', 'L20001', 'Lieferant'), ('P-2025-002', 'K10003', 'Bauherr');
 INSERT INTO ProjektInfos VALUES ('PI-1', 'P-2025-001', 'Hinweis', 'Baustrom am Hausanschluss');
 INSERT INTO ProjektPositionen (PosKey, PosProj, PosSaNT, PosMenge, PosAufmMenge, PosEP, PosGP, PosKoArt, PosTitel, PosNr, PosUNr, PosSaKZ, PosArtNr, PosEinh, PosText1, PosText2, PosLText, PosAZt, PosAZtEH) VALUES
@@ -134,7 +134,7 @@ INSERT INTO Lieferavise (BestellNr, Bezeichnung, BestellAdr, LieferAdr, LieferAr
  ('B-3001', 'Heizkörper OG', 'L20001', 'K10002', 'Baustelle', '2026-01-20 00:00:00', 'Anlieferung vormittags', 'BU', 1, 'P-2025-001', 1, 'GHND', 'HK-22-600', 'Flachheizkörper Typ 22', '600 x 1000 mm', '01', '0010', 4, 'Stk', 1),
  ('B-3001', 'Heizkörper OG', 'L20001', 'K10002', 'Baustelle', '2026-01-20 00:00:00', 'Anlieferung vormittags', 'BU', 1, 'P-2025-001', 2, 'GHND', 'KONS-HK', 'Konsole Heizkörper', 'Bohrkonsole', '01', '0010', 12, 'Stk', 1);
 
-INSERT INTO Regieauftraege VALUES ('R-2025-010', '2026-01-04 00:00:00', 'Reparatur Wasserhahn Whg 3', 'K10003', 'K10003', '1', 20, 'P-2025-002', '', 'BU', 'Wohnbau AG', 'Regie', 1, 'BU', '2026-01-04 11:00:00');
+INSERT INTO Regieauftraege VALUES ('R-2025-010', '2026-01-04 00:00:00', 'Reparatur Wasserhahn Whg 3', 'K10003', 'K10003', '1', 20, 'P-2025-002', '', 'BU', 'Wohnbau AG', 'Regie', 1, 'BU', '2026-01-04 11:00:00', 'K10003');
 
 INSERT INTO Wartungsanlagen VALUES ('W-1001', 'K10001', 'K10001', 'K10001', 'Gas-Brennwertkessel Verwaltung', 'Heizraum UG', 1, 'Wartungsvertrag jährlich', 'MM', 10, 'Erdgas', 'BU', '2019-05-01 00:00:00');
 INSERT INTO WartungGeraete (AnlagenNr, Geraetedaten, Bauteil, Hersteller, Type, SerienNr, Baujahr, ArtikelNummer, InfoText, Ebene, SortIndex) VALUES
