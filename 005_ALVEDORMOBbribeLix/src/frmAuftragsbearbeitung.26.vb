@@ -99,6 +99,7 @@ Partial Public Class frmAuftragsbearbeitung
         If oLohnart IsNot Nothing Then oAZt.Lohnart = oLohnart.LohnartID
         If LAAuswahlTemp IsNot Nothing AndAlso LAAuswahlTemp.Count > 0 AndAlso Not LAAuswahlTemp.Contains(oAZt.Lohnart) Then oAZt.Lohnart = LAAuswahlTemp(0)
         oAZt.KoArt = objSettings.ArbZtKoArtDefault
+        oAZt.KoArtX = objSettings.ArbZtKoArtDefault
         oAZt.erfasstTyp = 0
         oAZt.Createuser = objSettings.ALVEDORUserID
         oAZt.Createdate = dJetzt

@@ -388,14 +388,18 @@ Public Class AuftragsbearbeitungTests
         Assert.Contains(Meldungen, Function(m) m.Contains("vergangener Tage"))
     End Sub
 
-    ' E4/E12: with the settings the server gives at sign-in, two work times entered by hand count as work time:
+    ' E4/E12: with the settings the server gives at sign-in, two work times entered by hand in MA-1002 count as work time:
     ' they go into positions as work time (the technician's wage article), each rounded up to the quarter hour
-    ' (1.1 h), and the order closes without asking for a work time.
+    ' (1.1 h), and the order closes without asking for a work time; synced, they reach the server with the default cost type 0.
     <Fact>
     Public Sub Arbeitszeiten_ManuellInPositionenUndAbschluss()
         Anmeldung(objSettings, "geheim1")
         KatalogeHolen()
-        Dim iID = NeuerAuftrag("MA-E4M")
+        Dim oJou As New ALVEDOR.MOB.bnMOBMontJournOnline.clsMontJournOnline
+        Assert.True(oJou.init(objSettings, objConnector))
+        oJou.initForm(New ALVEDOR.MOB.bnMOBForm.bnMOBForm())
+        Assert.True(oJou.doNurAuftragsDownload(True, 0))
+        Dim iID = clsFunctions.getAuftrag("MA-1002", 0, 0).ID
         Assert.True(clsFunctions.updateAuftragSonstiges(iID, 1, "", "Heizung gewartet", 0, 0, 0, ""))
         Dim f = Oeffnen(iID)
         Reiter(f, "TabPage_Arbeitszeit")
@@ -407,8 +411,8 @@ Public Class AuftragsbearbeitungTests
         Next
         DialogAktion = Sub(d) Rufe(d, "but_Übernehmen_Click", Nothing, EventArgs.Empty)
         Befehl(f, "Cont_Bearb_AZt", "Bea_AZt_InPosition")
-        Assert.Equal({"Arbeitszeit Mustermann, Max|1.25", "Arbeitszeit Mustermann, Max|1.25"},
-                     clsFunctions.getAuftragPositionen("MA-E4M", 0, 0).oPositionen.Select(Function(p) p.PosText1 & "|" & p.PosMenge.ToString(Globalization.CultureInfo.InvariantCulture)))
+        Assert.Equal({"Flachheizkörper Typ 22|3", "Arbeitszeit Mustermann, Max|1.25", "Arbeitszeit Mustermann, Max|1.25"},
+                     clsFunctions.getAuftragPositionen("MA-1002", 0, 0).oPositionen.Select(Function(p) p.PosText1 & "|" & p.PosMenge.ToString(Globalization.CultureInfo.InvariantCulture)))
 
         Reiter(f, "TabPage_Abschluss")
         JaAntworten = 1
@@ -416,6 +420,9 @@ Public Class AuftragsbearbeitungTests
         Pumpe(300)
         Assert.Equal(400, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
         Assert.DoesNotContain(Meldungen, Function(m) m.Contains("keine Arbeitszeit"))
+        Assert.True(oJou.doNurAuftragsUpload(True, 0))
+        Dim c = objConnector.objService.GetAuftragByMontJournID(objConnector.objAuth, New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}, 1002).MobAuftragContainerItemsContainer.Single()
+        Assert.Equal({0, 0}, c.ArbeitszeitenItemsContainer.Select(Function(z) z.KoArt))
     End Sub
 
     ' E5: the work done and the done flag written on the "Sonstiges" tab are stored with the order.
