@@ -93,10 +93,11 @@ INSERT INTO Positionen (MontJournID, PosKey, PosSaNT, PosMenge, PosEP, PosGP, Po
  (1003, 'MA-1003-1', 1, 1, 35, 35, 2, 'MA-1003', '', '1', 'A', 'GHNDKART-35', 'Stk', 'Kartusche 35 mm', '');
 INSERT INTO Termine (TerminID, MontJournID, Art, Typ, Status, Kurzbezeichnung, Beschreibung, Adresse, TerminVon, TerminBis, Createuser, Createdate) VALUES
  (501, 1001, 'M', 'Montage', '1', 'Wartung Müller', 'Jährliche Heizungswartung', 'K10001', '2026-01-15 08:00:00', '2026-01-15 10:00:00', 'BU', '2026-01-02 09:00:00'),
- (502, 1002, 'M', 'Montage', '1', 'HK Schmidt', 'Heizkörper montieren EG', 'K10002', '2026-01-16 07:30:00', '2026-01-16 15:30:00', 'BU', '2026-01-03 10:00:00'),
+ (502, 1002, 'M', 'Montage', '1', 'HK Schmidt', 'Heizkörper montieren EG', 'K10002', '2026-01-14 07:30:00', '2026-01-14 15:30:00', 'BU', '2026-01-03 10:00:00'),
  (503, 1003, 'M', 'Montage', '1', 'Wohnbau Whg 3', 'Wasserhahn tropft', 'K10003', '2026-01-16 09:00:00', '2026-01-16 10:00:00', 'BU', '2026-01-04 11:00:00');
 INSERT INTO TerminPers (fkTerminId, PersNr, PersArt) VALUES (501, '101', 0), (502, '101', 0), (503, '102', 0);
--- an appointment moved in the office: the device takes it over on its next sync
+-- an appointment moved in the office (the order holds the new date, its appointment 502 still the old one, as the device
+-- downloads it): the device takes it over on its next sync and sends the moved appointment back
 INSERT INTO TerminVerschiebungen (fkTerminID, fkMontJournID, Hauptmonteur, TerminVonAlt, TerminBisAlt, TerminVonNeu, TerminBisNeu, Beschreibung, Createuser, Createdate) VALUES
  (502, 1002, 101, '2026-01-14 07:30:00', '2026-01-14 15:30:00', '2026-01-16 07:30:00', '2026-01-16 15:30:00', 'Kundin erst ab 16.01. da', 'BU', '2026-01-05 08:00:00');
 INSERT INTO Arbeitszeiten (MontJournID, Datum, PersonalNr, Name, StdBzwAnzahl, Lohnart, Bemerkung, KoArt, Von, Bis, VorgangsArt, VorgangsNr, Createuser, Createdate) VALUES
