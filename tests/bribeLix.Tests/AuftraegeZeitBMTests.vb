@@ -339,20 +339,28 @@ Public Class AuftraegeZeitBMTests
     End Sub
 
     ' O5: a manual order takes its address from the server's address search and its plant from the server's
-    ' plant search (which brings the plant's address along); O1: the overview shows that address.
+    ' plant search (which brings the plant's address along), with the address's main contacts; O1: the overview shows
+    ' that address; O6: the sync brings the order to the server with them.
     <Fact>
     Public Sub NeuerAuftrag_mitAdresseUndAnlageVomServer()
         Dim oSettings As clsSettings = Angemeldet()
+        Dim Kontakte = Function(f As Form) {"lbl_Kontakt1", "tb_Kontakt1", "lbl_Kontakt3", "tb_Kontakt3"}.Select(Function(c) Feld(Of Control)(f, c).Text).ToArray()
+        Dim sAuswahlKontakte As String() = Nothing
         Using oNeu As New frmAuftragNeu(oSettings, New clsConnector(oSettings), "")
             oNeu.Show()
             BeiFenster("frmAdressAuswahl", Sub(f)
                                                  Feld(Of TextBox)(f, "tb_Suche").Text = "Müller"
                                                  Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
                                                  Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Adressauswahl").Select(1, 1)
+                                                 sAuswahlKontakte = Kontakte(f)
                                                  Rufe(f, "but_Uebernahme_Click", Nothing, EventArgs.Empty)
                                              End Sub)
             Rufe(oNeu, "but_AdressRecherche_Click", Nothing, EventArgs.Empty)
             Assert.Equal("Müller Haustechnik GmbH", Feld(Of TextBox)(oNeu, "tb_Name").Text)
+            ' the address's main contacts (phone, e-mail) with their captions, in the search's detail view and in the order
+            Dim sKontakte = {"Zentrale", "0123 45678", "E-Mail", "info@mueller-haustechnik.example"}
+            Assert.Equal(sKontakte, sAuswahlKontakte)
+            Assert.Equal(sKontakte, Kontakte(oNeu))
             Assert.Equal(("12345", "Musterstadt"), (Feld(Of TextBox)(oNeu, "tb_PLZ").Text, Feld(Of TextBox)(oNeu, "tb_Ort").Text))
             BeiFenster("frmWartungV2Auswahl", Sub(f)
                                                     Feld(Of TextBox)(f, "tb_Suche").Text = "W2-2002"
@@ -375,7 +383,13 @@ Public Class AuftraegeZeitBMTests
             Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
             Assert.Equal({"Schmidt Anna", "Gartenweg 7", "12347 Musterstadt"}, {"Name", "Strasse", "Ort"}.Select(Function(c) CStr(oGrid.GetData(1, c))))
             Assert.Equal(("Schmidt", "Musterstadt"), (Feld(Of TextBox)(oUeb, "tb_Name").Text, Feld(Of TextBox)(oUeb, "tb_Ort").Text))
+            Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
         End Using
+        ' O6: after the sync the server's order carries the address's main contact (K10002: the mobile in slot 2)
+        Dim oCon As clsConnector = oServer.Connector("monteur1", "geheim1")
+        Dim oStatus As New de.velvoro.mob.MobStateInfo With {.Message = "", .state = True}
+        Dim oServerAuftrag = oCon.objService.GetAuftragByMontJournID(oCon.objAuth, oStatus, clsFunctions.getAuftrag(oAuftrag.ID, 0, 0).MontJournID).MobAuftragContainerItemsContainer.Single.myAuftrag
+        Assert.Equal(("Schmidt", "0171 1234567"), (oServerAuftrag.Name, oServerAuftrag.Kontakt2))
     End Sub
 
     ' O7: the remark edited in the overview (three times) reaches the server without empty lines; a delegated order

@@ -318,6 +318,11 @@ Namespace Global.MobServer
             Else
                 Speicher.Aktualisiere("Auftraege", a, "MontJournID", iID, "Hauptmonteur", "Geloescht", "Geaendert", "CreateUser", "CreateDate")
             End If
+            ' Ein Auftrag mit Adressnummer kommt ohne Adresstext (frmAuftragNeu): er nimmt Anschrift und Hauptkontakte der Adresse.
+            Speicher.Ausfuehren("UPDATE Auftraege SET (Name, Vorname, Zusatz, Strasse, PLZ, Ort, Kontakt1, Kontakt2, Kontakt3) = (SELECT Name, Vorname, Zusatz, Strasse, PLZ, Ort, " &
+                                "(SELECT Kontakt FROM Kontakte WHERE KontaktId=Kontakt1Id), (SELECT Kontakt FROM Kontakte WHERE KontaktId=Kontakt2Id), (SELECT Kontakt FROM Kontakte WHERE KontaktId=Kontakt3Id) " &
+                                "FROM Adressen WHERE Adressen.AdrNrGes=Auftraege.AdrNrGes) WHERE MontJournID=@p0 AND IFNULL(Name,'') || IFNULL(Strasse,'') || IFNULL(Ort,'') = '' " &
+                                "AND AdrNrGes IN (SELECT AdrNrGes FROM Adressen)", iID)
             t._01_AuftragsdatenEingefuegt = True
             If c.Termin IsNot Nothing AndAlso c.Termin.TerminID > 0 Then
                 t._02_TermindatenAktualisiert = Speicher.Ausfuehren("UPDATE Termine SET TerminVon=@p1, TerminBis=@p2, Beschreibung=@p3 WHERE TerminID=@p0",

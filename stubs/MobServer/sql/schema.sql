@@ -28,10 +28,10 @@ CREATE TABLE PersonalJahreswerte (iID INTEGER PRIMARY KEY, Jahreszahl INTEGER, P
 CREATE TABLE Einstellungen (Name TEXT PRIMARY KEY, Wert TEXT);
 CREATE TABLE Formulare (ID INTEGER PRIMARY KEY, FormularTyp TEXT, Bezeichnung TEXT, ItemBase64 TEXT);
 
--- addresses
+-- addresses; Kontakt1Id..Kontakt3Id: their main contacts (Kontakte.KontaktId), in the slots frmAuftragNeu captions Tel., Mobil, Email
 CREATE TABLE Adressen (AdrNrGes TEXT PRIMARY KEY, AdrNrA TEXT, AdrNrN INTEGER, AdressArt INTEGER, Anrede TEXT, Name TEXT,
   Vorname TEXT, Zusatz TEXT, Strasse TEXT, Ort TEXT, PLZ TEXT, Land TEXT, SperrVermerk INTEGER DEFAULT 0, Hinweis TEXT,
-  InfoText TEXT, Latitude DOUBLE, Longitude DOUBLE, DatumErfasst DATETIME);
+  InfoText TEXT, Latitude DOUBLE, Longitude DOUBLE, DatumErfasst DATETIME, Kontakt1Id INTEGER, Kontakt2Id INTEGER, Kontakt3Id INTEGER);
 CREATE TABLE Kontakte (KontaktId INTEGER PRIMARY KEY, AdrNrGes TEXT, KontaktArt INTEGER, Kontakt TEXT, KontaktName TEXT,
   Bemerkung TEXT, AnsprechpartnerID INTEGER, KontaktArtTyp INTEGER);
 CREATE TABLE Ansprechpartner (AnsprechpartnerID INTEGER PRIMARY KEY, AdrNrGes TEXT, Anrede INTEGER, Nachname TEXT,

@@ -62,11 +62,11 @@ INSERT INTO Formulare (FormularTyp, Bezeichnung, ItemBase64) VALUES
  ('Zusatzdokumente', 'Checkliste.lst', 'Q2hlY2tsaXN0ZQ=='),
  ('AufmassTabellarisch', 'AufmassTabelle.lst', 'QXVmbWFzcyB0YWJlbGxhcmlzY2g=');
 
-INSERT INTO Adressen (AdrNrGes, AdrNrA, AdrNrN, AdressArt, Anrede, Name, Vorname, Zusatz, Strasse, Ort, PLZ, Land, Hinweis, Latitude, Longitude, DatumErfasst) VALUES
- ('K10001', 'K', 10001, 0, 'Firma', 'Müller Haustechnik GmbH', '', 'Verwaltung', 'Hauptstraße 1', 'Musterstadt', '12345', 'D', 'Hof-Einfahrt hinten', 50.11, 8.68, '2020-01-10 00:00:00'),
- ('K10002', 'K', 10002, 0, 'Frau', 'Schmidt', 'Anna', '', 'Gartenweg 7', 'Musterstadt', '12347', 'D', '', 50.12, 8.70, '2021-03-02 00:00:00'),
- ('K10003', 'K', 10003, 0, 'Firma', 'Wohnbau AG', '', 'Hausverwaltung', 'Am Markt 3', 'Beispielheim', '23456', 'D', '', 51.05, 7.50, '2019-11-20 00:00:00'),
- ('L20001', 'L', 20001, 1, 'Firma', 'Großhandel Nord KG', '', '', 'Industriestraße 12', 'Musterstadt', '12349', 'D', '', 50.10, 8.60, '2018-05-05 00:00:00');
+INSERT INTO Adressen (AdrNrGes, AdrNrA, AdrNrN, AdressArt, Anrede, Name, Vorname, Zusatz, Strasse, Ort, PLZ, Land, Hinweis, Latitude, Longitude, DatumErfasst, Kontakt1Id, Kontakt2Id, Kontakt3Id) VALUES
+ ('K10001', 'K', 10001, 0, 'Firma', 'Müller Haustechnik GmbH', '', 'Verwaltung', 'Hauptstraße 1', 'Musterstadt', '12345', 'D', 'Hof-Einfahrt hinten', 50.11, 8.68, '2020-01-10 00:00:00', 1, 0, 2),
+ ('K10002', 'K', 10002, 0, 'Frau', 'Schmidt', 'Anna', '', 'Gartenweg 7', 'Musterstadt', '12347', 'D', '', 50.12, 8.70, '2021-03-02 00:00:00', 0, 3, 0),
+ ('K10003', 'K', 10003, 0, 'Firma', 'Wohnbau AG', '', 'Hausverwaltung', 'Am Markt 3', 'Beispielheim', '23456', 'D', '', 51.05, 7.50, '2019-11-20 00:00:00', 4, 0, 0),
+ ('L20001', 'L', 20001, 1, 'Firma', 'Großhandel Nord KG', '', '', 'Industriestraße 12', 'Musterstadt', '12349', 'D', '', 50.10, 8.60, '2018-05-05 00:00:00', 0, 0, 0);
 -- KontaktArt as the program reads it (cls_Adresse): 0 phone, 1 fax, 2 e-mail, 3 internet, 4 mobile, 5 note
 INSERT INTO Kontakte (KontaktId, AdrNrGes, KontaktArt, Kontakt, KontaktName, Bemerkung, AnsprechpartnerID, KontaktArtTyp) VALUES
  (1, 'K10001', 0, '0123 45678', 'Zentrale', '', 0, 0), (2, 'K10001', 2, 'info@mueller-haustechnik.example', 'E-Mail', '', 0, 2),
