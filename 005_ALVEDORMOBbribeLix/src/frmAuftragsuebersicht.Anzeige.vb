@@ -256,12 +256,16 @@ Partial Public Class frmAuftragsuebersicht
     Private Sub AdresseAusListe(objAuftrag As cls_Auftrag)
         Dim oAdr As cls_Adresse = getAdresseFromList(objAuftrag.AdrNrGes)
         If oAdr Is Nothing OrElse objAuftrag.Name & objAuftrag.Strasse & objAuftrag.Ort <> "" Then Exit Sub
+        oAdr = getAdresse(oAdr.AdrNrGes) ' mit den Kontakten, die getAdressen nicht liest
         objAuftrag.Name = oAdr.Name
         objAuftrag.Vorname = oAdr.Vorname
         objAuftrag.Zusatz = oAdr.Zusatz
         objAuftrag.Strasse = oAdr.Strasse
         objAuftrag.PLZ = oAdr.PLZ
         objAuftrag.Ort = oAdr.Ort
+        objAuftrag.Kontakt1 = oAdr.KontaktItem1.Kontakt
+        objAuftrag.Kontakt2 = oAdr.KontaktItem2.Kontakt
+        objAuftrag.Kontakt3 = oAdr.KontaktItem3.Kontakt
     End Sub
 
 #End Region

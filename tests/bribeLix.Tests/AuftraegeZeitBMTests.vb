@@ -377,12 +377,12 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal("W2-2002", oAuftrag.WAnlagenNr)
         Assert.Equal("K10002", oAuftrag.AdrNrGes)
         Assert.Equal("Schmidt", clsFunctions.getAdresse("K10002").Name)
-        ' O1: the overview shows the address of the order that holds only its address number, in the list and on its tab
+        ' O1: the overview shows the address of the order that holds only its address number, in the list and on its tab (with its main contacts)
         Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
             oUeb.Show()
             Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
             Assert.Equal({"Schmidt Anna", "Gartenweg 7", "12347 Musterstadt"}, {"Name", "Strasse", "Ort"}.Select(Function(c) CStr(oGrid.GetData(1, c))))
-            Assert.Equal(("Schmidt", "Musterstadt"), (Feld(Of TextBox)(oUeb, "tb_Name").Text, Feld(Of TextBox)(oUeb, "tb_Ort").Text))
+            Assert.Equal({"Schmidt", "Musterstadt", "", "0171 1234567", ""}, {"tb_Name", "tb_Ort", "tb_Kontakt1", "tb_Kontakt2", "tb_Kontakt3"}.Select(Function(c) Feld(Of TextBox)(oUeb, c).Text))
             Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
         End Using
         ' O6: after the sync the server's order carries the address's main contact (K10002: the mobile in slot 2)
