@@ -19,7 +19,9 @@ End Enum
 
 ''' <summary>
 ''' VorgangsArt einer Zeiterfassung/eines Zeitcaches (Codes wie in frmZeitmeldung.7: Regie 0,
-''' Projekt 1, Wartung 2, Sonstiges 3); Fremdauftrag und Entwicklung kommen nur vom Hauptsystem.
+''' Projekt 1, Wartung 2, Sonstiges 3); Fremdauftrag kommt nur vom Hauptsystem. Als iMontageauftragsART
+''' von getAuftragAZten wählen REGIE, SONSTIGES und ENTWICKLUNG die Dateien der Aufträge (0), Tagesberichte (3)
+''' und Aufmaße (4).
 ''' </summary>
 Friend Enum eVorgangsart
     REGIE = 0
@@ -27,7 +29,7 @@ Friend Enum eVorgangsart
     WARTUNG = 2
     SONSTIGES = 3
     FREMDAUFTRAG = 4
-    ENTWICKLUNG = 5
+    ENTWICKLUNG = 4
 End Enum
 
 ''' <summary>

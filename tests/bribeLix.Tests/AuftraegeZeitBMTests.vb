@@ -750,6 +750,33 @@ Public Class AuftraegeZeitBMTests
         End Try
     End Sub
 
+    ' Z1 (issue 49): before any sync, a device order's timer row and a work time of an Aufmass on the device for
+    ' today are each listed once in the day's grid, and the Übersicht and the print preview sum both.
+    <Fact>
+    Public Sub Zeitmeldung_AuftragsUndAufmasszeitDesGeraetsEinmal()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+            AuftraegeHolen(oSettings, oUeb)
+            oUeb.Show()
+            Rufe(oUeb, "but_ArbeitBeginnen_Click", Nothing, EventArgs.Empty)
+            Rufe(oUeb, "but_ArbeitBeenden_Click", Nothing, EventArgs.Empty)
+        End Using
+        Assert.True(clsFunctions.insertAuftrag(New cls_Auftrag With {.Montageauftragsnummer = "AM-49", .MontageauftragsART = 4, .VorgangsArt = 1, .VorgangsNr = "P-2025-001"}, 0))
+        Assert.True(clsFunctions.insertAuftragAZt(New cls_Arbeitszeit With {.fk_MontAuftragID = clsFunctions.getAuftragMaxID(4, 0), .Datum = Date.Today, .PersonalNr = 101, .Name = "Test", .StdBzwAnzahl = 1.5, .Lohnart = 1}, 4, 0))
+        Dim sSumme As String = (1.5 + clsFunctions.getAuftragAZten(101, Date.Today, Date.Today, 0, 0).Single.StdBzwAnzahl).ToString("0.00") & " Std."
+        Dim oMain As frmMainForm = Hauptfenster(oSettings)
+        Try
+            Dim oZm As frmZeitmeldung = ZeitmeldungPersoenlich(oMain)
+            Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
+            Assert.Equal({"Projekt P-2025-001", "Wartung WA-5001"}, Enumerable.Range(oGrid.Rows.Fixed, oGrid.Rows.Count - oGrid.Rows.Fixed).Where(Function(r) CStr(oGrid.GetData(r, "Herkunft")) = "2").
+                         Select(Function(r) oGrid.GetData(r, "VorgangsArt") & " " & oGrid.GetData(r, "VorgangsNr")).OrderBy(Function(s) s))
+            Assert.Equal(sSumme, Feld(Of Label)(oZm, "lbl_UebersichtSummeAZt").Text)
+            Assert.Equal(sSumme, Feld(Of Label)(oZm, "lbl_DruckVorschauSummeAzt").Text)
+        Finally
+            oMain.Close()
+        End Try
+    End Sub
+
     ' B1: a request made in frmBMNeu (without subject it is refused) is edited in frmBMbearbeitung
     ' as the main window opens it, takes a manual material line, is closed and goes to the server with a sync.
     <Fact>
