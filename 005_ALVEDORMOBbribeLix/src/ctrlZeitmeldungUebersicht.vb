@@ -60,6 +60,8 @@ Public Class ctrlZeitmeldungUebersicht
             lCache = clsFunctions.getZeitCaches(iVorgangsArt, sVorgangsNr, dtVon, dtBis)
             lAuftr.AddRange(clsFunctions.getAuftragAZten(iVorgangsArt, sVorgangsNr, dtVon, dtBis, iVorgangsArt, 0))
         End If
+        ' Auftragszeiten, die schon als Zeitcache vom Hauptsystem zurückkamen, nicht doppelt
+        lAuftr.RemoveAll(Function(a) lCache.Any(Function(z) z.fk_HerkunftBeleg = a.tempMontageauftragsNr AndAlso z.Datum.Date = a.Datum.Date))
 
         Grid_Uebersicht.Rows.Clear()
         _dSumme = 0

@@ -148,6 +148,9 @@ Partial Public Class frmZeitmeldung
             lErf = New List(Of cls_ZeitErfassung)
             lCache = New List(Of cls_ZeitCache)
         End If
+        ' Auftragszeiten, die schon als Zeitcache vom Hauptsystem zurückkamen, nicht doppelt
+        Dim lBelege As List(Of String) = lCache.Select(Function(z) z.fk_HerkunftBeleg).ToList
+        lAuftr.RemoveAll(Function(a) lBelege.Contains(a.tempMontageauftragsNr))
     End Sub
 
     Private Function IstBeleg(iLohnart As Integer) As Boolean
@@ -559,7 +562,6 @@ Partial Public Class frmZeitmeldung
             LadeTag(dTag, lErf, lCache, lAuftr)
             DruckAZtenErfassung.AddRange(lErf)
             DruckAZtenCache.AddRange(lCache)
-            ' Auftragszeiten, die schon als Zeitcache vom Hauptsystem zurückkamen, nicht doppelt
             DruckAZtenAufträge.AddRange(lAuftr)
             dTag = dTag.AddDays(1)
         End While

@@ -728,6 +728,43 @@ Public Class AuftraegeZeitBMTests
         End Try
     End Sub
 
+    ' Z1 (issue 49): MA-1001's timer row, synced with the order kept on the device, comes back in the day's check as
+    ' a time from head office; Erfassung Zeiten, Übersicht and the day's print list it once (not also from the order).
+    <Fact>
+    Public Sub Zeitmeldung_AuftragszeitNachAbgleichUndPruefung_einmal()
+        Dim oSettings As clsSettings = Angemeldet()
+        Dim oMain As frmMainForm = Hauptfenster(oSettings)
+        Try
+            Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+                oUeb.Show()
+                Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+                Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
+                Dim iID As Integer = CInt(oGrid.GetData(oGrid.RowSel, "ID"))
+                Rufe(oUeb, "but_ArbeitBeginnen_Click", Nothing, EventArgs.Empty)
+                Rufe(oUeb, "but_ArbeitBeenden_Click", Nothing, EventArgs.Empty)
+                ' die Zeit lief eine halbe Stunde
+                Dim oAZt As cls_Arbeitszeit = clsFunctions.getAuftragAZten(iID, 0, 0).Single
+                oAZt.StdBzwAnzahl = 0.5D
+                Assert.True(clsFunctions.updateAuftragAZt(oAZt, 0, 0))
+                Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+                Assert.Equal(300, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
+            End Using
+            Dim oZm As frmZeitmeldung = ZeitmeldungPersoenlich(oMain)
+            Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Aktionen_AZt"), oZm, "AKt_AZt_Prüfen")
+            Dim oZGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
+            Assert.Equal({"1"}, Enumerable.Range(oZGrid.Rows.Fixed, oZGrid.Rows.Count - oZGrid.Rows.Fixed).Where(Function(r) oZGrid.GetData(r, "ID") IsNot Nothing).Select(Function(r) CStr(oZGrid.GetData(r, "Herkunft"))))
+            Dim sSumme As String = (0.5).ToString("0.00") & " Std."
+            Assert.Equal(sSumme, Feld(Of Label)(oZm, "lbl_ErfassungSummeAzt").Text)
+            Dim oTab = Feld(Of Janus.Windows.UI.Tab.UITab)(oZm, "UiTab1")
+            For Each t In {("UiTabPage3", "lbl_DruckVorschauSummeAzt"), ("UiTabPage1", "lbl_UebersichtSummeAZt")}
+                oTab.SelectedTab = Feld(Of Janus.Windows.UI.Tab.UITabPage)(oZm, t.Item1)
+                Assert.Equal(sSumme, Feld(Of Label)(oZm, t.Item2).Text)
+            Next
+        Finally
+            oMain.Close()
+        End Try
+    End Sub
+
     ' Z1: a receipt row made on the receipts tab for the day shown there is stored under that day, not under the
     ' hours tab's day, and is listed again when the tab comes back to it.
     <Fact>
