@@ -39,6 +39,19 @@ Public Class ctrlZeitmeldungUebersicht
     End Property
 
     ''' <summary>
+    ''' Auftragszeiten, die schon als Zeitcache vom Hauptsystem zurückkamen, nicht doppelt: je Cachezeile
+    ''' fällt eine Auftragszeit desselben Auftrags, Tages und derselben Uhrzeiten (Von/Bis) weg.
+    ''' </summary>
+    Friend Shared Sub OhneZurueckgekommene(ByVal lAuftr As List(Of cls_Arbeitszeit), ByVal lCache As List(Of cls_ZeitCache))
+        Dim lOffen As New List(Of cls_ZeitCache)(lCache)
+        lAuftr.RemoveAll(Function(a)
+                             Dim oZ As cls_ZeitCache = lOffen.FirstOrDefault(Function(z) z.fk_HerkunftBeleg = a.tempMontageauftragsNr AndAlso z.Datum.Date = a.Datum.Date AndAlso
+                                                                                  z.ZeitVon.ToString("HH:mm") = a.AutoLogDatumVon.ToString("HH:mm") AndAlso z.ZeitBis.ToString("HH:mm") = a.AutoLogDatumBis.ToString("HH:mm"))
+                             Return oZ IsNot Nothing AndAlso lOffen.Remove(oZ)
+                         End Function)
+    End Sub
+
+    ''' <summary>
     ''' Lädt den Monat für eine Person (Personenbezogen) oder einen Vorgang (Vorgangsbezogen) aus der
     ''' lokalen Datenbank.
     ''' </summary>
@@ -60,8 +73,7 @@ Public Class ctrlZeitmeldungUebersicht
             lCache = clsFunctions.getZeitCaches(iVorgangsArt, sVorgangsNr, dtVon, dtBis)
             lAuftr.AddRange(clsFunctions.getAuftragAZten(iVorgangsArt, sVorgangsNr, dtVon, dtBis, iVorgangsArt, 0))
         End If
-        ' Auftragszeiten, die schon als Zeitcache vom Hauptsystem zurückkamen, nicht doppelt
-        lAuftr.RemoveAll(Function(a) lCache.Any(Function(z) z.fk_HerkunftBeleg = a.tempMontageauftragsNr AndAlso z.Datum.Date = a.Datum.Date))
+        OhneZurueckgekommene(lAuftr, lCache)
 
         Grid_Uebersicht.Rows.Clear()
         _dSumme = 0

@@ -149,8 +149,7 @@ Partial Public Class frmZeitmeldung
             lCache = New List(Of cls_ZeitCache)
         End If
         ' Auftragszeiten, die schon als Zeitcache vom Hauptsystem zurückkamen, nicht doppelt
-        Dim lBelege As List(Of String) = lCache.Select(Function(z) z.fk_HerkunftBeleg).ToList
-        lAuftr.RemoveAll(Function(a) lBelege.Contains(a.tempMontageauftragsNr))
+        ctrlZeitmeldungUebersicht.OhneZurueckgekommene(lAuftr, lCache)
     End Sub
 
     Private Function IstBeleg(iLohnart As Integer) As Boolean

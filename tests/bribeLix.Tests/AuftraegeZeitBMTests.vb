@@ -728,18 +728,21 @@ Public Class AuftraegeZeitBMTests
         End Try
     End Sub
 
-    ' Z1 (issue 49): MA-1001's timer row, synced with the order kept on the device, comes back in the day's check as
-    ' a time from head office; Erfassung Zeiten, Übersicht and the day's print list it once (not also from the order).
+    ' Z1 (issues 49, 53): MA-1001's timer row, synced with the order kept on the device, comes back in the day's check
+    ' as a time from head office; Erfassung Zeiten, Übersicht and the day's print list it once (not also from the
+    ' order). A further row of the order recorded on the device after the check is listed at once, and after the
+    ' next sync and check each row stands once.
     <Fact>
     Public Sub Zeitmeldung_AuftragszeitNachAbgleichUndPruefung_einmal()
         Dim oSettings As clsSettings = Angemeldet()
         Dim oMain As frmMainForm = Hauptfenster(oSettings)
         Try
+            Dim iID As Integer
             Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
                 oUeb.Show()
                 Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
                 Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oUeb, "Grid_LokalAufträge")
-                Dim iID As Integer = CInt(oGrid.GetData(oGrid.RowSel, "ID"))
+                iID = CInt(oGrid.GetData(oGrid.RowSel, "ID"))
                 Rufe(oUeb, "but_ArbeitBeginnen_Click", Nothing, EventArgs.Empty)
                 Rufe(oUeb, "but_ArbeitBeenden_Click", Nothing, EventArgs.Empty)
                 ' die Zeit lief eine halbe Stunde
@@ -750,16 +753,27 @@ Public Class AuftraegeZeitBMTests
                 Assert.Equal(300, clsFunctions.getAuftrag(iID, 0, 0).MOBStatus)
             End Using
             Dim oZm As frmZeitmeldung = ZeitmeldungPersoenlich(oMain)
-            Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Aktionen_AZt"), oZm, "AKt_AZt_Prüfen")
             Dim oZGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, "Grid_Arbeitszeit")
-            Assert.Equal({"1"}, Enumerable.Range(oZGrid.Rows.Fixed, oZGrid.Rows.Count - oZGrid.Rows.Fixed).Where(Function(r) oZGrid.GetData(r, "ID") IsNot Nothing).Select(Function(r) CStr(oZGrid.GetData(r, "Herkunft"))))
-            Dim sSumme As String = (0.5).ToString("0.00") & " Std."
-            Assert.Equal(sSumme, Feld(Of Label)(oZm, "lbl_ErfassungSummeAzt").Text)
             Dim oTab = Feld(Of Janus.Windows.UI.Tab.UITab)(oZm, "UiTab1")
-            For Each t In {("UiTabPage3", "lbl_DruckVorschauSummeAzt"), ("UiTabPage1", "lbl_UebersichtSummeAZt")}
-                oTab.SelectedTab = Feld(Of Janus.Windows.UI.Tab.UITabPage)(oZm, t.Item1)
-                Assert.Equal(sSumme, Feld(Of Label)(oZm, t.Item2).Text)
-            Next
+            Dim Pruefe = Sub(sHerkunft() As String, dSumme As Double)
+                             oTab.SelectedTab = Feld(Of Janus.Windows.UI.Tab.UITabPage)(oZm, "UiTabPage2")
+                             Menuepunkt(Feld(Of Janus.Windows.UI.CommandBars.UIContextMenu)(oZm, "Cont_Aktionen_AZt"), oZm, "AKt_AZt_Prüfen")
+                             Assert.Equal(sHerkunft, Enumerable.Range(oZGrid.Rows.Fixed, oZGrid.Rows.Count - oZGrid.Rows.Fixed).Where(Function(r) oZGrid.GetData(r, "ID") IsNot Nothing).Select(Function(r) CStr(oZGrid.GetData(r, "Herkunft"))).OrderBy(Function(h) h))
+                             Dim sSumme As String = dSumme.ToString("0.00") & " Std."
+                             Assert.Equal(sSumme, Feld(Of Label)(oZm, "lbl_ErfassungSummeAzt").Text)
+                             For Each t In {("UiTabPage3", "lbl_DruckVorschauSummeAzt"), ("UiTabPage1", "lbl_UebersichtSummeAZt")}
+                                 oTab.SelectedTab = Feld(Of Janus.Windows.UI.Tab.UITabPage)(oZm, t.Item1)
+                                 Assert.Equal(sSumme, Feld(Of Label)(oZm, t.Item2).Text)
+                             Next
+                         End Sub
+            Pruefe({"1"}, 0.5)
+            Assert.True(clsFunctions.insertAuftragAZt(New cls_Arbeitszeit With {.fk_MontAuftragID = iID, .Datum = Date.Today, .PersonalNr = 101, .Name = "Test", .StdBzwAnzahl = 1, .Lohnart = 1,
+                                                                                 .AutoLogDatumVon = Date.Today.AddHours(5), .AutoLogDatumBis = Date.Today.AddHours(6)}, 0, 0))
+            Pruefe({"1", "2"}, 1.5)
+            Using oUeb As New frmAuftragsuebersicht(oSettings, New clsConnector(oSettings), -1)
+                Rufe(oUeb, "but_Datenabgleich_Click", Nothing, EventArgs.Empty)
+            End Using
+            Pruefe({"1", "1"}, 1.5)
         Finally
             oMain.Close()
         End Try
