@@ -247,12 +247,12 @@ Public Class clsLucene
         ' Closes the outer parenthesis that the number clause opened. For "ab 12" with both
         ' fields and Bereich "X" the query is ((nummern: ab* AND nummern: 12*) OR (kurztext:
         ' ab* AND kurztext: 12*)) AND (bereich: X).
-        If bInclKurztext Then
+        If bInclKurztext And sSearchString <> "" Then
             If sSearchQuery <> "" Then
                 sSearchQuery &= " OR "
             End If
             sSearchQuery &= "(" & getSearchQueryKurztext(sSearchString) & "))"
-        Else
+        ElseIf sSearchString <> "" Then
             sSearchQuery &= ")"
         End If
 
@@ -576,10 +576,10 @@ Public Class clsLucene
                 If w.StartsWith("-") Then
                     w = w.Replace("-", "\-")
                 End If
-                ' Each word matches any of the three fields. For "12" this gives "eannr: 12*
-                ' OR matchcode: 12* OR herstnummer: 12*". For several words these groups are
-                ' joined with AND and have no parentheses of their own.
-                sSearchQuery &= "eannr: " & w & "* OR matchcode: " & w & "* OR herstnummer: " & w & "*"
+                ' Each word matches any of the three fields. For "12" this gives "(eannr: 12*
+                ' OR matchcode: 12* OR herstnummer: 12*)". For several words these groups are
+                ' joined with AND, each in its own parentheses.
+                sSearchQuery &= "(eannr: " & w & "* OR matchcode: " & w & "* OR herstnummer: " & w & "*)"
                 i = i + 1
             End If
         Next
@@ -699,10 +699,15 @@ Public Class clsLucene
                 sLine = Now.ToString("HH:mm:ss") & ": " & sLine & vbNewLine
                 sw = New System.IO.StreamWriter(sName, True)
                 sw.Write(sLine)
-                sw.Close()
             Catch ex As Exception
 
             Finally
+                If sw IsNot Nothing Then
+                    Try
+                        sw.Close()
+                    Catch
+                    End Try
+                End If
                 sw = Nothing
             End Try
         End If
