@@ -187,10 +187,15 @@ Public Class frmIDSAufruf
 
             iUnternehmensID = myKWPIDSArgument.UnternehmensID
 
-            oRetDat = myWSKWPanw.GetIndividuelleAuskunft(myKWPIDSArgument)
+            Try
+                oRetDat = myWSKWPanw.GetIndividuelleAuskunft(myKWPIDSArgument)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                Exit Sub
+            End Try
 
             If oRetDat IsNot Nothing Then
-                If oRetDat.Prozessliste.Length > 0 Then
+                If oRetDat.Prozessliste IsNot Nothing AndAlso oRetDat.Prozessliste.Length > 0 Then
                     sIDSURL = oRetDat.Prozessliste(0).URL
                 End If
             End If
@@ -271,7 +276,7 @@ Public Class frmIDSAufruf
                                                        myPollingMS,
                                                        myRequestPass) Then
 
-                    iTimerValueSeconds = myPollingMS / 10000
+                    iTimerValueSeconds = myPollingMS / 1000
 
                     lbl_PollingTimer.Text = iTimerValueSeconds.ToString & " Sekunden"
 
@@ -305,7 +310,7 @@ Public Class frmIDSAufruf
                                                        myPollingMS,
                                                        myRequestPass) Then
 
-                    iTimerValueSeconds = myPollingMS / 10000
+                    iTimerValueSeconds = myPollingMS / 1000
 
                     lbl_PollingTimer.Text = iTimerValueSeconds.ToString & " Sekunden"
 
@@ -544,6 +549,14 @@ Public Class frmIDSAufruf
                 If Not oWK.Order.OrderItem Is Nothing Then
                     For Each oOrderPosition As warenkorb_empfangen_13.typeOrderItem In oWK.Order.OrderItem
 
+                        If oOrderPosition.QU Is Nothing Then
+                            oOrderPosition.QU = New warenkorb_empfangen_13.typeOrderItemQU
+                        End If
+
+                        If oOrderPosition.QU.Value Is Nothing Then
+                            oOrderPosition.QU.Value = ""
+                        End If
+
                         Dim newBestellposition As New bnMobBasis.cls_ArtikelAuswahl
                         newBestellposition.Menge = oOrderPosition.Qty
 
@@ -759,6 +772,14 @@ Public Class frmIDSAufruf
             If Not oWK.Order Is Nothing Then
                 If Not oWK.Order.OrderItem Is Nothing Then
                     For Each oOrderPosition As warenkorb_empfangen_25.typeOrderItem In oWK.Order.OrderItem
+
+                        If oOrderPosition.QU Is Nothing Then
+                            oOrderPosition.QU = New warenkorb_empfangen_25.typeOrderItemQU
+                        End If
+
+                        If oOrderPosition.QU.Value Is Nothing Then
+                            oOrderPosition.QU.Value = ""
+                        End If
 
                         Dim newBestellposition As New bnMobBasis.cls_ArtikelAuswahl
                         newBestellposition.Menge = oOrderPosition.Qty
