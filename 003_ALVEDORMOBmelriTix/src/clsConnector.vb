@@ -93,7 +93,7 @@ Public Class clsConnector
                 End If
 
             Catch ex2 As Exception
-                MessageBox.Show("Fehler beim Zugriff auf den Webservice über DFÜ." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Meldung: " & Chr(13) & Chr(10) & ex.Message & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Int. Meldung: " & objState.Message, "Kein Zugriff auf Webservice", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                MessageBox.Show("Fehler beim Zugriff auf den Webservice über DFÜ." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Meldung: " & Chr(13) & Chr(10) & ex2.Message & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Int. Meldung: " & objState.Message, "Kein Zugriff auf Webservice", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 Return False
             End Try
 
