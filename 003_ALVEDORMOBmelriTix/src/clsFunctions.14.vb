@@ -241,14 +241,14 @@ Partial Public Class clsFunctions
         End If
         ' LvSeite, like PosSaNT and PosKoArt, is an integer and needs no separator replacement.
         SQLCmdStr = SQLCmdStr & newPos.LvSeite.ToString & ", "
-        If newPos.UPosDrucken = False Then
+        If newPos.UPosDrucken = True Then
             SQLCmdStr = SQLCmdStr & "True, "
         Else
             SQLCmdStr = SQLCmdStr & "False, "
         End If
         SQLCmdStr = SQLCmdStr & newPos.PosNachlass.ToString.Replace(",", ".") & ", "
         SQLCmdStr = SQLCmdStr & newPos.DelNotiz.ToString.Replace(",", ".") & ", "
-        If newPos.LtDrucken = False Then
+        If newPos.LtDrucken = True Then
             SQLCmdStr = SQLCmdStr & "True, "
         Else
             SQLCmdStr = SQLCmdStr & "False, "
