@@ -232,7 +232,7 @@ Partial Public Class clsFunctions
             .AddWithValue("@PosVonErfas", If(updPos.PosVonErfas, ""))
             .AddWithValue("@PosVonAend", If(updPos.PosVonAend, ""))
             .AddWithValue("@PosVerarb", If(updPos.PosVerarb, ""))
-            .AddWithValue("@AufmassZeile", If(updPos.PosVonAend, ""))
+            .AddWithValue("@AufmassZeile", If(updPos.AufmassZeile, ""))
             .AddWithValue("@PosInfo", If(updPos.PosInfo, ""))
             .AddWithValue("@PosKey", If(updPos.PosKey, ""))
         End With
