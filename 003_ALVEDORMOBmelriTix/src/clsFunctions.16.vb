@@ -40,8 +40,8 @@ Partial Public Class clsFunctions
         ' swap then stops.
         Dim tempKey As String = getPosKey(Pos1.PosProj, 999)
 
-        ' The three blocks run one after another even if an earlier block failed. A failure in
-        ' step 1 therefore still lets step 2 run against Pos2's row.
+        ' The three blocks run one after another even if an earlier block failed, but each block
+        ' writes only when the step before it was written.
         Try
             ' Path2App_Data is joined to the file name without a separator, so it must end with
             ' one.
@@ -94,7 +94,7 @@ Partial Public Class clsFunctions
                 Dim customCmdBuilder As New OleDbCommandBuilder(myOleDbDataAdapter) ' Command builder handles the update of the table.
                 ' Pos1's key is free at this point only because step 1 moved its row away. Running
                 ' this before step 1 would leave two rows with the same PosKey.
-                If myDataSet.Tables(0).Rows.Count = 1 Then
+                If myDataSet.Tables(0).Rows.Count = 1 AndAlso msg = "1 von 3 Updates durchgeführt" Then
                     ' Lese Record-Daten aus DB:
                     myDataSet.Tables(0).Rows(0).Item("PosKey") = Pos1.PosKey
                     myDataSet.Tables(0).Rows(0).Item("PosNr") = Pos1.PosNr
@@ -124,7 +124,7 @@ Partial Public Class clsFunctions
                 Dim customCmdBuilder As New OleDbCommandBuilder(myOleDbDataAdapter) ' Command builder handles the update of the table.
                 ' This picks up the row parked in step 1. If step 1 wrote nothing, nothing is
                 ' found and bSuccess stays False.
-                If myDataSet.Tables(0).Rows.Count = 1 Then
+                If myDataSet.Tables(0).Rows.Count = 1 AndAlso msg = "2 von 3 Updates durchgeführt" Then
                     ' Lese Record-Daten aus DB:
                     myDataSet.Tables(0).Rows(0).Item("PosKey") = Pos2.PosKey
                     myDataSet.Tables(0).Rows(0).Item("PosNr") = Pos2.PosNr
