@@ -10,8 +10,8 @@ Partial Public Class clsFunctions
     ''' three steps through a parking key. First, Pos1's rows move to the parking key. Next, Pos2's
     ''' rows move to Pos1's key. Last, the parked rows move to Pos2's key. The order is required:
     ''' moving Pos2 onto Pos1 first would put both sets of rows under one key, with nothing left to
-    ''' tell them apart. Returns True whenever the third statement ran without an exception,
-    ''' whatever the first two did.
+    ''' tell them apart. Returns True only when all three statements ran without an exception;
+    ''' a failed step ends the swap before the next one runs.
     ''' </summary>
     Public Shared Function changeAuftragPositionenLagerinfos(ByVal Pos1 As cls_Position, ByVal Pos2 As cls_Position, ByVal iMontageauftragsART As Integer, ByVal iHistoryDaten As Integer) As Boolean
         Dim blnTauschOK As Boolean = False
@@ -44,7 +44,7 @@ Partial Public Class clsFunctions
             Dim sCmd As String
 
             ' Each step opens its own connection and has its own Catch, with no transaction around
-            ' the three. A later step still runs after an earlier one failed, and rows already
+            ' the three. A failed step returns False before the next one runs, and rows already
             ' moved stay moved.
             DBConn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Path2App_Data & sFile)
 
@@ -66,6 +66,7 @@ Partial Public Class clsFunctions
         Catch ex As Exception
             MessageBox.Show("Fehler beim Tauschen zweier Positionen-Lagerinfos (Info: " & sInfo & "). Systemmeldung: " & ex.ToString, "Fehler beim Schreiben in DB", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             blnTauschOK = False
+            Return False
         End Try
         'Die Lagerinfos vom Lager2 ins Lager1 schreiben 
         Try
@@ -91,6 +92,7 @@ Partial Public Class clsFunctions
         Catch ex As Exception
             MessageBox.Show("Fehler beim Tauschen zweier Positionen-Lagerinfos (Info: " & sInfo & "). Systemmeldung: " & ex.ToString, "Fehler beim Schreiben in DB", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             blnTauschOK = False
+            Return False
         End Try
         'Die Lagerinfos vom Lager1 ins Lager2 schreiben
         Try
