@@ -267,7 +267,7 @@ Partial Public Class clsFunctions
                 ZusMAZt.Createdate = Date.Now
                 ZusMAZt.StdUebergeben = iOverrideStundenUebergeben
 
-                ret = insertAuftragAZt(ZusMAZt, iMontageauftragsART, iHistoryDaten)
+                ret = insertAuftragAZt(ZusMAZt, iMontageauftragsART, iHistoryDaten) And ret
             Next
         End If
 
@@ -385,7 +385,7 @@ Partial Public Class clsFunctions
                     ' is 165 minutes, which gives 2.75.
                     MAZt.StdBzwAnzahl = CommercialRound(CDec(dZeit / 60), 2)
 
-                    ret = updateAuftragAZt(MAZt, iMontageauftragsART, iHistoryDaten)
+                    ret = updateAuftragAZt(MAZt, iMontageauftragsART, iHistoryDaten) And ret
                 Else
                     ret = False
                 End If
