@@ -220,8 +220,7 @@ Partial Public Class clsFunctions
         Dim Cmdupdate_Auftrag As OleDbCommand
 
         Dim sLogEintrag As String = ""
-        ' Kinds not listed below keep an empty text and status 0. _999c sets only the text, so it
-        ' also records status 0 and, with bUpdateAuftragStatus, writes 0 to the order.
+        ' Kinds not listed below keep an empty text and status 0.
         Dim iStatusNeu As Integer = 0
         Select Case eArt
             ' The statuses are 0 on the device, 100 to 102 running, 200 to 202 paused, 300 to 302
@@ -302,6 +301,7 @@ Partial Public Class clsFunctions
 
             Case MontAuftragLogArt._999c_ArchiviertWegenRueckuebertragung
                 sLogEintrag = "Archiviert und Gelöscht nach Rückübertragung"
+                iStatusNeu = iMOBStatusVorher
 
             Case MontAuftragLogArt._999d_TerminVerschiebungHauptsystem
                 sLogEintrag = "Terminverschiebung aus Hauptsystem übernommen"
