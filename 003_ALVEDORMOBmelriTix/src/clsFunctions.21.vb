@@ -433,9 +433,10 @@ Partial Public Class clsFunctions
         If iZwBlattNr > -1 Then
             sqlQuery &= " AND MontAuftragAufmass.ZwBlatt = " & iZwBlattNr.ToString
         End If
-        ' An empty lPosNr turns this into "IN ()", which SQL does not accept. The query then
-        ' fails, the error box shows and an empty list is returned. Unlike the cross-order
-        ' variant, this clause is added even when the list is empty.
+        ' An empty lPosNr would turn this into "IN ()", which SQL does not accept, so an empty
+        ' list returns the empty result at once. Unlike the cross-order
+        ' variant, an empty list matches no rows here.
+        If lPosNr.Count = 0 Then Return result
         sqlQuery &= " AND MontAuftragAufmass.PosKey IN " & sPosNr
         sqlQuery &= " AND MontAuftragAufmass.HeaderMK = '" & "A" & "'"
         ' AufmassKey ascending inside each PosAnzeige, the reverse of the cross-order reader.
