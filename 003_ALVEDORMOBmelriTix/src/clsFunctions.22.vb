@@ -692,6 +692,7 @@ Partial Public Class clsFunctions
             ' from current data.
             Dim sOldProjNr As String = getAuftrag(iIDZuKopierendesAufmass, 4, iHistoryDaten).Montageauftragsnummer
             Dim sNewProjNr As String = getAuftrag(iIDNeuesAufmass, 4, 0).Montageauftragsnummer
+            Dim sNewVorgangsNr As String = getAuftrag(iIDNeuesAufmass, 4, 0).VorgangsNr
 
             Dim zrPositionen As cls_Positionen = getAuftragPositionen(sOldProjNr, 4, iHistoryDaten)
             If Not zrPositionen Is Nothing Then
@@ -722,8 +723,8 @@ Partial Public Class clsFunctions
                         oNew.ZeileInt = iZ
                         oNew.Zeile = oNew.ZeileInt.ToString
                         oNew.fk_MontAuftragID = iIDNeuesAufmass
-                        oNew.AufmassKey = getAuftragAufmassKey(oAufmass.ProjektNr, iAufmassNrNeuesAufmass, 1, 0, oNew.ZeileInt)
-                        oNew.ProjektNr = oAufmass.ProjektNr
+                        oNew.AufmassKey = getAuftragAufmassKey(sNewVorgangsNr, iAufmassNrNeuesAufmass, 1, 0, oNew.ZeileInt)
+                        oNew.ProjektNr = sNewVorgangsNr
                         oNew.Nummer = iAufmassNrNeuesAufmass
                         oNew.Blatt = 1
                         oNew.ZwBlatt = 0
@@ -763,6 +764,7 @@ Partial Public Class clsFunctions
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            bResult = False
         End Try
 
         Return bResult
