@@ -106,14 +106,14 @@ Partial Public Class clsFunctions
                 cAdresse.AdrNrGes = reader("AdrNrGes").ToString
 
                 cAdresse.AdrNrA = reader("AdrNrA").ToString
-                ' Unlike the other fields, this uses Parse. A null or non-numeric AdrNrN throws
+                ' Unlike the other fields, this uses Parse. A non-numeric AdrNrN throws
                 ' and ends the whole call, while the Using block still disposes the connection.
-                cAdresse.AdrNrN = Integer.Parse(reader("AdrNrN"))
+                If reader("AdrNrN") IsNot DBNull.Value Then cAdresse.AdrNrN = Integer.Parse(reader("AdrNrN"))
                 ' When TryParse fails it writes 0, so an unparsable value becomes 0 rather than
                 ' keeping the property's prior value.
-                Integer.TryParse(reader("AdressArt"), cAdresse.AdressArt)
+                If reader("AdressArt") IsNot DBNull.Value Then Integer.TryParse(reader("AdressArt"), cAdresse.AdressArt)
                 'Anrede
-                Integer.TryParse(reader("AnredeId"), cAdresse.AnredeId)
+                If reader("AnredeId") IsNot DBNull.Value Then Integer.TryParse(reader("AnredeId"), cAdresse.AnredeId)
                 If reader("Anrede") IsNot DBNull.Value Then cAdresse.Anrede = reader("Anrede")
                 If reader("Name") IsNot DBNull.Value Then cAdresse.Name = reader("Name")
                 If reader("Vorname") IsNot DBNull.Value Then cAdresse.Vorname = reader("Vorname")
