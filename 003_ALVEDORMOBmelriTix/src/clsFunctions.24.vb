@@ -10,6 +10,7 @@ Partial Public Class clsFunctions
         'Liefert alle Adressen, deren AdrNrGes in der übergebenen Liste enthalten sind!
 
         Dim tmpList As New List(Of cls_Adresse)
+        If sAdrNrGesList.Count = 0 Then Return tmpList
         ' Builds one "?" placeholder per number, so three numbers give "(?,?,?)". Jet OLE DB binds
         ' parameters by position, not by name, so the loop below must add the values in this same
         ' order and count.
@@ -241,6 +242,13 @@ Partial Public Class clsFunctions
                 row("AbteilungsNr") = oAdresse.AbteilungsNr
                 row("Latitude") = oAdresse.Latitude
                 row("Longitude") = oAdresse.Longitude
+                row("MahnSperre") = oAdresse.MahnSperre
+                row("UserErfasst") = oAdresse.UserErfasst
+                If oAdresse.DatumErfasst <> Date.MinValue Then row("DatumErfasst") = oAdresse.DatumErfasst
+                row("UserAenderung") = oAdresse.UserAenderung
+                If oAdresse.DatumAenderung <> Date.MinValue Then row("DatumAenderung") = oAdresse.DatumAenderung
+                row("UserLetzterZugriff") = oAdresse.UserLetzterZugriff
+                If oAdresse.DatumLetzterZugriff <> Date.MinValue Then row("DatumLetzterZugriff") = oAdresse.DatumLetzterZugriff
                 ds.Tables(0).Rows.Add(row)
                 ' Update sends only rows in the Added state, so only the new row is inserted.
                 oAdapter.Update(ds)
