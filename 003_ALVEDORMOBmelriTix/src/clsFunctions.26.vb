@@ -85,8 +85,9 @@ Partial Public Class clsFunctions
        Public Shared Function getWartungsanlagen(ByVal sListAnlagenNr As List(Of String)) As List(Of cls_Wartungsanlage)
            Dim lReturn As New List(Of cls_Wartungsanlage)
            ' One "?" is built per list entry, so three numbers give "(?,?,?)". The parameters
-           ' below must be added in the same order and count. The list needs at least one entry,
-           ' otherwise the clause reads "IN ()". A Nothing list throws here.
+           ' below must be added in the same order and count. An empty list returns an empty
+           ' result at once, since "IN ()" is not valid. A Nothing list throws here.
+           If sListAnlagenNr.Count = 0 Then Return lReturn
            Dim sTMP As String = "("
            Dim i As Integer = 0
            For Each sAnlagennr As String In sListAnlagenNr
@@ -204,16 +205,14 @@ Partial Public Class clsFunctions
        ''' </summary>
        Public Shared Function insertWartungsanlage(ByVal oWartungsanlage As cls_Wartungsanlage) As Boolean
            Dim bRet As Boolean = True
-           ' The old row is removed first so that the INSERT replaces the record with this
-           ' AnlagenNr instead of adding a second one. A number with no existing row still counts
-           ' as success. A Nothing AnlagenNr is deleted and inserted as "".
-           bRet = deleteWartungsanlage(oWartungsanlage.AnlagenNr)
-           ' A failed delete leaves bRet False. In that case the Antritt entry is not touched and
-           ' the linked tables below are not refreshed, but the INSERT still runs and the method
-           ' returns False. For Antritt 0 or higher, the WartAntritt row with that Kennziffer is
-           ' created, or if it already exists its Beschreibung is set to "-" and its Farbe to -1.
+           ' The old row is removed below, in the same transaction as the INSERT, so that the
+           ' INSERT replaces the record with this AnlagenNr instead of adding a second one. A
+           ' number with no existing row still counts as success. A Nothing AnlagenNr is deleted
+           ' and inserted as "".
+           ' For Antritt 0 or higher, the WartAntritt row with that Kennziffer is created if it
+           ' does not exist yet. An existing row is left as it is.
            If bRet And oWartungsanlage.Antritt >= 0 Then
-               bRet = updateAntritt(oWartungsanlage.Antritt, "-", -1)
+               bRet = insertAntrittIfMissing(oWartungsanlage.Antritt)
            End If
            Dim Connection As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Path2App_Data & FileNamebnMOBWartung)
            Dim Cmd As System.Data.OleDb.OleDbCommand
@@ -267,7 +266,14 @@ Partial Public Class clsFunctions
            Try
                Connection.Open()
                Using Connection
+                   Dim Trans = Connection.BeginTransaction()
+                   Dim CmdDel As New System.Data.OleDb.OleDbCommand("DELETE * FROM WartAnlagen WHERE AnlagenNr=?", Connection)
+                   CmdDel.Transaction = Trans
+                   CmdDel.Parameters.AddWithValue("?", If(oWartungsanlage.AnlagenNr, ""))
+                   CmdDel.ExecuteNonQuery()
+                   Cmd.Transaction = Trans
                    Cmd.ExecuteNonQuery()
+                   Trans.Commit()
                End Using
 
                ' This is reached only when the INSERT did not throw. Each linked table is cleared
@@ -291,7 +297,7 @@ Partial Public Class clsFunctions
 
            Catch ex As Exception
                ' The insert error is shown to the user and returned as False, not thrown. The old
-               ' row may already be gone at this point.
+               ' row is kept when the delete or the INSERT fails.
                MessageBox.Show("Fehler beim Einfügen der Wartungsanlage-Daten (innerVersion 1): " & ex.ToString)
                bRet = False
            End Try
@@ -338,6 +344,26 @@ Partial Public Class clsFunctions
                MessageBox.Show("Fehler beim Update des Wartungs-Antritt's: " & ex.ToString)
            End Try
 
+           Return bRet
+       End Function
+
+       Private Shared Function insertAntrittIfMissing(ByVal Kennziffer As Integer) As Boolean
+           Dim bRet As Boolean = True
+           Dim Connection As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Path2App_Data & FileNamebnMOBWartung)
+           Try
+               Connection.Open()
+               Using Connection
+                   Dim Cmd As New System.Data.OleDb.OleDbCommand("SELECT COUNT(*) FROM WartAntritt WHERE Kennziffer = " & Kennziffer.ToString, Connection)
+                   If CInt(Cmd.ExecuteScalar()) = 0 Then
+                       Cmd = New System.Data.OleDb.OleDbCommand("INSERT INTO WartAntritt (Kennziffer, Beschreibung, Farbe) VALUES (" & Kennziffer.ToString & ", ?, -1)", Connection)
+                       Cmd.Parameters.AddWithValue("?", "-")
+                       Cmd.ExecuteNonQuery()
+                   End If
+               End Using
+           Catch ex As Exception
+               bRet = False
+               MessageBox.Show("Fehler beim Update des Wartungs-Antritt's: " & ex.ToString)
+           End Try
            Return bRet
        End Function
 
