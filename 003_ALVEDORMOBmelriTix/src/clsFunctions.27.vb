@@ -180,13 +180,13 @@ Partial Public Class clsFunctions
                     "(AuftragsNr, AnlagenNr, AnlageDatum, Status, Betreff, TerminDatum, TerminUhrZeit, Monteur, VerarbVoreinst, AngelegtMK, " + _
                     "Auftraggeber, AbtNr, CheckDate, KoArt, RohstPr, LohnVorg, ProjAdr, SachBearb, extAuftragsNr, TerminText, DruckeVertrPausch, Ebene, " + _
                     "MittelLohn, Info1, Info2, Info3, ErfasstUser, ErfasstDatum, GeaendertUser, GeaendertDatum, Kategorie, fkMontStrgTermine, HauptMonteur, Kondition) " + _
-                        "VALUES ('" + oWartAuftrag.AuftragsNr + "', '" + oWartAuftrag.AnlagenNr + "', "
+                        "VALUES ('" + sqlTxt(oWartAuftrag.AuftragsNr) + "', '" + sqlTxt(oWartAuftrag.AnlagenNr) + "', "
                     If oWartAuftrag.AnlageDatum = Nothing Then
                         sSql = sSql + "NULL, "
                     Else
                         sSql = sSql + "'" + oWartAuftrag.AnlageDatum.ToString() + "', "
                     End If
-                    sSql = sSql + "'" + oWartAuftrag.Status + "', '" + oWartAuftrag.Betreff.Replace("'", "") + "', "
+                    sSql = sSql + "'" + sqlTxt(oWartAuftrag.Status) + "', '" + oWartAuftrag.Betreff.Replace("'", "") + "', "
                     If oWartAuftrag.TerminDatum = Nothing Then
                         sSql = sSql + "NULL, "
                     Else
@@ -197,31 +197,31 @@ Partial Public Class clsFunctions
                     Else
                         sSql = sSql + "'" + oWartAuftrag.TerminUhrZeit.ToString() + "', "
                     End If
-                    sSql = sSql + "'" + oWartAuftrag.Monteur + "', '" + oWartAuftrag.VerarbVoreinst + "', " + oWartAuftrag.AngelegtMK.ToString() + ", '" + oWartAuftrag.Auftraggeber.Replace("'", "") + "', " + oWartAuftrag.AbtNr.ToString() + ", "
+                    sSql = sSql + "'" + sqlTxt(oWartAuftrag.Monteur) + "', '" + sqlTxt(oWartAuftrag.VerarbVoreinst) + "', " + oWartAuftrag.AngelegtMK.ToString() + ", '" + oWartAuftrag.Auftraggeber.Replace("'", "") + "', " + oWartAuftrag.AbtNr.ToString() + ", "
                     If oWartAuftrag.CheckDate = Nothing Then
                         sSql = sSql + "NULL, "
                     Else
                         sSql = sSql + "'" + oWartAuftrag.CheckDate.ToString() + "', "
                     End If
-                    sSql = sSql + "'" + oWartAuftrag.KoArt + "', '" + oWartAuftrag.RohstPr + "', '" + oWartAuftrag.LohnVorg + "', '" + oWartAuftrag.ProjAdr + "', '" + oWartAuftrag.SachBearb + "', '" + oWartAuftrag.extAuftragsNr.Replace("'", "") + "', '" + oWartAuftrag.TerminText.Replace("'", "") + "', "
+                    sSql = sSql + "'" + sqlTxt(oWartAuftrag.KoArt) + "', '" + sqlTxt(oWartAuftrag.RohstPr) + "', '" + sqlTxt(oWartAuftrag.LohnVorg) + "', '" + sqlTxt(oWartAuftrag.ProjAdr) + "', '" + sqlTxt(oWartAuftrag.SachBearb) + "', '" + oWartAuftrag.extAuftragsNr.Replace("'", "") + "', '" + oWartAuftrag.TerminText.Replace("'", "") + "', "
                     If oWartAuftrag.DruckeVertrPausch = True Then
                         sSql = sSql + "True, "
                     Else
                         sSql = sSql + "False, "
                     End If
-                    sSql = sSql + oWartAuftrag.Ebene.ToString() + ", '" + oWartAuftrag.MittelLohn + "', '" + oWartAuftrag.Info1.Replace("'", "") + "', '" + oWartAuftrag.Info2.Replace("'", "") + "', '" + oWartAuftrag.Info3.Replace("'", "") + "', '" + oWartAuftrag.ErfasstUser + "', "
+                    sSql = sSql + oWartAuftrag.Ebene.ToString() + ", '" + sqlTxt(oWartAuftrag.MittelLohn) + "', '" + oWartAuftrag.Info1.Replace("'", "") + "', '" + oWartAuftrag.Info2.Replace("'", "") + "', '" + oWartAuftrag.Info3.Replace("'", "") + "', '" + sqlTxt(oWartAuftrag.ErfasstUser) + "', "
                     If oWartAuftrag.ErfasstDatum = Nothing Then
                         sSql = sSql + "NULL, "
                     Else
                         sSql = sSql + "'" + oWartAuftrag.ErfasstDatum.ToString() + "', "
                     End If
-                    sSql = sSql + "'" + oWartAuftrag.GeaendertUser + "', "
+                    sSql = sSql + "'" + sqlTxt(oWartAuftrag.GeaendertUser) + "', "
                     If oWartAuftrag.GeaendertDatum = Nothing Then
                         sSql = sSql + "NULL, "
                     Else
                         sSql = sSql + "'" + oWartAuftrag.GeaendertDatum.ToString() + "', "
                     End If
-                    sSql = sSql + "'" + oWartAuftrag.Kategorie + "', " + oWartAuftrag.fkMontStrgTermine.ToString() + ", '" + oWartAuftrag.HauptMonteur + "', '" + oWartAuftrag.Kondition + "')"
+                    sSql = sSql + "'" + sqlTxt(oWartAuftrag.Kategorie) + "', " + oWartAuftrag.fkMontStrgTermine.ToString() + ", '" + sqlTxt(oWartAuftrag.HauptMonteur) + "', '" + sqlTxt(oWartAuftrag.Kondition) + "')"
                     cmd = New OleDbCommand(sSql, oMyConnection)
                     cmd.ExecuteNonQuery()
                 Next
@@ -237,9 +237,6 @@ Partial Public Class clsFunctions
     Public Shared Function insertWartAuftrag(myWA As cls_WartungAuftrag) As Boolean
         Dim ret As Boolean = True
 
-        ' Löschen
-        Call deleteWartAuftrag(myWA.AuftragsNr)
-
         ' Insert
         Dim oMyConnection As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + Path2App_Data + FileNamebnMOBWartung)
         Try
@@ -248,19 +245,26 @@ Partial Public Class clsFunctions
                 Dim sSql As String
                 Dim cmd As OleDbCommand
 
+                ' Löschen
+                Dim tx = oMyConnection.BeginTransaction()
+                cmd = New OleDbCommand("DELETE * FROM WartAuftraege WHERE AuftragsNr=?", oMyConnection)
+                cmd.Transaction = tx
+                cmd.Parameters.AddWithValue("@AuftragsNr", If(myWA.AuftragsNr, ""))
+                cmd.ExecuteNonQuery()
+
                 ' Insert 
                 sSql = "INSERT INTO WartAuftraege " + _
                         "(AuftragsNr, AnlagenNr, AnlageDatum, Status, Betreff, TerminDatum, TerminUhrZeit, Monteur, VerarbVoreinst, AngelegtMK, " + _
                         "Auftraggeber, AbtNr, CheckDate, KoArt, RohstPr, LohnVorg, ProjAdr, SachBearb, extAuftragsNr, TerminText, DruckeVertrPausch, Ebene, " + _
                         "MittelLohn, Info1, Info2, Info3, ErfasstUser, ErfasstDatum, GeaendertUser, GeaendertDatum, Kategorie, fkMontStrgTermine, HauptMonteur, Kondition) " + _
-                            "VALUES ('" + myWA.AuftragsNr + "', '" + myWA.AnlagenNr + "', "
+                            "VALUES ('" + sqlTxt(myWA.AuftragsNr) + "', '" + sqlTxt(myWA.AnlagenNr) + "', "
 
                 If myWA.AnlageDatum = Nothing Then
                     sSql = sSql + "NULL, "
                 Else
                     sSql = sSql + "'" + myWA.AnlageDatum.ToString() + "', "
                 End If
-                sSql = sSql + "'" + myWA.Status + "', '" + myWA.Betreff.Replace("'", "") + "', "
+                sSql = sSql + "'" + sqlTxt(myWA.Status) + "', '" + myWA.Betreff.Replace("'", "") + "', "
                 If myWA.TerminDatum = Nothing Then
                     sSql = sSql + "NULL, "
                 Else
@@ -271,33 +275,35 @@ Partial Public Class clsFunctions
                 Else
                     sSql = sSql + "'" + myWA.TerminUhrZeit.ToString() + "', "
                 End If
-                sSql = sSql + "'" + myWA.Monteur + "', '" + myWA.VerarbVoreinst + "', " + myWA.AngelegtMK.ToString() + ", '" + myWA.Auftraggeber.Replace("'", "") + "', " + myWA.AbtNr.ToString() + ", "
+                sSql = sSql + "'" + sqlTxt(myWA.Monteur) + "', '" + sqlTxt(myWA.VerarbVoreinst) + "', " + myWA.AngelegtMK.ToString() + ", '" + myWA.Auftraggeber.Replace("'", "") + "', " + myWA.AbtNr.ToString() + ", "
                 If myWA.CheckDate = Nothing Then
                     sSql = sSql + "NULL, "
                 Else
                     sSql = sSql + "'" + myWA.CheckDate.ToString() + "', "
                 End If
-                sSql = sSql + "'" + myWA.KoArt + "', '" + myWA.RohstPr + "', '" + myWA.LohnVorg + "', '" + myWA.ProjAdr + "', '" + myWA.SachBearb + "', '" + myWA.extAuftragsNr.Replace("'", "") + "', '" + myWA.TerminText.Replace("'", "") + "', "
+                sSql = sSql + "'" + sqlTxt(myWA.KoArt) + "', '" + sqlTxt(myWA.RohstPr) + "', '" + sqlTxt(myWA.LohnVorg) + "', '" + sqlTxt(myWA.ProjAdr) + "', '" + sqlTxt(myWA.SachBearb) + "', '" + myWA.extAuftragsNr.Replace("'", "") + "', '" + myWA.TerminText.Replace("'", "") + "', "
                 If myWA.DruckeVertrPausch = True Then
                     sSql = sSql + "True, "
                 Else
                     sSql = sSql + "False, "
                 End If
-                sSql = sSql + myWA.Ebene.ToString() + ", '" + myWA.MittelLohn + "', '" + myWA.Info1.Replace("'", "") + "', '" + myWA.Info2.Replace("'", "") + "', '" + myWA.Info3.Replace("'", "") + "', '" + myWA.ErfasstUser + "', "
+                sSql = sSql + myWA.Ebene.ToString() + ", '" + sqlTxt(myWA.MittelLohn) + "', '" + myWA.Info1.Replace("'", "") + "', '" + myWA.Info2.Replace("'", "") + "', '" + myWA.Info3.Replace("'", "") + "', '" + sqlTxt(myWA.ErfasstUser) + "', "
                 If myWA.ErfasstDatum = Nothing Then
                     sSql = sSql + "NULL, "
                 Else
                     sSql = sSql + "'" + myWA.ErfasstDatum.ToString() + "', "
                 End If
-                sSql = sSql + "'" + myWA.GeaendertUser + "', "
+                sSql = sSql + "'" + sqlTxt(myWA.GeaendertUser) + "', "
                 If myWA.GeaendertDatum = Nothing Then
                     sSql = sSql + "NULL, "
                 Else
                     sSql = sSql + "'" + myWA.GeaendertDatum.ToString() + "', "
                 End If
-                sSql = sSql + "'" + myWA.Kategorie + "', " + myWA.fkMontStrgTermine.ToString() + ", '" + myWA.HauptMonteur + "', '" + myWA.Kondition + "')"
+                sSql = sSql + "'" + sqlTxt(myWA.Kategorie) + "', " + myWA.fkMontStrgTermine.ToString() + ", '" + sqlTxt(myWA.HauptMonteur) + "', '" + sqlTxt(myWA.Kondition) + "')"
                 cmd = New OleDbCommand(sSql, oMyConnection)
+                cmd.Transaction = tx
                 cmd.ExecuteNonQuery()
+                tx.Commit()
 
             End Using
         Catch ex As Exception
@@ -353,14 +359,14 @@ Partial Public Class clsFunctions
                         sSql = "INSERT INTO WartGridMasken " + _
                         "(Name, Kennung, Beschreibung, SpaltenDef, ZeilenHoehe, idWartGridMasken, " + _
                         "Ebene, EbeneBeschr, ErfasstUser, ErfasstDatum, GeaendertUser, GeaendertDatum) " + _
-                            "VALUES ('" + oWartGeraeteEbenen.Name + "', '" + oWartGeraeteEbenen.Kennung + "', '" + oWartGeraeteEbenen.Beschreibung.Replace("'", "") + "', '" + oWartGeraeteEbenen.SpaltenDef.Replace("'", "") + "', " + oWartGeraeteEbenen.ZeilenHoehe.ToString().Replace(",", ".") + ", " + oWartGeraeteEbenen.idWartGridMasken.ToString() + ", " + oWartGeraeteEbenen.Ebene.ToString() + ", '" + oWartGeraeteEbenen.EbeneBeschr.Replace("'", "") + "', '" + oWartGeraeteEbenen.ErfasstUser + "', "
+                            "VALUES ('" + sqlTxt(oWartGeraeteEbenen.Name) + "', '" + sqlTxt(oWartGeraeteEbenen.Kennung) + "', '" + oWartGeraeteEbenen.Beschreibung.Replace("'", "") + "', '" + oWartGeraeteEbenen.SpaltenDef.Replace("'", "") + "', " + oWartGeraeteEbenen.ZeilenHoehe.ToString().Replace(",", ".") + ", " + oWartGeraeteEbenen.idWartGridMasken.ToString() + ", " + oWartGeraeteEbenen.Ebene.ToString() + ", '" + oWartGeraeteEbenen.EbeneBeschr.Replace("'", "") + "', '" + sqlTxt(oWartGeraeteEbenen.ErfasstUser) + "', "
 
                         If oWartGeraeteEbenen.ErfasstDatum = Nothing Then
                             sSql = sSql + "NULL, "
                         Else
                             sSql = sSql + "'" + oWartGeraeteEbenen.ErfasstDatum.ToString() + "', "
                         End If
-                        sSql = sSql + "'" + oWartGeraeteEbenen.GeaendertUser + "', "
+                        sSql = sSql + "'" + sqlTxt(oWartGeraeteEbenen.GeaendertUser) + "', "
                         If oWartGeraeteEbenen.GeaendertDatum = Nothing Then
                             sSql = sSql + "NULL)"
                         Else
@@ -377,13 +383,13 @@ Partial Public Class clsFunctions
                         sSql = "INSERT INTO WartGridMasken " + _
                         "(Name, Kennung, Beschreibung, SpaltenDef, ZeilenHoehe, idWartGridMasken, " + _
                         "Ebene, EbeneBeschr, ErfasstUser, ErfasstDatum, GeaendertUser, GeaendertDatum) " + _
-                            "VALUES ('" + oWartMessdatenEbene.Name + "', '" + oWartMessdatenEbene.Kennung + "', '" + oWartMessdatenEbene.Beschreibung.Replace("'", "") + "', '" + oWartMessdatenEbene.SpaltenDef.Replace("'", "") + "', " + oWartMessdatenEbene.ZeilenHoehe.ToString().Replace(",", ".") + ", " + oWartMessdatenEbene.idWartGridMasken.ToString() + ", " + oWartMessdatenEbene.Ebene.ToString() + ", '" + oWartMessdatenEbene.EbeneBeschr.Replace("'", "") + "', '" + oWartMessdatenEbene.ErfasstUser + "', "
+                            "VALUES ('" + sqlTxt(oWartMessdatenEbene.Name) + "', '" + sqlTxt(oWartMessdatenEbene.Kennung) + "', '" + oWartMessdatenEbene.Beschreibung.Replace("'", "") + "', '" + oWartMessdatenEbene.SpaltenDef.Replace("'", "") + "', " + oWartMessdatenEbene.ZeilenHoehe.ToString().Replace(",", ".") + ", " + oWartMessdatenEbene.idWartGridMasken.ToString() + ", " + oWartMessdatenEbene.Ebene.ToString() + ", '" + oWartMessdatenEbene.EbeneBeschr.Replace("'", "") + "', '" + sqlTxt(oWartMessdatenEbene.ErfasstUser) + "', "
                         If oWartMessdatenEbene.ErfasstDatum = Nothing Then
                             sSql = sSql + "NULL, "
                         Else
                             sSql = sSql + "'" + oWartMessdatenEbene.ErfasstDatum.ToString() + "', "
                         End If
-                        sSql = sSql + "'" + oWartMessdatenEbene.GeaendertUser + "', "
+                        sSql = sSql + "'" + sqlTxt(oWartMessdatenEbene.GeaendertUser) + "', "
                         If oWartMessdatenEbene.GeaendertDatum = Nothing Then
                             sSql = sSql + "NULL)"
                         Else
@@ -446,7 +452,7 @@ Partial Public Class clsFunctions
                 For Each oWartGeraet In oWartungsanlage.WartGerätItemsContainer
                     sSql = "INSERT INTO WartGeraete " + _
                     "(AnlagenNr, Geraetedaten, Bauteil, Hersteller, Type, SerienNr, Baujahr, TextNr, ArtikelNummer, InfoText, GeraetDrucken, idWartGeraete, Ebene, SortIndex) " + _
-                        "VALUES ('" + oWartGeraet.AnlagenNr + "', '" + oWartGeraet.Geraetedaten.Replace("'", "") + "', '" + oWartGeraet.Bauteil.Replace("'", "") + "', '" + oWartGeraet.Hersteller.Replace("'", "") + "', '" + oWartGeraet.Type.Replace("'", "") + "', '" + oWartGeraet.SerienNr.Replace("'", "") + "', '" + oWartGeraet.Baujahr.Replace("'", "") + "', '" + oWartGeraet.TextNr.Replace("'", "") + "', '" + oWartGeraet.ArtikelNummer.Replace("'", "") + "', '" + oWartGeraet.InfoText.Replace("'", "") + "', "
+                        "VALUES ('" + sqlTxt(oWartGeraet.AnlagenNr) + "', '" + oWartGeraet.Geraetedaten.Replace("'", "") + "', '" + oWartGeraet.Bauteil.Replace("'", "") + "', '" + oWartGeraet.Hersteller.Replace("'", "") + "', '" + oWartGeraet.Type.Replace("'", "") + "', '" + oWartGeraet.SerienNr.Replace("'", "") + "', '" + oWartGeraet.Baujahr.Replace("'", "") + "', '" + oWartGeraet.TextNr.Replace("'", "") + "', '" + oWartGeraet.ArtikelNummer.Replace("'", "") + "', '" + oWartGeraet.InfoText.Replace("'", "") + "', "
                     If oWartGeraet.GeraetDrucken = True Then
                         sSql = sSql + "True, "
                     Else
@@ -465,6 +471,10 @@ Partial Public Class clsFunctions
         Return ret
     End Function
 #End Region
+
+    Private Shared Function sqlTxt(ByVal s As String) As String
+        Return If(s, "").Replace("'", "''")
+    End Function
 
 
 End Class
