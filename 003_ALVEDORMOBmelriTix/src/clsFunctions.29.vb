@@ -710,6 +710,7 @@ Partial Public Class clsFunctions
 
                 End While
             End If
+            oReaderB.Close()
 
             '*** Add INSERT
             sComm = "SELECT WartMessdatenINSERT.* FROM WartMessdatenINSERT WHERE WartMessdatenINSERT.AnlagenNr = ? ORDER BY WartMessdatenINSERT.MDatenKey ASC"
