@@ -513,11 +513,12 @@ Partial Public Class clsFunctions
                     da.Update(dt.Tables(0))
                 End Using
             Catch ex As Exception
-                ' The error goes only to "Katalogsübertragung.log". The Sub returns nothing,
-                ' so the caller cannot tell that the batch failed.
+                ' The error is written to "Katalogsübertragung.log" and then passed on,
+                ' so the caller can tell that the batch failed.
                 logFileAppendLine("Katalogsübertragung.log", "Fehler beim Einfügen des Artikel-Datensatzes in ARTSATZB, bei folgender Anweisung: " & vbCrLf & logStr _
                                   & vbCrLf & "Systemmeldung: " & vbCrLf & ex.ToString)
                 ok = False
+                Throw
             End Try
 
         End If
