@@ -612,7 +612,7 @@ Partial Public Class clsFunctions
 
                 If dataReader.HasRows Then
                     Do While dataReader.Read()
-                        MWartGerät = New cls_WartungGerät(cls_WartungGerät.eHerkunftstyp.INSERT_MobMonteur)
+                        MWartGerät = New cls_WartungGerät(cls_WartungGerät.eHerkunftstyp.UPDATE_MobMonteur)
 
                         If dataReader("AnlagenNr") IsNot System.DBNull.Value Then MWartGerät.AnlagenNr = dataReader("AnlagenNr").ToString
                         If dataReader("Geraetedaten") IsNot System.DBNull.Value Then MWartGerät.Geraetedaten = dataReader("Geraetedaten").ToString
