@@ -13,7 +13,7 @@ Partial Public Class clsFunctions
     ''' Returns master devices sorted by GeraeteId, followed by devices from WartungsGeraeteINSERT.
     ''' Rows from WartungsGeraeteUPDATE then replace master devices with the same GeraeteId, or
     ''' remove them when HerkunftPosKey holds the delete marker. Errors are shown in a message box
-    ''' instead of being thrown.
+    ''' and then thrown again to the caller.
     ''' </summary>
     Public Shared Function getW2Geräte(ByVal sAnlagenNr As String, ByVal iEbeneId As Integer, ByVal iGruppenId As Integer) As List(Of cls_W2Geraet)
         ' Die Funktion liefert eine Liste von Geräten für die Anlage, Ebene und optional Gruppe aus der MDE_Hauptsystem-Datenbank
@@ -56,7 +56,7 @@ Partial Public Class clsFunctions
         Dim drReader As OleDbDataReader
         Try
             ' Open throws if the Jet 4.0 provider is not available to the process, as in a 64-bit
-            ' process. The Catch then reports it and an empty list is returned.
+            ' process. The Catch then reports it and throws it again.
             cnConnectionBestand.Open()
             ' End Using closes the connection, also when an exception leaves the block. The
             ' readers on it cannot be used after that.
@@ -435,13 +435,14 @@ Partial Public Class clsFunctions
 
         Catch ex As Exception
             ' Every read or parse error of all three queries ends up here. The message box blocks
-            ' the calling thread until the user closes it, and then the partial list is returned.
+            ' the calling thread until the user closes it, and then the exception is thrown again,
+            ' so an incomplete list is never returned.
             MessageBox.Show("Fehler beim Zugriff auf die W2-Gerätedaten / Stammdaten, Updates und/oder Inserts. Systemmeldung: " & ex.Message, "Fehler beim Datenzugriff", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+            Throw
         End Try
 
-        ' After an error this returns whatever was added before the failure. A bad value in the
-        ' fifth master row gives a list with four devices and no inserts or updates. The caller
-        ' gets no sign that the list is incomplete. The result is never Nothing.
+        ' This is reached only when all three queries were read completely. The result is never
+        ' Nothing.
         Return lstresults
 
     End Function
