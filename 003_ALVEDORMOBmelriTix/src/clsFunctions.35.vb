@@ -66,6 +66,7 @@ Partial Public Class clsFunctions
                         liW2GeräteEbenen.Add(newW2GeräteEbene)
                     Loop
                 End If
+                dr.Close()
 
                 'Prüfung der INSERTS!
                 Dim strSQL_INS_GE As String = "SELECT WartungsGeraeteEbenenINSERT.* " & _
@@ -174,6 +175,7 @@ Partial Public Class clsFunctions
                         liW2GeräteGruppen.Add(newW2GeräteGruppe)
                     Loop
                 End If
+                dr.Close()
 
                 'Prüfung der INSERTS!
                 Dim strSQL_INS_GE As String = "SELECT WartungsGeraeteGruppenINSERT.* " & _
