@@ -11,6 +11,10 @@ Partial Public Class clsFunctions
 
         Dim oRegieAufträge As New Dictionary(Of String, cls_Regieauftrag)
 
+        If sAuftragsnummern.Count = 0 Then
+            Return oRegieAufträge
+        End If
+
         ' Path2App_Data is joined directly to the file name, so it must end with a path separator.
         ' For example "C:\App\App_Data\" gives "C:\App\App_Data\bnMOBRegie.mdb", while a missing
         ' trailing backslash names a different file.
@@ -19,8 +23,7 @@ Partial Public Class clsFunctions
         Dim reader As OleDbDataReader
 
         ' Builds one positional placeholder per order number, so three numbers give "(?,?,?)".
-        ' With an empty list the text becomes "IN ()"; any error the database raises for that is
-        ' caught below and an empty dictionary comes back.
+        ' An empty list never reaches this point; it returns an empty dictionary above.
         Dim sAuftragsnummernList As String = "("
 
         Dim x As Integer = 0
@@ -355,7 +358,7 @@ Partial Public Class clsFunctions
 
     ''' <summary>
     ''' Returns the orders for one installation number, newest ProjAnlage first, excluding rows with
-    ''' Herkunft = 2. Unlike getRegieaufträge, it returns a list, so repeated ProjNr values all
+    ''' Herkunft = 2 when bOhneVeträge is True. Unlike getRegieaufträge, it returns a list, so repeated ProjNr values all
     ''' appear.
     ''' </summary>
     Public Shared Function getRegieaufträgeForWAnlagenNr(sAnlagenNr As String, bOhneVeträge As Boolean) As List(Of cls_Regieauftrag)
@@ -368,7 +371,7 @@ Partial Public Class clsFunctions
 
         cmd = New OleDbCommand("SELECT Regie.* " &
                                "FROM Regie " &
-                               "WHERE Regie.AnlagenNummer = ? AND Regie.Herkunft <> 2 ORDER BY Regie.ProjAnlage DESC", con)
+                               "WHERE Regie.AnlagenNummer = ?" & If(bOhneVeträge, " AND Regie.Herkunft <> 2", "") & " ORDER BY Regie.ProjAnlage DESC", con)
         ' A Nothing installation number is sent as "" and matches only rows whose AnlagenNummer is
         ' the empty string.
         cmd.Parameters.AddWithValue("?", If(sAnlagenNr, ""))
@@ -691,7 +694,7 @@ Partial Public Class clsFunctions
 
     ''' <summary>
     ''' Removes every order with this installation number. It also removes the Herkunft = 2 rows
-    ''' that getRegieaufträgeForWAnlagenNr never returns, so the deleted set can be larger than the
+    ''' that getRegieaufträgeForWAnlagenNr leaves out when bOhneVeträge is True, so the deleted set can be larger than the
     ''' loaded one.
     ''' </summary>
     Public Shared Function deleteRegieaufträgeForWAnlageNr(sFKWAnlagenNr As String) As Boolean
@@ -722,23 +725,23 @@ Partial Public Class clsFunctions
 
     ''' <summary>
     ''' Replaces an order by deleting any row with the same ProjNr and then inserting the given one.
-    ''' The result is the insert's result, or the delete's result when ProjNr is empty or Nothing.
+    ''' The result is the insert's result, or True when ProjNr is empty or Nothing.
     ''' </summary>
     Public Shared Function insertRegieauftrag(oRegieAuftrag As cls_Regieauftrag) As Boolean
 
         insertRegieauftrag = True
 
-        ' This delete runs even when ProjNr is empty, because the check comes after it. VB's
-        ' string "=" treats Nothing as "", so a Nothing ProjNr is also sent as "" and removes rows
-        ' whose ProjNr is the empty string.
+        ' VB's string "=" treats Nothing as "", so an empty or Nothing ProjNr ends here before
+        ' any row is deleted.
+        If oRegieAuftrag.ProjNr = "" Then
+            Exit Function
+        End If
+
         insertRegieauftrag = deleteRegieauftrag(oRegieAuftrag.ProjNr)
 
         ' A failed delete does not stop the insert, because its result is overwritten on the
         ' insert path. The delete is already done before insertRegieaufträge runs, and this method
         ' puts nothing back if that call fails.
-        If oRegieAuftrag.ProjNr = "" Then
-            Exit Function
-        End If
 
         ' The single order is wrapped in a list so the bulk insert path handles it.
         Dim aoRegieAuftraege As New List(Of cls_Regieauftrag)
