@@ -320,6 +320,9 @@ Partial Public Class clsFunctions
     ''' </summary>
     Public Shared Function getProjekte(sProjNrList As List(Of String)) As List(Of cls_Projekt)
         Dim oProjekte As New List(Of cls_Projekt)
+        If sProjNrList.Count = 0 Then
+            Return oProjekte
+        End If
 
         Dim sProjNrWhereString As New String("(")
         Dim iCount As Integer = 0
@@ -328,7 +331,7 @@ Partial Public Class clsFunctions
                 sProjNrWhereString &= ","
             End If
             ' One positional placeholder per number: three numbers give "(?,?,?)". An empty list
-            ' gives "()", so the statement ends in "IN ()".
+            ' has already returned above, so the list is never "()".
             sProjNrWhereString &= "?"
             iCount += 1
         Next
