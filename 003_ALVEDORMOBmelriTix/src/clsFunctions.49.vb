@@ -13,8 +13,8 @@ Partial Public Class clsFunctions
 
     ''' <summary>
     ''' Reads the exchange record for one project; only the first matching row is used. Returns
-    ''' Nothing when no row matches. On an access error the message is shown and the still-empty
-    ''' object is returned instead of Nothing.
+    ''' Nothing when no row matches. On an access error the message is shown and Nothing is
+    ''' returned as well.
     ''' </summary>
     Public Shared Function getProjektAustauschinfo(ByVal sProjNr As String) As cls_ProjektAustauschinfo
 
@@ -47,6 +47,7 @@ Partial Public Class clsFunctions
             Dim sMsg As String
             Dim sTitle As String
 
+            objPausInfo = Nothing
             sMsg = "Fehler beim Zugriff auf die Projekt-Austauschinfos. Systemmeldung: " & e1.Message
             sTitle = "Fehler beim Datenzugriff"
             MessageBox.Show(sMsg, sTitle, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -108,21 +109,20 @@ Partial Public Class clsFunctions
         Return bErg
     End Function
     ''' <summary>
-    ''' Only ProjNr is bound as a parameter; the three dates are written into the SQL as quoted text
-    ''' from ToString.
+    ''' ProjNr and the three dates are bound as parameters; an unset date is stored as NULL.
     ''' </summary>
     Public Shared Function insertProjektAustauschinfo(ByRef objProjektAustauschinfo As cls_ProjektAustauschinfo) As Boolean
         Dim bRet As Boolean = True
 
         Dim cnMDB As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Path2App_Data & FileNamebnMOBProjekt)
         Dim sSQL As String = "INSERT INTO ProjektAustauschinfo (ProjNr, SyncKopfdaten, SyncAustauschDB, SyncArchiv) " & _
-                             "VALUES (?, '" & _
-                             objProjektAustauschinfo.SyncKopfdaten.ToString & "', '" & _
-                             objProjektAustauschinfo.SyncAustauschDB.ToString & "', '" & _
-                             objProjektAustauschinfo.SyncArchiv.ToString & "')"
+                             "VALUES (?, ?, ?, ?)"
 
         Dim cmd As New OleDb.OleDbCommand(sSQL, cnMDB)
         cmd.Parameters.AddWithValue("@ProjNr", If(objProjektAustauschinfo.ProjNr, ""))
+        cmd.Parameters.AddWithValue("@SyncKopfdaten", dbDateValue(objProjektAustauschinfo.SyncKopfdaten))
+        cmd.Parameters.AddWithValue("@SyncAustauschDB", dbDateValue(objProjektAustauschinfo.SyncAustauschDB))
+        cmd.Parameters.AddWithValue("@SyncArchiv", dbDateValue(objProjektAustauschinfo.SyncArchiv))
 
         Try
             cnMDB.Open()
@@ -137,9 +137,13 @@ Partial Public Class clsFunctions
 
         Return bRet
     End Function
+    Private Shared Function dbDateValue(ByVal d As Date) As Object
+        If d = Date.MinValue Then Return DBNull.Value
+        Return d.ToString
+    End Function
     ''' <summary>
     ''' The row is found by ID, not by ProjNr, so the object must come from getProjektAustauschinfo.
-    ''' All three sync columns are overwritten with the object's values.
+    ''' All three sync columns are overwritten with the object's values; an unset date is stored as NULL.
     ''' </summary>
     Public Shared Function updateProjektAustauschinfo(ByRef objProjektAustauschinfo As cls_ProjektAustauschinfo) As Boolean
         Dim bRet As Boolean = True
@@ -149,12 +153,13 @@ Partial Public Class clsFunctions
         Dim cmd As OleDb.OleDbCommand
 
         sSQL = "UPDATE ProjektAustauschinfo SET "
-        sSQL &= "SyncKopfdaten = '" & objProjektAustauschinfo.SyncKopfdaten.ToString & "', "
-        sSQL &= "SyncAustauschDB = '" & objProjektAustauschinfo.SyncAustauschDB.ToString & "', "
-        sSQL &= "SyncArchiv = '" & objProjektAustauschinfo.SyncArchiv.ToString & "' "
+        sSQL &= "SyncKopfdaten = ?, SyncAustauschDB = ?, SyncArchiv = ? "
         sSQL &= "WHERE ID = " & objProjektAustauschinfo.ID.ToString
 
         cmd = New OleDb.OleDbCommand(sSQL, cnMDB)
+        cmd.Parameters.AddWithValue("@SyncKopfdaten", dbDateValue(objProjektAustauschinfo.SyncKopfdaten))
+        cmd.Parameters.AddWithValue("@SyncAustauschDB", dbDateValue(objProjektAustauschinfo.SyncAustauschDB))
+        cmd.Parameters.AddWithValue("@SyncArchiv", dbDateValue(objProjektAustauschinfo.SyncArchiv))
 
 
         Try
@@ -395,6 +400,7 @@ Partial Public Class clsFunctions
             Dim sMsg As String
             Dim sTitle As String
 
+            objProjektInfo = Nothing
             sMsg = "Fehler beim Zugriff auf die Projekt-Infos. Systemmeldung: " & e1.Message
             sTitle = "Fehler beim Datenzugriff"
             MessageBox.Show(sMsg, sTitle, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
