@@ -216,6 +216,7 @@ Partial Public Class clsFunctions
                     drowAdressen("PosAZt") = oPos.PosAZt
                     drowAdressen("PosMwst") = oPos.PosMwst
                     drowAdressen("PosDatErfas") = oPos.PosDatErfas
+                    drowAdressen("PosDatAend") = oPos.PosDatAend
                     drowAdressen("PosDatKalk") = oPos.PosDatKalk
 
                     drowAdressen("PosProj") = oPos.PosProj
