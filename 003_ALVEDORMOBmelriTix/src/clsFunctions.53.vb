@@ -715,11 +715,10 @@ Partial Public Class clsFunctions
                     neueZeile("NettoMat") = objProjektPosMat.NettoMat
                     neueZeile("NettoRohst") = objProjektPosMat.NettoRohst
 
-                    ' A Nothing SatzSZ turns into an empty part of the text here, but Length below
-                    ' is then read on Nothing; that raises an exception, which ends the insert
-                    ' with the error box.
+                    ' A Nothing SatzSZ turns into an empty part of the text here and is written
+                    ' as an empty string below.
                     sPosKeySmall = objProjektPosMat.PosKey & " / " & objProjektPosMat.SatzSZ
-                    If objProjektPosMat.SatzSZ.Length <> 0 Then
+                    If Not String.IsNullOrEmpty(objProjektPosMat.SatzSZ) Then
                         neueZeile("SatzSZ") = objProjektPosMat.SatzSZ
                     Else
                         neueZeile("SatzSZ") = ""
