@@ -594,11 +594,11 @@ Partial Public Class clsFunctions
             ' A missing source file changes nothing and still returns True.
             If System.IO.File.Exists(sDateiPfad) Then
                 Dim sBildPath As String = Path2App_Data + sProjNr + ".jpeg"
-                ' The old picture is removed before the copy, so if the copy then fails the
-                ' project is left without a picture. If sDateiPfad is the stored picture itself,
-                ' this delete removes the source and the copy fails.
-                System.IO.File.Delete(sBildPath)
-                System.IO.File.Copy(sDateiPfad, sBildPath, True)
+                ' The copy overwrites the old picture, so if the copy fails the old picture
+                ' stays. If sDateiPfad is the stored picture itself, nothing is copied.
+                If Not String.Equals(System.IO.Path.GetFullPath(sDateiPfad), System.IO.Path.GetFullPath(sBildPath), StringComparison.OrdinalIgnoreCase) Then
+                    System.IO.File.Copy(sDateiPfad, sBildPath, True)
+                End If
             End If
         Catch ex As Exception
             tmpReturn = False
