@@ -161,6 +161,7 @@ Partial Public Class clsFunctions
     ''' </summary>
     Public Shared Function getTermine(ByVal iTerminIDList As List(Of Integer)) As List(Of cls_Termin)
         Dim iRetList As New List(Of cls_Termin)
+        If iTerminIDList.Count = 0 Then Return iRetList
         ' Builds the IN list; for example, {5, 12, 7} gives "(5,12,7)". The values are Integers,
         ' so only digits, minus signs and commas reach the SQL text.
         Dim IDString As String = "("
