@@ -104,10 +104,9 @@ Partial Public Class clsFunctions
                   & "VALUES (" & objMonteur.PersonalNr.ToString() & ", ?, ?, ?, ?, ?, ?)"
 
         Dim myInsertCommand As New OleDbCommand(strInsert, myConnection)
-        ' Apostrophes are removed from the name, so a name containing one is stored without it,
-        ' and getMonteur with the original spelling won't find it. Name must not be Nothing: it
-        ' has no empty-string fallback, and this line runs before the Try.
-        myInsertCommand.Parameters.AddWithValue("?", objMonteur.Name.Replace("'", ""))
+        ' The name is bound as given, so getMonteur finds it with the same spelling. Name must
+        ' not be Nothing: it has no empty-string fallback.
+        myInsertCommand.Parameters.AddWithValue("?", objMonteur.Name)
         myInsertCommand.Parameters.AddWithValue("?", If(objMonteur.AdrKuerzel, ""))
         myInsertCommand.Parameters.AddWithValue("?", If(objMonteur.BenutzerID, ""))
         myInsertCommand.Parameters.AddWithValue("?", If(objMonteur.PersArtikelNr, ""))
@@ -402,7 +401,7 @@ Partial Public Class clsFunctions
         ' LohnMerker, PosKey. A parameter block copied between the two methods would put values
         ' into the wrong columns.
         Dim myCommand As New OleDbCommand(strUpdate, myConnection)
-        myCommand.Parameters.AddWithValue("?", updAZt.Name.ToString())
+        myCommand.Parameters.AddWithValue("?", If(updAZt.Name, ""))
         myCommand.Parameters.AddWithValue("?", If(updAZt.KTR, ""))
         myCommand.Parameters.AddWithValue("?", If(updAZt.KST, ""))
         myCommand.Parameters.AddWithValue("?", If(updAZt.Bemerkung, ""))
