@@ -209,6 +209,7 @@ Partial Public Class clsFunctions
             End If
         End If
 
+        Return blnResult
     End Function
 
     Public Shared Function loadArtVzGlobalItem(ByRef _ArtVzGlobalItem As cls_ArtVzStruktur) As Boolean
@@ -251,6 +252,7 @@ Partial Public Class clsFunctions
                 End If
             End If
         End If
+        Return blnResult
     End Function
 
     'Procedure zum löschen der Struktur und Details beim Aktualisieren
@@ -305,7 +307,7 @@ Partial Public Class clsFunctions
     End Function
 
     'Util: Einfügen eines DataRow-Items in die ArtVerzeichnisStruktur-Datenbank
-    Public Shared Sub insertArtVzStruktur(ByRef myRows As DataRowCollection)
+    Public Shared Function insertArtVzStruktur(ByRef myRows As DataRowCollection) As Boolean
         Dim blnRetVal As Boolean = True
         ' When myRows is Nothing, nothing happens and no connection is opened.
         If Not myRows Is Nothing Then
@@ -336,10 +338,11 @@ Partial Public Class clsFunctions
                 blnRetVal = False
             End Try
         End If
-    End Sub
+        Return blnRetVal
+    End Function
 
     'Util: Einfügen eines DataRow-Items in die ArtVerzeichnisDetails-Datenbank
-    Public Shared Sub insertArtVzDetails(ByRef myRows As DataRowCollection)
+    Public Shared Function insertArtVzDetails(ByRef myRows As DataRowCollection) As Boolean
         Dim blnRetVal As Boolean = True
         If Not myRows Is Nothing Then
             Dim dbConn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Path2App_Data & FileNamebribeLix)
@@ -365,7 +368,8 @@ Partial Public Class clsFunctions
                 blnRetVal = False
             End Try
         End If
-    End Sub
+        Return blnRetVal
+    End Function
 
     'Procedure zum Füllen der Liste "_TxtRootItems" mit den Textbausteinen aus dem Root-Ordner
     Public Shared Function loadTxtRootItems(ByRef _TxtRootItems As List(Of cls_Textbaustein), ByRef TxtStruktur As DataTable) As Boolean
