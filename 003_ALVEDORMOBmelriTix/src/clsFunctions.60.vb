@@ -71,9 +71,9 @@ Partial Public Class clsFunctions
                 dRow.Item("PersonalNr") = newProt.PersonalNr
                 dRow.Item("VorgangsArt") = newProt.VorgangsArt
                 dRow.Item("VorgangsNr") = newProt.VorgangsNr
-                dRow.Item("LetzterCheckAm") = newProt.LetzterCheckAm
+                dRow.Item("LetzterCheckAm") = If(newProt.LetzterCheckAm = Nothing, DBNull.Value, CObj(newProt.LetzterCheckAm))
                 dRow.Item("LetzterCheckDurch") = newProt.LetzterCheckDurch
-                dRow.Item("VersandAm") = newProt.VersandAm
+                dRow.Item("VersandAm") = If(newProt.VersandAm = Nothing, DBNull.Value, CObj(newProt.VersandAm))
                 dRow.Item("VersandDurch") = newProt.VersandDurch
 
                 dset.Tables(0).Rows.Add(dRow)
@@ -129,7 +129,7 @@ Partial Public Class clsFunctions
         oCMD = New OleDbCommand(SQL, oConn)
         ' OleDb ignores the name given here; only the position of this call relative to the other
         ' two decides which "?" it fills.
-        oCMD.Parameters.AddWithValue("?", updProt.VorgangsNr.ToString)
+        oCMD.Parameters.AddWithValue("?", If(updProt.VorgangsNr, ""))
         ' A missing name is stored as an empty string, not as NULL.
         oCMD.Parameters.AddWithValue("?", If(updProt.LetzterCheckDurch, ""))
         oCMD.Parameters.AddWithValue("?", If(updProt.VersandDurch, ""))
