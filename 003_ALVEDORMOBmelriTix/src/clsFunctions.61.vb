@@ -287,7 +287,7 @@ Partial Public Class clsFunctions
         myBM = getBedarfsMeldung(iID)
         ' Items are deleted before the report, so no item is left pointing at a report that is
         ' gone. The ID comes from the loaded record, not directly from iID.
-        deleteBedarfsPositionen(myBM.ID)
+        If Not deleteBedarfsPositionen(myBM.ID) Then Return False
         Dim mycon As OleDb.OleDbConnection
         Dim cmd As OleDb.OleDbCommand
         mycon = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Path2App_Data & FileNamebnMOBBedarfsmeldungen)
@@ -379,11 +379,12 @@ Partial Public Class clsFunctions
                 End If
             End Using
         Catch ex As Exception
-            ' The message box reports the error here, and callers still get a list, possibly
-            ' partial or empty.
+            ' The message box reports the error here, and then it is thrown again, so callers
+            ' never get a partial list.
             MessageBox.Show("Fehler beim Zugriff auf die Bedarfspositionen. Systemmeldung: " & ex.Message, "Fehler beim Datenzugriff",
                 MessageBoxButtons.OK, MessageBoxIcon.Error,
                 MessageBoxDefaultButton.Button1)
+            Throw
         End Try
         Return myList
     End Function
@@ -403,9 +404,8 @@ Partial Public Class clsFunctions
         Dim sMessage As String = ""
         Dim sSQL As String
         sSQL = "SELECT TOP 1 BedarfsmeldungPositionen.* FROM BedarfsmeldungPositionen WHERE BedarfsmeldungPositionen.ID = " & ID.ToString
-        ' getBedarfsPositionen shows its own error and returns the rows read so far. If no item
-        ' has this ID, or the read fails first, the list is empty and (0) throws
-        ' ArgumentOutOfRangeException to the caller.
+        ' getBedarfsPositionen shows its own error and throws it again. If no item has this ID,
+        ' the list is empty and (0) throws ArgumentOutOfRangeException to the caller.
         Return getBedarfsPositionen(sSQL, sMessage)(0)
     End Function
 
