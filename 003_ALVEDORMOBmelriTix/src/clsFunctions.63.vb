@@ -63,7 +63,7 @@ Partial Public Class clsFunctions
                 Catch ex As Exception
                     MessageBox.Show("Fehler beim Zugriff auf die Referenzen Tabelle. Systemmeldung: " & ex.Message, "Fehler beim Datenzugriff", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 End Try
-                If LinkId > 0 Then
+                If LinkId > 0 AndAlso sKatalogeVerfügbar.Count > 0 Then
                     'hole Referenz
                     Dim oConnectionHPT2 As New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & clsFunctions.Path2App_Data & FileNamebnMOBLager)
                     Dim sCriteriaString As String = "("
