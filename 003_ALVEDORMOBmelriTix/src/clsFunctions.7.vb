@@ -130,7 +130,7 @@ Partial Public Class clsFunctions
         Return blnReturn
     End Function
 
-    Public Shared Sub insertTextbausteinVerzeichnis(ByRef myRows As DataRowCollection)
+    Public Shared Function insertTextbausteinVerzeichnis(ByRef myRows As DataRowCollection) As Boolean
         Dim blnReturn As Boolean = True
         Dim sValue As String = ""
 
@@ -175,7 +175,8 @@ Partial Public Class clsFunctions
             End Try
         End If
 
-    End Sub
+        Return blnReturn
+    End Function
 
 #End Region
 
