@@ -184,12 +184,13 @@ Partial Public Class clsFunctions
         oBMMOB.WAnlagenNr = oBM.WAnlagenNr
         oBMMOB.AbtNr = oBM.AbtNr
 
-        ' DateTime.TryParse uses the current culture, so whether a "dd.MM.yyyy HH:mm" string
-        ' written by the opposite overload reads back as a date depends on that culture. On
+        ' A "dd.MM.yyyy HH:mm" string written by the opposite overload is read with that exact
+        ' format regardless of the current culture; any other string falls back to
+        ' DateTime.TryParse with the current culture. On
         ' success only Bedarfszeitpunkt is filled and BedarfszeitpunktText keeps its initial
         ' value. On failure, including an empty or null Liefertermin, Bedarfszeitpunkt is left at
         ' DateTime.MinValue and the raw string is kept as text.
-        If Not DateTime.TryParse(oBM.Liefertermin, oBMMOB.Bedarfszeitpunkt) Then
+        If Not DateTime.TryParseExact(oBM.Liefertermin, "dd.MM.yyyy HH:mm", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, oBMMOB.Bedarfszeitpunkt) AndAlso Not DateTime.TryParse(oBM.Liefertermin, oBMMOB.Bedarfszeitpunkt) Then
             oBMMOB.BedarfszeitpunktText = oBM.Liefertermin
         End If
 
