@@ -485,14 +485,14 @@ Partial Public Class clsFunctions
     ''' <remarks></remarks>
     Public Shared Function CommercialRound(ByVal value As Decimal, ByVal dec As Integer) As Decimal
         ' Example with dec = 2: 2.345 becomes 234.5, the floor is 234, the fraction 0.5 adds one,
-        ' and the result is 2.35. Halves always move toward positive infinity, so -2.345 gives
-        ' -2.34.
+        ' and the result is 2.35. Halves always move away from zero, so -2.345 gives
+        ' -2.35.
         Dim dExp As Decimal = value * Convert.ToDecimal(Math.Pow(10.0, dec))
-        Dim dFloor As Decimal = Math.Floor(dExp)
-        If dExp - dFloor >= 0.5 Then
+        Dim dFloor As Decimal = Math.Floor(Math.Abs(dExp))
+        If Math.Abs(dExp) - dFloor >= 0.5 Then
             dFloor += 1
         End If
-        Return dFloor / Convert.ToDecimal(Math.Pow(10.0, dec))
+        Return Math.Sign(dExp) * dFloor / Convert.ToDecimal(Math.Pow(10.0, dec))
     End Function
 
     ''' <summary>
@@ -622,9 +622,9 @@ Partial Public Class clsFunctions
                     ' Otherwise "" is returned.
                     If imageBytes.Length > 0 AndAlso IsPathInsideFolder(sTempPath, sTempPath & "\" & oBase64Item.ItemDateiname) Then
                         ' FileMode.Create overwrites an existing file of the same name.
-                        Dim stream As New IO.FileStream(sTempPath & "\" & oBase64Item.ItemDateiname, IO.FileMode.Create)
-                        stream.Write(imageBytes, 0, imageBytes.Length)
-                        stream.Close()
+                        Using stream As New IO.FileStream(sTempPath & "\" & oBase64Item.ItemDateiname, IO.FileMode.Create)
+                            stream.Write(imageBytes, 0, imageBytes.Length)
+                        End Using
                         sReturn = sTempPath & "\" & oBase64Item.ItemDateiname
                     End If
                 End If
@@ -637,9 +637,9 @@ Partial Public Class clsFunctions
 
                     If Not imageBytes Is Nothing Then
                         If imageBytes.Length > 0 AndAlso IsPathInsideFolder(sTempPath, sTempPath & "\" & oBase64Item.ItemDateiname) Then
-                            Dim stream As New IO.FileStream(sTempPath & "\" & oBase64Item.ItemDateiname, IO.FileMode.Create)
-                            stream.Write(imageBytes, 0, imageBytes.Length)
-                            stream.Close()
+                            Using stream As New IO.FileStream(sTempPath & "\" & oBase64Item.ItemDateiname, IO.FileMode.Create)
+                                stream.Write(imageBytes, 0, imageBytes.Length)
+                            End Using
                             sReturn = sTempPath & "\" & oBase64Item.ItemDateiname
                         End If
                     End If
