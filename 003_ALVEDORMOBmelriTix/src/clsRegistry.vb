@@ -347,7 +347,7 @@ Public Class clsRegistry
 			Next
 			oGrid.BeginInit()
 			' Without a saved value the current height is kept.
-			oGrid.Rows(0).Height = CInt(oRegKey.GetValue(oGrid.Name & ".RowHeight", oGrid.Rows(0).Height))
+			If oGrid.Rows.Count > 0 Then oGrid.Rows(0).Height = CInt(oRegKey.GetValue(oGrid.Name & ".RowHeight", oGrid.Rows(0).Height))
 
 			'Einstellungen pro Spalte auswerten
 			For iColumn = 0 To oGrid.Cols.Count - 1
