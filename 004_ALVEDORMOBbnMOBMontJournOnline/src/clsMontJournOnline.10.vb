@@ -24,6 +24,7 @@ Partial Public Class clsMontJournOnline
         ' exception was caught.
         Dim bRefrehsBrowser As Boolean = True
         Dim bResult As Boolean = True
+        Dim bAlleGesendet As Boolean = True
 
         If SilentMode = False Then
             MeBase.bnStatusProgressText = "Fernzugriff - bitte warten"
@@ -231,20 +232,23 @@ Partial Public Class clsMontJournOnline
                                 objConnector.objService.ConfirmNewAuftrag(objConnector.objAuth, tmpInfoConfirm, montTransferLog.MontJournID, UserName, VorgangsNr, WerkNr, iStatus)
 
                             Else
+                                bAlleGesendet = False
                                 clsFunctions.logFileAppendLine("LogZeitmeldungen", "Zeitmeldungen-Upload: Upload fehlgeschlagen (" & Datum.ToString("dd.MM.yyyy") & ") - Logfile-TransferMessage:" & montTransferLog.TransferMessage)
                             End If
 
 
                         End If
 
+                    Else
+                        bAlleGesendet = False
                     End If
 
                 Next
 
-                ' The local entries for the whole person and day are deleted in one step, based on
-                ' the single tmpInfoConfirm shared by all groups. That object starts True and is
-                ' only passed to ConfirmNewAuftrag.
-                If tmpInfoConfirm.state = True Then
+                ' The local entries for the whole person and day are deleted in one step, only if
+                ' every group was sent successfully and the single tmpInfoConfirm shared by all
+                ' groups is still True. That object starts True and is only passed to ConfirmNewAuftrag.
+                If tmpInfoConfirm.state = True AndAlso bAlleGesendet = True Then
                     ' This uses the same person and date range as the earlier getZeitErfassungen
                     ' call, so only entries that were loaded here are removed.
                     clsFunctions.deleteZeitErfassungen(iPersonalNr, Datum, Datum)
