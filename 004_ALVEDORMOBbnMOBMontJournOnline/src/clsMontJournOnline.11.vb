@@ -536,11 +536,15 @@ Partial Public Class clsMontJournOnline
             res = False
         End Try
 
-        ' Runs whether SetStatus succeeded or threw.
-        clsFunctions.setStatusAbgleichObjektWeb(stateInfoConfirm.oStatusAbgleich)
+        ' Runs only when SetStatus succeeded.
+        If res Then
+            clsFunctions.setStatusAbgleichObjektWeb(stateInfoConfirm.oStatusAbgleich)
+        End If
 
         If Not SilentMode Then
-            MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.done_bad
+            If Not res Then
+                MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.done_bad
+            End If
             Application.DoEvents()
         End If
 
