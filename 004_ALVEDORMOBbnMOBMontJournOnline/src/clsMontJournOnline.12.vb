@@ -311,7 +311,7 @@ Partial Public Class clsMontJournOnline
                     End If
 
                     ' W2
-                    If Not objMobAuftragContainer.VorgWartung2 Is Nothing Then
+                    If insertDBAuftragsdaten AndAlso Not objMobAuftragContainer.VorgWartung2 Is Nothing Then
                         ' nur dann speichern wenn die AnlagenNr. ungleich leer ist
                         If objMobAuftragContainer.VorgWartung2.AnlagenNr <> "" Then
                             Dim oVorgang As cls_W2Anlage = clsFunctions.CastMOBWartungsanlage(objMobAuftragContainer.VorgWartung2)
@@ -330,23 +330,23 @@ Partial Public Class clsMontJournOnline
                                 If Not objMobAuftragContainer.VorgWartung2.WartAllgMessdatenArten Is Nothing Then
                                     If clsFunctions.deleteW2MessdatenArten() Then
                                         Dim myServerCastList As System.Collections.Generic.List(Of cls_W2MessdatenArten) = clsFunctions.CastMOBWartungMessdatenArten(objMobAuftragContainer.VorgWartung2.WartAllgMessdatenArten)
-                                        clsFunctions.insertW2MessdatenArten(myServerCastList)
+                                        insertDBAuftragsdaten = clsFunctions.insertW2MessdatenArten(myServerCastList)
                                     End If
                                 End If
 
                                 ' Logbucharten speichern
                                 If Not objMobAuftragContainer.VorgWartung2.WartAllgLogbuchArten Is Nothing Then
-                                    If clsFunctions.deleteW2LogbuchArten() Then
+                                    If insertDBAuftragsdaten AndAlso clsFunctions.deleteW2LogbuchArten() Then
                                         Dim myServerCastList As System.Collections.Generic.List(Of cls_W2LogbuchArt) = clsFunctions.CastMOBWartungLogbuchArt(objMobAuftragContainer.VorgWartung2.WartAllgLogbuchArten)
-                                        clsFunctions.insertW2LogbuchArten(myServerCastList)
+                                        insertDBAuftragsdaten = clsFunctions.insertW2LogbuchArten(myServerCastList)
                                     End If
                                 End If
 
                                 ' Antrittsprioritäten speichern
                                 If Not objMobAuftragContainer.VorgWartung2.WartAllgAntrittsPrioritaeten Is Nothing Then
-                                    If clsFunctions.deleteW2AntrittsPrioritaeten() Then
+                                    If insertDBAuftragsdaten AndAlso clsFunctions.deleteW2AntrittsPrioritaeten() Then
                                         Dim myServerCastList As System.Collections.Generic.List(Of cls_W2AntrittsPrioritaet) = clsFunctions.CastMOBWartungAntrittsPrioritaet(objMobAuftragContainer.VorgWartung2.WartAllgAntrittsPrioritaeten)
-                                        clsFunctions.insertW2AntrittsPrioritaeten(myServerCastList)
+                                        insertDBAuftragsdaten = clsFunctions.insertW2AntrittsPrioritaeten(myServerCastList)
                                     End If
                                 End If
                             End If ' W2v2 WW Wartung 2.0
@@ -368,7 +368,9 @@ Partial Public Class clsMontJournOnline
                     If objMobAuftragContainer.Adressen.ItemsContainer.Length > 0 Then
                         For Each oMobAdresse As MobAdresse In objMobAuftragContainer.Adressen.ItemsContainer
                             Dim oAdr As cls_Adresse = clsFunctions.CastMOBAdresse(oMobAdresse)
-                            insertDBAuftragsdaten = clsFunctions.insertAdresse(oAdr)
+                            If insertDBAuftragsdaten Then
+                                insertDBAuftragsdaten = clsFunctions.insertAdresse(oAdr)
+                            End If
                         Next
                     End If
                 End If
