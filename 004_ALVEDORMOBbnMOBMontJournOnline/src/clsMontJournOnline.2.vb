@@ -71,9 +71,9 @@ Partial Public Class clsMontJournOnline
 			'erst hochladen...
 			bResult = BedarfsmeldungenUpload(SilentMode)
 			'.. und dann Statusabgleich
-			bResult = BedarfsmeldungenStatusabgleich(SilentMode)
-			' The status sync above runs even when the upload returned False, so the value
-			' returned here is the status sync result alone.
+			bResult = BedarfsmeldungenStatusabgleich(SilentMode) And bResult
+			' The status sync above runs even when the upload returned False. The value
+			' returned here is False if either step failed.
 			ALVEDOR.MOB.melriTix.clsFunctions.logFileAppendLine("LogBedarfsmeldungen", "Kompletter Bedarfsmeldungen-Datenabgleich beendet (SilentMode=" & SilentMode.ToString & ")")
 			MeBase.bnStatusProgress = -1
 			Application.DoEvents()
