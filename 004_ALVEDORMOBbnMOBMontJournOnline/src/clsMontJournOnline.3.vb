@@ -173,13 +173,13 @@ Partial Public Class clsMontJournOnline
                                             objTerminHR.TerminVon = objTV.TerminVonNeu
                                             objTerminHR.TerminBis = objTV.TerminBisNeu
 
-                                            ' blnSuccess is reassigned on every pass, so after the
-                                            ' loop it holds only the result of the last
-                                            ' updateTermin call. The confirmation below runs
-                                            ' whatever that value is.
-                                            blnSuccess = updateTermin(objTerminHR)
+                                            ' Any failed updateTermin call sets blnSuccess to
+                                            ' False for the whole run. The confirmation below
+                                            ' runs in either case.
+                                            Dim blnTerminUpdated As Boolean = updateTermin(objTerminHR)
+                                            If Not blnTerminUpdated Then blnSuccess = False
 
-                                            If blnSuccess Then
+                                            If blnTerminUpdated Then
                                                 ' The AutoID of the move record is collected for
                                                 ' confirmation, not the TerminID. Only moves that
                                                 ' were written locally are confirmed.
