@@ -243,14 +243,20 @@ Partial Public Class clsMontJournOnline
                                 Dim lAuftragsId As Integer = oNewAuftrag.myAuftrag.MontJournID
                                 If lAuftragsId > 0 Then
                                     Dim oMA As cls_Auftrag = CastMOBAuftrag(oNewAuftrag.myAuftrag)
-                                    ' blnReturn takes the result of the last order that received a
-                                    ' MontJournID, so it reflects that order and not the whole
-                                    ' loop.
-                                    If oMA.MontJournID = lAuftragsId Then blnReturn = updateAuftragMontJournID(oMA.ID, oMA.MontJournID, iMontageauftragsART, 0)
+                                    ' A failed local update of the MontJournID sets the result to
+                                    ' False, and a later order that succeeds does not reset it.
+                                    If oMA.MontJournID = lAuftragsId Then
+                                        If Not updateAuftragMontJournID(oMA.ID, oMA.MontJournID, iMontageauftragsART, 0) Then blnReturn = False
+                                    End If
                                 End If
 
                             Else
-                                MessageBox.Show("Auftrag konnte scheinbar nicht angelegt werden: " & oInfo.Message)
+                                blnReturn = False
+                                If SilentMode = False Then
+                                    MessageBox.Show("Auftrag konnte scheinbar nicht angelegt werden: " & oInfo.Message)
+                                Else
+                                    RaiseEvent OnMontJournAbgleichSilentError(False, "Auftrag konnte scheinbar nicht angelegt werden.", "Auftrag konnte scheinbar nicht angelegt werden: " & oInfo.Message)
+                                End If
                             End If
 
                         Catch ex As Exception
