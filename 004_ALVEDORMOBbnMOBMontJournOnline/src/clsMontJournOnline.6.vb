@@ -19,6 +19,7 @@ Partial Public Class clsMontJournOnline
         ' The result turns False only when an exception is caught. Failed transfers or failed
         ' confirmations of single orders are logged but leave it True.
         Dim bolResult As Boolean = True
+        Dim bolAlleUebertragen As Boolean = True
 
         If SilentMode = False Then
             MeBase.bnStatusProgressText = "Fernzugriff - bitte warten"
@@ -28,7 +29,7 @@ Partial Public Class clsMontJournOnline
         End If
 
         ' This one instance is passed to every SynchAuftrag call, and its state is read only after
-        ' the loop. So it alone decides the summary message for the whole batch.
+        ' the loop. Together with the per-order transfer results it decides the summary message.
         Dim oStateInfo As New de.velvoro.mob.MobStateInfo With _
                 {
                     .Message = "",
@@ -208,13 +209,14 @@ Partial Public Class clsMontJournOnline
                         End If
                     Else
                         clsFunctions.logFileAppendLine("LogDatenaustausch", "Auftragssynchronisation: Synchronisation fehlgeschlagen (mobile ID=" + oAuftrag.ID.ToString + "/Auftragsnummer=" + oAuftrag.Montageauftragsnummer + ") - Logfile-TransferMessage:" + objTransferLog.TransferMessage)
+                        bolAlleUebertragen = False
                     End If
                 Next
 
                 strErr = "18"
                 ' The count is the number of orders loaded, not the number transferred. It is
-                ' reported as successful whenever oStateInfo.state is still True.
-                If oStateInfo.state = True Then
+                ' reported as successful only if oStateInfo.state is still True and every transfer succeeded.
+                If oStateInfo.state = True AndAlso bolAlleUebertragen Then
                     clsFunctions.logFileAppendLine("LogDatenaustausch", "Auftragssynchronisation: Aufträge erfolgreich synchronisiert: " + oAuftraege.Count.ToString)
 
                     If (SilentMode = False) Then
