@@ -13,8 +13,9 @@ Partial Public Class clsMontJournOnline
     ''' <summary>
     ''' Fetches new orders for the technician one service call per pass, at most 150 passes. Each
     ''' new order is stored locally and then confirmed, while orders already present are skipped.
-    ''' Returns False if a fetch or processing step threw, or if the last confirmation sent returned
-    ''' False. Otherwise it returns True, including when nothing new was found.
+    ''' Returns False if a fetch or processing step threw, if a local insert failed (that order is
+    ''' not confirmed and the run ends), or if the last confirmation sent returned False. Otherwise
+    ''' it returns True, including when nothing new was found.
     ''' </summary>
     Private Function AuftragsDownload(SilentMode As Boolean, iMontageauftragsART As Integer) As Boolean
         Dim bolState As Boolean = True
@@ -140,29 +141,37 @@ Partial Public Class clsMontJournOnline
                                 ' here, so only inserted orders count towards AnzahlAbgeholt.
                                 If bolExists = False Then
                                     'Normaler Ablauf Auftrag wird Eingespielt
-                                    If objSettings.AllgLogExtended = 1 Then logFileAppendLine("LogDatenaustausch", "EXT: Schleifendurchlauf " & AnzahlAbgeholt.ToString & " Auftrag geladen - Duplikatprüfung abgeschlossen, beginne INSERT: " & objAuftraege.MobAuftragContainerItemsContainer(0).myAuftrag.Montageauftragsnummer & " (SilentMode=" & SilentMode.ToString & "/Art=" & iMontageauftragsART.ToString & "/State=" & bolState.ToString & ")" & " - Methode: clsMontJournOnline.AuftragsDownload" & " - Step 004")
+                                    If objSettings.AllgLogExtended = 1 Then logFileAppendLine("LogDatenaustausch", "EXT: Schleifendurchlauf " & AnzahlAbgeholt.ToString & " Auftrag geladen - Duplikatprüfung abgeschlossen, beginne INSERT: " & RG.myAuftrag.Montageauftragsnummer & " (SilentMode=" & SilentMode.ToString & "/Art=" & iMontageauftragsART.ToString & "/State=" & bolState.ToString & ")" & " - Methode: clsMontJournOnline.AuftragsDownload" & " - Step 004")
                                     bolInsertResult = insertDBAuftragsdaten(RG, True)
                                     iCurrentAuftrag = iCurrentAuftrag + 1
                                     AnzahlAbgeholt = AnzahlAbgeholt + 1
 
-                                    If objSettings.AllgLogExtended = 1 Then logFileAppendLine("LogDatenaustausch", "EXT: Schleifendurchlauf " & AnzahlAbgeholt.ToString & " Auftrag geladen - sende Bestätigung: " & objAuftraege.MobAuftragContainerItemsContainer(0).myAuftrag.Montageauftragsnummer & " (SilentMode=" & SilentMode.ToString & "/Art=" & iMontageauftragsART.ToString & "/State=" & bolState.ToString & ")" & " - Methode: clsMontJournOnline.AuftragsDownload" & " - Step 004")
+                                    If bolInsertResult = True Then
+                                        If objSettings.AllgLogExtended = 1 Then logFileAppendLine("LogDatenaustausch", "EXT: Schleifendurchlauf " & AnzahlAbgeholt.ToString & " Auftrag geladen - sende Bestätigung: " & RG.myAuftrag.Montageauftragsnummer & " (SilentMode=" & SilentMode.ToString & "/Art=" & iMontageauftragsART.ToString & "/State=" & bolState.ToString & ")" & " - Methode: clsMontJournOnline.AuftragsDownload" & " - Step 004")
 
-                                    ' Exactly one ID is confirmed per order, right after its
-                                    ' insert.
-                                    Dim lintIDs As New List(Of Integer)
-                                    lintIDs.Add(RG.myAuftrag.MontJournID)
-                                    ' bolState is overwritten by every confirmation. A False here
-                                    ' does not stop the remaining items of this batch, but on the
-                                    ' next pass the check on bolState sends the loop to the end
-                                    ' branch.
-                                    bolState = objConnector.objService.ConfirmNewAufträge(objConnector.objAuth, objStateInfo, lintIDs.ToArray, objSettings.ALVEDORUserID, "Auftrag an mobiles Gerät übertragen", -1, 0)
+                                        ' Exactly one ID is confirmed per order, right after its
+                                        ' successful insert.
+                                        Dim lintIDs As New List(Of Integer)
+                                        lintIDs.Add(RG.myAuftrag.MontJournID)
+                                        ' bolState is overwritten by every confirmation. A False here
+                                        ' does not stop the remaining items of this batch, but on the
+                                        ' next pass the check on bolState sends the loop to the end
+                                        ' branch.
+                                        bolState = objConnector.objService.ConfirmNewAufträge(objConnector.objAuth, objStateInfo, lintIDs.ToArray, objSettings.ALVEDORUserID, "Auftrag an mobiles Gerät übertragen", -1, 0)
 
-                                    If objSettings.AllgLogExtended = 1 Then
-                                        logFileAppendLine("LogDatenaustausch", "EXT: Schleifendurchlauf " & AnzahlAbgeholt.ToString & " Auftrag geladen - Bestätigung wurde übertragen: " & objAuftraege.MobAuftragContainerItemsContainer(0).myAuftrag.Montageauftragsnummer & " (SilentMode=" & SilentMode.ToString & "/Art=" & iMontageauftragsART.ToString & "/State=" & bolState.ToString & ")" & " - Methode: clsMontJournOnline.AuftragsDownload" & " - Step 004")
-                                        logFileAppendLine("LogDatenaustausch", "EXT: Schleifendurchlauf " & AnzahlAbgeholt.ToString & " Auftrag geladen - Bestätigung Details interner Status: " & objStateInfo.state.ToString & " (SilentMode=" & SilentMode.ToString & "/Art=" & iMontageauftragsART.ToString & "/State=" & bolState.ToString & ")" & " - Methode: clsMontJournOnline.AuftragsDownload" & " - Step 004")
+                                        If objSettings.AllgLogExtended = 1 Then
+                                            logFileAppendLine("LogDatenaustausch", "EXT: Schleifendurchlauf " & AnzahlAbgeholt.ToString & " Auftrag geladen - Bestätigung wurde übertragen: " & RG.myAuftrag.Montageauftragsnummer & " (SilentMode=" & SilentMode.ToString & "/Art=" & iMontageauftragsART.ToString & "/State=" & bolState.ToString & ")" & " - Methode: clsMontJournOnline.AuftragsDownload" & " - Step 004")
+                                            logFileAppendLine("LogDatenaustausch", "EXT: Schleifendurchlauf " & AnzahlAbgeholt.ToString & " Auftrag geladen - Bestätigung Details interner Status: " & objStateInfo.state.ToString & " (SilentMode=" & SilentMode.ToString & "/Art=" & iMontageauftragsART.ToString & "/State=" & bolState.ToString & ")" & " - Methode: clsMontJournOnline.AuftragsDownload" & " - Step 004")
+                                        End If
+                                    Else
+                                        ' A partly stored order is removed, so that the next sync
+                                        ' loads it again instead of skipping it as present.
+                                        If Not getAuftrag(RG.myAuftrag.Montageauftragsnummer, iMontageauftragsART, 0) Is Nothing Then deleteAuftrag(RG.myAuftrag.Montageauftragsnummer, iMontageauftragsART, 0)
+                                        bolNoMore = True
+                                        bolState = False
                                     End If
 
-                                    If objSettings.AllgLogExtended = 1 Then logFileAppendLine("LogDatenaustausch", "EXT: Schleifendurchlauf " & AnzahlAbgeholt.ToString & " Auftrag geladen - INSERT ist durch (Ergebnis: " & bolInsertResult.ToString & "): " & objAuftraege.MobAuftragContainerItemsContainer(0).myAuftrag.Montageauftragsnummer & " (SilentMode=" & SilentMode.ToString & "/Art=" & iMontageauftragsART.ToString & "/State=" & bolState.ToString & ")" & " - Methode: clsMontJournOnline.AuftragsDownload" & " - Step 004")
+                                    If objSettings.AllgLogExtended = 1 Then logFileAppendLine("LogDatenaustausch", "EXT: Schleifendurchlauf " & AnzahlAbgeholt.ToString & " Auftrag geladen - INSERT ist durch (Ergebnis: " & bolInsertResult.ToString & "): " & RG.myAuftrag.Montageauftragsnummer & " (SilentMode=" & SilentMode.ToString & "/Art=" & iMontageauftragsART.ToString & "/State=" & bolState.ToString & ")" & " - Methode: clsMontJournOnline.AuftragsDownload" & " - Step 004")
                                 Else
                                     'Auftrag bereits runtergeladen, Bestätigung erledigt
                                 End If
