@@ -14,8 +14,8 @@ Partial Public Class clsMontJournOnline
 
     ''' <summary>
     ''' Delegates one order with its positions, stock info, working times, history and attachments,
-    ''' then confirms it and deletes the local copy. Returns False only when an exception is caught.
-    ''' Service-side failures are logged and shown, but the function still returns True.
+    ''' then confirms it and deletes the local copy. Returns False when an exception is caught or an
+    ''' upload fails. Confirmation failures are logged and shown, but the function still returns True.
     ''' </summary>
     Private Function AuftragDelegieren(ByVal oAuftrag As ALVEDOR.MOB.melriTix.cls_Auftrag, ByVal oTermin As ALVEDOR.MOB.melriTix.cls_Termin, _
                                        ByVal iPersonalNr As Integer, ByVal iStatusNachAbschluss As Integer, ByRef sInnerMessage As String) As Boolean
@@ -154,8 +154,8 @@ Partial Public Class clsMontJournOnline
                         objConnector.objService.Timeout = objSettings.Timeout_MontJournUpload
                         Dim oTransferLog As de.velvoro.mob.MobAuftragTransferLog = objConnector.objService.DelegiereAuftrag(objConnector.objAuth, oDEStateInfo, oAuftragPAC, objSettings.ALVEDORUserID, iPersonalNr, iStatusNachAbschluss)
 
-                        ' A failed upload is only logged, with no message box, and the local order
-                        ' stays. The summary further down reads oDEStateInfo, not TransferSuccess.
+                        ' A failed upload is logged and marks oDEStateInfo as failed, and the local
+                        ' order stays. The summary further down reads oDEStateInfo.
                         If oTransferLog.TransferSuccess Then
                             'rückübertragung erfolgreich -> Auftrag wurde angelegt, jetzt erfolgt die Bestätigung um den Status zu ändern
                             objConnector.objService.Timeout = objSettings.Timeout_MontJournUpload
@@ -187,6 +187,8 @@ Partial Public Class clsMontJournOnline
                         Else
 
                             logFileAppendLine("LogDatenaustausch", "Auftragsdelegieren: Upload fehlgeschlagen (mobile ID=" & oSingleAuftrag.ID.ToString & "/Auftragsnummer=" & oSingleAuftrag.Montageauftragsnummer & ") - Logfile-TransferMessage:" & oTransferLog.TransferMessage)
+                            oDEStateInfo.state = False
+                            resultOK = False
 
                         End If
 
@@ -194,7 +196,7 @@ Partial Public Class clsMontJournOnline
                     Next
 
                     ' Both state objects start as True, so success is reported unless the service
-                    ' call sets state to False.
+                    ' call or a failed upload sets state to False.
                     If oDEStateInfo.state Then
                         logFileAppendLine("LogDatenaustausch", "Auftragsdelegieren: Aufträge erfolgreich zurückübertragen: " & oAuftraege.Count.ToString)
 
@@ -246,8 +248,8 @@ Partial Public Class clsMontJournOnline
 
     ''' <summary>
     ''' Online-only handover: sends just the order and appointment, with no positions, stock, times,
-    ''' history or attachments. No confirmation or local delete follows. Returns False only on an
-    ''' exception.
+    ''' history or attachments. No confirmation or local delete follows. Returns False on an
+    ''' exception or a failed handover.
     ''' </summary>
     Private Function AuftragDelegierenOnline(ByVal oAuftrag As ALVEDOR.MOB.melriTix.cls_Auftrag, ByVal oTermin As ALVEDOR.MOB.melriTix.cls_Termin, _
                                        ByVal iPersonalNr As Integer, ByVal iStatusNachAbschluss As Integer) As Boolean
@@ -292,10 +294,15 @@ Partial Public Class clsMontJournOnline
 
                         objConnector.objService.Timeout = objSettings.Timeout_MontJournUpload
                         Dim oTransferLog As de.velvoro.mob.MobAuftragTransferLog = objConnector.objService.DelegiereAuftragNurOnline(objConnector.objAuth, oDEStateInfo, oAuftragPAC, objSettings.ALVEDORUserID, iPersonalNr, iStatusNachAbschluss)
+                        If Not oTransferLog.TransferSuccess Then
+                            logFileAppendLine("LogDatenaustausch", "Auftragsdelegieren: Upload fehlgeschlagen (mobile ID=" & oSingleAuftrag.ID.ToString & "/Auftragsnummer=" & oSingleAuftrag.Montageauftragsnummer & ") - Logfile-TransferMessage:" & oTransferLog.TransferMessage)
+                            oDEStateInfo.state = False
+                            resultOK = False
+                        End If
                     Next
 
-                    ' Success here depends only on oDEStateInfo.state; the returned transfer log
-                    ' is not read.
+                    ' Success here depends on oDEStateInfo.state, which a failed handover also
+                    ' sets to False.
                     If oDEStateInfo.state Then
                         logFileAppendLine("LogDatenaustausch", "Auftragsdelegieren: Aufträge erfolgreich zurückübertragen: " & oAuftraege.Count.ToString)
 
