@@ -202,6 +202,7 @@ Partial Public Class clsMontJournOnline
                             RaiseEvent OnMontJournAbgleichSilentProgress(True, "Rückübertragung der Zeitmeldunge für " & Datum.ToString("dd.MM.yyyy") & " erfolgreich.", "")
                         End If
                     Else
+                        bSuccess = False
                         ALVEDOR.MOB.melriTix.clsFunctions.logFileAppendLine("LogZeitmeldungen", "Zeitmeldungen-Upload: Die Bestätigung der Rückübertragung verlief nicht erfolgreich: (" & Datum.ToString("dd.MM.yyyy") & ") - StateInfoConfirm-Message: " & StateInfoConfirm.Message)
                         If Not SilentMode Then
                             MessageBox.Show("Die Bestätigung der Rückübertragung verlief nicht erfolgreich: " & StateInfoConfirm.Message)
@@ -210,7 +211,13 @@ Partial Public Class clsMontJournOnline
                         End If
                     End If
                 Else
+                    bSuccess = False
                     ALVEDOR.MOB.melriTix.clsFunctions.logFileAppendLine("LogZeitmeldungen", "Zeitmeldungen-Upload: Upload fehlgeschlagen (" & Datum.ToString("dd.MM.yyyy") & ") - Logfile-TransferMessage:" & TransferLog.TransferMessage)
+                    If Not SilentMode Then
+                        MessageBox.Show("Upload von Zeitmeldungen fehlgeschlagen: " & TransferLog.TransferMessage)
+                    Else
+                        RaiseEvent OnMontJournAbgleichSilentError(False, "Upload von Zeitmeldungen fehlgeschlagen.", "Upload von Zeitmeldungen fehlgeschlagen: " & TransferLog.TransferMessage)
+                    End If
                 End If
             Else
                 ALVEDOR.MOB.melriTix.clsFunctions.logFileAppendLine("LogZeitmeldungen", "Zeitmeldungen-Upload: Keine Zeitmeldungen zur Rückübertragung gefunden")
