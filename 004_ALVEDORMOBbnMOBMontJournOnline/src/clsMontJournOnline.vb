@@ -283,9 +283,9 @@ Partial Public Class clsMontJournOnline
                                     "SilentMode=" & SilentMode.ToString() & "/" & _
                                     "Art=" & iMontageauftragsART.ToString() & ")")
 
-            ' The timestamp and status log run even when AuftragsStatusUpdate returned False. The
-            ' result of logStatusAbgleich does not change the return value.
-            setGrdFeld("MobLStatusabgleichMA", Date.Now.ToString())
+            ' The timestamp is stored only when AuftragsStatusUpdate returned True. The status log
+            ' runs either way, and its result does not change the return value.
+            If X Then setGrdFeld("MobLStatusabgleichMA", Date.Now.ToString())
 
             logStatusAbgleich(SilentMode)
 
@@ -496,8 +496,8 @@ Partial Public Class clsMontJournOnline
 
                     '===============================================
                     If X = True Then
-                        ' X is overwritten for every order, so the result reflects only the last
-                        ' order. Earlier failures do not stop the loop, and sMessage holds
+                        ' X stays False once any order fails, so the result covers all
+                        ' orders. Earlier failures do not stop the loop, and sMessage holds
                         ' whatever the last call left in it. An empty list returns True.
                         For Each oAuftrag As cls_Auftrag In oListAufträge
 
@@ -581,7 +581,7 @@ Partial Public Class clsMontJournOnline
 
                             X = AuftragDelegieren(oAuftrag, oTermin, _
                                                   iPersonalNr, iStatusNachAbschluss, _
-                                                  sMessage)
+                                                  sMessage) And X
 
                             '===============================================
                             '===============================================
