@@ -33,7 +33,7 @@ Public Class frmAuftragBemerkungEditieren
         tb_BemerkungAktuell.Text = oAuftrag.myAuftrag.Bemerkung.Replace(vbLf, vbCrLf)
 
         ' Begrenzung der Zeichenzahl Editierfeld 2:
-        tb_BemerkungAdd02.MaxLength = 252 - sBemerkungInitial.Length - tb_BemerkungAdd01.Text.Length
+        tb_BemerkungAdd02.MaxLength = Math.Max(1, 252 - sBemerkungInitial.Length - tb_BemerkungAdd01.Text.Length)
 
         aktZeichenFrei()
 
