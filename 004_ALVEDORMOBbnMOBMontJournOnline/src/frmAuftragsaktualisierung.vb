@@ -756,8 +756,8 @@ Public Class frmAuftragsaktualisierung
         'Detaildaten - Regieauftrag, Projekt oder Wartung    
         If objSettings.AllgLogExtended = 1 Then logFileAppendLine("LogDatenaustausch", " EXT: Auftragsdaten abspeichern" & objMobAuftragContainer.myAuftrag.Montageauftragsnummer & " (aktueller Status: " & _success.ToString & " - Methode: clsMontJournOnline.insertDBAuftragsdaten - Step 009")
         If _success Then
-            ' Termin, the detail data and the addresses each overwrite _success with their own
-            ' result. A later success can therefore replace an earlier failure.
+            ' Termin and the detail data each overwrite _success with their own result. A later
+            ' success can therefore replace an earlier failure.
             Select Case oAuftrag.VorgangsArt
                 Case clsFunctions.enuAuftragsArt.Regieauftrag
                     If Not objMobAuftragContainer.VorgRegie Is Nothing Then
@@ -823,8 +823,8 @@ Public Class frmAuftragsaktualisierung
                     If objMobAuftragContainer.Adressen.ItemsContainer.Length > 0 Then
                         For Each oAdr As bnMOBBasis.de.velvoro.mob.MobAdresse In objMobAuftragContainer.Adressen.ItemsContainer
                             Dim _adr As cls_Adresse = CastMOBAdresse(oAdr)
-                            ' Only the last address's result remains in _success.
-                            _success = insertAdresse(_adr)
+                            ' Every address is inserted; one failed insert leaves _success False.
+                            _success = insertAdresse(_adr) And _success
                         Next
                     End If
                 End If
