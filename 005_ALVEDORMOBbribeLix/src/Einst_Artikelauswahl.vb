@@ -40,6 +40,10 @@ Public Class Einst_Artikelauswahl
         Me.cb_KatalogF8.Items.Add("*LAGER")
         ' Indices 0 and 1 hold "*ALL" and "*LAGER", so the first catalog is index 2.
         Row = 2
+        If myObjSettings.KatF5 = "*LAGER" Then F5 = 1
+        If myObjSettings.KatF6 = "*LAGER" Then F6 = 1
+        If myObjSettings.KatF7 = "*LAGER" Then F7 = 1
+        If myObjSettings.KatF8 = "*LAGER" Then F8 = 1
 
         For Each Item In getKataloge()
             'Katalog ist vorhanden, also als Auswahl einfügen.
