@@ -36,8 +36,8 @@ Public Class KatalogswizardManager
         datei.Typ = ".MDB"
         Dim docMobServiceMdb As New IO.FileInfo(datei.Pfad)
         ' FileInfo.Length throws if the file is missing, so GetExportdateien fails as a whole.
-        ' Example: 2,096,000 bytes / 1048 = 2000.
-        datei.Grösse = docMobServiceMdb.Length / 1048
+        ' Example: 2,097,152 bytes / 1024 / 1024 = 2 (MB, as the export grid's caption says).
+        datei.Grösse = docMobServiceMdb.Length / 1024 / 1024
         exportdateien.Add(datei)
     End Sub
     Private Sub GetMobLagerMdb(exportdateien As List(Of Austauschdatei))
@@ -47,7 +47,7 @@ Public Class KatalogswizardManager
         datei.Pfad = path2appdata & datei.Name
         datei.Typ = ".MDB"
         Dim docMobLagerMdb As New IO.FileInfo(datei.Pfad)
-        datei.Grösse = docMobLagerMdb.Length / 1048
+        datei.Grösse = docMobLagerMdb.Length / 1024 / 1024
         exportdateien.Add(datei)
     End Sub
 
@@ -91,7 +91,7 @@ Public Class KatalogswizardManager
                 End Select
                 datei.Typ = ".MDB"
                 Dim f As New System.IO.FileInfo(datei.Pfad)
-                datei.Grösse = f.Length / 1048
+                datei.Grösse = f.Length / 1024 / 1024
                 exportdateien.Add(datei)
             Next
         Next
@@ -102,7 +102,7 @@ Public Class KatalogswizardManager
             kat.Pfad = dir.FullName & kat.Name
             kat.Typ = ".MDB"
             Dim f As New System.IO.FileInfo(kat.Pfad)
-            kat.Grösse = f.Length / 1048
+            kat.Grösse = f.Length / 1024 / 1024
             exportdateien.Add(kat)
         End If
     End Sub
@@ -164,7 +164,7 @@ Public Class KatalogswizardManager
             ftpUrl = ftpUrl & "/"
         End If
         Dim dirPath As Object = String.Format(ftpUrl + "{0}/", settings.ALVEDORFirmenID)
-        ftpUrl = ftpUrl & "/" & settings.ALVEDORFirmenID & "/Katalogsexport_" & DateTime.Now.ToString("yyMMddHHmmss") & ".ZIP"
+        ftpUrl = ftpUrl & settings.ALVEDORFirmenID & "/Katalogsexport_" & DateTime.Now.ToString("yyMMddHHmmss") & ".ZIP"
         ' Any WebException counts as "folder missing". If creating the folder fails silently, the
         ' upload reports the error.
         If Not DirectoryExists(dirPath) Then
@@ -218,9 +218,11 @@ Public Class KatalogswizardManager
     ''' </summary>
     Public Function GetImportdateien(importPfad As String) As List(Of Austauschdatei)
         Dim iList As New List(Of Austauschdatei)
+        Dim fs As FileStream = Nothing
+        Dim zf As ZipFile = Nothing
         Try
-            Dim fs As FileStream = File.OpenRead(importPfad)
-            Dim zf As New ZipFile(fs)
+            fs = File.OpenRead(importPfad)
+            zf = New ZipFile(fs)
             For Each zipfileEntry As ZipEntry In zf
                 Dim iDatei As New Austauschdatei
                 iDatei.Name = zipfileEntry.Name
@@ -230,6 +232,8 @@ Public Class KatalogswizardManager
             zf.Close()
             Return iList
         Catch ex As Exception
+            If zf IsNot Nothing Then zf.Close()
+            If fs IsNot Nothing Then fs.Close()
             MessageBox.Show(ex.Message, "Fehler beim Laden der Importdateien!", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return iList
         End Try
