@@ -61,10 +61,15 @@ Public Class ArbeitszeitManager
         Dim updatedPausen As List(Of Pause) = CType(UpdatePausen(args.Pausen, arbeitstag), List(Of Pause))
 
         Dim alist As New List(Of Arbeitszeit)
+        Dim tagesende As Date = arbeitstag.Date.Add(args.ArbeitszeitBis.TimeOfDay)
 
         If updatedPausen.Count = 0 Then
             ' nur eine Arbeitszeit
             Dim ae As Arbeitszeit = GetDefaultArbeitszeit(args, monteur)
+            ae.Datum = arbeitstag.Date
+            ae.Von = arbeitstag
+            ae.Bis = tagesende
+            ae.StdBzwAnzahl = CDec(ae.Bis.Subtract(ae.Von).TotalMinutes / 60)
             Return {ae}
         End If
 
@@ -80,6 +85,7 @@ Public Class ArbeitszeitManager
             If vn < pause.Von Then
                 Dim ae As Arbeitszeit = GetDefaultArbeitszeit(args, monteur)
 
+                ae.Datum = arbeitstag.Date
                 ae.Von = vn
                 ae.Bis = pause.Von
                 ' The hours value is minutes divided by 60. For example, 90 minutes give 1.5.
@@ -92,12 +98,13 @@ Public Class ArbeitszeitManager
 
         Next
 
-        ' The last segment always ends at the overall ArbeitszeitBis, not at a per-day end.
-        If vn < args.ArbeitszeitBis Then
+        ' The last segment ends at the end time of ArbeitszeitBis on this day.
+        If vn < tagesende Then
             Dim ae As Arbeitszeit = GetDefaultArbeitszeit(args, monteur)
 
+            ae.Datum = arbeitstag.Date
             ae.Von = vn
-            ae.Bis = args.ArbeitszeitBis
+            ae.Bis = tagesende
             ae.StdBzwAnzahl = CDec(ae.Bis.Subtract(ae.Von).TotalMinutes / 60)
 
             alist.Add(ae)
