@@ -57,8 +57,8 @@ Public Class Time 'Ersatz für TimeSpan, da .Net darauf nur eingeschränkt XML S
           Minuten = 0
         ElseIf (Minuten + minutes) > 60 Then
           Dim restMinutes = (Minuten + minutes) Mod 60
+          AddStunden((Minuten + minutes) \ 60)
           Minuten = 0
-          AddStunden(1)
           AddMinutes(restMinutes)
         End If
       End If
