@@ -22,11 +22,11 @@ Public Class clsSettingsManager
             Dim serializer As New Xml.Serialization.XmlSerializer(mySettingsObject.GetType)
             ' FileMode.Create empties an existing file as soon as it is opened, so the previous
             ' settings are gone before the new ones are written.
-            Dim settingsStream As Stream = File.Open(settingsFile, FileMode.Create, FileAccess.Write)
+            Using settingsStream As Stream = File.Open(settingsFile, FileMode.Create, FileAccess.Write)
 
-            serializer.Serialize(settingsStream, mySettingsObject)
+                serializer.Serialize(settingsStream, mySettingsObject)
 
-            settingsStream.Close()
+            End Using
         Catch
             bSuccess = False
         End Try
@@ -46,11 +46,11 @@ Public Class clsSettingsManager
             Dim deserializer As New Xml.Serialization.XmlSerializer(GetType(bnMOBBasis.clsSettings))
             ' A missing or unreadable file throws here and lands in the Catch, so callers get
             ' Nothing instead of default settings and must handle that case.
-            Dim settingsStream As Stream = File.Open(settingsFile, FileMode.Open, FileAccess.Read)
+            Using settingsStream As Stream = File.Open(settingsFile, FileMode.Open, FileAccess.Read)
 
-            LoadSettings = CType(deserializer.Deserialize(settingsStream), bnMOBBasis.clsSettings)
+                LoadSettings = CType(deserializer.Deserialize(settingsStream), bnMOBBasis.clsSettings)
 
-            settingsStream.Close()
+            End Using
         Catch
             LoadSettings = Nothing
         End Try
