@@ -225,7 +225,7 @@ Partial Friend Class ctrlAufmassErfassung
                     iRowPos -= 1
                 End If
 
-                If cb_FilterTextpos.Checked = False Then
+                If bRemoved = False And cb_FilterTextpos.Checked = False Then
                     If oPos.PosSaKZ = "B" Then
                         Grid_Positionen.Rows.Remove(THISROW)
                         bRemoved = True
