@@ -245,7 +245,7 @@ Partial Friend Class ctrlAufmassErfassung
 
                     End If
                     If objSettings.PROAUFM_ErlaeuterungenBegrenzung > 0 Then
-                        If I > objSettings.PROAUFM_ErlaeuterungenBegrenzung Then
+                        If I - 2 >= objSettings.PROAUFM_ErlaeuterungenBegrenzung Then
                             MessageBox.Show("Aus Performance-Gründen werden maximal " & objSettings.PROAUFM_ErlaeuterungenBegrenzung.ToString & " Erläuterungen angezeigt. Bitte reduzieren Sie die Zahl der aktiven Erläuterungen in der Anzeige (Button rechts).", "Zu viele Erläuterungen", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             Exit For
                         End If
@@ -314,7 +314,7 @@ Partial Friend Class ctrlAufmassErfassung
                     End If
                     ' Same limit as in the horizontal branch, counted in rows.
                     If objSettings.PROAUFM_ErlaeuterungenBegrenzung > 0 Then
-                        If I > objSettings.PROAUFM_ErlaeuterungenBegrenzung Then
+                        If I - 2 >= objSettings.PROAUFM_ErlaeuterungenBegrenzung Then
                             MessageBox.Show("Aus Performance-Gründen werden maximal " & objSettings.PROAUFM_ErlaeuterungenBegrenzung.ToString & " Erläuterungen angezeigt. Bitte reduzieren Sie die Zahl der aktiven Erläuterungen in der Anzeige (Button rechts).", "Zu viele Erläuterungen", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             Exit For
                         End If
