@@ -373,11 +373,11 @@ Partial Friend Class ctrlAufmassErfassung
                     End If
 
                 Next
-                If iIndexSummeBearbAlle > 0 Then
+                If iIndexSummeBearbAlle >= 0 Then
                     ' Die zuletzt angelegte Zeile nachtragen
                     Grid_Zeilen.SetData(iIndexSummeBearbAlle, "Ergebnis", dSummeBearb_Alle, False)
                 End If
-                If iIndexSummeBearbErl > 0 Then
+                If iIndexSummeBearbErl >= 0 Then
                     ' Die zuletzt angelegte Zeile nachtragen
                     Grid_ZeilenErl.SetData(iIndexSummeBearbErl, "Ergebnis", dSummeBearb_Erl, False)
                 End If
@@ -487,11 +487,11 @@ Partial Friend Class ctrlAufmassErfassung
                         iAnzRows_Erl += 1
                     End If
                 Next
-                If iIndexSummeUebertrAlle > 0 Then
+                If iIndexSummeUebertrAlle >= 0 Then
                     ' Die zuletzt angelegte Zeile nachtragen
                     Grid_Zeilen.SetData(iIndexSummeUebertrAlle, "Ergebnis", dSummeUbertr_Alle, False)
                 End If
-                If iIndexSummeUebertrErl > 0 Then
+                If iIndexSummeUebertrErl >= 0 Then
                     ' Die zuletzt angelegte Zeile nachtragen
                     Grid_ZeilenErl.SetData(iIndexSummeUebertrErl, "Ergebnis", dSummeUbertr_Erl, False)
                 End If
@@ -600,11 +600,11 @@ Partial Friend Class ctrlAufmassErfassung
 
                 ' This runs on every pass, so the header shows a running value that the last pass
                 ' leaves at the full booked sum.
-                If iIndexSummeGebuchtAlle > 0 Then
+                If iIndexSummeGebuchtAlle >= 0 Then
                     ' Die zuletzt angelegte Zeile nachtragen
                     Grid_Zeilen.SetData(iIndexSummeGebuchtAlle, "Ergebnis", dSummeGebucht_Alle, False)
                 End If
-                If iIndexSummeGebuchtErl > 0 Then
+                If iIndexSummeGebuchtErl >= 0 Then
                     ' Die zuletzt angelegte Zeile nachtragen
                     Grid_ZeilenErl.SetData(iIndexSummeGebuchtErl, "Ergebnis", dSummeGebucht_Erl, False)
                 End If
