@@ -81,25 +81,30 @@ Partial Class ctrlAufmassErfassung
         Try
             If tb_Rechenansatz.Text <> "" Then
 
-                tb_Rechenansatz.Text = ReplaceDotsInRechenansatz(tb_Rechenansatz.Text)
-                ' Replacing Text puts the caret back at the start. This moves it to the end so
-                ' typing continues there.
-                tb_Rechenansatz.SelectionStart = tb_Rechenansatz.Text.Length + 1
+                ' A trailing "." or "./" may be the start of the "./." marker, so it is kept until the
+                ' next key.
+                If Not (tb_Rechenansatz.Text.EndsWith(".") Or tb_Rechenansatz.Text.EndsWith("./")) Then
+                    tb_Rechenansatz.Text = ReplaceDotsInRechenansatz(tb_Rechenansatz.Text)
+                    ' Replacing Text puts the caret back at the start. This moves it to the end so
+                    ' typing continues there.
+                    tb_Rechenansatz.SelectionStart = tb_Rechenansatz.Text.Length + 1
+                End If
 
                 Dim Parser As New MathParser.FormulaParser
                 ' Users type a decimal comma, and the parser is given a dot: "2,5*3" is calculated
                 ' as "2.5*3".
                 Dim strFormel As String = tb_Rechenansatz.Text.Replace(",", ".")
 
-                ' A leading "./." marks a deduction. "./.2*3" becomes "-( 2*3 )" and yields -6.
-                If strFormel.StartsWith("./.") = True Then
-                    strFormel = strFormel.Remove(strFormel.IndexOf("./."), 3)
-                    strFormel = "-( " & strFormel & " )"
-                End If
                 ' Everything up to and including the first colon is dropped, so a label can
                 ' precede the formula: "Wand: 2*3" is calculated as "2*3".
                 If strFormel.Contains(":") = True Then
                     strFormel = strFormel.Remove(0, strFormel.IndexOf(":") + 1)
+                End If
+                strFormel = strFormel.TrimStart(" "c)
+                ' A leading "./." marks a deduction. "./.2*3" becomes "-( 2*3 )" and yields -6.
+                If strFormel.StartsWith("./.") = True Then
+                    strFormel = strFormel.Remove(strFormel.IndexOf("./."), 3)
+                    strFormel = "-( " & strFormel & " )"
                 End If
 
                 ' A result whose text contains an "n", such as NaN, is reported as a division by
@@ -223,7 +228,7 @@ Partial Class ctrlAufmassErfassung
         ElseIf e.KeyCode = Keys.Prior Then 'Bild hoch für Vorherigen Titel
             Try
                 ' An index past the last title throws, and the Catch ignores it.
-                If cb_Titel.Enabled = True Then cb_Titel.SelectedIndex -= 1
+                If cb_Titel.Enabled = True AndAlso cb_Titel.SelectedIndex > 0 Then cb_Titel.SelectedIndex -= 1
             Catch
             End Try
         ElseIf e.KeyCode = Keys.Next Then 'Bild runter für Nächsten Titel
@@ -240,7 +245,7 @@ Partial Class ctrlAufmassErfassung
             End Try
         ElseIf e.KeyCode = Keys.MediaPreviousTrack Then
             Try
-                cb_Zusatztext.SelectedIndex -= 1
+                If cb_Zusatztext.SelectedIndex > 0 Then cb_Zusatztext.SelectedIndex -= 1
             Catch
             End Try
         ElseIf e.KeyCode = Keys.MediaNextTrack Then
