@@ -590,9 +590,9 @@ Public Class ctrlAuftragAusgefuehrteArbeiten
     Private Sub myTextbausteine_Uebernahme(sender As Object, e As TextbausteinEventArgs) Handles myTextbausteine.TextbausteinRückgabe
 
         Dim strText As String = e.Textauswahl
-        strText = strText.Replace(vbCr, vbCrLf)
+        strText = strText.Replace(vbCrLf, vbLf)
+        strText = strText.Replace(vbCr, vbLf)
         strText = strText.Replace(vbLf, vbCrLf)
-        strText = strText.Replace(vbCrLf, vbCrLf)
 
         'vor einfügen checken, ob Textbaustein Platzhalter enthält
         Dim rounds As Integer = 0
@@ -632,6 +632,7 @@ Public Class ctrlAuftragAusgefuehrteArbeiten
 
         Select Case myTxtBstEinfügen
             Case eTxtBstEinfügen.tb_AusgefArbeit
+                If tb_Sonst_AusgefArbeit.ReadOnly Then Exit Select
                 tb_Sonst_AusgefArbeit.Text = tb_Sonst_AusgefArbeit.Text & strText
                 ' Text set in code is not limited by MaxLength, so the appended text is cut back
                 ' to 25500 (or 255 for the other box). New text is always appended at the end,
@@ -652,6 +653,7 @@ Public Class ctrlAuftragAusgefuehrteArbeiten
 
         Select Case myTxtBstEinfügen
             Case eTxtBstEinfügen.tb_AusgefArbeit
+                If tb_Sonst_AusgefArbeit.ReadOnly Then Exit Select
                 Select Case e.ControlChar
                     Case vbCrLf
                         tb_Sonst_AusgefArbeit.Text = tb_Sonst_AusgefArbeit.Text & e.ControlChar
