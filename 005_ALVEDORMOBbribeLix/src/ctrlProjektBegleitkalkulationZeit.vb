@@ -109,7 +109,7 @@ Friend Class ctrlProjektBegleitkalkulationZeit
             row = grid_Zeilen.Rows.Add
             row.Height = 1 * grid_Zeilen.Rows.DefaultSize
             grid_Zeilen.SetData(iRowCounter, "Datum", dCurrentDate, False)
-            grid_Zeilen.SetData(iRowCounter, "KW", DateToWeek(dCurrentDate).ToString & "-" & dCurrentDate.Year.ToString, False)
+            grid_Zeilen.SetData(iRowCounter, "KW", DateToWeek(dCurrentDate).ToString & "-" & DateToWeekYear(dCurrentDate).ToString, False)
             grid_Zeilen.SetData(iRowCounter, "Monat", dCurrentDate.Month.ToString & "-" & dCurrentDate.Year.ToString, False)
             grid_Zeilen.SetData(iRowCounter, "Jahr", dCurrentDate.Year.ToString, False)
             ' Row indices stay valid only while no subtotal rows are inserted. The fill methods
@@ -348,6 +348,15 @@ Friend Class ctrlProjektBegleitkalkulationZeit
             ' Whole weeks since the Monday of week 1, plus one, e.g. 10 days later gives week 2.
             Return Format((dDate.Subtract(dStartOfWeek).Days \ 7) + 1, "00")
         End If
+    End Function
+
+    ''' <summary>
+    ''' Returns the year that the ISO week of dDate belongs to.
+    ''' </summary>
+    Private Function DateToWeekYear(ByVal dDate As Date) As Integer
+        If dDate >= CalendarWeek(1, dDate.Year + 1) Then Return dDate.Year + 1
+        If dDate < CalendarWeek(1, dDate.Year) Then Return dDate.Year - 1
+        Return dDate.Year
     End Function
 
     ''' <summary>
