@@ -188,7 +188,7 @@ Partial Public Class ctrl_Baustellenlager
             ' checkBedarfsmeldungExists fills the list. The new line is always attached to its
             ' first requisition, and delivery date and info are copied from it.
             If checkBedarfsmeldungExists(oListBedmeld) = False Then Exit Sub
-            Dim strID As String = Grid_Materialverzeichnis.GetData(Grid_Materialverzeichnis.RowSel, "ID").ToString
+            Dim strID As String = Convert.ToString(Grid_Materialverzeichnis.GetData(Grid_Materialverzeichnis.RowSel, "ID"))
             Dim lngID As Integer = -1
             If Integer.TryParse(strID, lngID) Then
                 Dim oBuchung As cls_ProjektBstLagerBelegBuchung = clsFunctions.getProjektBstLagerBelegBuchung(oProjekt.ProjNr, lngID)
@@ -273,7 +273,7 @@ Partial Public Class ctrl_Baustellenlager
 
             If Grid_Belege.GetData(Grid_Belege.RowSel, "ProjektBeleg") IsNot Nothing Then
                 Dim strProjektBeleg As String = Grid_Belege.GetData(Grid_Belege.RowSel, "ProjektBeleg").ToString
-                Dim strBelegnr As String = Grid_Belege.GetData(Grid_Belege.RowSel, "BelegNr").ToString
+                Dim strBelegnr As String = Convert.ToString(Grid_Belege.GetData(Grid_Belege.RowSel, "BelegNr"))
                 Me.setFilterProjektbeleg(strProjektBeleg, strBelegnr)
                 AktualisiereGrid_Materialverzeichnis()
                 Me.Tab_Bstlager.SelectTab(0)
@@ -284,8 +284,8 @@ Partial Public Class ctrl_Baustellenlager
     Private Sub but_Materialbuchungen_Click(sender As Object, e As EventArgs) Handles but_Materialbuchungen.Click
         If Me.Grid_KumuliertesMaterial.RowSel > 0 Then
 
-            If Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "ArtNr").ToString IsNot Nothing Then
-                If Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "Katalog").ToString IsNot Nothing Then
+            If Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "ArtNr") IsNot Nothing Then
+                If Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "Katalog") IsNot Nothing Then
                     Dim strCatalogEntry As String = Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "Katalog").ToString
                     Dim strArtikelnr As String = Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "ArtNr").ToString
                     ' The reference lookup key is the catalog and the article number joined with
