@@ -132,11 +132,11 @@ Partial Public Class ctrl_Baustellenlager
                                 For Each aEingangsbuchung As cls_ProjektBstLagerBuchungUndBeleg In dlg_PosZuordnungsAssistent.oBuchungenWeitereSelected
                                     Dim MOBBstBuchung1 As de.velvoro.mob.MobBstLagerBelegBuchung = clsFunctions.CastMOBBstLagerBelegBuchung(aEingangsbuchung.oBuchung)
                                     ' Further bookings always get the whole quantity, even when
-                                    ' the partial option was used for the main booking. Each
-                                    ' result is not evaluated, so one failed booking does not stop
-                                    ' the others, and they share objStatus.
+                                    ' the partial option was used for the main booking. A failed
+                                    ' booking is reported but does not stop the others, and they
+                                    ' share objStatus.
                                     If Not objConnector.objService.UpdateBstLagerBuchungWithPosNr(objConnector.objAuth, objStatus, MOBBstBuchung1, MOBPos, objSettings.ALVEDORUserID, "", "") Then
-
+                                        MessageBox.Show("Die Online-Aktualisierung einer weiteren Buchung war nicht erfolgreich. Systemmeldung: " & vbNewLine & objStatus.Message, "Update nicht möglich", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                     End If
                                 Next
                             End If
@@ -216,9 +216,9 @@ Partial Public Class ctrl_Baustellenlager
         Dim cKatalog As String
         Dim cArtNr As String
         If Grid_KumuliertesMaterial.RowSel > 0 Then
-            If Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "ArtNr").ToString IsNot Nothing Then
-                If Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "Katalog").ToString IsNot Nothing Then
-                    If (Not CLng(Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "ID").ToString)) <> 0 Then
+            If Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "ArtNr") IsNot Nothing Then
+                If Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "Katalog") IsNot Nothing Then
+                    If CLng(Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "ID").ToString) <> 0 Then
                         ID = 0
                         If Integer.TryParse(Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "ID").ToString, ID) Then
                             cKatalog = Grid_KumuliertesMaterial.GetData(Grid_KumuliertesMaterial.RowSel, "Katalog").ToString
@@ -266,7 +266,7 @@ Partial Public Class ctrl_Baustellenlager
             col = Grid_Unverbaut.Cols.IndexOf("Menge")
             If e.Col = col Then
                 If Grid_Unverbaut.GetData(e.Row, "GUID").ToString IsNot Nothing Then
-                    sGUID = Grid_Unverbaut.GetData(Grid_Unverbaut.RowSel, "GUID").ToString
+                    sGUID = Grid_Unverbaut.GetData(e.Row, "GUID").ToString
                     dMenge = 0
                     If Not Double.TryParse(Grid_Unverbaut.GetData(e.Row, "Menge").ToString, dMenge) Then
                         dMenge = 0
