@@ -112,7 +112,7 @@ Partial Public Class ctrl_Baustellenlager
                             Dim lRefFu As List(Of cls_Referenzen) = clsFunctions.getReferenzenByLinkId(oRef.LinkId)
                             '   und nimm diese nummer als Kandidaten auf
                             For Each oRefFur As cls_Referenzen In lRefFu
-                                If oRefFur.Nummer <> oRef.Nummer Then
+                                If oRefFur.Nummer <> oRef.Nummer AndAlso Not dicLastObject.ContainsKey(oRefFur.Nummer) Then
                                     ' evtl. doppeln, aber das macht nichts
                                     dicLastObject.Add(oRefFur.Nummer, iCount)
                                 End If
