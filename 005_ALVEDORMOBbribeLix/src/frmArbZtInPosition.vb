@@ -131,6 +131,11 @@ Public Class frmArbZtInPosition
 
         Dim tmpArbZtList As List(Of bnMOBBasis.cls_Arbeitszeit) = bnMOBBasis.clsFunctions.getAuftragAZten(Me.myAuftragID, Me.iMontageauftragsART, Me.iHistoryDaten)
 
+        Me.myZeit1Kumulierung = Nothing
+        Me.myZeit2Kumulierung = Nothing
+        Me.myZeit1KumulierungVerarbeitet = Nothing
+        Me.myZeit2KumulierungVerarbeitet = Nothing
+
         '################################################################################
         'Kumulierung von Zeit1
         '################################################################################
