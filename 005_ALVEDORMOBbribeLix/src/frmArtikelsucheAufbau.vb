@@ -115,7 +115,7 @@ Public Class frmArtikelsucheAufbau
         ' the listed catalogues are removed from the index.
         If sKuerzelListe Is Nothing Then
             'Index komplett löschen, sonst Kataloge einzeln löschen
-            Me.bnStatusProgressText = "Best. Index löschen"
+            myBaseForm.bnStatusProgressText = "Best. Index löschen"
             Application.DoEvents()
             Try
                 If (IO.Directory.Exists(bnMOBBasis.clsFunctions.Path2App_Index)) Then
@@ -126,6 +126,7 @@ Public Class frmArtikelsucheAufbau
             Catch ex As Exception
                 bOK = False
                 sError = ex.Message
+                MessageBox.Show(sError, "Artikelsuche", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
         Else
             For Each s As String In sKuerzelListe
@@ -151,6 +152,7 @@ Public Class frmArtikelsucheAufbau
                     End If
                     If bOk101 Then
                         Dim sSchluessel As String = ""
+                        sError101 = ""
                         Dim iTotalreicht As Integer = 0
                         ' Shows the upper bound of the page being loaded. For example, after 5000
                         ' indexed articles it reads "bis 10000 laden".
@@ -176,13 +178,16 @@ Public Class frmArtikelsucheAufbau
                             ' kept if a later page fails. The single optimizing commit comes at
                             ' the end.
                             oLucene.commit(False, sError101)
+                            If sError101 <> "" Then Exit While
                             myBaseForm.bnStatusProgressText = aKat.KatZ & ": bis " & (iTotalreicht + 5000).ToString & " laden"
                             Application.DoEvents()
                             Artikel = bnMOBBasis.clsFunctions.getArtikelTextOnlyRange(aKat.KatZ, sSchluessel, 5000)
                         End While
                         ' Written only after every page of the catalogue is indexed. The list
                         ' reads it back under the same "ASA-" key.
-                        bnMOBBasis.clsFunctions.setGrdFeld("ASA-" & aKat.KatZ, Date.Now.ToString("dd.MM.yyyy HH:mm"))
+                        If sError101 = "" Then
+                            bnMOBBasis.clsFunctions.setGrdFeld("ASA-" & aKat.KatZ, Date.Now.ToString("dd.MM.yyyy HH:mm"))
+                        End If
                     End If
                 Next
             End If
