@@ -288,21 +288,26 @@ Public Class frmAufmassExternZeileEinfügen
 
             If Not tb_Rechenansatz.Text = "" Then
 
-                tb_Rechenansatz.Text = ReplaceDotsInRechenansatz(tb_Rechenansatz.Text)
-                ' Assigning Text puts the caret back at the start, so it is moved to the end to
-                ' let typing continue there.
-                tb_Rechenansatz.SelectionStart = tb_Rechenansatz.Text.Length + 1
+                ' A trailing "." or "./" may be the start of the "./." marker, so it is kept until the
+                ' next key.
+                If Not (tb_Rechenansatz.Text.EndsWith(".") Or tb_Rechenansatz.Text.EndsWith("./")) Then
+                    tb_Rechenansatz.Text = ReplaceDotsInRechenansatz(tb_Rechenansatz.Text)
+                    ' Assigning Text puts the caret back at the start, so it is moved to the end to
+                    ' let typing continue there.
+                    tb_Rechenansatz.SelectionStart = tb_Rechenansatz.Text.Length + 1
+                End If
 
                 Dim parser2 As New MathParser.FormulaParser
                 Dim tmp_AnsatzRechnung As String = tb_Rechenansatz.Text.Replace(",", ".")
 
+                If tmp_AnsatzRechnung.Contains(":") Then
+                    tmp_AnsatzRechnung = tmp_AnsatzRechnung.Remove(0, tmp_AnsatzRechnung.IndexOf(":") + 1)
+                End If
+                tmp_AnsatzRechnung = tmp_AnsatzRechnung.TrimStart(" "c)
+
                 If tmp_AnsatzRechnung.StartsWith("./.") Then
                     tmp_AnsatzRechnung = tmp_AnsatzRechnung.Remove(tmp_AnsatzRechnung.IndexOf("./."), 3)
                     tmp_AnsatzRechnung = "-( " & tmp_AnsatzRechnung & " )"
-                End If
-
-                If tmp_AnsatzRechnung.Contains(":") Then
-                    tmp_AnsatzRechnung = tmp_AnsatzRechnung.Remove(0, tmp_AnsatzRechnung.IndexOf(":") + 1)
                 End If
 
                 If parser2.Parse(tmp_AnsatzRechnung, 1).ToString.ToLower.Contains("n") Then
