@@ -118,7 +118,7 @@ Public Class frmAufmassNeu
         Dim iAufmassNo As Object = iAufmassNrMax + 1
 
 
-        If iAufmassNo > iAufmassNrMin Then
+        If iAufmassNo >= iAufmassNrMin Then
             num_AufmassNr.ReadOnly = False
             num_AufmassNr.Enabled = True
         Else
