@@ -128,6 +128,8 @@ Public Class frmAufmassZeilenDuplizierOptionen
             bRetDB = setGrdFeld("AE-" & oAufmass.VorgangsNr, sAusgabeString)
             If bRetDB Then
                 bNeueErläuterungHinzugefügt = True
+            Else
+                lErläuterungen.Remove(oNeueErläuterung)
             End If
         End If
         bRet = bRetDB
