@@ -44,7 +44,7 @@ Public Class frmAufmassZustatzinfosKonfig
         Grid_ZusatzinfosAndere.Redraw = False
         clsFunctions.ClearGrid(Grid_ZusatzinfosAndere)
 
-        If Zusatzinfos IsNot Nothing Then
+        If zusatztexte IsNot Nothing Then
             Dim i As Integer = 1
 
             For Each ZI In zusatztexte
