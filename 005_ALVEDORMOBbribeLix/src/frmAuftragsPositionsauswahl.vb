@@ -521,12 +521,12 @@ Public Class frmAuftragsPositionsauswahl
                 ' objListW2Anlagen gathers both kinds: numbers from the Wartungsanlagen list
                 ' queried with 2, and group numbers appended with 1.
                 objListW2Anlagen = clsFunctions.getW2Anlagen(lstWartungsanlagen, 2)
+            End If
 
-                If lstW2Anlagen.Count > 0 Then
-                    ' The first query may return Nothing, so a list is created before appending.
-                    If objListW2Anlagen Is Nothing Then objListW2Anlagen = New List(Of cls_W2Anlage)
-                    objListW2Anlagen.AddRange(clsFunctions.getW2Anlagen(lstW2Anlagen, 1))
-                End If
+            If lstW2Anlagen.Count > 0 Then
+                ' The first query may return Nothing or may not have run, so a list is created before appending.
+                If objListW2Anlagen Is Nothing Or lstWartungsanlagen.Count = 0 Then objListW2Anlagen = New List(Of cls_W2Anlage)
+                objListW2Anlagen.AddRange(clsFunctions.getW2Anlagen(lstW2Anlagen, 1))
             End If
 
         Else
