@@ -148,6 +148,7 @@ Partial Public Class frmAuftragsbearbeitung
             myFrmArbZtInPosition.ShowDialog()
             AktualisiereAZt()
         Else
+            myFrmArbZtInPosition.Dispose()
             myFrmArbZtInPosition = Nothing
 
             myFrmArbZtInPosition = New frmArbZtInPosition(objSettings, objConnector, myAuftrag.ID, myAuftrag.Montageauftragsnummer, myAuftrag, myAuftrag.MontageauftragsART, iHistoryDaten)
@@ -347,14 +348,18 @@ lblExit:
                     If dtDatumAZt.Date = dtDatumAZt2.Date Then
                         Dim dVon2 As Date = Date.Parse(Grid_Arbeitszeit.GetData(Gridrowidx2, "ZeitVon").ToString)
                         Dim dBis2 As Date = Date.Parse(Grid_Arbeitszeit.GetData(Gridrowidx2, "ZeitBis").ToString)
-                        ' Same half-open test as checkAZtÜberschneidung. Both rows are marked, and
-                        ' the search for this row ends at the first overlap.
+                        ' Same half-open test as checkAZtÜberschneidung. Both rows are marked, a
+                        ' style_gelb2 on the other row is kept, and the search for this row ends at
+                        ' the first overlap.
                         If dBis > dVon2 And dVon < dBis2 Then
 
                             bÜberschneidung = True
                             'simple Überschneidung 
                             Grid_Arbeitszeit.SetCellStyle(Gridrowidx, colIDXAuto, "style_gelb")
-                            Grid_Arbeitszeit.SetCellStyle(Gridrowidx2, colIDXAuto, "style_gelb")
+                            Dim oCSt2 As C1.Win.C1FlexGrid.CellStyle = Grid_Arbeitszeit.GetCellStyle(Gridrowidx2, colIDXAuto)
+                            If oCSt2 Is Nothing OrElse oCSt2.Name <> "style_gelb2" Then
+                                Grid_Arbeitszeit.SetCellStyle(Gridrowidx2, colIDXAuto, "style_gelb")
+                            End If
                             Exit For
 
                         End If
