@@ -411,6 +411,7 @@ Partial Public Class frmAuftragsbearbeitung
         ' Controls.Clear only detaches the controls, so each one is disposed explicitly below.
         Panel_Sonstiges.Controls.Clear()
 
+        If Not myAuftragAusgefuehrteArbeiten Is Nothing Then myAuftragAusgefuehrteArbeiten.Dispose()
         myAuftragAusgefuehrteArbeiten = New ctrlAuftragAusgefuehrteArbeiten()
         If Not myAuftragImageGallery Is Nothing Then myAuftragImageGallery.Dispose() : myAuftragImageGallery = Nothing
         ' Notepad and Vorgangsbrowser get DisposeItems before Dispose; keep that order when adding
@@ -451,6 +452,7 @@ Partial Public Class frmAuftragsbearbeitung
         ' myAuftragImageGallery for Nothing, so a bitmap arriving after a tab switch gets the
         ' message box rather than going into a disposed control.
         If Not myAuftragAusgefuehrteArbeiten Is Nothing Then myAuftragAusgefuehrteArbeiten.Dispose() : myAuftragAusgefuehrteArbeiten = Nothing
+        If Not myAuftragImageGallery Is Nothing Then myAuftragImageGallery.Dispose()
         ' myAuftragImageGallery is bound with Handles, so assigning a new instance here also hooks
         ' its BildAufnahmeStarten event to On_ImageGallery_BildAufnahmeStarten; no AddHandler is
         ' needed.
@@ -523,6 +525,7 @@ Partial Public Class frmAuftragsbearbeitung
 
         If Not myAuftragAusgefuehrteArbeiten Is Nothing Then myAuftragAusgefuehrteArbeiten.Dispose() : myAuftragAusgefuehrteArbeiten = Nothing
         If Not myAuftragImageGallery Is Nothing Then myAuftragImageGallery.Dispose() : myAuftragImageGallery = Nothing
+        If Not myAuftragNotepad Is Nothing Then myAuftragNotepad.DisposeItems() : myAuftragNotepad.Dispose()
         myAuftragNotepad = New bnMOBNotepad.ctrlNotepad()
         If Not myAuftragAttachments Is Nothing Then myAuftragAttachments.Dispose() : myAuftragAttachments = Nothing
         If Not myAuftragVorgangsbrowser Is Nothing Then myAuftragVorgangsbrowser.DisposeItems() : myAuftragVorgangsbrowser.Dispose() : myAuftragVorgangsbrowser = Nothing
