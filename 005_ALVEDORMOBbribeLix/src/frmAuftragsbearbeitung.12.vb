@@ -39,6 +39,10 @@ Partial Public Class frmAuftragsbearbeitung
             Me.myAuftragNotepad.Dispose()
             Me.myAuftragNotepad = Nothing
         End If
+        If Me.myAuftragAttachments IsNot Nothing Then
+            Me.myAuftragAttachments.Dispose()
+            Me.myAuftragAttachments = Nothing
+        End If
         Me.myAuftragAttachments = New bnMOBAttachments.ctrlAttachments
         If Me.myAuftragVorgangsbrowser IsNot Nothing Then
             Me.myAuftragVorgangsbrowser.DisposeItems()
