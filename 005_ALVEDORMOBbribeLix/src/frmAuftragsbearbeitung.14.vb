@@ -335,12 +335,11 @@ Partial Public Class frmAuftragsbearbeitung
                                 Dim artpos As bnMOBBasis.cls_Positionen = bnMOBBasis.clsFunctions.getAuftragPositionen(myAuftrag.Montageauftragsnummer, myAuftrag.MontageauftragsART, iHistoryDaten)
                                 For Each artposItem As bnMOBBasis.cls_Position In artpos.oPositionen
                                     Dim sStringTempModeHinweise As String = ""
-                                    ' An order line counts as an ERP article only when its article
-                                    ' number is longer than 4 characters. Shorter numbers fall
-                                    ' back to the manual key built from the two texts. A line with
-                                    ' number "AB12" is therefore keyed as "_MAN" plus its texts,
-                                    ' not as "AB12".
-                                    If artposItem.PosArtNr.Length > 4 Then
+                                    ' An order line counts as an ERP article when its article
+                                    ' number is longer than 4 characters or matches a configured
+                                    ' ERP article. Other numbers fall back to the manual key built
+                                    ' from the two texts.
+                                    If artposItem.PosArtNr.Length > 4 OrElse dicMissPauschModeAbschlVerhindern.ContainsKey(artposItem.PosArtNr.ToUpper) OrElse dicMissPauschModeHinweis.ContainsKey(artposItem.PosArtNr.ToUpper) Then
                                         sStringTempModeHinweise = artposItem.PosArtNr.ToUpper
                                     Else
                                         sStringTempModeHinweise = "_MAN" & artposItem.PosText1.ToUpper & _
