@@ -151,7 +151,8 @@ Partial Public Class frmAuftragsbearbeitung
                 ' Delivery type and signer are always saved together, so either event writes the
                 ' current value of both controls.
                 updateAuftragAbschlussdetails(myAuftrag.ID, cb_AbschlussZustellungsart.SelectedIndex, tb_AbschlussUnterzeichner.Text, myAuftrag.MontageauftragsART, iHistoryDaten)
-            Catch
+            Catch ex As Exception
+                MessageBox.Show("Fehler beim Speichern der Abschlussdetails: " & ex.Message, "Abschlussdetails", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             End Try
         End If
     End Sub
@@ -160,7 +161,8 @@ Partial Public Class frmAuftragsbearbeitung
         If bTabAbschlussInitialisiert = True Then
             Try
                 updateAuftragAbschlussdetails(myAuftrag.ID, cb_AbschlussZustellungsart.SelectedIndex, tb_AbschlussUnterzeichner.Text, myAuftrag.MontageauftragsART, iHistoryDaten)
-            Catch
+            Catch ex As Exception
+                MessageBox.Show("Fehler beim Speichern der Abschlussdetails: " & ex.Message, "Abschlussdetails", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             End Try
         End If
     End Sub
@@ -171,6 +173,7 @@ Partial Public Class frmAuftragsbearbeitung
         but_Abschluss_Drucken.Enabled = False
         but_Schliessen.Enabled = False
 
+        Try
         ' Record and positions are reloaded so the print shows what is stored in the database, not
         ' what this form loaded earlier.
         myAuftrag = getAuftrag(myAuftrag.ID, myAuftrag.MontageauftragsART, iHistoryDaten)
@@ -232,7 +235,8 @@ Partial Public Class frmAuftragsbearbeitung
 
                 Try
                     sReportPfad = _formularManager.GetFormularPfad(105, False, sFormularScriptName)
-                Catch
+                Catch exFormular As Exception
+                    MessageBox.Show("Formular kann nicht geladen werden: " & exFormular.Message, "Druck Montagebericht", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                 End Try
 
                 ' The daily report data is prepared only for type 3, after its form path is looked
@@ -241,7 +245,8 @@ Partial Public Class frmAuftragsbearbeitung
             ElseIf myAuftrag.MontageauftragsART = 4 Then
                 Try
                     sReportPfad = _formularManager.GetFormularPfad(108, False, sFormularScriptName)
-                Catch
+                Catch exFormular As Exception
+                    MessageBox.Show("Formular kann nicht geladen werden: " & exFormular.Message, "Druck Montagebericht", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                 End Try
                 ' Type 4 loads the measurement lines and project positions here because the type 4
                 ' form prints them.
@@ -313,11 +318,13 @@ Partial Public Class frmAuftragsbearbeitung
                     PdfArt = 8
                     LogbucheinteragsText = "Gedrucktes Aufmass"
                 End If
-                ' Löschen aller alten Pdf's dieser Art
-                deleteAuftragBase64Items(myAuftrag.ID, PdfArt, myAuftrag.MontageauftragsART, iHistoryDaten)
                 ' This path must match ExportPath and ExportFile set above, or the archive step
                 ' will look for a file that was never written.
                 Dim fiAuftrag As New FileInfo(sTempPfad & "\" & sZielDatei)
+                ' Datei vorab lesen, bevor alte Pdf's entfernt werden
+                File.ReadAllBytes(fiAuftrag.FullName)
+                ' Löschen aller alten Pdf's dieser Art
+                deleteAuftragBase64Items(myAuftrag.ID, PdfArt, myAuftrag.MontageauftragsART, iHistoryDaten)
                 ' The attachment text combines the kind label with the order number, for example
                 ' "Gedruckter Tagesbericht" plus Montageauftragsnummer.
                 insertAuftragBase64ItemAddToAttachments(fiAuftrag, myAuftrag.ID, LogbucheinteragsText & " " & myAuftrag.Montageauftragsnummer, PdfArt, objSettings.ALVEDORUserID, myAuftrag.MontageauftragsART, iHistoryDaten)
@@ -338,10 +345,12 @@ Partial Public Class frmAuftragsbearbeitung
         End If
 
 
+        Finally
         ' Buttons are re-enabled in reverse order of disabling; both are enabled again after every
         ' run that reaches this point.
         but_Schliessen.Enabled = True
         but_Abschluss_Drucken.Enabled = True
+        End Try
     End Sub
 
 #End Region
