@@ -60,9 +60,9 @@ Partial Public Class frmAuftragsbearbeitung
             If Me.myPositionen.oPositionen.Count > 0 Then
                 ' Daten aus Positionen abrufen
                 Me._myTagesbericht.Wetter = Me.myPositionen.oPositionen(0).PosLText
-                Me._myTagesbericht.Temperatur = Me.myPositionen.oPositionen(1).PosLText
-                Me._myTagesbericht.AnordnungFachbauleitung = Me.myPositionen.oPositionen(2).PosLText
-                Me._myTagesbericht.Regiearbeiten = Me.myPositionen.oPositionen(3).PosLText
+                If Me.myPositionen.oPositionen.Count > 1 Then Me._myTagesbericht.Temperatur = Me.myPositionen.oPositionen(1).PosLText
+                If Me.myPositionen.oPositionen.Count > 2 Then Me._myTagesbericht.AnordnungFachbauleitung = Me.myPositionen.oPositionen(2).PosLText
+                If Me.myPositionen.oPositionen.Count > 3 Then Me._myTagesbericht.Regiearbeiten = Me.myPositionen.oPositionen(3).PosLText
 
             End If
         End If
@@ -133,10 +133,9 @@ Partial Public Class frmAuftragsbearbeitung
             lRegieAZtemp.AddRange(getAuftragAZten(1, Me.myAuftrag.VorgangsNr, Me.myAuftrag.Wiedervorlage, Me.myAuftrag.Wiedervorlage, 4, 0))
 
             For Each oAZ As cls_Arbeitszeit In lRegieAZtemp
-                ' An entry counts only if its order number occurs as text inside the Regiearbeiten
-                ' text and its Lohnart has VerarbMerker 0. This is a containment check, so a
-                ' number that is part of a longer number listed there also matches.
-                If (Me._myTagesbericht.Regiearbeiten.Contains(oAZ.tempMontageauftragsNr) And (getLohnart(oAZ.Lohnart).VerarbMerker = 0)) Then
+                ' An entry counts only if its order number stands on its own in the Regiearbeiten
+                ' text, not as part of a longer number, and its Lohnart has VerarbMerker 0.
+                If (IstRegieberichtAusgewaehlt(Me._myTagesbericht.Regiearbeiten, oAZ.tempMontageauftragsNr) And (getLohnart(oAZ.Lohnart).VerarbMerker = 0)) Then
                     lRegieAZten.Add(oAZ)
                 End If
 
@@ -147,7 +146,7 @@ Partial Public Class frmAuftragsbearbeitung
             lRegieAZtemp = getAuftragAZten(1, Me.myAuftrag.VorgangsNr, Me.myAuftrag.Wiedervorlage, Me.myAuftrag.Wiedervorlage, 0, 1)
 
             For Each oAZ As cls_Arbeitszeit In lRegieAZtemp
-                If (Me._myTagesbericht.Regiearbeiten.Contains(oAZ.tempMontageauftragsNr) And (getLohnart(oAZ.Lohnart).VerarbMerker = 0)) Then
+                If (IstRegieberichtAusgewaehlt(Me._myTagesbericht.Regiearbeiten, oAZ.tempMontageauftragsNr) And (getLohnart(oAZ.Lohnart).VerarbMerker = 0)) Then
                     lRegieAZten.Add(oAZ)
                 End If
 
@@ -311,10 +310,12 @@ Partial Public Class frmAuftragsbearbeitung
 
             Try
                 ' If writing the template from the resource fails, lb_formularTemp stays empty,
-                ' nothing is printed and no message appears.
+                ' nothing is printed and a message is shown.
                 Me._formularManager.GetTempFileFromBytes(My.Computer.FileSystem.SpecialDirectories.Temp & "\MATSCHEIN01.RAP", My.Resources.MobMont_Materialabaholschein_01)
                 lb_formularTemp = My.Computer.FileSystem.SpecialDirectories.Temp & "\MATSCHEIN01.RAP"
             Catch ex As Exception
+                b_dropAb = False
+                MessageBox.Show("Fehler beim Erstellen des Ausdrucks: " & ex.Message, "Druck Montagebericht", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             End Try
             Try
