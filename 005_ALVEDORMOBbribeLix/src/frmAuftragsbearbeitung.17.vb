@@ -126,6 +126,7 @@ Partial Public Class frmAuftragsbearbeitung
 
                     End If
                 Else
+                    Me.myFrmZusatzdokumente.Dispose()
                     Exit Sub
                 End If
             Else
@@ -148,6 +149,7 @@ Partial Public Class frmAuftragsbearbeitung
                     myFormularBeschreibung = Me.myFrmZusatzdokumente.SelectedFormular.ItemBeschreibung
                     myFormular = Base64ToFile(Me.myFrmZusatzdokumente.SelectedFormular, System.Environment.ExpandEnvironmentVariables("%temp%"))
                 Else
+                    Me.myFrmZusatzdokumente.Dispose()
                     Exit Sub
                 End If
 
@@ -172,6 +174,7 @@ Partial Public Class frmAuftragsbearbeitung
                     myFormularBeschreibung = Me.myFrmZusatzdokumente.SelectedFormular.ItemBeschreibung
                     myFormular = Base64ToFile(Me.myFrmZusatzdokumente.SelectedFormular, System.Environment.ExpandEnvironmentVariables("%temp%"))
                 Else
+                    Me.myFrmZusatzdokumente.Dispose()
                     Exit Sub
                 End If
 
@@ -218,14 +221,17 @@ Partial Public Class frmAuftragsbearbeitung
             End If
         Catch ex As LL_No_TableObject_Exception
             bPDFErstellenOK = False
+            If Me.myFrmZusatzdokumente IsNot Nothing Then Me.myFrmZusatzdokumente.Dispose()
             Me.myFrmZusatzdokumente = Nothing
             MessageBox.Show("Ausdruck kann nicht erstellt werden: Das verwendete Formular enthält keine Tabelle für die Positionsliste." & vbNewLine & ex.Message, "Druck Zusatzdokument", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As LL_No_TextObject_Exception
             bPDFErstellenOK = False
+            If Me.myFrmZusatzdokumente IsNot Nothing Then Me.myFrmZusatzdokumente.Dispose()
             Me.myFrmZusatzdokumente = Nothing
             MessageBox.Show("Ausdruck kann nicht erstellt werden: Das verwendete Formular enthält kein Textobjekt." & vbNewLine & ex.Message, "Druck Zusatzdokument", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             bPDFErstellenOK = False
+            If Me.myFrmZusatzdokumente IsNot Nothing Then Me.myFrmZusatzdokumente.Dispose()
             Me.myFrmZusatzdokumente = Nothing
             MessageBox.Show("Fehler beim Erstellen des Ausdrucks: " & ex.Message, "Druck Zusatzdokument", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
@@ -251,10 +257,12 @@ Partial Public Class frmAuftragsbearbeitung
                 End If
             End If
         Catch ex As Exception
+            If Me.myFrmZusatzdokumente IsNot Nothing Then Me.myFrmZusatzdokumente.Dispose()
             Me.myFrmZusatzdokumente = Nothing
             MessageBox.Show("Fehler beim Archivieren des Ausdrucks: " & ex.Message, "Archivieren Zusatzdokument", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
         ' The dialog reference is cleared on every path that reaches the end.
+        If Me.myFrmZusatzdokumente IsNot Nothing Then Me.myFrmZusatzdokumente.Dispose()
         Me.myFrmZusatzdokumente = Nothing
 
     End Sub
