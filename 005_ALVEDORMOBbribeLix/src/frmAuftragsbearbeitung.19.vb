@@ -133,7 +133,7 @@ Partial Public Class frmAuftragsbearbeitung
                             myLineWartMessdatenAenderung &= StringLeerAuffüllen(myZelleHeader.ZellenInhalt, myDict_Zellen_MaxByColIdx(myIndexColHd), True) & "  "
                             myLineWartMessdatenKomplett &= StringLeerAuffüllen(myZelleHeader.ZellenInhalt, myDict_Zellen_MaxByColIdx(myIndexColHd), True) & "  "
 
-                            myDict_Zellen_NeueZellen_LineIndex0.Add(myIndexColHd, StringLeerAuffüllen(myZelleHeader.ZellenInhalt, myDict_Zellen_MaxByLineIdx(0), True))
+                            myDict_Zellen_NeueZellen_LineIndex0.Add(myIndexColHd, StringLeerAuffüllen(myZelleHeader.ZellenInhalt, myDict_Zellen_MaxByLineIdx(0), True) & "  ")
 
                             myIndexColHd += 1
                         Next
@@ -158,7 +158,7 @@ Partial Public Class frmAuftragsbearbeitung
                                     ' so an extra cell throws here. The catch then ends the pass,
                                     ' and the remaining records are missing from every measurement
                                     ' block.
-                                    myDict_Zellen_NeueZellen_LineIndex0(myIndexColHd) &= StringLeerAuffüllen(myZellenWert_Ist.ZellenInhalt, myDict_Zellen_MaxByLineIdx(myIndexLine), True)
+                                    myDict_Zellen_NeueZellen_LineIndex0(myIndexColHd) &= StringLeerAuffüllen(myZellenWert_Ist.ZellenInhalt, myDict_Zellen_MaxByLineIdx(myIndexLine), True) & "  "
                                     myIndexColHd += 1
                                 Next
                                 myLineWartMessdatenKomplett &= vbCrLf
@@ -168,7 +168,7 @@ Partial Public Class frmAuftragsbearbeitung
                                 For Each myZellenWert_Ist As cls_WartungGerätZelle In myMessdatum.oZellen(myEbene)
                                     myLineWartMessdatenHinzugefuegt &= StringLeerAuffüllen(myZellenWert_Ist.ZellenInhalt, myDict_Zellen_MaxByColIdx(myIndexColHd), True) & "  "
                                     myLineWartMessdatenKomplett &= StringLeerAuffüllen(myZellenWert_Ist.ZellenInhalt, myDict_Zellen_MaxByColIdx(myIndexColHd), True) & "  "
-                                    myDict_Zellen_NeueZellen_LineIndex0(myIndexColHd) &= StringLeerAuffüllen(myZellenWert_Ist.ZellenInhalt, myDict_Zellen_MaxByLineIdx(myIndexLine), True)
+                                    myDict_Zellen_NeueZellen_LineIndex0(myIndexColHd) &= StringLeerAuffüllen(myZellenWert_Ist.ZellenInhalt, myDict_Zellen_MaxByLineIdx(myIndexLine), True) & "  "
 
                                     myIndexColHd += 1
                                 Next
@@ -178,7 +178,7 @@ Partial Public Class frmAuftragsbearbeitung
                                 myIndexColHd = 0
                                 For Each myZellenWert_Ist As cls_WartungGerätZelle In myMessdatum.oZellen(myEbene)
                                     myLineWartMessdatenKomplett &= StringLeerAuffüllen(myZellenWert_Ist.ZellenInhalt, myDict_Zellen_MaxByColIdx(myIndexColHd), True) & "  "
-                                    myDict_Zellen_NeueZellen_LineIndex0(myIndexColHd) &= StringLeerAuffüllen(myZellenWert_Ist.ZellenInhalt, myDict_Zellen_MaxByLineIdx(myIndexLine), True)
+                                    myDict_Zellen_NeueZellen_LineIndex0(myIndexColHd) &= StringLeerAuffüllen(myZellenWert_Ist.ZellenInhalt, myDict_Zellen_MaxByLineIdx(myIndexLine), True) & "  "
                                     myIndexColHd += 1
                                 Next
                                 myLineWartMessdatenKomplett &= vbCrLf
@@ -432,7 +432,7 @@ Partial Public Class frmAuftragsbearbeitung
         ll_DruckAuftrag.Variables.Add("Wartung.User_AdressTel", "")
         ll_DruckAuftrag.Variables.Add("Wartung.User_AdressVorname", "")
         ll_DruckAuftrag.Variables.Add("Wartung.User_AdressZusatz", "")
-        ll_DruckAuftrag.Variables.Add("Wartung.User_ID", "Wartung.User_ID")
+        ll_DruckAuftrag.Variables.Add("Wartung.User_ID", "")
         ' Dates are printed as day.month.year. An unset Ende equal to Date.MinValue reads
         ' "01.01.0001" here, while the check below treats it as a contract without end.
         ll_DruckAuftrag.Variables.Add("Wartung.VertragBeginn", (myC_WV.Beginn).ToString("dd.MM.yyyy"))
