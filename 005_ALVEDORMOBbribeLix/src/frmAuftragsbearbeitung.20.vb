@@ -309,7 +309,7 @@ Partial Public Class frmAuftragsbearbeitung
         ll_DruckAuftrag.Variables.Add("Wartung.User_AdressTel", "")
         ll_DruckAuftrag.Variables.Add("Wartung.User_AdressVorname", "")
         ll_DruckAuftrag.Variables.Add("Wartung.User_AdressZusatz", "")
-        ll_DruckAuftrag.Variables.Add("Wartung.User_ID", "Wartung.User_ID")
+        ll_DruckAuftrag.Variables.Add("Wartung.User_ID", "")
         ' The format is fixed to dd.MM.yyyy; the culture only decides the digit characters.
         ll_DruckAuftrag.Variables.Add("Wartung.VertragBeginn", objW2Vertrag.Beginn.ToString("dd.MM.yyyy"))
         ll_DruckAuftrag.Variables.Add("Wartung.VertragEnde", objW2Vertrag.Ende.ToString("dd.MM.yyyy"))
