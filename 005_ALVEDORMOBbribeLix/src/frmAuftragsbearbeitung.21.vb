@@ -29,8 +29,10 @@ Partial Public Class frmAuftragsbearbeitung
             ll_DruckAuftrag_DefineFieldsMontageauftrag(sender, e)
 
         ElseIf myAuftrag.MontageauftragsART = cls_Auftrag.enumMontageauftragsArt.Demontage Then
+            e.IsLastRecord = True
 
         ElseIf myAuftrag.MontageauftragsART = cls_Auftrag.enumMontageauftragsArt.Kundendienst Then
+            e.IsLastRecord = True
 
         ElseIf myAuftrag.MontageauftragsART = cls_Auftrag.enumMontageauftragsArt.Tagesbericht Then
             ll_DruckAuftrag_DefineFieldsTagesbericht(sender, e)
