@@ -325,9 +325,9 @@ Partial Public Class frmAuftragsbearbeitung
                 oRow.Height = 2.05 * Grid_Arbeitszeit.Rows.DefaultSize
 
                 Dim info As String = "[auf Montageauftrag " & tmpAuftragsAZt.tempMontageauftragsNr & " / noch nicht rückübertragen]"
-                ' This is a plain substring test on the text box, so any occurrence of the order
-                ' number in the text counts as selected.
-                If Not tb_Bericht_Regiearbeiten.Text.Contains(tmpAuftragsAZt.tempMontageauftragsNr) Then
+                ' The order number counts as selected only where it stands on its own in the text
+                ' box, not as part of a longer number.
+                If Not IstRegieberichtAusgewaehlt(tb_Bericht_Regiearbeiten.Text, tmpAuftragsAZt.tempMontageauftragsNr) Then
                     info &= vbNewLine & "[Achtung: Montageauftrag nicht als Regiebericht ausgewählt - keine Anzeige in Zusf. und PDF]"
                 End If
                 ' The note is prefixed to the object's own Bemerkung before the row is filled, so
@@ -353,7 +353,7 @@ Partial Public Class frmAuftragsbearbeitung
                 oRow.Height = 2.05 * Grid_Arbeitszeit.Rows.DefaultSize
 
                 Dim info As String = "[auf Montageauftrag " & tmpAuftragsAZt.tempMontageauftragsNr & " / bereits rückübertragen]"
-                If Not tb_Bericht_Regiearbeiten.Text.Contains(tmpAuftragsAZt.tempMontageauftragsNr) Then
+                If Not IstRegieberichtAusgewaehlt(tb_Bericht_Regiearbeiten.Text, tmpAuftragsAZt.tempMontageauftragsNr) Then
                     info &= vbNewLine & "[Achtung: Montageauftrag nicht als Regiebericht ausgewählt - keine Anzeige in Zusf. und PDF]"
                 End If
                 tmpAuftragsAZt.Bemerkung = info & vbNewLine & tmpAuftragsAZt.Bemerkung
@@ -424,4 +424,9 @@ Partial Public Class frmAuftragsbearbeitung
                 but_Abschluss_Abschliessen.Enabled = False
         End Select
     End Sub
+
+    Private Function IstRegieberichtAusgewaehlt(ByVal sText As String, ByVal sMontageauftragsNr As String) As Boolean
+        Dim sMuster As String = "(?<![\p{L}\p{N}])" & System.Text.RegularExpressions.Regex.Escape(sMontageauftragsNr) & "(?![\p{L}\p{N}])"
+        Return System.Text.RegularExpressions.Regex.IsMatch(sText, sMuster)
+    End Function
 End Class
