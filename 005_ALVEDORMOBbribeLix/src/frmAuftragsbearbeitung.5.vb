@@ -198,7 +198,7 @@ Partial Class frmAuftragsbearbeitung
                 ' below.
                 strReport = strReport & "vom " & myAuftrag.Wiedervorlage.ToString("dd.MM.yyyy") & vbNewLine & vbNewLine
                 strReport = strReport & "Tätigkeiten / Arbeitsfortschritt:" & vbNewLine
-                strReport = strReport & myAuftrag.AuftrAusgefArb & vbNewLine & vbNewLine
+                strReport = strReport & myAuftrag.AuftrAusgefArb.Replace(vbLf, vbNewLine) & vbNewLine & vbNewLine
                 If Not myPositionen Is Nothing Then
                     For Each oPosition As cls_Position In myPositionen.oPositionen
                         Select Case oPosition.PosSaKZ
@@ -241,12 +241,13 @@ Partial Class frmAuftragsbearbeitung
                 alArbeiten.AddRange(clsFunctions.getAuftragAZten(1, myAuftrag.VorgangsNr,
                                                                  myAuftrag.Wiedervorlage, myAuftrag.Wiedervorlage, 4, 0))
                 For Each oArbeitszeit As cls_Arbeitszeit In alArbeiten
-                    ' A time entry is kept only if its tempMontageauftragsNr occurs somewhere in
-                    ' the report text built so far. This loop must therefore stay after the header
-                    ' and the positions are appended, or entries are dropped. And does not
+                    ' A time entry is kept only if its tempMontageauftragsNr stands on its own, not
+                    ' as part of a longer number, somewhere in the report text built so far. This
+                    ' loop must therefore stay after the header and the positions are appended, or
+                    ' entries are dropped. And does not
                     ' short-circuit, so getLohnart is called for every entry, even ones the text
                     ' test already rejects.
-                    If strReport.Contains(oArbeitszeit.tempMontageauftragsNr) And
+                    If IstRegieberichtAusgewaehlt(strReport, oArbeitszeit.tempMontageauftragsNr) And
                         clsFunctions.getLohnart(oArbeitszeit.Lohnart).VerarbMerker = 0 Then
                         strAZFloskl = strAZFloskl & StringLeerAuffüllen(oArbeitszeit.tempMontageauftragsNr & ": " & oArbeitszeit.Name, 40) &
                                     "        " &
@@ -259,7 +260,7 @@ Partial Class frmAuftragsbearbeitung
                 'Zusätzlich Fahrtzeiten 
                 alArbeiten = clsFunctions.getAuftragAZten(1, myAuftrag.VorgangsNr, myAuftrag.Wiedervorlage, myAuftrag.Wiedervorlage, 0, 1)
                 For Each oArbeitszeit As cls_Arbeitszeit In alArbeiten
-                    If strReport.Contains(oArbeitszeit.tempMontageauftragsNr) And
+                    If IstRegieberichtAusgewaehlt(strReport, oArbeitszeit.tempMontageauftragsNr) And
                         clsFunctions.getLohnart(oArbeitszeit.Lohnart).VerarbMerker = 0 Then
                         strAZFloskl = strAZFloskl & StringLeerAuffüllen(oArbeitszeit.tempMontageauftragsNr & ": " & oArbeitszeit.Name, 40) &
                                     "        " &
