@@ -284,6 +284,7 @@ Partial Public Class frmAuftragsbearbeitung
             System.Windows.Forms.MessageBox.Show("Sie haben SignPads zur Unterschriftenerfassung aktiviert - gültige API-Dateien wurden jedoch nicht gefunden. Bitte installieren Sie die SignPad Treiber von deren Installations-CD." + vbNewLine + ex.Message, "keine SignPad APIs", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show("Fehler bei Anzeige der Unterschrift: " + ex.Message)
             InkColEnabled = False
         End Try
 
@@ -312,7 +313,9 @@ Partial Public Class frmAuftragsbearbeitung
 
                     ' Uses ItemBase64, the image, rather than ItemInkBase64, which the Ink and
                     ' SigPlus paths use.
+                    Dim oldImageKunde As System.Drawing.Image = pbUnterschriftKunde.Image
                     pbUnterschriftKunde.Image = bnMOBBasis.clsFunctions.Base64ToImage(Base64ItemUntKunde.ItemBase64)
+                    If oldImageKunde IsNot Nothing Then oldImageKunde.Dispose()
                 Case 2
                     If pbUnterschriftMonteur Is Nothing Then
                         pbUnterschriftMonteur = New System.Windows.Forms.PictureBox
@@ -324,7 +327,9 @@ Partial Public Class frmAuftragsbearbeitung
 
                     End If
 
+                    Dim oldImageMonteur As System.Drawing.Image = pbUnterschriftMonteur.Image
                     pbUnterschriftMonteur.Image = bnMOBBasis.clsFunctions.Base64ToImage(Base64ItemUntMonteur.ItemBase64)
+                    If oldImageMonteur IsNot Nothing Then oldImageMonteur.Dispose()
 
             End Select
 
@@ -350,7 +355,9 @@ Partial Public Class frmAuftragsbearbeitung
 
                     End If
 
+                    Dim oldImageKunde As System.Drawing.Image = pbUnterschriftKunde.Image
                     pbUnterschriftKunde.Image = bnMOBBasis.clsFunctions.Base64ToImage(Base64ItemUntKunde.ItemBase64)
+                    If oldImageKunde IsNot Nothing Then oldImageKunde.Dispose()
                 Case 2
                     If pbUnterschriftMonteur Is Nothing Then
                         pbUnterschriftMonteur = New System.Windows.Forms.PictureBox
@@ -362,7 +369,9 @@ Partial Public Class frmAuftragsbearbeitung
 
                     End If
 
+                    Dim oldImageMonteur As System.Drawing.Image = pbUnterschriftMonteur.Image
                     pbUnterschriftMonteur.Image = bnMOBBasis.clsFunctions.Base64ToImage(Base64ItemUntMonteur.ItemBase64)
+                    If oldImageMonteur IsNot Nothing Then oldImageMonteur.Dispose()
             End Select
 
         Catch ex As Exception
@@ -387,7 +396,9 @@ Partial Public Class frmAuftragsbearbeitung
 
                     End If
 
+                    Dim oldImageKunde As System.Drawing.Image = pbUnterschriftKunde.Image
                     pbUnterschriftKunde.Image = bnMOBBasis.clsFunctions.Base64ToImage(Base64ItemUntKunde.ItemBase64)
+                    If oldImageKunde IsNot Nothing Then oldImageKunde.Dispose()
                 Case 2
                     If pbUnterschriftMonteur Is Nothing Then
                         pbUnterschriftMonteur = New System.Windows.Forms.PictureBox
@@ -399,7 +410,9 @@ Partial Public Class frmAuftragsbearbeitung
 
                     End If
 
+                    Dim oldImageMonteur As System.Drawing.Image = pbUnterschriftMonteur.Image
                     pbUnterschriftMonteur.Image = bnMOBBasis.clsFunctions.Base64ToImage(Base64ItemUntMonteur.ItemBase64)
+                    If oldImageMonteur IsNot Nothing Then oldImageMonteur.Dispose()
             End Select
 
         Catch ex As Exception
@@ -573,7 +586,7 @@ Partial Public Class frmAuftragsbearbeitung
             ' The project details open only when the project number in Param1 matches this order's
             ' VorgangsNr. Example: "projdetails=true|projnr=p12" matches VorgangsNr "P12". On a
             ' mismatch, no form opens.
-            If Param1.ToUpper.Contains("PROJNR=" + myAuftrag.VorgangsNr.ToUpper) Then
+            If Array.IndexOf(Param1.ToUpper.Split("|"c), "PROJNR=" + myAuftrag.VorgangsNr.ToUpper) >= 0 Then
                 ' Stays empty when no sub-view flag is present. If several are present,
                 ' PROJBERICHT wins over PROJAUFMASS, which wins over PROJMA.
                 Dim strParam As String = ""
