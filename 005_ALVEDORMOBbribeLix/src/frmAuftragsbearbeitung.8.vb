@@ -438,6 +438,9 @@ Partial Public Class frmAuftragsbearbeitung
             Dim liste As New List(Of cls_PositionLager)
             liste = clsFunctions.getAuftragPositionLagerinfos(updPos.PosKey, myAuftrag.MontageauftragsART, iHistoryDaten)
 
+            ' im Timeout-Fall Leer
+            If liste Is Nothing Then Exit Sub
+
             If liste.Count = 0 Then
                 If Not updPos.PosKoArt = de.velvoro.mob.MobPosKalkulationsarten.PauschalArtikel_Kundenliste Then
                     ' insert vornehmen, da noch nicht vorhanden
@@ -471,7 +474,7 @@ Partial Public Class frmAuftragsbearbeitung
                         ' Mengenänderung vorliegend
 
                         ' frmPosLagerMengenänderung
-                        Dim frm As New frmPosLagerMengenänderung(objSettings, objConnector, myAuftrag.ID, myAuftrag, updPos, iHistoryDaten)
+                        Using frm As New frmPosLagerMengenänderung(objSettings, objConnector, myAuftrag.ID, myAuftrag, updPos, iHistoryDaten)
                         frm.ShowDialog()
                         If frm.bUebernahme Then
                             ' Übernahme!
@@ -489,6 +492,7 @@ Partial Public Class frmAuftragsbearbeitung
                                 End If
                             End If
                         End If
+                        End Using
 
                     End If
                 Else
@@ -515,7 +519,7 @@ Partial Public Class frmAuftragsbearbeitung
                     ' Mengenänderung vorliegend
 
                     ' frmPosLagerMengenänderungGemischt
-                    Dim frmMG As New frmPosLagerMengenänderungGemischt(objSettings, objConnector, myAuftrag.ID, myAuftrag, updPos, iHistoryDaten)
+                    Using frmMG As New frmPosLagerMengenänderungGemischt(objSettings, objConnector, myAuftrag.ID, myAuftrag, updPos, iHistoryDaten)
                     frmMG.ShowDialog()
 
                     If frmMG.bUebernahme Then
@@ -529,6 +533,7 @@ Partial Public Class frmAuftragsbearbeitung
                             End If
                         End If
                     End If
+                    End Using
 
                 End If
 
@@ -711,7 +716,7 @@ Partial Public Class frmAuftragsbearbeitung
                 TextBox1 = CType(Grid_Material.Editor, TextBox)
 
                 If Not TextBox1 Is Nothing Then
-                    If (e.KeyCode <> Keys.Back) Or e.KeyCode = Keys.Delete Then
+                    If e.KeyCode <> Keys.Back And e.KeyCode <> Keys.Delete Then
                         If Not Grid_Material.GetData(e.Row, iColIndexPosSaKZ).ToString = "B" Then
                             ' Stichwortbasierenden und Sonderartikel im KurzText nur Enter erlauben, falls noch KEIN Enter im Text enthalten ist
                             If TextBox1.TextLength = 40 And Not TextBox1.Text.Contains(vbNewLine) Then
@@ -732,7 +737,7 @@ Partial Public Class frmAuftragsbearbeitung
             TextBox1 = CType(Grid_Material.Editor, TextBox)
 
             If Not TextBox1 Is Nothing Then
-                If (e.KeyCode <> Keys.Back) Or e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Tab Or e.KeyCode = Keys.Return Or e.KeyCode = Keys.Return Then
+                If e.KeyCode <> Keys.Back And e.KeyCode <> Keys.Delete And e.KeyCode <> Keys.Tab And e.KeyCode <> Keys.Return Then
                     ' Limits the article number to 15 characters; MaxLength is set once that
                     ' length is reached.
                     If TextBox1.TextLength >= 15 Then
@@ -768,11 +773,13 @@ Partial Public Class frmAuftragsbearbeitung
                     If Textteil.Length >= 40 Then
                         TextEbene.Add(Textteil.Substring(0, 40))
                         TextEbene.Add("")
-
+                    Else
+                        TextEbene.Add(Textteil)
                     End If
                 End If
             End If
 
+            i += 1
         Next
 
         Return TextEbene
