@@ -344,9 +344,10 @@ Partial Public Class frmAuftragsuebersicht
                 End If
             Case 200 'DLK aktiviert
                 'MOB-Status auf 100 setzen
-                insertAuftragLog(auftrag.ID, clsFunctions.MontAuftragLogArt.AuftragArbeit_Fortsetzen, auftrag.MOBStatus, objSettings.ALVEDORUserID, True, auftrag.MontageauftragsART, Me.iHistoryDaten, "", "")
-                Dim auftragLog As cls_AuftragLog = clsFunctions.getAuftragLogLetzter(idauftrag_int, auftrag.MontageauftragsART, Me.iHistoryDaten)
-                clsFunctions.insertAuftragAZtAutoLog(auftragLog, Me.objSettings.ALVEDORMonteurPersonalNr, Me.objSettings.ALVEDORMonteurName, getLohnartDefault(Me.objSettings, Nothing, False).LohnartID, Me.objSettings.ALVEDORUserID, Me.objSettings, 1, "(AZt.) ", 0, 0, Me.objSettings.ArbZtKoArtDefault, auftrag.MontageauftragsART, Me.iHistoryDaten)
+                If insertAuftragLog(auftrag.ID, clsFunctions.MontAuftragLogArt.AuftragArbeit_Fortsetzen, auftrag.MOBStatus, objSettings.ALVEDORUserID, True, auftrag.MontageauftragsART, Me.iHistoryDaten, "", "") Then
+                    Dim auftragLog As cls_AuftragLog = clsFunctions.getAuftragLogLetzter(idauftrag_int, auftrag.MontageauftragsART, Me.iHistoryDaten)
+                    clsFunctions.insertAuftragAZtAutoLog(auftragLog, Me.objSettings.ALVEDORMonteurPersonalNr, Me.objSettings.ALVEDORMonteurName, getLohnartDefault(Me.objSettings, Nothing, False).LohnartID, Me.objSettings.ALVEDORUserID, Me.objSettings, 1, "(AZt.) ", 0, 0, Me.objSettings.ArbZtKoArtDefault, auftrag.MontageauftragsART, Me.iHistoryDaten)
+                End If
             Case 300 'Bericht gestartet
                 If insertAuftragLog(auftrag.ID, clsFunctions.MontAuftragLogArt.AuftragArbeit_Beginn, auftrag.MOBStatus, objSettings.ALVEDORUserID, True, auftrag.MontageauftragsART, Me.iHistoryDaten, "", "") Then
                     Dim auftragLog As cls_AuftragLog = clsFunctions.getAuftragLogLetzter(idauftrag_int, auftrag.MontageauftragsART, Me.iHistoryDaten)
@@ -440,7 +441,8 @@ Partial Public Class frmAuftragsuebersicht
                     runpaused = clsFunctions.updateAuftragAZtAutoLog(auftragLog, auftrag.MontageauftragsART, Me.iHistoryDaten)
                 End If
 
-                ' The appointment prompt follows whatever the two log writes above returned.
+                ' The appointment prompt is skipped when either of the two log writes above failed.
+                If Not runpaused Then Exit Select
                 Dim TerminAnpassen As Boolean = False
                 Select Case Me.objSettings.AllgTerminDurchAZtAktionAnpassen
                     Case 0
