@@ -171,7 +171,7 @@ Partial Public Class frmAuftragsuebersicht
         '--
         'Anzeigefiltereinstellung aus der Registry laden wenn in der Konfiguration gewünscht
         '--
-        If objSettings.AUEFilterMerken Then clsRegistry.ValueFromRegistry(sFilter, RegValueApp, RegValueKeyAUEFilterEinstellung)
+        If sFilter = "" AndAlso objSettings.AUEFilterMerken Then clsRegistry.ValueFromRegistry(sFilter, RegValueApp, RegValueKeyAUEFilterEinstellung)
 
 
         ' These strings must match the ones written in FormClosing, because the stored registry
