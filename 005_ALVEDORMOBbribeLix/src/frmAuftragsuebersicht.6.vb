@@ -272,9 +272,9 @@ Partial Public Class frmAuftragsuebersicht
 
           ' This field holds the archive databases already set up for this program version, joined
           ' by " ; ". For example, "" plus "A" gives "A", and "A" plus "B" gives "A ; B". The name
-          ' is matched case-insensitively as a substring.
+          ' is matched case-insensitively as a whole entry.
           Dim grdAuftragsHistoryDatabases As cls_GrdFeld = clsFunctions.getGrdFeld("H_" & My.Application.Info.Version.ToString)
-          If Not grdAuftragsHistoryDatabases.GrdInhalt.ToLower.Contains(sCurrentAuftragsHistoryDatabaseName.ToLower) Then
+          If Not (" ; " & grdAuftragsHistoryDatabases.GrdInhalt.ToLower & " ; ").Contains(" ; " & sCurrentAuftragsHistoryDatabaseName.ToLower & " ; ") Then
 
             bnStatusProgressText = "Datenstruktur einmalig aktualisieren"
             bnStatusProgress = enuStatusProgress.LadeBalken_Marquee
@@ -325,9 +325,8 @@ Partial Public Class frmAuftragsuebersicht
           For Each archivedDbName As String In hDBManager.myHistoryDatabases()
             cb_HistoryDBs.Items.Add(archivedDbName)
             If sLastHistoryDB.Length > 0 Then
-              ' The remembered name is matched case-insensitively as a substring, and the last
-              ' matching entry wins.
-              If archivedDbName.ToLower.Contains(sLastHistoryDB.ToLower) Then iFound = iCount
+              ' The remembered name is matched case-insensitively against the whole entry name.
+              If String.Equals(archivedDbName, sLastHistoryDB, StringComparison.OrdinalIgnoreCase) Then iFound = iCount
             End If
             iCount = iCount + 1
           Next
