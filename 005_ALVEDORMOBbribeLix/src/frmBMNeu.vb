@@ -391,7 +391,7 @@ Public Class frmBMNeu
 
     Private Sub but_ProjektRecherche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but_ProjektRecherche.Click
         ' The fields are cleared before searching, so a cancelled search leaves them empty. The
-        ' stored addresses are not cleared here.
+        ' stored addresses are cleared as well.
         but_ProjektAnzeigeLeeren_Click(Nothing, Nothing)
 
         If objProjektauswahl Is Nothing Then
@@ -459,6 +459,8 @@ Public Class frmBMNeu
         tb_Montageauftragsnummer.Text = ""
         tb_AbtNr.Text = ""
         tb_Sachbearbeiter.Text = ""
+        sVorgangKommission = ""
+        sVorgangLiefer = ""
     End Sub
 
     Private Sub frmAuftragNeu_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
