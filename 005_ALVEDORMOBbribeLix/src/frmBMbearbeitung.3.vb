@@ -26,7 +26,7 @@ Partial Public Class frmBMbearbeitung
             ElseIf Param1.ToUpper.Contains("PROJDETAILS=TRUE") Then
                 ' Project details reopen only when Param1 names this request's project, e.g.
                 ' "PROJNR=P100" for VorgangsNr "p100".
-                If Param1.ToUpper.Contains("PROJNR=" & myBM.VorgangsNr.ToUpper) Then
+                If Array.IndexOf(Param1.ToUpper.Split("|"c), "PROJNR=" & myBM.VorgangsNr.ToUpper) >= 0 Then
                     'Projektdetails neu öffnen oder aktualisieren
 
                     Dim strParam As String = ""
@@ -319,8 +319,8 @@ Partial Public Class frmBMbearbeitung
                 Next
             End If
         Else
-            ' If reading the row ID, loading or saving throws, the exception is swallowed and the
-            ' row keeps its old LVPos in the database.
+            ' If reading the row ID, loading or saving throws, the error is shown and the grid is
+            ' reloaded from the database.
             Try
                 Dim tmpID As Integer = CInt(Grid_Material.GetData(iProjektLVPosAuswahlRowSel, "ID"))
                 Dim updPos As bnMOBBasis.cls_BedarfsPosition = bnMOBBasis.clsFunctions.getBedarfsPosition(tmpID)
@@ -330,7 +330,9 @@ Partial Public Class frmBMbearbeitung
                 Grid_Material.SetData(iProjektLVPosAuswahlRowSel, "LVPos", myPos.PosKey, False)
                 Verarbeitung_UpdateRow(iProjektLVPosAuswahlRowSel, updPos)
             Catch ex As Exception
-
+                MessageBox.Show(Me, ex.Message, "LV Position konnte nicht zugeordnet werden", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                AktualisiereMaterialposFromDB()
+                AktualisiereMaterialposGrid()
             End Try
         End If
 
@@ -466,7 +468,11 @@ Partial Public Class frmBMbearbeitung
             ' only when a key exists, -2 and -1 both mean not yet ordered, and unknown codes leave
             ' "-".
             If myPos.BestellKEY <> "" Then
-                strBestellKey = myPos.BestellKEY.Substring(0, myPos.BestellKEY.IndexOf(" "))
+                If myPos.BestellKEY.IndexOf(" ") >= 0 Then
+                    strBestellKey = myPos.BestellKEY.Substring(0, myPos.BestellKEY.IndexOf(" "))
+                Else
+                    strBestellKey = myPos.BestellKEY
+                End If
             End If
             Dim iBestellStatus As Integer = myPos.fi_BestellStatus
             Dim strStatus As String = "-"
@@ -517,7 +523,7 @@ Partial Public Class frmBMbearbeitung
                 Else
                     Dim myEditTextbox As TextBox = CType(Grid_Material.Editor, TextBox)
                     If Not myEditTextbox Is Nothing Then
-                        If e.KeyCode <> Keys.Back Or e.KeyCode = Keys.Delete Then
+                        If e.KeyCode <> Keys.Back And e.KeyCode <> Keys.Delete Then
                             ' At exactly 40 characters without a break, a break is inserted before
                             ' the typed key, so the key lands on line two.
                             If myEditTextbox.TextLength = 40 And Not myEditTextbox.Text.Contains(vbNewLine) Then
@@ -560,6 +566,7 @@ Partial Public Class frmBMbearbeitung
                     lTmp.Add("")
                 End If
             End If
+            counter += 1
         Next
         Return lTmp
     End Function
