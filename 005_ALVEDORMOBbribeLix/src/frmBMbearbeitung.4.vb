@@ -82,11 +82,12 @@ Partial Public Class frmBMbearbeitung
 
                 ' Material aus LV Position einfügen
             Case "Neu_Mat_AusLV"
-                ' The warning does not return; execution continues to the dialog below.
+                ' After the warning the handler ends; the dialog below is not opened.
                 If myBM.VorgangsNr = "" Then
                     ' keine Projekt-Nr. und somit kein korrekter Projekt-Vorgang zugeordnet.
                     Dim s As String = "Die Bedarfsmeldung ist keinem korrekten Vorgang (Projektnummer = leer) zugeordnet."
                     MessageBox.Show(s, "Nicht möglich", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    Exit Sub
                 End If
 
                 ' The dialog is created once and reused, so the project number passed here is
@@ -209,9 +210,10 @@ Partial Public Class frmBMbearbeitung
                             Dim sBestellNr As String = "-"
                             If oBMP.BestellKEY <> "" Then
                                 ' The order number is the text before the first space of
-                                ' BestellKEY, e.g. "4711 03" gives "4711", so a non-empty key must
-                                ' contain a space.
-                                sBestellNr = oBMP.BestellKEY.Substring(0, oBMP.BestellKEY.IndexOf(" "))
+                                ' BestellKEY, e.g. "4711 03" gives "4711"; a key without a space
+                                ' is taken whole.
+                                sBestellNr = oBMP.BestellKEY
+                                If sBestellNr.IndexOf(" ") >= 0 Then sBestellNr = sBestellNr.Substring(0, sBestellNr.IndexOf(" "))
                             End If
 
                             If sBestellNr <> "-" Then
@@ -252,6 +254,7 @@ Partial Public Class frmBMbearbeitung
             ' keine Projekt-Nr. und somit keine LV Positionsauswahl möglich.
             Dim s As String = "Die Bedarfsmeldung ist keinem korrekten Vorgang (Projektnummer = leer) zugeordnet."
             MessageBox.Show(s, "Nicht möglich", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            Exit Sub
         End If
 
         ' True only for the duration of this modal dialog, which distinguishes assigning to an
@@ -287,8 +290,8 @@ Partial Public Class frmBMbearbeitung
             MessageBox.Show(s, "Nicht möglich", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         End If
 
-        ' Any exception is swallowed; if it occurs after SetData, the grid cell is already empty
-        ' even though the database was not updated.
+        ' Any exception is reported and the grid is reloaded from the database, so a cell
+        ' already emptied by SetData shows the stored value again.
         Try
 
             Dim BMPos As bnMOBBasis.cls_BedarfsPosition
@@ -303,8 +306,10 @@ Partial Public Class frmBMbearbeitung
             ' Datenbank updaten etc.
             Verarbeitung_UpdateRow(iProjektLVPosAuswahlRowSel, BMPos)
 
-        Catch
-
+        Catch ex As Exception
+            MessageBox.Show("Die LV-Position konnte nicht geleert werden." & vbNewLine & ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+            AktualisiereMaterialposFromDB()
+            AktualisiereMaterialposGrid()
         End Try
 
         Me.Grid_Material_AfterSelChange(Nothing, Nothing)
