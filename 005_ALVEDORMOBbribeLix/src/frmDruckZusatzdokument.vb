@@ -17,6 +17,7 @@ Public Class frmDruckZusatzdokument
     ''' selection changes that the rebuild triggers.
     ''' </summary>
     Private InitComplete As Boolean = False
+    Private bUebernommen As Boolean = False
 
     Private myFormulare As List(Of cls_Base64Item)
     Public SelectedFormular As cls_Base64Item
@@ -332,7 +333,7 @@ Public Class frmDruckZusatzdokument
         End If
     End Sub
     ''' <summary>
-    ''' Selects and closes in one step. Unlike Übernehmen, this path does not replace the selected
+    ''' Selects and closes in one step. Like Übernehmen, this path replaces the selected
     ''' level list with all levels when ALLE is checked.
     ''' </summary>
     Private Sub Grid_Formularauswahl_DoubleClick(sender As Object, e As EventArgs) Handles Grid_Formularauswahl.DoubleClick
@@ -346,6 +347,14 @@ Public Class frmDruckZusatzdokument
                     Exit For
                 End If
             Next
+            If Me.cb_Gerätedaten_Ebene_ALLE.Checked = True Then
+                If myBWWv2Aktiv = False Then
+                    myWartungGeräteEbenenSelected = myWartungGeräteEbenen
+                Else
+                    myWGeräteEbenenV2Selected = myWGeräteEbenenV2
+                End If
+            End If
+            Me.bUebernommen = True
         Else
             ' With no row selected, closing here acts as a cancel.
             Me.SelectedFormular = Nothing
@@ -373,6 +382,7 @@ Public Class frmDruckZusatzdokument
             Catch
             End Try
 
+            Me.bUebernommen = True
             Me.Close()
         End If
     End Sub
@@ -381,5 +391,11 @@ Public Class frmDruckZusatzdokument
         ' Nothing tells the caller the dialog was cancelled.
         Me.SelectedFormular = Nothing
         Me.Close()
+    End Sub
+
+    Private Sub frmDruckZusatzdokument_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        If Not Me.bUebernommen Then
+            Me.SelectedFormular = Nothing
+        End If
     End Sub
 End Class
