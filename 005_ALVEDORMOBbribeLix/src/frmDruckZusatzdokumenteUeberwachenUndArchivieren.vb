@@ -52,6 +52,7 @@ Public Class frmDruckZusatzdokumenteUeberwachenUndArchivieren
             Me.Close()
         Else
             MessageBox.Show("Zugriff nicht möglich - evtl. müssen Sie das Bearbeitungs-Programm erst schliessen! " + ControlChars.NewLine + sMessage, "Kein Zugriff auf Datei möglich", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            Timer1.Enabled = True
         End If
     End Sub
 
