@@ -323,9 +323,9 @@ Public Class frmGumvGerät
             Dim memStream As New System.IO.MemoryStream
             serializer.Serialize(memStream, objBuchungen)
 
-            ' Codepage 28591 is ISO-8859-1, the same character set declared in the replaced XML
-            ' header below.
-            Dim memreader As New System.IO.StreamReader(memStream, System.Text.Encoding.GetEncoding(28591))
+            ' The serializer writes UTF-8 into the stream, so it is read back with the same
+            ' encoding.
+            Dim memreader As New System.IO.StreamReader(memStream, System.Text.Encoding.UTF8)
             ' Serialize leaves the stream position at the end. Without rewinding, ReadToEnd
             ' returns an empty string.
             memreader.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
@@ -419,7 +419,7 @@ Public Class frmGumvGerät
             Dim memStream As New System.IO.MemoryStream
             serializer.Serialize(memStream, objBuchungen)
 
-            Dim memreader As New System.IO.StreamReader(memStream, System.Text.Encoding.GetEncoding(28591))
+            Dim memreader As New System.IO.StreamReader(memStream, System.Text.Encoding.UTF8)
             memreader.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
             xml = memreader.ReadToEnd
 
