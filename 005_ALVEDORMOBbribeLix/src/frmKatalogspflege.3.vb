@@ -144,6 +144,7 @@ Partial Public Class frmKatalogspflege
 
                         ' Lagerorte and Referenzen are written by fixed row index: row 1 for
                         ' locations, row 2 for references.
+                        Grid_OnlineSonst.Rows.Count = Grid_OnlineSonst.Rows.Fixed
                         Dim curRow As C1.Win.C1FlexGrid.Row = Grid_OnlineSonst.Rows.Add
                         curRow.Height = CInt(1.5 * Grid_OnlineSonst.Rows.DefaultSize)
 
@@ -316,6 +317,7 @@ Partial Public Class frmKatalogspflege
         Dim objaufbau As New frmArtikelsucheAufbau(objSettings, objConnector, True)
         objaufbau.ShowDialog()
         objaufbau.DisposeItems()
+        objaufbau.Dispose()
         objaufbau = Nothing
 
     End Sub
@@ -334,7 +336,7 @@ Partial Public Class frmKatalogspflege
                         If Boolean.Parse(Grid_OnlineKataloge.GetData(intI, "Auswahl")) = True Then
                             ' A ticked catalog with 20000 or more articles is unticked again after
                             ' the message.
-                            If (Integer.Parse(Grid_OnlineKataloge.GetData(intI, "AnzArt").ToString) >= 20000) Then
+                            If (Val(Convert.ToString(Grid_OnlineKataloge.GetData(intI, "AnzArt"))) >= 20000) Then
                                 MessageBox.Show("Aufgrund der zu übertragenden Datenmenge können via Internet (WAN) nur Kataloge mit maximal 20.000 Artikeln übertragen werden." & vbNewLine & vbNewLine & _
                                                 "Sie können die Übertragungsart auf LAN stellen um beliebig grosse Kataloge zu übertragen. Voraussetzung dafür ist aber, dass Ihr mobiles Geräte bei der Übertraung Netzwerk-Zugriff auf Ihren Datenbankserver hat (z.B. aus dem LAN oder WLAN heraus). Nähere Informationen erhalten Sie beim ALVEDOR Support.", _
                                                 "Artikelkatalog zu gross für INET-Übertragung", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
@@ -384,7 +386,7 @@ Partial Public Class frmKatalogspflege
                     For intI As Integer = 1 To Grid_OnlineKataloge.Rows.Count - 1
                         If Grid_OnlineKataloge.GetData(intI, "KatZ") IsNot Nothing Then
                             If Grid_OnlineKataloge.GetData(intI, "KatZ").ToString = sKatalogKomplett01 Or Grid_OnlineKataloge.GetData(intI, "KatZ").ToString = sKatalogKomplett02 Then
-                                If (Integer.Parse(Grid_OnlineKataloge.GetData(intI, "AnzArt").ToString) >= 20000) Then
+                                If (Val(Convert.ToString(Grid_OnlineKataloge.GetData(intI, "AnzArt"))) >= 20000) Then
                                     bAbort = True
                                     MessageBox.Show("Aufgrund der zu übertragenden Datenmenge können via Internet (WAN) nur Kataloge mit maximal 20.000 Artikeln übertragen werden." & vbNewLine & vbNewLine & _
                                                     "Sie können die Übertragungsart auf LAN stellen um beliebig grosse Kataloge zu übertragen. Voraussetzung dafür ist aber, dass Ihr mobiles Geräte bei der Übertraung Netzwerk-Zugriff auf Ihren Datenbankserver hat (z.B. aus dem LAN oder WLAN heraus). Nähere Informationen erhalten Sie beim ALVEDOR Support.", _
@@ -574,7 +576,11 @@ Partial Public Class frmKatalogspflege
                         If bAlle = False Then
                             MessageBox.Show("Der Katalog '" & objKat.KatZ & "' wurde erfolgreich gelöscht.", "Katalog gelöscht", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         End If
+                    Else
+                        bReturn = False
                     End If
+                Else
+                    bReturn = False
                 End If
             End If
 
