@@ -273,6 +273,11 @@ Partial Public Class frmKatalogspflege
                 'Mach platz:
                 state = bnMOBBasis.clsFunctions.deleteKatalog(bnMOBBasis.clsFunctions.getKatalog(sKatZ), True)
                 If state = False Then
+                    Me.Cursor = Cursors.Arrow
+                    Me.bnStatusProgress = enuStatusProgress.Err
+                    Application.DoEvents()
+                    MessageBox.Show("Der lokale Katalog " & sKatZ & " konnte nicht gelöscht werden." _
+                                    , "Katalogsübertragung", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                     Return lUebertragungsliste
                 End If
             End If
@@ -406,8 +411,8 @@ Partial Public Class frmKatalogspflege
                                 & " AND dbo.ARTSATZA.Bereich = '" & Replace(oKatXY.KatZ, "'", "''") & "'" _
                                 & " ORDER BY dbo.ARTSATZA.Schluessel ASC"
 
-                        ' ARTSATZB has no Bereich filter. Only the shared lower bound and TOP
-                        ' limit which B rows come with each A batch.
+                        ' ARTSATZB has no Bereich filter, so the B rows that do not belong to
+                        ' this batch's A keys are dropped before they are inserted.
                         sSelectArtikelB = "SELECT TOP " & iPaketSize.ToString & " dbo.ARTSATZB.* FROM dbo.ARTSATZB WHERE dbo.ARTSATZB.Schluessel > '" _
                                 & Replace(oKatXY.KatZ & sSchluessel, "'", "''") & "'" _
                                 & " ORDER BY dbo.ARTSATZB.Schluessel ASC"
@@ -477,6 +482,9 @@ Partial Public Class frmKatalogspflege
                                 ' This assumes the B query returned a table whenever the A query
                                 ' returned rows.
                                 Dim oDataRowColl2 As DataRowCollection = dsQry2Result.Tables(0).Rows
+                                For iB As Integer = oDataRowColl2.Count - 1 To 0 Step -1
+                                    If dsQry1Result.Tables(0).Select("Schluessel = '" & Replace(oDataRowColl2(iB)("Schluessel").ToString, "'", "''") & "'").Length = 0 Then oDataRowColl2.RemoveAt(iB)
+                                Next
                                 bnMOBBasis.clsFunctions.insertArtikelARTSATZB(oDataRowColl2, oKat)
 
                                 'Und anzeigen ...
@@ -525,6 +533,8 @@ Partial Public Class frmKatalogspflege
                                 bFertigArtikel = True
                             End If
 
+                        Else
+                            bFertigArtikel = True
                         End If
 
                     End While
@@ -670,6 +680,8 @@ Partial Public Class frmKatalogspflege
                                 bFertig = True
                             End If
 
+                        Else
+                            bFertig = True
                         End If
 
                     End While
