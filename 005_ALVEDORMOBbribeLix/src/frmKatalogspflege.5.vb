@@ -85,6 +85,7 @@ Partial Public Class frmKatalogspflege
             End If
         End If
         Dim isAborted As Boolean = False
+        Dim bKatalogFehler As Boolean = False
         For Each oKeyValue As KeyValuePair(Of String, List(Of String)) In Me.dArtikelNotwendig
             Dim sArtBereichKatalog As String = oKeyValue.Key
             Dim sOriginalArtBereichKatalog As String = oKeyValue.Key
@@ -140,9 +141,9 @@ Partial Public Class frmKatalogspflege
                     objKatalog.OCIKennung = objArtikelKatalog.OCIKennung
                     objKatalog.OCIParameter = ""
                     objKatalog.Kataloggruppe = objArtikelKatalog.KatalogGruppe
-                    ' state is reassigned for every catalogue that gets this far, so a later
-                    ' catalogue's result replaces an earlier False set in the Catch.
-                    state = bnMOBBasis.clsFunctions.insertKatalog(objKatalog, True)
+                    ' state is reassigned for every catalogue that gets this far, but an earlier
+                    ' False set in the Catch is kept.
+                    state = bnMOBBasis.clsFunctions.insertKatalog(objKatalog, True) And Not bKatalogFehler
                     Dim sArtikelDB_Pfad As String = ""
                     Dim sArtikelDB_Server As String = ""
                     Dim sArtikelDB_DB As String = ""
@@ -253,8 +254,8 @@ Partial Public Class frmKatalogspflege
                                     End Try
                                 End Using
                             End If
-                            ' A batch that returns no rows ends the loop, and any keys after it
-                            ' are not requested. A DataSet with no table, such as after a failed
+                            ' A batch that returns no rows ends the loop only when no keys are
+                            ' left to request. A DataSet with no table, such as after a failed
                             ' direct SQL fill, leaves the flag alone and the next batch follows.
                             If dsArtikelSettings.Tables.Count > 0 Then
                                 If dsArtikelSettings.Tables(0).Rows.Count > 0 Then
@@ -281,7 +282,7 @@ Partial Public Class frmKatalogspflege
                                         Application.DoEvents()
                                     End If
                                 Else
-                                    bfillDicArtikelFinished = True
+                                    bfillDicArtikelFinished = iPaketgroesse2 >= oKeyValue.Value.Count
                                 End If
                             End If
                         Loop
@@ -362,7 +363,7 @@ Partial Public Class frmKatalogspflege
                                     End Try
                                 End Using
                             End If
-                            ' A batch with no rows ends the long text loop, even if keys remain.
+                            ' A batch with no rows ends the long text loop only if no keys remain.
                             If dsLangtext.Tables.Count > 0 Then
                                 If dsLangtext.Tables(0).Rows.Count > 0 Then
                                     Dim oRowColectionArtikelLangtexte As DataRowCollection = dsLangtext.Tables(0).Rows
@@ -384,7 +385,7 @@ Partial Public Class frmKatalogspflege
                                         Application.DoEvents()
                                     End If
                                 Else
-                                    bfillDicLangtextFinished = True
+                                    bfillDicLangtextFinished = iPaketgroesse2 >= oKeyValue.Value.Count
                                 End If
                             End If
                         Loop
@@ -397,6 +398,7 @@ Partial Public Class frmKatalogspflege
                 ' An error ends only this catalogue. The loop goes on with the next entry, and the
                 ' cursor and progress bar are reset each time.
                 state = False
+                bKatalogFehler = True
                 Me.Cursor = Cursors.Arrow
                 Me.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.stop
                 Application.DoEvents()
