@@ -118,6 +118,13 @@ Partial Public Class frmKatalogspflege
             ' The local directory is emptied before any row is fetched. If the loops below stop
             ' early, the local catalogue holds only the batches loaded so far.
             state = clsFunctions.deleteArtVz()
+            If Not state Then
+                Me.Cursor = Cursors.Arrow
+                Me.bnStatusProgress = enuStatusProgress.Ende
+                Application.DoEvents()
+                MessageBox.Show("Das bestehende Inhaltsverzeichnis konnte nicht geleert werden.", "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                Exit Sub
+            End If
 
             ' Vorbereitung der Abfrage der zum übertragen benötigten Kataloge
             Dim strSQLAbfrage = "("
@@ -213,13 +220,22 @@ Partial Public Class frmKatalogspflege
                         Dim strErrorText As String = ""
 
                         dsArtikelverzeichnisse = objConnector.objServiceLocalData.QuerySelectForDataSet(strAbfrage, bIsError, strErrorText, "LOCAL_DATASERVICE_KEY")
+                        ' The service's flag reports success (its parameter is named Success).
+                        If Not bIsError Then
+                            Me.Cursor = Cursors.Arrow
+                            Me.bnStatusProgress = enuStatusProgress.Ende
+                            Application.DoEvents()
+                            MessageBox.Show("Fehler des lokalen Datendienstes (LAN): " & strErrorText, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                            state = False
+                            Exit Sub
+                        End If
                     End If
 
                     ' jetzt stehen die Daten zur Weiterverarbeitung bereit
                     If dsArtikelverzeichnisse.Tables.Count > 0 Then
                         If dsArtikelverzeichnisse.Tables(0).Rows.Count > 0 Then
                             Dim drKatalogstruktur = dsArtikelverzeichnisse.Tables(0).Rows
-                            clsFunctions.insertArtVzStruktur(drKatalogstruktur)
+                            If Not clsFunctions.insertArtVzStruktur(drKatalogstruktur) Then state = False
                             ' Fortschrittsbox
                             For Each drThisRowKatalog As DataRow In dsArtikelverzeichnisse.Tables(0).Rows
                                 ' A row with a NULL IDVz still counts as loaded but does not move
@@ -327,13 +343,22 @@ Partial Public Class frmKatalogspflege
                         Dim strErrorText As String = ""
 
                         dsArtikelverzeichnisse = objConnector.objServiceLocalData.QuerySelectForDataSet(strAbfrage, bIsError, strErrorText, "LOCAL_DATASERVICE_KEY")
+                        ' The service's flag reports success (its parameter is named Success).
+                        If Not bIsError Then
+                            Me.Cursor = Cursors.Arrow
+                            Me.bnStatusProgress = enuStatusProgress.Ende
+                            Application.DoEvents()
+                            MessageBox.Show("Fehler des lokalen Datendienstes (LAN): " & strErrorText, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                            state = False
+                            Exit Sub
+                        End If
                     End If
 
                     ' jetzt stehen die Daten zur Weiterverarbeitung bereit
                     If dsArtikelverzeichnisse.Tables.Count > 0 Then
                         If dsArtikelverzeichnisse.Tables(0).Rows.Count > 0 Then
                             Dim drKatalogstruktur = dsArtikelverzeichnisse.Tables(0).Rows
-                            clsFunctions.insertArtVzDetails(drKatalogstruktur)
+                            If Not clsFunctions.insertArtVzDetails(drKatalogstruktur) Then state = False
                             ' Fortschrittsbox
                             For Each drThisRowKatalog As DataRow In dsArtikelverzeichnisse.Tables(0).Rows
                                 If Not drThisRowKatalog("IDDetails") Is DBNull.Value Then
