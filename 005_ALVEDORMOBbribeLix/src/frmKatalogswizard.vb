@@ -115,6 +115,7 @@ Public Class frmKatalogswizard : Inherits bnMOBForm.bnMOBForm
             If tbExportziel.Text.Length > 0 Then
                 _exportPfad = tbExportziel.Text
             Else
+                _exportPfad = ""
                 MessageBox.Show(Me, "Es wurde kein Exportziel angegeben - Katalogsexport wird abgebrochen.", "Kein Exportpfad!",
                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
@@ -148,6 +149,7 @@ Public Class frmKatalogswizard : Inherits bnMOBForm.bnMOBForm
     Private Sub backgroundWorkerExport_DoWork(sender As Object, e As DoWorkEventArgs) Handles backgroundWorkerExport.DoWork
         ' The list was loaded when the export tab was selected.
         Dim austauschdateien As List(Of Austauschdatei) = _austauschdateien.DataSource
+        _exportSuccess = False
 
         If austauschdateien.Count > 0 Then
             If _austauschweg = Austauschweg.Dateisystem Then
@@ -159,8 +161,10 @@ Public Class frmKatalogswizard : Inherits bnMOBForm.bnMOBForm
 
                         _exportSuccess = True
                     Catch ex As Exception
-                        MessageBox.Show(Me, "Fehler beim exportieren der Kataloge" & vbNewLine & ex.ToString, "Fehler beim Export!",
-                                        MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Invoke(New Action(Sub()
+                                              MessageBox.Show(Me, "Fehler beim exportieren der Kataloge" & vbNewLine & ex.ToString, "Fehler beim Export!",
+                                                              MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                          End Sub))
 
                         _exportSuccess = False
                     End Try
@@ -308,8 +312,10 @@ Public Class frmKatalogswizard : Inherits bnMOBForm.bnMOBForm
 
             _importSuccess = True
         Catch ex As Exception
-            MessageBox.Show(Me, "Fehler beim importieren der Kataloge" & vbNewLine & ex.ToString, "Fehler beim Import!",
-                                        MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Invoke(New Action(Sub()
+                                  MessageBox.Show(Me, "Fehler beim importieren der Kataloge" & vbNewLine & ex.ToString, "Fehler beim Import!",
+                                                  MessageBoxButtons.OK, MessageBoxIcon.Error)
+                              End Sub))
 
             _importSuccess = False
         End Try
