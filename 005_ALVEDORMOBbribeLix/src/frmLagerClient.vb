@@ -672,7 +672,7 @@ Public Class frmLagerClient
 
             Dim stream1 As New IO.MemoryStream
             serializer.Serialize(stream1, objBuchungen)
-            Dim sr As New IO.StreamReader(stream1, System.Text.Encoding.GetEncoding(28591))
+            Dim sr As New IO.StreamReader(stream1, System.Text.Encoding.UTF8)
             ' After serializing, the memory stream's position is at the end, so the reader must
             ' seek back to the start before ReadToEnd.
             sr.BaseStream.Seek(0, IO.SeekOrigin.Begin)
@@ -884,7 +884,12 @@ Public Class frmLagerClient
                     lLagernummern.Add("@@@@" & sLagernummer)
                     ' Only one article number is requested, so only the first result entry oA(0)
                     ' is read.
-                    Dim oA() As MOBLagerbestandsinfo = objConnector.objService.GetLagerbestandinformationen(objConnector.objAuth, objState, lLagernummern.ToArray)
+                    Dim oA() As MOBLagerbestandsinfo = Nothing
+                    Try
+                        oA = objConnector.objService.GetLagerbestandinformationen(objConnector.objAuth, objState, lLagernummern.ToArray)
+                    Catch ex As Exception
+                        MessageBox.Show("Fehler beim Online-Zugriff auf die Lagerdaten: " & ex.Message, "Fehler Online-Zugriff", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    End Try
 
                     ' mögliche Suchfelder löschen
                     Call clearDetails()
