@@ -252,7 +252,7 @@ Partial Public Class frmLagerInventur
 
             serializer.Serialize(memoryStream, oBuchungen)
             Dim oStreamReader As New StreamReader(memoryStream,
-                                                  System.Text.Encoding.GetEncoding(28591))
+                                                  System.Text.Encoding.UTF8)
 
             ' Serialize leaves the stream position at the end, so without rewinding ReadToEnd
             ' would return an empty string.
@@ -561,7 +561,7 @@ Partial Public Class frmLagerInventur
 
                     ' Shown reads this timestamp for the 15-minute rule, so the format must stay
                     ' parsable by DateTime.TryParse.
-                    ALVEDOR.MOB.melriTix.clsFunctions.setGrdFeld("LetzteLagStUeb", DateTime.Now.ToString("dd.MM.yyyy HH:mm:ss"))
+                    If state Then ALVEDOR.MOB.melriTix.clsFunctions.setGrdFeld("LetzteLagStUeb", DateTime.Now.ToString("dd.MM.yyyy HH:mm:ss"))
 
                 End If
 
@@ -627,6 +627,11 @@ Partial Public Class frmLagerInventur
 
                 If _InventurDaten IsNot Nothing And oState.state Then
 
+                End If
+
+                If Not oState.state Then
+                    _InventurDaten = Nothing
+                    MessageBox.Show("Fehler beim Online-Zugriff auf die Lagerdaten: " & oState.Message, "Fehler Online-Zugriff", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
 
                 Me.Cursor = Cursors.Arrow
