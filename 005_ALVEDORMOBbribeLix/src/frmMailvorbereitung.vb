@@ -174,7 +174,19 @@ Public Class frmMailvorbereitung
             sBetreff = sBetreff.Replace("+", "%20")
             ' The limit counts encoded characters. A subject of 50 "ä" is 300 characters long
             ' because each one becomes %C3%A4.
-            If sBetreff.Length > 250 Then sBetreff = sBetreff.Substring(0, 250)
+            If sBetreff.Length > 250 Then
+                ' The cut must not end inside a %XX escape or inside a multi-byte UTF-8 character.
+                Dim iCut As Integer = 250
+                If sBetreff(iCut - 1) = "%"c Then
+                    iCut -= 1
+                ElseIf sBetreff(iCut - 2) = "%"c Then
+                    iCut -= 2
+                End If
+                Do While iCut >= 3 AndAlso sBetreff(iCut) = "%"c AndAlso "89ABab".IndexOf(sBetreff(iCut + 1)) >= 0
+                    iCut -= 3
+                Loop
+                sBetreff = sBetreff.Substring(0, iCut)
+            End If
             Process.Start("mailto:" & sAdressliste & "?subject=" & sBetreff) ' hier kann man weitere Parameter setzen wie zB bcc&body="Hallo du!" usw
             ' The form closes only on success, so after an error it stays open for another try.
             Me.Close()
