@@ -75,10 +75,8 @@ Public Class frmPhotoCapture
     Private Sub frmPhotoCapture_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' but_Schliessen disconnects before Close, so on that path ConnectedToCamera is already
         ' false and nothing is released twice.
-        If Not MyBase.Visible Then
-            If ConnectedToCamera Then
-                DisconnectFromCamera()
-            End If
+        If ConnectedToCamera Then
+            DisconnectFromCamera()
         End If
 
         bnMOBBasis.clsRegistry.FormToRegistry(Me, "bribeLix_frmPhotoCapture", False)
@@ -167,7 +165,9 @@ Public Class frmPhotoCapture
                     Dim myFrame As Frame = MotionOCam.Frames(MotionOCam.Frames.Count - 1)
                     Dim myImg As Image = myFrame.Image
                     AuslöserImageAufgenommen(myImg)
-                    MotionOCam.StartPreview(pb_Aufnahme.Handle)
+                    If ConnectedToCamera Then
+                        MotionOCam.StartPreview(pb_Aufnahme.Handle)
+                    End If
                 Else
                     MessageBox.Show("Keine Verbindung zu einer Kamera (fehlender Handle)", "Keine Verbindung", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 End If
@@ -228,6 +228,7 @@ Public Class frmPhotoCapture
             .ItemDateiname = Date.Now.ToString("ddMMyyyyHHmmss") & ".jpg" 'vStroke.gif 
             .ItemEndung = "jpg" 'gif,vStroke.
         End With
+        b.Dispose()
         If vImage IsNot Nothing Then
             ' Showing a shot always ends the live connection. The user returns to preview through
             ' but_Aufnahmemodus, which is enabled here.
@@ -441,7 +442,7 @@ Public Class frmPhotoCapture
         ' Holen Sie sich die Schnittstelle wie Media-Events
         ' Von hier aus sind die Ereignise aus dem Filtergraph empfangen 
         '  -- siehe Handler-Ereignisse in der Handler 
-        hr = MediaEventEx.SetNotifyWindow(Handle, WM_GRAPHNOTIFY, IntPtr.Zero)
+        hr = MediaEventEx.SetNotifyWindow(MyBase.Handle, WM_GRAPHNOTIFY, IntPtr.Zero)
         DsError.ThrowExceptionForHR(hr)
         Debug.WriteLine("I started Sub Get interfaces , the result is : " + DsError.GetErrorText(hr))
     End Sub
@@ -529,7 +530,7 @@ Public Class frmPhotoCapture
     ''' </summary>
     ''' <param name="m"></param>
     ''' <remarks></remarks>
-    Protected Sub WndProc(ByRef m As Message)
+    Protected Overrides Sub WndProc(ByRef m As Message)
         Select Case m.Msg
 
             ' Geändert Ereignisbehandlung:
