@@ -46,7 +46,11 @@ Public Class frmPosLagerMengenänderung
             Case 2
                 rb_10_Baustellenlager.Checked = True
             Case 3
-                rb_20_Extern.Checked = True
+                If dDifferenz < 0 Then
+                    rb_30_KFZ.Checked = True
+                Else
+                    rb_20_Extern.Checked = True
+                End If
             Case Else
                 rb_30_KFZ.Checked = True
         End Select
@@ -122,16 +126,16 @@ Public Class frmPosLagerMengenänderung
             ' If no list comes back, the labels keep "-" and dDifferenz stays 0, so Übernehmen
             ' books a quantity of 0.
             If IsNothing(lstLagerDaten) = False Then
-                Dim dLagerBew As Double = 0
+                Dim dLagerBew As Decimal = 0
                 For Each clsLagerBew As cls_PositionLager In lstLagerDaten
-                    dLagerBew += CDbl(clsLagerBew.BuchungsMenge)
+                    dLagerBew += CDec(clsLagerBew.BuchungsMenge)
                 Next
 
                 Me.lbl_PosLagerMengeAktuell.Text = dLagerBew.ToString & " " & myObjPosition.PosEinh
                 ' Positive means the position now needs more than is booked, negative means less.
                 ' Example: quantity 12 with bookings of 10 gives +2; with bookings of 15 it gives
                 ' -3.
-                dDifferenz = CDbl(myObjPosition.PosMenge) - dLagerBew
+                dDifferenz = CDbl(CDec(myObjPosition.PosMenge) - dLagerBew)
                 Me.lbl_PosDifferenzAktuell.Text = dDifferenz.ToString & " " & myObjPosition.PosEinh
 
                 Me.tb_Menge.Text = dDifferenz.ToString
