@@ -16,10 +16,9 @@ Public Class frmPosPlatzhalter
         tb_Platzhalter.MaxLength = iPlatzhalterLänge
         lbl_PlatzhalterLänge.Text = "Max. " & iPlatzhalterLänge.ToString & " Zeichen"
 
-        ' The suggestion is used only when it is strictly shorter than the maximum, so a
-        ' suggestion of exactly that length is dropped. MaxLength limits only typing, not text set
-        ' in code.
-        If sPlatzhalterVorschlag.Length < iPlatzhalterLänge Then tb_Platzhalter.Text = sPlatzhalterVorschlag
+        ' The suggestion is used only when it fits within the maximum length. MaxLength limits
+        ' only typing, not text set in code.
+        If sPlatzhalterVorschlag.Length <= iPlatzhalterLänge Then tb_Platzhalter.Text = sPlatzhalterVorschlag
 
         Dim bEingabe_Allgemein As Boolean = False
 
@@ -116,9 +115,9 @@ Public Class frmPosPlatzhalter
                                 ListBox1.SelectionMode = SelectionMode.One
 
                                 Dim sHilfeAuswahl() As String
-                                ' Without a "|" the list stays empty, so a single option is never
-                                ' offered.
-                                If sHilfeListe(1).Contains("|") Then
+                                ' Without a "|" the list holds a single option; an empty option
+                                ' text leaves the list empty.
+                                If sHilfeListe(1) <> "" Then
                                     sHilfeAuswahl = sHilfeListe(1).Split("|")
 
                                     For Each sHilfeAuswahlEntry As String In sHilfeAuswahl
@@ -139,7 +138,7 @@ Public Class frmPosPlatzhalter
                                 ListBox1.SelectionMode = SelectionMode.MultiSimple
 
                                 Dim sHilfeAuswahl() As String
-                                If sHilfeListe(1).Contains("|") Then
+                                If sHilfeListe(1) <> "" Then
                                     sHilfeAuswahl = sHilfeListe(1).Split("|")
 
                                     For Each sHilfeAuswahlEntry As String In sHilfeAuswahl
