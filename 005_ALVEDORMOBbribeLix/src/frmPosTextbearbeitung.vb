@@ -207,7 +207,7 @@ Public Class frmPosTextbearbeitung
         Loop
 
         ' Snippets are always appended at the end, not at the caret.
-        RTF_Box.Text &= strText
+        RTF_Box.AppendText(strText)
 
     End Sub
     Private Sub myTextbausteine_CtrlCharUebernahme(sender As Object, e As ALVEDOR.MOB.bnMOBTextbausteine.TextbausteinControlCharsEventArgs) Handles myTextbausteine.TextbausteinCtrlCharRückgabe
@@ -215,10 +215,11 @@ Public Class frmPosTextbearbeitung
 
         Select Case myChar
             Case Is = vbNewLine
-                RTF_Box.Text &= e.ControlChar
+                RTF_Box.AppendText(e.ControlChar)
             Case Is = vbBack
                 If RTF_Box.Text.Length > 0 Then
-                    RTF_Box.Text = RTF_Box.Text.Substring(0, RTF_Box.Text.Length - 1)
+                    RTF_Box.Select(RTF_Box.Text.Length - 1, 1)
+                    RTF_Box.SelectedText = ""
                 End If
             Case Else
                 Exit Sub
@@ -231,7 +232,9 @@ Public Class frmPosTextbearbeitung
                 ' Ctrl+D puts "User dd.MM.yyyy HH:mm: " on a new first line and leaves the caret
                 ' right after it.
                 Dim strToInsert As String = objSettings.ALVEDORUserID & " " & Date.Now.ToString("dd.MM.yyyy HH:mm") & ": "
-                RTF_Box.Text = strToInsert & vbNewLine & RTF_Box.Text
+                RTF_Box.SelectionStart = 0
+                RTF_Box.SelectionLength = 0
+                RTF_Box.SelectedText = strToInsert & vbNewLine
                 RTF_Box.SelectionStart = strToInsert.Length
                 RTF_Box.ScrollToCaret()
             End If
