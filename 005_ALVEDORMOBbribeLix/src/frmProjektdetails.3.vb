@@ -172,11 +172,10 @@ Partial Public Class frmProjektdetails
         If myProjektAustauschinfo.SyncAustauschDB > New Date(2002, 1, 1) Then
             tb_SyncAustauschDB.Text = myProjektAustauschinfo.SyncAustauschDB.ToString
 
-            ' The age is measured from midnight today, not from now. A sync at 08:00 ten days ago
-            ' counts as 9.67 days, which is the yellow band, yet "N0" rounds it to "10 Tage" in
-            ' the label. A sync later than midnight today gives a negative span and hides the
+            ' The age is measured from now, and "N0" rounds the day count shown in the label.
+            ' A sync later than now gives a negative span and hides the
             ' panel.
-            Dim iAlter As System.TimeSpan = Date.Today - myProjektAustauschinfo.SyncAustauschDB
+            Dim iAlter As System.TimeSpan = Date.Now - myProjektAustauschinfo.SyncAustauschDB
             ' Ten or more days turns the panel red and three or more turns it yellow. When
             ' SyncAustauschDB is not set, the panel keeps its designer visibility.
             If iAlter.TotalDays >= 10 Then
