@@ -165,7 +165,7 @@ Partial Public Class frmProjektdetails
             Dim benutzerfreigabe() As String = objSettings.MA_Benutzereinschraenkung.Split(";")
 
             For Each zeile_bzb As String In benutzerfreigabe
-                If zeile_bzb.ToUpper = objSettings.ALVEDORUserID Then
+                If zeile_bzb.ToUpper = objSettings.ALVEDORUserID.ToUpper Then
                     mitBenutzerFreigabe = True
                     Exit For
                 End If
