@@ -159,6 +159,9 @@ Public Class KatalogTextLagerTests
             Assert.Equal({"GHND/CU-15"}, Treffer("kupfer"))
             Assert.Equal({"GHND/HK-22-600", "GHND/KONS-HK"}, Treffer("Heizkörper").OrderBy(Function(s) s))
             Assert.Equal({"EIGN/PA-ANFAHRT"}, Treffer("pa-anf"))
+            ' ohne Kurztext: jedes Wort trifft EAN, Matchcode oder Herstellernummer
+            Feld(Of CheckBox)(f, "chk_Kurztext").Checked = False
+            Assert.Equal({"GHND/CU-15"}, Treffer("4000 400000000002"))
         End Using
     End Sub
 
@@ -181,7 +184,7 @@ Public Class KatalogTextLagerTests
                 cb.SelectedIndex = cb.Items.Cast(Of KeyValuePair(Of String, String)).ToList.FindIndex(Function(kv) kv.Key = "GHND")
                 Feld(Of TextBox)(f, "tb_Suche").Text = "Kupfer"
                 Dim lAuswahl As List(Of cls_ArtikelAuswahl) = Nothing
-                Dim sAdressen As String() = Nothing
+                Dim sAdressen As String() = Nothing, sCountdown As String = Nothing
                 AddHandler f.ArtikelAuswahlRückgabe, Sub(o, e) lAuswahl = e.ArtikelAuswahl
                 MitDialog(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmIDSAufruf)(
                     Sub() Rufe(f, "but_IDS_Click"),
@@ -189,6 +192,7 @@ Public Class KatalogTextLagerTests
                         Feld(Of TextBox)(d, "tb_Kundennummer").Text = "KD-4711"
                         Feld(Of TextBox)(d, "tb_Passwort").Text = "shop1"
                         Rufe(d, "but_Start_Click")
+                        sCountdown = Feld(Of Label)(d, "lbl_PollingTimer").Text
                         ' der Browser bekommt die geschriebene Seite; der Nutzer bestellt dort 3 m Kupferrohr
                         sAdressen = Adressen(sProtokoll, 1)
                         Dim sSeite = IO.File.ReadAllText(IO.Path.Combine(IO.Path.GetTempPath, "idshtml.htm"))
@@ -199,6 +203,8 @@ Public Class KatalogTextLagerTests
                         End Using
                     End Sub)
                 Assert.Equal({IO.Path.Combine(IO.Path.GetTempPath, "idshtml.htm")}, sAdressen)
+                ' der Server fragt alle 10000 ms ab
+                Assert.Equal("10 Sekunden", sCountdown)
                 Dim oPos = Assert.Single(lAuswahl)
                 Assert.Equal(("GHNDCU-15", 3D, "m"), (oPos.Artikel.Schluessel, CDec(oPos.Menge), oPos.Artikel.Mengeneinheit))
 
