@@ -18,8 +18,9 @@ Partial Public Class clsFunctions
         'Kriterien zusammensetzen:
         Dim sKriApoNr As String = "("
         ' Builds one "?" per list entry, separated by commas, so three numbers give "(?,?,?)". The
-        ' count must match the parameters added below. An empty list yields "()", so pass at least
-        ' one number.
+        ' count must match the parameters added below. An empty list returns an empty result at
+        ' once, since "IN ()" is not valid.
+        If sListAnlagenNr.Count = 0 Then Return ListW2Anlage
         Dim iCount As Integer = 0
         For Each sAnlagenNr As String In sListAnlagenNr
             If iCount > 0 Then sKriApoNr += ","
