@@ -157,6 +157,10 @@ Public Class WartungTests
         Assert.Equal("Wärmepumpe EFH Schmidt", clsFunctions.getW2Anlage("W2-2002", 2).Bezeichnung)
         Assert.True(ow.WartungsauftragNachladenEinzeln("WA-5001", False, fb))
         Assert.Equal("W-1001", clsFunctions.getWartAuftrag("WA-5001").AnlagenNr)
+        Dim oWA = clsFunctions.getWartAuftrag("WA-5001")         ' saved again with a fitter named D'Angelo
+        oWA.Monteur = "D'Angelo"
+        Assert.True(clsFunctions.insertWartAuftrag(oWA))
+        Assert.Equal("D'Angelo", clsFunctions.getWartAuftrag("WA-5001").Monteur)
 
         Assert.True(ow.W2AuftragUpdateAnlagenBezugOnline("R-2025-010", "W2-2002", 2, False, fb))
         Dim c = Assert.Single(oCon.objService.GetAuftragByMontJournID(oCon.objAuth, Status(), 1003).MobAuftragContainerItemsContainer)
