@@ -16,6 +16,7 @@ Partial Public Class clsMontJournOnline
     ''' </summary>
     Private Function AuftragsUpload(ByVal SilentMode As Boolean, iMontageauftragsART As Integer) As Boolean
         Dim myResult As Boolean = True
+        Dim bAlleUebertragen As Boolean = True
 
         ' Throughout this method, non-silent mode writes to the status bar and calls DoEvents so
         ' the text is painted. Silent mode raises the matching event instead.
@@ -430,8 +431,8 @@ Partial Public Class clsMontJournOnline
                     myTransferLog = objConnector.objService.ReturnAuftrag(objConnector.objAuth, myState, myConAuf, objSettings.ALVEDORUserID)
 
                     myStep = "17"
-                    ' A rejected transfer is only logged. It does not clear myState.state, shows
-                    ' no message, leaves myResult True, and the order stays on the device.
+                    ' A rejected transfer is logged and leaves myResult True; the order stays on
+                    ' the device, and the summary below reports that not all orders were sent.
                     If myTransferLog.TransferSuccess Then
                         objConnector.objService.Timeout = objSettings.Timeout_MontJournUpload
                         objConnector.objService.ConfirmNewAuftrag(objConnector.objAuth, myStateConfirm, myTransferLog.MontJournID, objSettings.ALVEDORUserID, "Auftrag an Zentralsystem zurückübertragen", 400, 500)
@@ -498,15 +499,16 @@ Partial Public Class clsMontJournOnline
                         End If
                     Else
                         logFileAppendLine("LogDatenaustausch", "Auftragsupload: Upload fehlgeschlagen (mobile ID=" & myAuftrag.ID.ToString & "/Auftragsnummer=" & myAuftrag.Montageauftragsnummer & ") - Logfile-TransferMessage:" & myTransferLog.TransferMessage)
+                        bAlleUebertragen = False
                     End If
                 Next
 
                 myStep = "18"
-                ' Orders that failed transfer or confirmation do not affect this branch; only
-                ' orders skipped for a missing PDF report can lead to the error message.
-                If myState.state = True Then
+                ' Orders that failed confirmation do not affect this branch; orders skipped for a
+                ' missing PDF report or rejected by the service lead to the error message.
+                If myState.state = True AndAlso bAlleUebertragen Then
                     ' The count is every order loaded at the start, not the number actually
-                    ' transferred. Orders that were rejected or not confirmed are included.
+                    ' transferred. Orders that were not confirmed are included.
                     logFileAppendLine("LogDatenaustausch", "Auftragsupload: Aufträge erfolgreich zurückübertragen: " & myMontAuf.Count.ToString)
                     If SilentMode = False Then
                         MeBase.bnStatusProgressText = myMontAuf.Count.ToString & " Aufträge erfolgreich zurückübertragen"
