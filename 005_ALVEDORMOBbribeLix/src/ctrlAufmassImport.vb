@@ -842,15 +842,16 @@ Public Class ctrlAufmassImport
                 Dim parser As FormulaParser = New FormulaParser()
                 Dim neu As String
                 neu = sRechenansatz.Replace(",", ".")
+                ' Text up to and including the first colon is dropped, so "Wand: 2*3" becomes "
+                ' 2*3".
+                If neu.Contains(":") Then neu = neu.Remove(0, neu.IndexOf(":") + 1)
+                neu = neu.TrimStart(" "c)
                 ' "./." at the very start negates the whole formula: "./.3*2" becomes "-( 3*2 )",
                 ' which is -6.
                 If neu.StartsWith("./.") Then
                     neu = neu.Remove(neu.IndexOf("./."), 3)
                     neu = "-( " & neu & " )"
                 End If
-                ' Text up to and including the first colon is dropped, so "Wand: 2*3" becomes "
-                ' 2*3".
-                If neu.Contains(":") Then neu = neu.Remove(0, neu.IndexOf(":") + 1)
 
                 ' A result whose text contains "n", as "NaN" does, is reported as division by
                 ' zero.
