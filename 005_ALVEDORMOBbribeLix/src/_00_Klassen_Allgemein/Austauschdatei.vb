@@ -8,7 +8,7 @@ Namespace _00_Klassen_Allgemein
         Public Property Name As String = ""
         Public Property Pfad As String = ""
         Public Property Typ As String = ""
-        ''' <summary>Größe in MB (Länge / 1048), -1 für einen Ordner.</summary>
+        ''' <summary>Größe in MB (Länge / 1024 / 1024), -1 für einen Ordner.</summary>
         Public Property Grösse As Double
     End Class
 End Namespace
