@@ -380,6 +380,10 @@ Public Class AufmassProjektTests
 
         gz.Select(gz.FindRow(z.ID.ToString, 0, gz.Cols("ID").Index, True, True, False), 1)
         Rufe(c, "but_ZeileLöschen_Click", Nothing, EventArgs.Empty)
+        ' a deduction after a label: the preview shows what "Übernahme" stores (-(2+3))
+        Feld(Of NumericUpDown)(c, "num_Multiplikator").Value = 1D
+        Feld(Of TextBox)(c, "tb_Rechenansatz").Text = "Raum: ./.2+3"
+        Assert.Equal("-5", Feld(Of TextBox)(c, "tb_Ergebnis").Text)
         oHost.Close()
         Assert.Empty(Zeilen(oAufmass))
     End Sub
