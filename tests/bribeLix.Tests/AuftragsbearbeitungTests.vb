@@ -550,6 +550,36 @@ Public Class AuftragsbearbeitungTests
         Assert.Equal("Tagesbericht " & Date.Today.ToString("dd.MM.yyyy") & " - Projekt: P-E15", f.Text)
     End Sub
 
+    ' E10: only Regie report R-12 is entered in the daily report, so the times of order R-1 are marked as not
+    ' selected and stay out of the printed report.
+    <Fact>
+    Public Sub Tagesbericht_RegieberichtNurMitEigenerNummer()
+        Assert.True(clsFunctions.insertMonteur(New cls_Monteur With {.PersonalNr = 102, .Name = "Beispiel, Eva", .PersArtikelNr = ""}))
+        Assert.True(clsFunctions.insertBase64Item(New cls_Base64Item With {.Art = 105, .ItemBeschreibung = "Tagesbericht",
+            .ItemBase64 = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("[Project]")), .ItemDateiname = "Tagesbericht0.rap", .ItemEndung = "rap", .CreateDate = Date.Now}))
+        For Each sNr In {"R-1", "R-12"}
+            Assert.True(clsFunctions.insertAuftragAZt(New cls_Arbeitszeit With {.fk_MontAuftragID = NeuerAuftrag(sNr, sVorgangsNr:="P-E10"), .Datum = Date.Today,
+                .PersonalNr = 102, .Name = "Beispiel, Eva", .Lohnart = 1, .StdBzwAnzahl = 2, .AutoLogDatumVon = Date.Today.AddHours(8), .AutoLogDatumBis = Date.Today.AddHours(10)}, 0, 0))
+        Next
+        Dim iID = NeuerAuftrag("TB-E10", iART:=3, sVorgangsNr:="P-E10")
+        Dim f = Oeffnen(iID, 3)
+        Reiter(f, "TabPage_Bericht")
+        Dim tb As TextBox = Feld(Of TextBox)(f, "tb_Bericht_Regiearbeiten")
+        tb.Text = "- Regiebericht Nr. R-12 vom " & Date.Today.ToString("dd.MM.yyyy")
+        Rufe(f, "tb_Bericht_x_Leave", tb, EventArgs.Empty)
+        Reiter(f, "TabPage_Arbeitszeit")
+        Dim g As C1FlexGrid = Feld(Of C1FlexGrid)(f, "Grid_Arbeitszeit")
+        Dim lBem = Enumerable.Range(1, g.Rows.Count - 1).Select(Function(r) Convert.ToString(g.GetData(r, "Bemerkung"))).ToList()
+        Assert.Contains(lBem, Function(b) b.Contains("Montageauftrag R-1 ") AndAlso b.Contains("nicht als Regiebericht ausgewählt"))
+        Assert.DoesNotContain(lBem, Function(b) b.Contains("Montageauftrag R-12 ") AndAlso b.Contains("nicht als Regiebericht ausgewählt"))
+
+        Reiter(f, "TabPage_Abschluss")
+        Rufe(f, "but_Abschluss_Drucken_Click", Nothing, EventArgs.Empty)
+        Dim sPdf As String = Text.Encoding.Default.GetString(Convert.FromBase64String(Assert.Single(clsFunctions.getAuftragBase64Item(iID, 7, 3, 0)).ItemBase64))
+        Assert.Contains("\(R-12\)", sPdf)
+        Assert.DoesNotContain("\(R-1\)", sPdf)
+    End Sub
+
     ''' <summary>The order window as the program opens it: frmMainForm.OpenMdiForm on the main window's default instance.</summary>
     Private Function ImHauptfenster(iID As Integer) As frmAuftragsbearbeitung
         Dim oForms As Object = GetType(frmMainForm).Assembly.GetType("ALVEDOR.MOB.bribeLix.My.MyProject").GetProperty("Forms", BF Or BindingFlags.Static).GetValue(Nothing)
@@ -673,12 +703,16 @@ Public Class AuftragsbearbeitungTests
         Assert.Equal({"frmPauschalartikelInPosition", "frmPosPlatzhalter", "frmPosTextbearbeitung", "frmPosPlatzhalter"}, lDialoge)
     End Sub
 
-    ' E12: an order with its "work done" answer is closed (positions locked) and reopened.
+    ' E12: an order with its "work done" answer and its mandatory flat-rate article (a short ERP number) is
+    ' closed (positions locked) and reopened.
     <Fact>
     Public Sub Abschliessen_UndWiedereroeffnen()
         objSettings.AllgArbeitErledigtPflichtfeld = 1
+        objSettings.PSCPauschalartikelliste.lPauschalartikel.Add(New clsMOBPauschalartikel With {.iAktionBeiFehlen = 2, .sArtikelnr = "AB12", .sBezeichnung = "Anfahrt"})
         Dim iID = NeuerAuftrag("MA-E12B")
         Assert.True(clsFunctions.updateAuftragSonstiges(iID, 1, "", "Heizung gewartet", 0, 0, 0, ""))
+        Assert.True(clsFunctions.insertAuftragPosition(New cls_Position(cls_Position.enPosArt.Material) With {.PosProj = "MA-E12B", .PosNr = "001",
+            .PosKey = clsFunctions.getPosKey("MA-E12B", "001"), .PosSaKZ = "P", .PosMenge = 1, .PosArtNr = "AB12", .PosText1 = "Anfahrt"}, 0, 0))
         Dim f = Oeffnen(iID)
         Reiter(f, "TabPage_Abschluss")
         JaAntworten = 1
