@@ -218,9 +218,10 @@ Partial Public Class frmBMbearbeitung
 
                 Dim sBest As String = "-"
                 If myPos.BestellKEY <> "" Then
-                    ' Only the part of the order key before its first space is shown. The key must
-                    ' contain a space for Substring to succeed.
-                    sBest = myPos.BestellKEY.Substring(0, myPos.BestellKEY.IndexOf(" "))
+                    ' Only the part of the order key before its first space is shown; a key without
+                    ' a space is shown whole.
+                    sBest = myPos.BestellKEY
+                    If sBest.IndexOf(" ") >= 0 Then sBest = sBest.Substring(0, sBest.IndexOf(" "))
                     sBest = sBest & " Menge: " & myPos.BestMenge.ToString
                     If myPos.Lagerentnahme > 0 Then
                         sBest = sBest & " / aus Lager: " & myPos.Lagerentnahme.ToString
