@@ -176,7 +176,7 @@ Public Class frmPosLagerMengenänderungGemischt
             Dim myLagerinfos As List(Of bnMOBBasis.cls_PositionLager) = Nothing
             If Not myObjPosition Is Nothing Then myLagerinfos = getAuftragPositionLagerinfos(myObjPosition.PosKey, myObjAuftrag.MontageauftragsART, iHistoryDaten)
             If Not myLagerinfos Is Nothing Then
-                Dim dGesamtMenge As Double = 0.0
+                Dim dGesamtMenge As Decimal = 0
                 For Each myLagerinfo As bnMOBBasis.cls_PositionLager In myLagerinfos
                     dGesamtMenge += myLagerinfo.BuchungsMenge
                 Next
