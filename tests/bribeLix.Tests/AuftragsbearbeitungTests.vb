@@ -493,6 +493,10 @@ Public Class AuftragsbearbeitungTests
         Dim iID = NeuerAuftrag("MA-E13M", sVorgangsNr:="P-E13")
         Dim f = Oeffnen(iID)
         Reiter(f, "TabPage_Abschluss")
+        ' closed without Übernehmen: nothing is printed
+        Befehl(f, "Cont_Abschluss_Druck", "Abschluss_Druck_Zusatzdokument")
+        Assert.Equal({"frmDruckZusatzdokument"}, lDialoge)
+        lDialoge.Clear()
         DialogAktion = Sub(d)
                            Feld(Of C1FlexGrid)(d, "Grid_Formularauswahl").Select(1, 1)
                            Feld(Of CheckBox)(d, "cb_DruckPDFAnhangArchivieren").Checked = True

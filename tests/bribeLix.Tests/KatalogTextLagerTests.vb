@@ -123,6 +123,8 @@ Public Class KatalogTextLagerTests
             Next
             Feld(Of RadioButton)(f, "rb_UebertragungLAN").Checked = True
             Rufe(f, "but_UebertrageKataloge_Click")
+            Rufe(f, "but_UebertrageStruktur_Click")
+            Assert.Equal({"Heizung"}, clsFunctions.getKatalog("GHND").ArtVzRootItems.Select(Function(v) v.Bezeichnung))
             Rufe(f, "but_KatLokalAktualisieren_Click")
             Dim gLokal = Feld(Of C1FlexGrid)(f, "Grid_LokalKataloge")
             Assert.Equal({"4", "3"}, Spalte(gLokal, "AnzArt"))
