@@ -347,8 +347,8 @@ Partial Public Class clsFunctions
             Dim sDatumVon As String = "#" & Format(DatumVon, "MM") & "/" & Format(DatumVon, "dd") & "/" & Format(DatumVon, "yyyy") & " 00:00:00#"
             Dim sDatumBis As String = "#" & Format(DatumBis, "MM") & "/" & Format(DatumBis, "dd") & "/" & Format(DatumBis, "yyyy") & " 23:59:59#"
             Dim sLohnarten As String = "("
-            ' Unlike the matching read overload, there is no guard for an empty array. "()" makes
-            ' the statement fail, the error is shown and False is returned.
+            ' Like the matching read overload, an empty array deletes nothing, since "()" is not valid.
+            If iLohnarten.Length = 0 Then Return bResVal
             For Each iLohnart As Integer In iLohnarten
                 If sLohnarten.Length > 1 Then sLohnarten &= ","
                 sLohnarten &= iLohnart.ToString
