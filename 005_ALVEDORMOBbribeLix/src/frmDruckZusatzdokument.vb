@@ -333,8 +333,8 @@ Public Class frmDruckZusatzdokument
         End If
     End Sub
     ''' <summary>
-    ''' Selects and closes in one step. Like Übernehmen, this path replaces the selected
-    ''' level list with all levels when ALLE is checked.
+    ''' Selects and then takes the template over as Übernehmen does, which also replaces the
+    ''' selected level list with all levels when ALLE is checked and closes the dialog.
     ''' </summary>
     Private Sub Grid_Formularauswahl_DoubleClick(sender As Object, e As EventArgs) Handles Grid_Formularauswahl.DoubleClick
         If Me.Grid_Formularauswahl.RowSel > 0 Then
@@ -347,14 +347,8 @@ Public Class frmDruckZusatzdokument
                     Exit For
                 End If
             Next
-            If Me.cb_Gerätedaten_Ebene_ALLE.Checked = True Then
-                If myBWWv2Aktiv = False Then
-                    myWartungGeräteEbenenSelected = myWartungGeräteEbenen
-                Else
-                    myWGeräteEbenenV2Selected = myWGeräteEbenenV2
-                End If
-            End If
-            Me.bUebernommen = True
+            but_Übernehmen_Click(sender, e)
+            Exit Sub
         Else
             ' With no row selected, closing here acts as a cancel.
             Me.SelectedFormular = Nothing
