@@ -67,8 +67,12 @@ Public Class frmTest
         Dim myState As New MobStateInfo
         myState.Message = ""
         myState.state = True
-        ' This handler has no Try, so a service exception is not caught here.
-        lbl_Zugriffstest.Text = myService.DataServiceVersion(myCredentials, myState)
+        ' A service exception is caught here and its message is shown.
+        Try
+            lbl_Zugriffstest.Text = myService.DataServiceVersion(myCredentials, myState)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
     End Sub
 
     Private Sub but_AnzArtikel_Click(sender As Object, e As EventArgs) Handles but_AnzArtikel.Click
@@ -154,7 +158,7 @@ Public Class frmTest
         myState.Message = ""
         myState.state = True
 
-
+        but_ArtLaden.Enabled = False
         Try
             Dim myCont As MobArtikelKataloge
             myCont = myService.GetArtikelkataloge(myCredentials, myState)
@@ -244,10 +248,14 @@ Public Class frmTest
                             If anz - lCnt <= lMax Then
                                 lMax = anz - lCnt
                             End If
-                            ' The loop ends only when the rows read equal the count taken
-                            ' beforehand.
+                            ' The loop ends when the rows read equal the count taken
+                            ' beforehand, or when a page returns no rows.
                             If lCnt = anz Then fertig = True
+                        Else
+                            fertig = True
                         End If
+                    Else
+                        fertig = True
                     End If
                 Loop
             Else
@@ -256,6 +264,8 @@ Public Class frmTest
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            but_ArtLaden.Enabled = True
         End Try
     End Sub
 
