@@ -160,15 +160,30 @@ Public Class frmTextbausteinpflege
             Me.On_doBribeLixAction("AUTOABGLEICHSTARTETINSEKUNDEN_RESET", "")
 
             Dim state As Boolean = True
+            ' The connection is tested before anything local is deleted.
+            Dim bZugriff As Boolean = False
+            Dim testZugriffMsg As String = ""
+            If Me.rb_UebertragungLAN.Checked Then
+                bZugriff = Me.objConnector.testZugriffLocalDataservice(Me.objSettings.LANDataserviceURI)
+            Else
+                bZugriff = Me.objConnector.testZugriff(testZugriffMsg)
+            End If
+            If bZugriff = False Then
+                MessageBox.Show("Der Zugriff auf den Datendienst war nicht erfolgreich." + vbCrLf + vbCrLf + testZugriffMsg, "Kein Datendienst-Zugriff",
+                                MessageBoxButtons.OK,
+                                MessageBoxIcon.Error,
+                                MessageBoxDefaultButton.Button1)
+            End If
             ' Local texts are deleted first and then the directories. The download only runs when
             ' both deletes report True, so a failed delete leaves the local data and skips the
             ' transfer.
-            If clsFunctions.deleteTextbausteine Then
+            If bZugriff AndAlso clsFunctions.deleteTextbausteine Then
                 If clsFunctions.deleteTextbausteinVerzeichnise Then
-                    ' state is not checked between the two calls. The texts transfer runs even
-                    ' after the directory transfer has set it to False.
+                    ' The texts transfer only runs when the directory transfer left state True.
                     Me.UebertrageTextbausteinVerzeichnisse(state, False)
-                    Me.UebertrageTextbausteine(state, False)
+                    If state Then
+                        Me.UebertrageTextbausteine(state, False)
+                    End If
                     Me.AktualisiereLokaleAnzeige()
                 End If
             End If
@@ -213,8 +228,8 @@ Public Class frmTextbausteinpflege
     ''' <param name="state">gibt den Verlauf des Gesamtimports zurück</param>
     Private Sub UebertrageTextbausteinVerzeichnisse(ByRef state As Boolean, ByVal bNurAnzahlAktualisieren As Boolean)
 
-        ' Each exit path resets the cursor and the progress bar. Connection failures leave state
-        ' unchanged. Only an exception in the count or batch part sets it to False.
+        ' Each exit path resets the cursor and the progress bar. Connection failures and
+        ' exceptions in the count or batch part set state to False.
         Me.Cursor = Cursors.WaitCursor
 
         Dim objInfo As New ALVEDOR.MOB.melriTix.de.velvoro.mob.MobStateInfo
@@ -267,6 +282,7 @@ Public Class frmTextbausteinpflege
                                     MessageBoxButtons.OK,
                                     MessageBoxIcon.Error,
                                     MessageBoxDefaultButton.Button1)
+                    state = False
                     Exit Sub
                 End If
 
@@ -278,6 +294,7 @@ Public Class frmTextbausteinpflege
                 Application.DoEvents()
 
                 MessageBox.Show("Zugriffsfehler - Prüfen und Zugriff auf lokalen Datendienst (LAN): " + ex.Message)
+                state = False
                 Exit Sub
             End Try
 
@@ -293,6 +310,7 @@ Public Class frmTextbausteinpflege
                                 MessageBoxButtons.OK,
                                 MessageBoxIcon.Error,
                                 MessageBoxDefaultButton.Button1)
+                state = False
                 Exit Sub
             End If
 
@@ -310,10 +328,16 @@ Public Class frmTextbausteinpflege
 
             Dim iAnzVz As Integer = 0
 
-            ' The count always goes through the internet web service with objAuth, even when LAN
-            ' is selected. Only the batch queries switch to the LAN data service. The label
+            ' The count goes through the same service as the batch queries. The label
             ' changes only when a non-null count comes back.
-            Dim objDataserviceResultVz As System.Data.DataSet = Me.objConnector.objService.QuerySelectForDataSet(Me.objConnector.objAuth, objInfo, sqlStr, "")
+            Dim objDataserviceResultVz As System.Data.DataSet
+            If Uebertragung_LAN = False Then
+                objDataserviceResultVz = Me.objConnector.objService.QuerySelectForDataSet(Me.objConnector.objAuth, objInfo, sqlStr, "")
+            Else
+                Dim objAuth As Boolean = True
+                Dim objAuthErrMsg As String = ""
+                objDataserviceResultVz = Me.objConnector.objServiceLocalData.QuerySelectForDataSet(sqlStr, objAuth, objAuthErrMsg, "<LOCAL_DATASERVICE_KEY>")
+            End If
             If objDataserviceResultVz.Tables.Count > 0 Then
                 If objDataserviceResultVz.Tables(0).Rows.Count > 0 Then
                     Dim row As DataRow = objDataserviceResultVz.Tables(0).Rows(0)
@@ -531,7 +555,14 @@ Public Class frmTextbausteinpflege
 
             Dim iAnzHz As Integer = 0
 
-            Dim objDataserviceResultVz As System.Data.DataSet = Me.objConnector.objService.QuerySelectForDataSet(Me.objConnector.objAuth, objInfo, sqlStr, "")
+            Dim objDataserviceResultVz As System.Data.DataSet
+            If Uebertragung_LAN = False Then
+                objDataserviceResultVz = Me.objConnector.objService.QuerySelectForDataSet(Me.objConnector.objAuth, objInfo, sqlStr, "")
+            Else
+                Dim objAuth As Boolean = True
+                Dim objAuthErrMsg As String = ""
+                objDataserviceResultVz = Me.objConnector.objServiceLocalData.QuerySelectForDataSet(sqlStr, objAuth, objAuthErrMsg, "<LOCAL_DATASERVICE_KEY>")
+            End If
             If objDataserviceResultVz.Tables.Count > 0 Then
                 If objDataserviceResultVz.Tables(0).Rows.Count > 0 Then
                     Dim row As DataRow = objDataserviceResultVz.Tables(0).Rows(0)
