@@ -155,16 +155,17 @@ Public Class frmTextbearbeitung
         End While
 
         'AbBausteinEinsetzen
-        RTF_Box.Text += myTextauswahl
+        RTF_Box.AppendText(myTextauswahl)
     End Sub
 
     Private Sub myTextbausteine_CtrlCharUebernahme(sender As Object, e As TextbausteinControlCharsEventArgs) Handles myTextbausteine.TextbausteinCtrlCharRückgabe
         Select Case e.ControlChar
             Case vbCrLf
-                RTF_Box.Text += e.ControlChar
+                RTF_Box.AppendText(e.ControlChar)
             Case vbBack
                 If RTF_Box.Text.Length > 0 Then
-                    RTF_Box.Text = RTF_Box.Text.Substring(0, RTF_Box.Text.Length - 1)
+                    RTF_Box.Select(RTF_Box.Text.Length - 1, 1)
+                    RTF_Box.SelectedText = ""
                 End If
             Case Else
         End Select
@@ -177,7 +178,8 @@ Public Class frmTextbearbeitung
             If (RTF_Box.Enabled = True) And (RTF_Box.ReadOnly = False) Then
                 Dim myHeader As String = objSettings.ALVEDORUserID + " " + Date.Now.ToString("dd.MM.yyyy HH:mm") + ": "
 
-                RTF_Box.Text = myHeader + vbNewLine + RTF_Box.Text
+                RTF_Box.Select(0, 0)
+                RTF_Box.SelectedText = myHeader + vbNewLine
                 ' Leaves the caret right after the header on the first line.
                 RTF_Box.SelectionStart = myHeader.Length
                 RTF_Box.ScrollToCaret()
