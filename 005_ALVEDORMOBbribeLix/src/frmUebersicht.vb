@@ -338,16 +338,18 @@ Public Class frmUebersicht
 
         If objSettings.PRO_Benutzerauswahl = 1 Then
             Dim bIstBerechigt As Boolean = False
-            Dim sBerechtigteBenutzer() As String = objSettings.PRO_Benutzereinschraenkung.Split(vbLf)
-            For Each sBenutzerZeile As String In sBerechtigteBenutzer
-                Dim sAktBenutzer() As String = sBenutzerZeile.Split(":")
-                If sAktBenutzer.Length >= 1 Then
-                    If sAktBenutzer(0).ToUpper = objSettings.ALVEDORUserID.ToUpper Then
-                        bIstBerechigt = True
-                        Exit For
+            If Not objSettings.PRO_Benutzereinschraenkung Is Nothing Then
+                Dim sBerechtigteBenutzer() As String = objSettings.PRO_Benutzereinschraenkung.Split(vbLf)
+                For Each sBenutzerZeile As String In sBerechtigteBenutzer
+                    Dim sAktBenutzer() As String = sBenutzerZeile.Split(":")
+                    If sAktBenutzer.Length >= 1 Then
+                        If sAktBenutzer(0).ToUpper = objSettings.ALVEDORUserID.ToUpper Then
+                            bIstBerechigt = True
+                            Exit For
+                        End If
                     End If
-                End If
-            Next
+                Next
+            End If
 
             If bIstBerechigt = False Then
                 Me.Panel_Baustelle.Visible = False
@@ -587,8 +589,7 @@ Public Class frmUebersicht
 
 
         Catch ex As Exception
-            Me.pb_Pin.Image = My.Resources.pin_red
-            Me.lbl_PinValue.Text = "-"
+            e.Result = True
             Me.bOnlineModus = False
         End Try
 
@@ -612,6 +613,9 @@ Public Class frmUebersicht
 
             Me.pb_Pin.Image = My.Resources.pin_green
 
+        ElseIf e.Error Is Nothing AndAlso Not e.Result Is Nothing Then
+            Me.pb_Pin.Image = My.Resources.pin_red
+            Me.lbl_PinValue.Text = "-"
         Else
             Me.pb_Pin.Image = My.Resources.pin_grey
         End If
@@ -774,11 +778,13 @@ Public Class frmUebersicht
         Using objForm As New frmVersionskontrolle(objSettings)
 
             ' The dialog can remove the message or change the state, so the tiles are reloaded
-            ' afterwards. The same busy-worker rule as in AktualisiereAnzeige applies.
+            ' afterwards, unless a refresh is still running.
             objForm.ShowDialog()
 
             'Anzeige aktualiseren fallls farbliche sichtbare Veränderung oder Nachricht gelöscht oder Anzahl Fotos am Auftrag verändert
-            Me.bgw_frmUebersicht_AktAnzeige.RunWorkerAsync()
+            If Not Me.bgw_frmUebersicht_AktAnzeige.IsBusy Then
+                Me.bgw_frmUebersicht_AktAnzeige.RunWorkerAsync()
+            End If
 
         End Using
 
