@@ -88,6 +88,9 @@ Public Class frmUnterschriftPriraVo
         ' back.
         Application.DoEvents()
 
+        Dim sBase64Neu As String = get_Unt_Base64String(sPic)
+        If sBase64Neu = "" Then Exit Sub
+
         ' Nothing means the order has no signature attachment yet, so a new record is inserted.
         ' Otherwise only ItemBase64 of the existing record is replaced and the record is updated
         ' by its ID.
@@ -96,7 +99,7 @@ Public Class frmUnterschriftPriraVo
             objBase64ItemUnt.fk_MontAuftragID = _objAuftrag.ID
             objBase64ItemUnt.CreateUser = _objSettings.ALVEDORUserID
             objBase64ItemUnt.CreateDate = Now
-            objBase64ItemUnt.ItemBase64 = get_Unt_Base64String(sPic)
+            objBase64ItemUnt.ItemBase64 = sBase64Neu
             objBase64ItemUnt.ItemEndung = "jpg"
             If Me._Unterschriftsart = Unterschriftsart.Monteur Then
                 ' Art numbering differs from the Unterschriftsart values: technician is 2 and
@@ -126,11 +129,17 @@ Public Class frmUnterschriftPriraVo
         Else
             ' This sets the image on the object the caller passed in, so the caller sees the new
             ' signature even if the update fails.
-            _Base64ItemUnt.ItemBase64 = get_Unt_Base64String(sPic)
+            _Base64ItemUnt.ItemBase64 = sBase64Neu
             If clsFunctions.updateAuftragBase64Item(_Base64ItemUnt.ID, _Base64ItemUnt, _objAuftrag.MontageauftragsART, _iHistoryDaten) = True Then
                 If Me._Unterschriftsart = Unterschriftsart.Kunde Then
                     clsFunctions.insertAuftragLog(_objAuftrag.ID,
                                               clsFunctions.MontAuftragLogArt.KundenUnterschrift_hinzugefuegt,
+                                              _objAuftrag.MOBStatus,
+                                              _objSettings.ALVEDORUserID, False,
+                                              _objAuftrag.MontageauftragsART, _iHistoryDaten, "", "")
+                ElseIf Me._Unterschriftsart = Unterschriftsart.Monteur Then
+                    clsFunctions.insertAuftragLog(_objAuftrag.ID,
+                                              clsFunctions.MontAuftragLogArt.MonteurUnterschrift_hinzugefuegt,
                                               _objAuftrag.MOBStatus,
                                               _objSettings.ALVEDORUserID, False,
                                               _objAuftrag.MontageauftragsART, _iHistoryDaten, "", "")
@@ -153,14 +162,15 @@ Public Class frmUnterschriftPriraVo
 #Region "Functions"
     ''' <summary>
     ''' Returns an empty string, after showing the error, when the file cannot be loaded as a
-    ''' bitmap. Callers store the returned value as it is.
+    ''' bitmap. The caller does not store an empty result.
     ''' </summary>
     Private Function get_Unt_Base64String(ByVal sPathToImage As String) As String
         Dim sBase64 As String
         Try
-            Dim img As New Bitmap(sPathToImage)
-            Dim image__1 As Image = img
-            sBase64 = clsFunctions.ImageToBase64(image__1)
+            Using img As New Bitmap(sPathToImage)
+                Dim image__1 As Image = img
+                sBase64 = clsFunctions.ImageToBase64(image__1)
+            End Using
         Catch ex As Exception
             Windows.Forms.MessageBox.Show("Fehler beim konvertieren des Bildes: " & ex.ToString)
             sBase64 = ""
