@@ -113,7 +113,7 @@ Public Class frmUnterschriftSignPad
 
                     ' The device is closed, the log written and the dialog closed only after a
                     ' successful insert. On failure the dialog stays open with capture stopped.
-                    If insertAuftragBase64Item(objBase64ItemNew, _objAuftrag.MontageauftragsART, Me._iHistoryDaten) Then
+                    If objBase64ItemNew.ItemBase64 <> "" AndAlso insertAuftragBase64Item(objBase64ItemNew, _objAuftrag.MontageauftragsART, Me._iHistoryDaten) Then
 
                         StPadLibControl1.DeviceClose(0)
 
@@ -128,16 +128,19 @@ Public Class frmUnterschriftSignPad
 
                 Else
 
-                    _Base64ItemUnt.ItemBase64 = get_Unt_Base64String()
+                    Dim sUntBase64 As String = get_Unt_Base64String()
+                    If sUntBase64 <> "" Then
+                        _Base64ItemUnt.ItemBase64 = sUntBase64
+                    End If
 
-                    If updateAuftragBase64Item(_Base64ItemUnt.ID, _Base64ItemUnt, _objAuftrag.MontageauftragsART, Me._iHistoryDaten) Then
+                    If sUntBase64 <> "" AndAlso updateAuftragBase64Item(_Base64ItemUnt.ID, _Base64ItemUnt, _objAuftrag.MontageauftragsART, Me._iHistoryDaten) Then
 
                         StPadLibControl1.DeviceClose(0)
 
-                        ' A replaced technician signature writes no log entry; only the customer
-                        ' type is logged here.
                         If _Unterschriftsart = Unterschriftsart.Kunde Then
                             insertAuftragLog(_objAuftrag.ID, MontAuftragLogArt.KundenunterschriftErhalten, _objAuftrag.MOBStatus, _objSettings.ALVEDORUserID, False, _objAuftrag.MontageauftragsART, Me._iHistoryDaten, "", "")
+                        ElseIf _Unterschriftsart = Unterschriftsart.Monteur Then
+                            insertAuftragLog(_objAuftrag.ID, MontAuftragLogArt.MonteurunterschriftErhalten, _objAuftrag.MOBStatus, _objSettings.ALVEDORUserID, False, _objAuftrag.MontageauftragsART, Me._iHistoryDaten, "", "")
                         End If
 
 
@@ -182,13 +185,15 @@ Public Class frmUnterschriftSignPad
         Try
 
             img = StPadLibControl1.SignatureSaveAsStreamEx(200, 300, 150, 3, Color.Black, signotec.STPadLibNet.SignatureImageFlag.STPAD_NO_HINTS)
-            Return ImageToBase64(img)
+            Using img
+                Return ImageToBase64(img)
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Fehler beim speichern des Bildes: " & ex.ToString)
 
-            ' After showing the error, an empty string is returned, and both save paths store it
-            ' as ItemBase64.
+            ' After showing the error, an empty string is returned, and both save paths then
+            ' skip saving.
             Return ""
         End Try
 
