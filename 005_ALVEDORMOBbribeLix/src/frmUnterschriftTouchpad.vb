@@ -69,6 +69,14 @@ Public Class frmUnterschriftTouchpad
             End If
         End If
     End Sub
+    Private Sub frmUnterschriftTouchpad_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If icUnterschrift IsNot Nothing Then
+            icUnterschrift.Enabled = False
+            icUnterschrift.Dispose()
+            icUnterschrift = Nothing
+            InkColEnabled = False
+        End If
+    End Sub
     Private Sub LoadInk()
         Try
             ' The collector binds to the group box's window handle, which forces the handle to be

@@ -25,6 +25,15 @@ Public Class InkCollector
         AddHandler _control.Paint, AddressOf Control_Paint
     End Sub
 
+    ''' <summary>Detaches from the control: no more strokes are recorded or drawn there.</summary>
+    Public Sub Dispose()
+        Enabled = False
+        RemoveHandler _control.MouseDown, AddressOf Control_MouseDown
+        RemoveHandler _control.MouseMove, AddressOf Control_MouseMove
+        RemoveHandler _control.MouseUp, AddressOf Control_MouseUp
+        RemoveHandler _control.Paint, AddressOf Control_Paint
+    End Sub
+
     Public ReadOnly Property Renderer As New Renderer
 
     ''' <summary>Only a collected stroke while Enabled is True is recorded.</summary>
