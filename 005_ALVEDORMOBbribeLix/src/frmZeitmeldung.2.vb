@@ -250,7 +250,7 @@ Partial Public Class frmZeitmeldung
         If Not objProj Is Nothing Then
             ' "|" and "#" are the field and entry separators, so they are stripped from stored
             ' text. Otherwise one name could split into extra fields or entries on the next read.
-            sProjDetail &= objProj.ProjBezeichnung.Replace("|", "") & "|"
+            sProjDetail &= objProj.ProjBezeichnung.Replace("|", "").Replace("#", "") & "|"
             Dim objAdr As cls_Adresse = clsFunctions.getAdresse(objProj.ProjAdr)
             If Not objAdr Is Nothing Then
                 sProjDetail &= objAdr.Name.Replace("|", "").Replace("#", "") & ", " &
