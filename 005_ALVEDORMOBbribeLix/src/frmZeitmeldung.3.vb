@@ -300,9 +300,9 @@ Partial Public Class frmZeitmeldung
                 End If
 
 
-                ' When the additional-personnel list exists and is empty, exactly one row is
+                ' When the additional-personnel list is missing or empty, exactly one row is
                 ' added; a non-empty list leads to the branch below.
-                If objSettings.PersonalZusätzlich Is Nothing Xor objSettings.PersonalZusätzlich.Count = 0 Then
+                If objSettings.PersonalZusätzlich Is Nothing OrElse objSettings.PersonalZusätzlich.Count = 0 Then
                     Dim newRow As Row = Grid_Arbeitszeit.Rows.Add
                     ' The user's own row passes -1; rows for additional staff pass their PersNr.
                     Grid_Arbeitszeit_Verarbeitung_NewRow(newRow.Index, dt_Uhrzeit, -1)
