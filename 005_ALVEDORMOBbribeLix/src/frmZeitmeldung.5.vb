@@ -46,10 +46,11 @@ Partial Public Class frmZeitmeldung
 
                 If LArt <> "" Then
                     Try
-                        ' A code not in LAAuswahlTemp is replaced by the first entry of that list.
-                        ' Any exception here, such as a non-numeric code or an empty list, is
+                        ' A code that is not numeric or not in LAAuswahlTemp is replaced by the
+                        ' first entry of that list. Any exception here, such as an empty list, is
                         ' swallowed and LArt stays as entered.
-                        If Not LAAuswahlTemp.Contains(Integer.Parse(LArt)) Then
+                        Dim iLArt As Integer
+                        If Not Integer.TryParse(LArt, iLArt) OrElse Not LAAuswahlTemp.Contains(iLArt) Then
                             Grid_Arbeitszeit.SetData(e.Row, "Lohnart", LAAuswahlTemp(0).ToString)
                             LArt = LAAuswahlTemp(0).ToString
                         End If
@@ -225,12 +226,15 @@ Partial Public Class frmZeitmeldung
                             datBis = New DateTime(datVon.AddDays(1).Year, datVon.AddDays(1).Month, datVon.AddDays(1).Day, 0, 0, 0)
                             ' Bis was edited to a later day than Von, so it is capped at midnight
                             ' after Von's day. Example: Von 22:00 and Bis next day 03:00 gives Bis
-                            ' 00:00 and 2.00 hours minus the pause. Unlike the same-day branch,
-                            ' this result is not floored at zero.
+                            ' 00:00 and 2.00 hours minus the pause. A result below zero is stored
+                            ' as 0.
                             Dim tsDauer As TimeSpan = datBis - datVon
                             Grid_Arbeitszeit.SetData(e.Row, "Bis", datBis, False)
                             Dim decArbeitszeit As Decimal = Decimal.Parse((tsDauer.TotalMinutes / 60.0).ToString("N2"))
                             decArbeitszeit = decArbeitszeit - dblPause
+                            If decArbeitszeit < Decimal.Zero Then
+                                decArbeitszeit = Decimal.Zero
+                            End If
                             Grid_Arbeitszeit.SetData(e.Row, "Arbeitszeit", decArbeitszeit, False)
 
                         ElseIf Grid_Arbeitszeit.Col = iColVon Then 'colVon
@@ -646,8 +650,8 @@ Partial Public Class frmZeitmeldung
                         End If
                     Else 'Anlagennummer gelöscht: ggf. Vorgangsnummer löschen:
                         ' If a WARTUNG row's plant number is cleared, the order number and any "-
-                        ' " remark are cleared as well. This counts as valid, so no warning is
-                        ' shown.
+                        ' " remark are cleared as well. A cleared plant number counts as valid on
+                        ' every row, so no warning is shown.
                         If Grid_Arbeitszeit.GetData(e.Row, iColWAnlagenNr).ToString = "" Then
                             If Grid_Arbeitszeit.GetData(e.Row, "VorgangsArt").ToString.ToUpper = "WARTUNG" And Not Grid_Arbeitszeit.GetData(e.Row, "VorgangsNr") Is Nothing Then
                                 Grid_Arbeitszeit.SetData(e.Row, "VorgangsNr", "", False)
@@ -656,12 +660,12 @@ Partial Public Class frmZeitmeldung
                                         Grid_Arbeitszeit.SetData(e.Row, iColBemerkung, "", False)
                                     End If
                                 End If
-                                AnlagenNrGefunden = True
                             End If
+                            AnlagenNrGefunden = True
                         End If
                     End If
-                    ' This is also reached when the plant number was emptied on a row whose kind
-                    ' is not WARTUNG. VorgangsNr is then cleared as well.
+                    ' This is reached only when an entered plant number could not be
+                    ' validated.
                     If Not AnlagenNrGefunden Then
                         MessageBox.Show("Die eingegebene Anlagen-Nummer konnte nicht validiert werden. Bitte verwenden Sie ggf. die Anlagen-Suche (Onlinezugriff) um die korrekte Anlagennummer zu erhalten.",
                                         "Validierung gescheitert",
