@@ -43,6 +43,7 @@ Partial Public Class frmZeitmeldung
 
         If GridComplete Then
             GridComplete = False
+            Try
 
             ' Columns are found by name. IndexOf returns -1 for a missing column, and such a
             ' branch never matches. The branches test the grid's current column (Col), not e.Col.
@@ -164,7 +165,7 @@ Partial Public Class frmZeitmeldung
 
                         Dim bSyncDone As Boolean = False
 
-                        Select Case Grid_ArbeitszeitBelege.GetData(e.Row, "VorgangsArt").ToString().ToUpper()
+                        Select Case Convert.ToString(Grid_ArbeitszeitBelege.GetData(e.Row, "VorgangsArt")).ToUpper()
                             ' For REGIE the entered number is compared against the cached order's
                             ' ProjNr.
                             Case "REGIE"
@@ -505,9 +506,9 @@ Partial Public Class frmZeitmeldung
                                         Dim myObjWartAuftrag As cls_Regieauftrag = getRegieauftrag(wartungsAuftragsNrOrigin)
                                         If Not myObjWartAuftrag Is Nothing Then
                                             ' In this branch the existing order number is compared
-                                            ' against the order's AuftragsNr, and its plant
+                                            ' against the order's ProjNr, and its plant
                                             ' against AnlagenNummer.
-                                            If wartungsAuftragsNrOrigin.ToUpper = myObjWartAuftrag.AuftragsNr.ToUpper Then
+                                            If wartungsAuftragsNrOrigin.ToUpper = myObjWartAuftrag.ProjNr.ToUpper Then
                                                 If myObjWartAuftrag.AnlagenNummer.ToUpper = wartungsNr.ToUpper Then
                                                     'Nothing to do here
                                                 Else
@@ -616,9 +617,8 @@ Partial Public Class frmZeitmeldung
                             objZeiterfassung.Bemerkung = objZeiterfassung.Bemerkung.Substring(0, 253)
                         End If
                     End If
-                    ' KA uses Integer.Parse, unlike the fields above. Non-numeric text raises an
-                    ' exception here instead of storing 0.
-                    If Not Grid_ArbeitszeitBelege.GetData(e.Row, "KA") Is Nothing Then objZeiterfassung.KoArt = Integer.Parse(Grid_ArbeitszeitBelege.GetData(e.Row, "KA").ToString())
+                    ' KA uses Integer.TryParse, like the fields above. Non-numeric text stores 0.
+                    If Not Grid_ArbeitszeitBelege.GetData(e.Row, "KA") Is Nothing Then Integer.TryParse(Grid_ArbeitszeitBelege.GetData(e.Row, "KA").ToString(), objZeiterfassung.KoArt)
                     If Not Grid_ArbeitszeitBelege.GetData(e.Row, "VorgangsArt") Is Nothing Then
                         ' Stored kind codes are REGIE 0, PROJEKT 1, WARTUNG 2 and SONSTIGES 3. Any
                         ' other text leaves the stored value unchanged.
@@ -683,7 +683,9 @@ Partial Public Class frmZeitmeldung
             IsDirty = True
 
             ' Only here are further AfterEdit events handled again.
-            GridComplete = True
+            Finally
+                GridComplete = True
+            End Try
         End If
 
     End Sub
