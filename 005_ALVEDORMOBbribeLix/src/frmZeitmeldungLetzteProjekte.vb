@@ -89,7 +89,7 @@ Friend Class frmZeitmeldungLetzteProjekte
         Dim arrString() As String
         ' Entries are separated by "#", fields by "|" in the order ProjektNr|Bezeichnung|Kunde;
         ' missing trailing fields leave their cells empty.
-        arrString = _sUebergabeString.Split("#")
+        arrString = _sUebergabeString.Split(New Char() {"#"c}, StringSplitOptions.RemoveEmptyEntries)
 
         ' Starts at 1 because row 0 is the header row.
         Dim iZähler As Integer = 1
