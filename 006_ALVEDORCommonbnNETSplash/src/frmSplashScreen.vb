@@ -55,8 +55,9 @@ Friend Class frmSplashScreen
     Private Sub DrawFrame(ByRef oGraphics As Graphics)
         ' A 2-pixel pen centered on the window edge leaves about 1 pixel inside, which is
         ' nBorderWidth.
-        Dim oFramePen As New Pen(oColorBlue, 2 * nBorderWidth)
-        oGraphics.DrawLines(oFramePen, New PointF() {New PointF(0, 0), New PointF(Me.Width, 0), New PointF(Me.Width, Me.Height), New PointF(0, Me.Height), New PointF(0, 0)})
+        Using oFramePen As New Pen(oColorBlue, 2 * nBorderWidth)
+            oGraphics.DrawLines(oFramePen, New PointF() {New PointF(0, 0), New PointF(Me.Width, 0), New PointF(Me.Width, Me.Height), New PointF(0, Me.Height), New PointF(0, 0)})
+        End Using
 
     End Sub
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
