@@ -83,6 +83,7 @@ Partial Friend Class frmSplashScreen
                                             New PointF(Me.Width, Me.Height), _
                                             New PointF(0, Me.Height), _
                                             New PointF(0, 0)})
+        oPen.Dispose()
     End Sub
 
     ''' <summary>
