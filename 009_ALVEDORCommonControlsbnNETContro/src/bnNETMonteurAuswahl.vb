@@ -55,10 +55,12 @@ Public Class bnNETMonteurAuswahl
         Try
             oRs.SQL("SELECT Personal.name,personal.PersonalNr FROM Personal where Austritt is NULL or Austritt >= " & lSql & " order by Personal.name", "Getper", ldbErr, 0)
         Catch ex As Exception
+            oDb.Dispose()
             GoTo Monteureend
         End Try
 
         If ldbErr <> 0 Then
+            oDb.Dispose()
             GoTo Monteureend
         End If
         Dim i As Integer
@@ -141,6 +143,7 @@ Monteureend:
         ' With an empty array the grid and text are cleared but Monteure keeps its old value.
         If PersNr.Length > 0 Then
             Monteure = Nothing
+            If AlleMonteure Is Nothing Then Exit Function
             For intMailTemp As Integer = 0 To PersNr.GetUpperBound(0)
                 Dim x As Integer = 0
                 Dim bCheck As Boolean = False
@@ -278,6 +281,7 @@ Monteureend:
             ssGridKombiPers.Visible = False
             Size = New Size(Width, 25)
             txtKombiPers.Text = ""
+            Monteure = Nothing
             For Row = 1 To ssGridKombiPers.Rows.Count - 1
                 If ssGridKombiPers.GetData(ssGridKombiPers.Rows(Row).Index, "Teiln") Then
                     If txtKombiPers.Text = "" Then
@@ -285,6 +289,13 @@ Monteureend:
                     Else
                         txtKombiPers.Text = txtKombiPers.Text & "; " & CStr(ssGridKombiPers.GetData(ssGridKombiPers.Rows(Row).Index, "name"))
                     End If
+                    If Monteure Is Nothing Then
+                        ReDim Monteure(0)
+                    Else
+                        ReDim Preserve Monteure(Monteure.Length)
+                    End If
+                    Monteure(Monteure.Length - 1).PersNr = ssGridKombiPers.GetData(Row, "PersNr")
+                    Monteure(Monteure.Length - 1).Name = ssGridKombiPers.GetData(Row, "Name")
                 End If
             Next
         End If
@@ -374,6 +385,7 @@ Monteureend:
         End If
 
         If e.KeyCode = Keys.F3 Then
+            If sSuchbegriff Is Nothing Then Exit Sub
             If ssGridKombiPers.Visible = False Then ssGridKombiPers.Visible = True
 ' Runs the search at most twice: Select(0, 1) moves RowSel to the header, so the second pass
 ' starts again at row 1, and bWrapped stops a third pass.
