@@ -59,6 +59,8 @@ Partial Public Class bnNETNumericInput
             If m_nDisplayFormat = enuDisplayFormat.Numeric And m_nDecimalPlaces = 0 Then
                 Me.C1numNumericInput.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.UpDown
                 Me.C1numNumericInput.Increment = 1
+            ElseIf m_bCalculatorEnabled Then
+                Me.C1numNumericInput.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.DropDown
             Else
                 Me.C1numNumericInput.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.None
             End If
@@ -118,8 +120,6 @@ Partial Public Class bnNETNumericInput
             Return m_nDecimalPlaces
         End Get
         Set(ByVal Value As Integer)
-            m_nDecimalPlaces = Value
-
             ' Only 0 to 4 places are accepted; any other value throws.
             Select Case Value
                 Case 0
@@ -141,6 +141,7 @@ Partial Public Class bnNETNumericInput
                     Throw New ArgumentOutOfRangeException("DecimalPlaces" & vbCrLf & "'" & Value & "' ist kein gültiger Wert für 'DecimalPlaces'. 'DecimalPlaces' muss größer oder gleich 0 und kleiner oder gleich 4 sein.")
             End Select
 
+            m_nDecimalPlaces = Value
 
             ' This re-renders the value with the new CustomFormat. For example, 1234.5 with 2
             ' places shows as 1,234.50, using the culture's separators.
@@ -151,6 +152,8 @@ Partial Public Class bnNETNumericInput
             If m_nDisplayFormat = enuDisplayFormat.Numeric And m_nDecimalPlaces = 0 Then
                 Me.C1numNumericInput.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.UpDown
                 Me.C1numNumericInput.Increment = 1
+            ElseIf m_bCalculatorEnabled Then
+                Me.C1numNumericInput.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.DropDown
             Else
                 Me.C1numNumericInput.VisibleButtons = C1.Win.C1Input.DropDownControlButtonFlags.None
             End If
@@ -180,6 +183,7 @@ Partial Public Class bnNETNumericInput
     ''' The height is held to the editor's own height, and only the width follows the host.
     ''' </summary>
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+        MyBase.OnResize(e)
         Me.Height = Me.C1numNumericInput.Height
         Me.C1numNumericInput.Width = Me.Width
     End Sub
@@ -203,7 +207,7 @@ Partial Public Class bnNETNumericInput
     ''' field opens the calculator.
     ''' </summary>
     Private Sub bnNETNumericInput_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode = Keys.F4 Then
+        If e.KeyCode = Keys.F4 AndAlso m_bCalculatorEnabled AndAlso Not Me.C1numNumericInput.ReadOnly Then
             Me.C1numNumericInput.Calculator.Show()
         End If
     End Sub
