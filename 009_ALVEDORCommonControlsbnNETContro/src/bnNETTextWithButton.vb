@@ -76,7 +76,7 @@ Public Class bnNETTextWithButton
     End Property
 
     <Category("Verhalten")> _
-    <DefaultValue(0)> _
+    <DefaultValue(32767)> _
     <Description("Gibt die maximale Anzahl der Zeichen an, die im Bearbeitungsssteuerelement eingegeben " & _
                          "werden können.")> _
     Public Property MaxLength() As Integer
