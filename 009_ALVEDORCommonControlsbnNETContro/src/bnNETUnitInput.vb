@@ -111,12 +111,12 @@ Public Class bnNETUnitInput
         clsBnNETErrorLog.Init(m_oInit)
 
         Try
-            ' Units are read only on the first Init of this instance. Later Init calls keep the
-            ' existing list.
+            ' Units are read on the first Init of this instance that loads them successfully.
+            ' Later Init calls keep the existing list.
             If Not bUnitsLoaded Then
                 Call EinheitenLaden()
-                bUnitsLoaded = True
             End If
+            Init = bUnitsLoaded
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             clsBnNETErrorLog.ErrorLog(ex, APP_NAME, "Fehler beim Initialisieren!", MessageBoxIcon.Error)
@@ -143,7 +143,10 @@ Public Class bnNETUnitInput
             ' db öffnen
             Dim oDBPath As New bnAXNETDbPath.clsBnAxNETDbPathClass
             If Not oDBPath.Init(clsBnNETInit.AppPath, clsBnNETInit.LoginInfo, clsBnNETInit.EigeneGrundDaten) _
-            Then Exit Sub
+            Then
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
             If Not Me.dbOpenDatacVer(oDBPath.FilePath(bnAXNETDbPath.enuFileName.DatacVerw)) Then
                 Me.Cursor = Cursors.Default
                 Me.dbDatacVer = Nothing
@@ -207,7 +210,7 @@ Public Class bnNETUnitInput
             ' Selecting index 0 fires SelectedIndexChanged, which looks up decimals in oUnits, so
             ' the dictionary must be filled first. Because the combo is Sorted, index 0 is the
             ' alphabetically first unit, not the first record.
-            Me.cboEinheit.SelectedIndex = 0
+            If Me.cboEinheit.Items.Count > 0 Then Me.cboEinheit.SelectedIndex = 0
 
             ' The connection is closed after loading. The Update functions and QueryUnits need
             ' dbDatacVer opened again through dbOpenDatacVer.
@@ -215,9 +218,14 @@ Public Class bnNETUnitInput
             Me.dbDatacVer.CloseDatabase()
             Me.dbDatacVer = Nothing
             oDBPath = Nothing
+            bUnitsLoaded = True
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            Me.rsUnits = Nothing
+            If Not Me.dbDatacVer Is Nothing Then Me.dbDatacVer.CloseDatabase()
+            Me.dbDatacVer = Nothing
             clsBnNETErrorLog.ErrorLog(ex, APP_NAME, "Fehler beim Laden der Einheiten!", MessageBoxIcon.Error)
         End Try
     End Sub
@@ -434,6 +442,7 @@ Public Class bnNETUnitInput
         ' reselected by name. bnUnitChanged is then raised even if nothing changed, so the host
         ' always receives the current unit and decimals.
         oEdit.ShowDialog()
+        oEdit.Dispose()
         oEdit = Nothing
 
         ' einheiten neu laden
