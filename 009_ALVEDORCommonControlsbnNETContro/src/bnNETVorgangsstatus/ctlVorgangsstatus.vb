@@ -359,6 +359,9 @@ Public Class ctlVorgangsstatus
                 ' With CheckOnClick set, Checked already holds the new state when Click is raised.
                 subTSM.Checked = tsm.Checked
             Next
+        ElseIf Not tsm.Checked AndAlso TypeOf tsm.OwnerItem Is ToolStripMenuItem Then
+            ' Ein abgewählter Untermenüpunkt hebt die Auswahl des Hauptmenüpunkts auf
+            DirectCast(tsm.OwnerItem, ToolStripMenuItem).Checked = False
         End If
 
         ' "Alle" ends up checked only if every main entry and every sub-entry is checked. With no
@@ -544,6 +547,16 @@ Public Class ctlVorgangsstatus
     Public Sub C1EditorInitialize(ByVal value As Object, ByVal editorAttributes As System.Collections.IDictionary) Implements C1.Win.C1FlexGrid.IC1EmbeddedEditor.C1EditorInitialize
         ' Values of any other type leave the editor unchanged.
         If value Is Nothing OrElse Not (TypeOf value Is Vorgangsstatus) Then Exit Sub
+
+        ' Bisherige Auswahl aufheben
+        For Each men As ToolStripMenuItem In menuStatus.Items
+            men.Checked = False
+            If men.HasDropDownItems Then
+                For Each subMen As ToolStripMenuItem In men.DropDownItems
+                    subMen.Checked = False
+                Next
+            End If
+        Next
 
         ' The stored text is shown first. If BNSetStatus changes any check, CheckedChanged
         ' rebuilds the text from the menu.
