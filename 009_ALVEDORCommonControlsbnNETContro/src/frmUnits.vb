@@ -28,6 +28,7 @@ Friend Class frmUnits
         If Not obnAxNETDbPath.Init(Common.bnNETBasis.clsBnNETInit.AppPath,
                                    Common.bnNETBasis.clsBnNETInit.LoginInfo,
                                    Common.bnNETBasis.clsBnNETInit.EigeneGrundDaten) Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
