@@ -251,6 +251,7 @@ Friend Class bnNETProgressBar
         ' DrawRectangle covers width + 1 pixels, so Width - 1 keeps the right and bottom edges
         ' visible.
         gr.DrawRectangle(oBorderPEN, 0, 0, Width - 1, Height - 1)
+        oBorderPEN.Dispose()
       Case BorderStyle.Fixed3D
         nBorder = 1
         Dim DDD As Pen = New Pen(Color.Black)
@@ -261,20 +262,11 @@ Friend Class bnNETProgressBar
         DDD.Color = SystemColors.ControlLightLight
         gr.DrawLine(DDD, 0, Height - 1, Width - 1, Height - 1)
         gr.DrawLine(DDD, Width - 1, Height - 1, Width - 1, 0)
+        DDD.Dispose()
     End Select
 
-    ' The bar is drawn one step ahead of Value. With Step 10: Value 0 gives 0, Value 5 gives 10,
-    ' Value 30 gives 40. A value that is not a multiple (e.g. 35) keeps the nValue from the
-    ' previous paint.
-    Dim nStep As Integer = CInt(m_nStep)
-    'zu erhoehende Anzahl setzen
-    If m_nValue = 0 Then
-      nValue = 0
-    ElseIf m_nValue < nStep Then
-      nValue = m_nStep
-    ElseIf m_nValue Mod nStep = 0 Then
-      nValue = m_nValue + m_nStep
-    End If
+    ' The bar shows Value itself, e.g. Value 35 gives 35.
+    nValue = m_nValue
     'wenn nach Erhöhung die max.Anzahl überschritten wird auf max. zurücksetzen
     If nValue > m_nMaximum Then
       nValue = m_nMaximum
@@ -282,12 +274,12 @@ Friend Class bnNETProgressBar
 
     'Anzeigerechteck berechnen
     Dim oPenText As New Pen(MyBase.ForeColor)
-    ' Scales by Maximum, not by Maximum - Minimum. Example: Width 100, Maximum 100, nValue 40,
+    ' Scales by Maximum - Minimum. Example: Width 100, Minimum 0, Maximum 100, nValue 40,
     ' border 1 gives 100 / 100 * 40 - 2 = 38 pixels.
     Dim rectGradient As New System.Drawing.Rectangle( _
             nBorder, _
             nBorder, _
-            CInt(Width / m_nMaximum * nValue - 2 * nBorder), _
+            CInt(Width / (m_nMaximum - m_nMinimum) * (nValue - m_nMinimum) - 2 * nBorder), _
             Height - 2 * nBorder)
     ' LinearGradientBrush rejects a rectangle with zero width or height.
     If rectGradient.Width = 0 Then
@@ -334,6 +326,8 @@ Friend Class bnNETProgressBar
         bgrGradient.SetSigmaBellShape(System.Convert.ToSingle(0.5), System.Convert.ToSingle(0.4))
     End Select
     gr.FillRectangle(bgrGradient, rectGradient)
+    bgrGradient.Dispose()
+    oPenText.Dispose()
 
     'Text und Prozent
     Dim sPercent As String
@@ -345,17 +339,17 @@ Friend Class bnNETProgressBar
       Case enuStyle.ccPercentage
         ' Example: Minimum 0, Maximum 200, nValue 50 gives 25 %. CInt rounds to the nearest whole
         ' number.
-        sPercent = (CInt(nValue / (m_nMaximum - m_nMinimum) * 100)).ToString & " %"
+        sPercent = (CInt((nValue - m_nMinimum) / (m_nMaximum - m_nMinimum) * 100)).ToString & " %"
       Case enuStyle.ccBoth
         If m_sText = "" Then
-          sPercent = (CInt(nValue / (m_nMaximum - m_nMinimum) * 100)).ToString & " %"
+          sPercent = (CInt((nValue - m_nMinimum) / (m_nMaximum - m_nMinimum) * 100)).ToString & " %"
         Else
           Dim sBuffer As String = ""
           ' Ensures exactly one separating space when the caption does not already end in one.
           If Not m_sText.EndsWith(" ") Then
             sBuffer = " "
           End If
-          sPercent = m_sText & sBuffer & (CInt(nValue / (m_nMaximum - m_nMinimum) * 100)).ToString & " %"
+          sPercent = m_sText & sBuffer & (CInt((nValue - m_nMinimum) / (m_nMaximum - m_nMinimum) * 100)).ToString & " %"
         End If
     End Select
     If sPercent <> "" Then
@@ -375,6 +369,7 @@ Friend Class bnNETProgressBar
           nLeft = CInt((Me.Width - gr.MeasureString(sPercent, Font).Width) / 2)
       End Select
       gr.DrawString(sPercent, Font, oBrushString, nLeft, nTop)
+      oBrushString.Dispose()
     End If
 
   End Sub
@@ -395,7 +390,7 @@ Friend Class bnNETProgressBar
 
 #Region " Private Declarations "
   ''' <summary>
-  ''' Kept between paints; Progress only reassigns it in some cases.
+  ''' Kept between paints; Progress reassigns it on each paint.
   ''' </summary>
   Private nValue As Integer
 #End Region
