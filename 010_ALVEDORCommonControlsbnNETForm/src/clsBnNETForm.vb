@@ -103,6 +103,9 @@ Partial Public Class clsBnNETForm
         oPenIn.Alignment = Drawing2D.PenAlignment.Inset
         ptRights = New Point() {New Point(iLeft + iWidth, iTop), New Point(iLeft + iWidth, iHeight), New Point(iLeft, iHeight)}
         oGrap.DrawLines(oPenIn, ptRights)
+
+        oPenOut.Dispose()
+        oPenIn.Dispose()
     End Sub
 
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
