@@ -146,19 +146,12 @@ Public Class clsBnNETRegistry
         Dim oReg As Microsoft.Win32.RegistryKey = Nothing
         Try
             sStep = "Programm-Schlüssel öffnen"
-            ' Even this read path creates the key if it is missing, which can also fail without
-            ' administrator rights.
+            ' A missing key is not created on this read path; it yields an empty value.
             oReg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(KEY_IXVILIN & sAppKey)
             If oReg Is Nothing Then
-                sStep = "Programm-Schlüssel anlegen"
-                oReg = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(KEY_IXVILIN & sAppKey)
-                If oReg Is Nothing Then
-                    If Not bSilent Then
-                        System.Windows.Forms.MessageBox.Show("Der Registrierungsschlüssel 'Software\ALVEDOR Informationssysteme GmbH\ixvilin\" & sAppKey & "' konnte nicht erstellt werden!", "Programmeinstellungen lesen", MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
-                    End If
-                    ValueFromRegistryLocalMachine1 = False
-                    Exit Function
-                End If
+                sValue = ""
+                ValueFromRegistryLocalMachine1 = True
+                Exit Function
             End If
             If oReg Is Nothing Then
                 If Not bSilent Then
@@ -389,9 +382,11 @@ Public Class clsBnNETRegistry
                 oVisible(i, 1) = oGrid.Cols(i).Visible.ToString
             Next
             oGrid.BeginInit()
-            ' Rows(0) is read unconditionally here, so the grid needs at least one row. An
-            ' exception aborts the restore of all remaining controls of the form.
-            oGrid.Rows(0).Height = CInt(oRegKey.GetValue(oGrid.Name & ".RowHeight", oGrid.Rows(0).Height))
+            ' Row 0's height is restored only if the grid has rows. An exception aborts the
+            ' restore of all remaining controls of the form.
+            If oGrid.Rows.Count > 0 Then
+                oGrid.Rows(0).Height = CInt(oRegKey.GetValue(oGrid.Name & ".RowHeight", oGrid.Rows(0).Height))
+            End If
             For i = 0 To oGrid.Cols.Count - 1
                 If CBool(oVisible(i, 1)) Then
                     With oGrid.Cols(oVisible(i, 0))
@@ -400,9 +395,9 @@ Public Class clsBnNETRegistry
                         oValues = Split(oRegKey.GetValue(oGrid.Name & "." & .Name, .Index & ";" & .Width & ";" & .Visible).ToString, ";")
                         If .AllowResizing Then .Width = CInt(oValues(1))
                         If .AllowDragging Then
-                            ' An index above the column count, e.g. saved when the grid had more
-                            ' columns, sends the column to the last position.
-                            If CInt(oValues(0)) > oGrid.Cols.Count Then
+                            ' An index at or above the column count, e.g. saved when the grid had
+                            ' more columns, sends the column to the last position.
+                            If CInt(oValues(0)) >= oGrid.Cols.Count Then
                                 .Move(oGrid.Cols.Count - 1)
                             Else
                                 ' The column now at the target slot goes to this column's slot,
