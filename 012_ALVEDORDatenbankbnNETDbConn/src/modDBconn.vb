@@ -42,7 +42,7 @@ Friend Module modDBconn
                         ' Expects MM/DD/YYYY with two-digit month and day, and turns it into
                         ' DD.MM.YYYY. IsDate depends on the current culture, and literals that
                         ' fail it stay as they are.
-                        StrComp = StrComp.Substring(3, 2) & "." & StrComp.Substring(0, 2) & "." & StrComp.Substring(6)
+                        If Len(StrComp) >= 6 Then StrComp = StrComp.Substring(3, 2) & "." & StrComp.Substring(0, 2) & "." & StrComp.Substring(6) Else StrComp = ""
 
                         If IsDate(StrComp) Then
                             ' Text after the first space inside the #...#, such as a time, is kept
@@ -58,9 +58,9 @@ Friend Module modDBconn
 
         i = InStr(1, UCase(SQL), "DATEPART", CompareMethod.Binary)
         If i > 0 Then
-            ' The whole statement comes back upper-cased, quoted values included.
-            SQL = SQL.ToUpper.Replace("DATEPART('YYYY'", "DatePart(YYYY")
-            SQL = SQL.ToUpper.Replace("DATEPART('M'", "DatePart(M")
+            ' Only the DATEPART arguments are rewritten; the rest of the statement keeps its case.
+            SQL = Replace(SQL, "DATEPART('YYYY'", "DatePart(YYYY", Compare:=CompareMethod.Text)
+            SQL = Replace(SQL, "DATEPART('M'", "DatePart(M", Compare:=CompareMethod.Text)
         End If
 
         ' Only a * directly next to a quote becomes %, e.g. 'AB*' becomes 'AB%'. A * in the middle
