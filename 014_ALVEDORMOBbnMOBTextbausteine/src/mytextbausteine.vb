@@ -48,6 +48,9 @@ Public Class clsTextbausteine
     End Function
 
     Public Sub showTextbausteine(eAufrufOrt As AufrufOrt, bModal As Boolean)
+        If Not myFrmTextbausteine Is Nothing Then
+            myFrmTextbausteine.Close()
+        End If
         myFrmTextbausteine = New frmTextbausteine(objSettings, objConnector, eAufrufOrt, False)
         If bModal = False Then
             myFrmTextbausteine.Show()
