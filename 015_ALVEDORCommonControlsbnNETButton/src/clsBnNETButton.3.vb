@@ -5,7 +5,7 @@ Partial Public Class clsBnNETButton
     Protected m_IxviLinStyle As enuIxviLinStyle
     <System.ComponentModel.Description("Gibt den Stil des Steuerelements an."), _
       System.ComponentModel.Category("Darstellung"), _
-      System.ComponentModel.DefaultValue("ALVEDOR")> _
+      System.ComponentModel.DefaultValue(enuIxviLinStyle.ALVEDOR)> _
     Public Property ixviLinStyle() As enuIxviLinStyle
         Get
             Return m_IxviLinStyle
@@ -56,7 +56,7 @@ Partial Public Class clsBnNETButton
     <System.ComponentModel.Description("Gibt an, ob und welcher Standardbutton die Schaltfläche ist."), _
     System.ComponentModel.Category("Darstellung"), _
     System.ComponentModel.RefreshProperties(ComponentModel.RefreshProperties.All), _
-    System.ComponentModel.DefaultValue("none")> _
+    System.ComponentModel.DefaultValue(enuStandardButton.None)> _
     Public Property StandardButton() As enuStandardButton
         Get
             Return m_StandardButton
