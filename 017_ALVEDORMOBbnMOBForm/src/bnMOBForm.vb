@@ -138,7 +138,9 @@ Public Class bnMOBForm
             With _LockScreen
                 ' On first show the screenshot is taken before the overlay becomes visible, so it
                 ' holds the form's own client area.
+                Dim oldImage As Image = .BackgroundImage
                 .BackgroundImage = TakeScreenshot()
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 .Visible = True
                 .BringToFront()
             End With
@@ -284,8 +286,10 @@ Public Class bnMOBForm
                     ' The overlay is hidden and a repaint is forced first so the new screenshot
                     ' shows the content at the new size instead of the old overlay.
                     Me.Update()
+                    Dim oldImage As Image = .BackgroundImage
                     Dim b As Image = TakeScreenshot()
                     .BackgroundImage = b
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                     .Visible = True
                 End With
             End If
