@@ -28,8 +28,7 @@ Friend Class bnNETProgressBar
     Private m_nGradientMode As enuGradientMode = enuGradientMode.VerticalBlend
 
     ''' <summary>
-    ''' Bar position actually drawn. It is kept between paints because Progress does not recalculate
-    ''' it for every Value.
+    ''' Bar position actually drawn. Progress recalculates it from Value on every paint.
     ''' </summary>
     Private nValue As Integer
 
@@ -223,7 +222,6 @@ Friend Class bnNETProgressBar
 
     Private Sub Progress(ByVal gr As System.Drawing.Graphics)
         Dim nBSize As Integer 'Rahmengröße
-        Dim nStepSize As Integer 'Schrittweite
         Dim Black As Pen 'Schwarzer Stift
         Dim nRBar As Rectangle ' Rechteck-Objekt für Status-Bar
         Dim RGrad As LinearGradientBrush 'Rechteck-Objekt für Gradient bar
@@ -242,6 +240,7 @@ Friend Class bnNETProgressBar
                 nBSize = 1
                 Black = New Pen(Color.Black)
                 gr.DrawRectangle(Black, 0, 0, Me.Width - 1, Me.Height - 1)
+                Black.Dispose()
 
             ' Dark top and left lines with light bottom and right lines give a sunken look. The
             ' bar is inset by 1 pixel like FixedSingle.
@@ -256,34 +255,25 @@ Friend Class bnNETProgressBar
                 Dark.Color = System.Drawing.SystemColors.ControlLightLight
                 gr.DrawLine(Dark, 0, Me.Height - 1, Me.Width - 1, Me.Height - 1)
                 gr.DrawLine(Dark, Me.Width - 1, Me.Height - 1, Me.Width - 1, 0)
+                Dark.Dispose()
 
         End Select
 
         'Calculate Value 
-        nStepSize = m_nStep
-        ' nValue keeps its value from the previous paint when m_nValue is not 0, not below the
-        ' step and not a multiple of it, so only those three cases move the bar. Example with Step
-        ' 10: Value 50 gives 60, and Value 5 gives 10.
-        If m_nValue = 0 Then
-            nValue = 0
-        ElseIf m_nValue < nStepSize Then
-            nValue = m_nStep
-        ElseIf m_nValue Mod nStepSize = 0 Then
-            nValue = m_nValue + m_nStep
-        End If
+        ' nValue follows m_nValue on every paint. Example: Value 55 gives 55.
+        nValue = m_nValue
 
             'Falls nValue größer als m_nMaximum
             If nValue > m_nMaximum Then
-                ' Adding Step can overshoot, e.g. Value 100 with Step 10 gives 110, so the bar is
-                ' capped at Maximum.
+                ' The bar is capped at Maximum.
                 nValue = m_nMaximum
             End If
 
             oPen = New Pen(MyBase.ForeColor)
-            ' The width scales against Maximum, not against Maximum - Minimum. Maximum is at least
-            ' 1 because the setters keep it above a Minimum of 0 or more. Example: Width 100,
-            ' Maximum 100, nValue 60, border 1 gives 100 / 100 * 60 - 2 = 58.
-            nRBar = New Rectangle(nBSize, nBSize, CInt(Me.Width / m_nMaximum * nValue - 2 * nBSize), (Me.Height - 2 * nBSize))
+            ' The width scales against Maximum - Minimum, which is at least 1 because the setters
+            ' keep Maximum above Minimum. Example: Width 100, Minimum 0, Maximum 100, nValue 60,
+            ' border 1 gives 100 / 100 * 60 - 2 = 58.
+            nRBar = New Rectangle(nBSize, nBSize, CInt(Me.Width / (m_nMaximum - m_nMinimum) * (nValue - m_nMinimum) - 2 * nBSize), (Me.Height - 2 * nBSize))
 
             'Prüfung ob Breite oder Höhe gleich 0 ist
             If nRBar.Width = 0 Then
@@ -324,6 +314,8 @@ Friend Class bnNETProgressBar
             End Select
 
             gr.FillRectangle(RGrad, nRBar)
+            RGrad.Dispose()
+            oPen.Dispose()
 
             'Ausgabe des Textes in Status-Bar
             nString = ""
@@ -341,19 +333,19 @@ Friend Class bnNETProgressBar
                 ' Example: nValue 60 in the range 0 to 100 gives "60 %".
                 Case enuStyle.ccPercentage
                     'Text = Prozent
-                    nString = CInt(nValue / (m_nMaximum - m_nMinimum) * 100).ToString & " %"
+                    nString = CInt((nValue - m_nMinimum) / (m_nMaximum - m_nMinimum) * 100).ToString & " %"
 
                     Exit Select
 
                 Case enuStyle.ccBoth
                     'Text + Prozent
                     If m_sText = "" Then
-                        nString = CInt(nValue / (m_nMaximum - m_nMinimum) * 100).ToString & " %"
+                        nString = CInt((nValue - m_nMinimum) / (m_nMaximum - m_nMinimum) * 100).ToString & " %"
                     Else
                         S = ""
                         ' Adds a single separating space unless the caption already ends with one.
                         If Not m_sText.EndsWith(" ") Then S = " "
-                        nString = m_sText & S & CInt(nValue / (m_nMaximum - m_nMinimum) * 100).ToString & " %"
+                        nString = m_sText & S & CInt((nValue - m_nMinimum) / (m_nMaximum - m_nMinimum) * 100).ToString & " %"
                     End If
                     Exit Select
             End Select
@@ -382,6 +374,7 @@ Friend Class bnNETProgressBar
         End Select
 
         gr.DrawString(nString, Me.Font, oSB, x, y)
+        oSB.Dispose()
 
     End Sub
 
