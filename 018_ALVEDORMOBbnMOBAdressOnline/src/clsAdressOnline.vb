@@ -113,7 +113,7 @@ Public Class clsAdressOnline
                 MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Hidden
                 Application.DoEvents()
 
-                MessageBox.Show("Der Zugriff auf den Webservice (via INET) war nicht erfolgreich." & vbNewLine & vbNewLine & sErrMsg, "Kein Webservice-Zugriff", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                If Not SilentMode Then MessageBox.Show("Der Zugriff auf den Webservice (via INET) war nicht erfolgreich." & vbNewLine & vbNewLine & sErrMsg, "Kein Webservice-Zugriff", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 Exit Function
 
             End If
@@ -138,7 +138,7 @@ Public Class clsAdressOnline
                     MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Hidden
                     Application.DoEvents()
 
-                    MessageBox.Show("Die Adresse konnte lokal nicht gespeichert werden. Es trat ein Fehler auf. Übernahme der Adresse daher nicht möglich.", "Fehler beim speichern der Adresse", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                    If Not SilentMode Then MessageBox.Show("Die Adresse konnte lokal nicht gespeichert werden. Es trat ein Fehler auf. Übernahme der Adresse daher nicht möglich.", "Fehler beim speichern der Adresse", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                     Return bReturn
                 Else
 
@@ -155,7 +155,7 @@ Public Class clsAdressOnline
                 MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.Hidden
                 Application.DoEvents()
 
-                MessageBox.Show("Fehler beim Übertragen der Adresse: " & ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                If Not SilentMode Then MessageBox.Show("Fehler beim Übertragen der Adresse: " & ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             End Try
 
         End If
