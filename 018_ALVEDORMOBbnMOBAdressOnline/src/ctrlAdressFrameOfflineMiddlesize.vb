@@ -85,9 +85,9 @@ Public Class ctrlAdressFrameOfflineMiddlesize
         myAdrNrGes = sAdrKrzl
         myAnsprechpartnerPrimärIdÜbergabe = iAnsprechpartnerId
         If iAnsprechpartnerId > -1 Then
-            ' If the address has no person container, the focus settings are left as they are. The
-            ' filter keeps its previous value.
-            If oAdresse.AnsprechpartnerItemsContainer IsNot Nothing Then
+            ' If there is no address or no person container, the primary id and the filter are
+            ' reset to -1.
+            If oAdresse IsNot Nothing AndAlso oAdresse.AnsprechpartnerItemsContainer IsNot Nothing Then
                 oAnsprechpartner = Nothing
                 For Each myAP As ALVEDOR.MOB.melriTix.cls_AdressAnsprechpartner In oAdresse.AnsprechpartnerItemsContainer
                     If myAP.AnsprechpartnerID = iAnsprechpartnerId Then
@@ -111,6 +111,10 @@ Public Class ctrlAdressFrameOfflineMiddlesize
                     llbl_AlleKontakteAnzeigen.Enabled = False
                 End If
 
+            Else
+                myAnsprechpartnerPrimärIdÜbergabe = -1
+                myAnsprechpartnerIdFilter = -1
+                llbl_AlleKontakteAnzeigen.Enabled = False
             End If
         Else
             myAnsprechpartnerIdFilter = -1
