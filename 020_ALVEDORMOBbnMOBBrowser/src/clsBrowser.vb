@@ -242,7 +242,7 @@ Public Class clsBrowser
         End If
 
         If TargetParam <> "" Then
-            sURL = sURL & "&targetparam=" & TargetParam
+            sURL = sURL & "&targetparam=" & Uri.EscapeDataString(TargetParam)
         End If
 
         Return sURL
@@ -286,7 +286,7 @@ Public Class clsBrowser
         Select Case LoginTarget
             Case elogintarget.Adresse_Detail_03
                 bBnAppNutzung = True
-                sBnAppURL = sPWAURL & "adressverwaltung?suche=" & sTargetParam.ToUpper
+                sBnAppURL = sPWAURL & "adressverwaltung?suche=" & Uri.EscapeDataString(sTargetParam.ToUpper)
             Case elogintarget.Adressverwaltung_Uebersicht_03
                 bBnAppNutzung = True
                 sBnAppURL = sPWAURL & "adressverwaltung"
@@ -333,7 +333,7 @@ Public Class clsBrowser
                             Case "MONTAUFTRAG"
                                 sBnAppAnkerBezug = sBnAppAnkerBezug & "-150/"
                         End Select
-                        sBnAppAnkerBezug = sBnAppAnkerBezug & HTMLEncode(aResult(1))
+                        sBnAppAnkerBezug = sBnAppAnkerBezug & Uri.EscapeDataString(aResult(1))
                         sBnAppAnkerBezug = sBnAppAnkerBezug & "/-1"
                     End If
                 End If
@@ -363,7 +363,7 @@ Public Class clsBrowser
                             Case "MONTAUFTRAG"
                                 sBnAppSucheBezug = sBnAppSucheBezug & "vnr/"
                         End Select
-                        sBnAppSucheBezug = sBnAppSucheBezug & HTMLEncode(aResult(1))
+                        sBnAppSucheBezug = sBnAppSucheBezug & Uri.EscapeDataString(aResult(1))
                     End If
                 End If
             End If
