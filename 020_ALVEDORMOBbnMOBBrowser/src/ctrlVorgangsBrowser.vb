@@ -47,6 +47,18 @@ Public Class ctrlVorgangsBrowser
     ''' </summary>
     Private Sub aktAnzeige()
         If Not myAuftrag Is Nothing Then
+            ' What an earlier job hid or disabled is shown again; each kind below hides what it lacks.
+            Me.llbl_ProjektAdr.Enabled = True
+            Me.llbl_RechnungsAdr.Visible = True
+            Me.llbl_BauherrnAdr.Visible = True
+            Me.llbl_ArchitektenAdr.Visible = True
+            Me.but_Online.Enabled = True
+            gb_Adressen.Visible = True
+            Separator2.Visible = Janus.Windows.UI.InheritableBoolean.True
+            Adresse011.Visible = Janus.Windows.UI.InheritableBoolean.True
+            Adresse021.Visible = Janus.Windows.UI.InheritableBoolean.True
+            Adresse031.Visible = Janus.Windows.UI.InheritableBoolean.True
+            Adresse041.Visible = Janus.Windows.UI.InheritableBoolean.True
 
             Select Case myAuftrag.VorgangsArt
                 Case clsVorgangsArt.REGIE
