@@ -80,7 +80,7 @@ Public Class clsProjektOnline
                 MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.StatusStopped
                 Application.DoEvents()
 
-                MessageBox.Show("Der Zugriff auf den Webservice (via INET) war nicht erfolgreich." & ControlChars.NewLine & ControlChars.NewLine & sErrorMessage,
+                If Not SilentMode Then MessageBox.Show("Der Zugriff auf den Webservice (via INET) war nicht erfolgreich." & ControlChars.NewLine & ControlChars.NewLine & sErrorMessage,
                                 "Kein Webservice-Zugriff",
                                 MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
                 GoTo ExitToIntroSub
@@ -122,7 +122,7 @@ Public Class clsProjektOnline
                     MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.StatusStopped
                     Application.DoEvents()
 
-                    MessageBox.Show("Das Projekt konnte lokal nicht gespeichert werden. Es trat ein Fehler auf. Möglicherweise können manche Information deshalb nicht angezeigt werden.",
+                    If Not SilentMode Then MessageBox.Show("Das Projekt konnte lokal nicht gespeichert werden. Es trat ein Fehler auf. Möglicherweise können manche Information deshalb nicht angezeigt werden.",
                                     "Fehler beim speichern des Projektes",
                                     MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
 
@@ -133,13 +133,13 @@ Public Class clsProjektOnline
                 Application.DoEvents()
             Catch ex As Exception
                 ' Any exception from the service call, the conversion or the insert ends here. The
-                ' user gets a warning and the caller gets False.
+                ' user gets a warning unless SilentMode is set, and the caller gets False.
                 retValue = False
 
                 MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.StatusStopped
                 Application.DoEvents()
 
-                MessageBox.Show("Fehler beim Übertragen des Projektes: " & ex.Message,
+                If Not SilentMode Then MessageBox.Show("Fehler beim Übertragen des Projektes: " & ex.Message,
                                 "Fehler",
                                 MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             End Try
@@ -173,7 +173,7 @@ ExitToIntroSub:
                 MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.StatusStopped
                 Application.DoEvents()
 
-                MessageBox.Show("Der Zugriff auf den Webservice (via INET) war nicht erfolgreich." & ControlChars.NewLine & ControlChars.NewLine & sErrorMessage,
+                If Not SilentMode Then MessageBox.Show("Der Zugriff auf den Webservice (via INET) war nicht erfolgreich." & ControlChars.NewLine & ControlChars.NewLine & sErrorMessage,
                                 "Kein Webservice-Zugriff",
                                 MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
                 GoTo ExitToIntroSub
@@ -239,14 +239,14 @@ ExitToIntroSub:
                     MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.StatusStopped
                     Application.DoEvents()
 
-                    MessageBox.Show("Beim Laden der erweiterten Detail-Informationen zum Projekt ist ein Fehler in der Webservice-Verarbeitung aufgetreten: " & ControlChars.NewLine & ControlChars.NewLine & objMsi.Message,
+                    If Not SilentMode Then MessageBox.Show("Beim Laden der erweiterten Detail-Informationen zum Projekt ist ein Fehler in der Webservice-Verarbeitung aufgetreten: " & ControlChars.NewLine & ControlChars.NewLine & objMsi.Message,
                                     "Fehler im Webservice",
                                     MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
 
                     Return retValue
                 Else
                     If objMsi.state = True And objMsi.Message <> "" Then
-                        MessageBox.Show("Hinweis auf mögliche Probleme beim Projekt-Ablgeich: " & objMsi.Message,
+                        If Not SilentMode Then MessageBox.Show("Hinweis auf mögliche Probleme beim Projekt-Ablgeich: " & objMsi.Message,
                                         "Projektabgleich liefert Rückgabemeldung",
                                         MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
@@ -282,7 +282,7 @@ ExitToIntroSub:
                         MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.StatusStopped
                         Application.DoEvents()
 
-                        MessageBox.Show("Das Projekt konnte lokal nicht gespeichert werden. Es trat ein Fehler auf. Möglicherweise können manche Information deshalb nicht angezeigt werden.",
+                        If Not SilentMode Then MessageBox.Show("Das Projekt konnte lokal nicht gespeichert werden. Es trat ein Fehler auf. Möglicherweise können manche Information deshalb nicht angezeigt werden.",
                                         "Fehler beim speichern des Projektes",
                                         MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
                     End If
@@ -478,7 +478,7 @@ ExitToIntroSub:
                 MeBase.bnStatusProgress = bnMOBForm.bnMOBForm.enuStatusProgress.StatusStopped
                 Application.DoEvents()
 
-                MessageBox.Show("Fehler beim Übertragen des Projektes: " & ex.Message & ControlChars.NewLine & ControlChars.NewLine,
+                If Not SilentMode Then MessageBox.Show("Fehler beim Übertragen des Projektes: " & ex.Message & ControlChars.NewLine & ControlChars.NewLine,
                                 "Fehler",
                                 MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
             End Try
