@@ -69,8 +69,9 @@ Partial Public Class ctrlWartungOffline
         AnlagenNr = sAnlagenNr
         Montageauftragsnummer = sMontageauftragsnummer
 
-        ' myWartungsanlage is kept, so a following Aktualisiere_Tab_Anlage(False) still shows the
-        ' previous installation; only True reloads it for the new number.
+        ' myWartungsanlage is cleared as well, so a following Aktualisiere_Tab_Anlage(False) loads
+        ' the installation for the new number.
+        myWartungsanlage = Nothing
         myWartungAufträge = Nothing
         myWartungMessdatenEbenen = Nothing
         myWartungMessdaten = Nothing
@@ -115,9 +116,9 @@ Partial Public Class ctrlWartungOffline
                     ' clickable link; text outside the markers is ignored.
                     While sAnlagenBemerkung.Substring(i).Contains("{@HTML:")
                         Dim istartHtml As Integer = sAnlagenBemerkung.IndexOf("{@HTML:", i)
-                        ' The closing brace is searched from i, not from the marker, so a "}"
-                        ' before the marker sends the loop to the Else branch below.
-                        Dim iEndHtml As Integer = sAnlagenBemerkung.IndexOf("}", i)
+                        ' The closing brace is searched from the marker, so a "}" before the
+                        ' marker is not taken as its end.
+                        Dim iEndHtml As Integer = sAnlagenBemerkung.IndexOf("}", istartHtml)
 
                         If iEndHtml > istartHtml Then
                             Dim sHtml As String = sAnlagenBemerkung.Substring(istartHtml, iEndHtml - istartHtml + 1)
