@@ -24,6 +24,7 @@ Partial Public Class ctrlWartungOffline
             myWartungsanlage = clsFunctions.getWartungsanlage(AnlagenNr)
         End If
         If myWartungsanlage Is Nothing Then myWartungsanlage = clsFunctions.getWartungsanlage(AnlagenNr)
+        If myWartungsanlage Is Nothing Then Exit Sub
 
         Dim šAnlageAdress As String = ""
         šAnlageAdress = myWartungsanlage.AnlagenNr
@@ -228,6 +229,7 @@ Partial Public Class ctrlWartungOffline
             myWartungsanlage = clsFunctions.getWartungsanlage(AnlagenNr)
         End If
         If myWartungsanlage Is Nothing Then myWartungsanlage = clsFunctions.getWartungsanlage(AnlagenNr)
+        If myWartungsanlage Is Nothing Then Exit Sub
 
         ' An empty address key disables the link and shows "-". Labels are only ever disabled
         ' here, never re-enabled.
