@@ -139,7 +139,7 @@ Partial Public Class ctrlWartungOffline
         Dim myColsData(myGE.oZellen.Count - 1) As String
         Dim iLoopC As Integer = 0
         For Each itm As cls_WartungEbeneHeaderZelle In myGE.oZellen
-            myColsData(myGE.getRangBySpaltenSortierindex(itm.ZellenIndex)) = Grid_Gerätedaten_Bestehende.GetData(iRow, itm.ZellenIndex)
+            myColsData(myGE.getRangBySpaltenSortierindex(itm.ZellenIndex)) = Grid_Gerätedaten_Bestehende.GetData(iRow, iLoopC)
             ' Header placeholders are matched case-insensitively. Cells with any other placeholder
             ' only end up in Geraetedaten.
             Select Case True
