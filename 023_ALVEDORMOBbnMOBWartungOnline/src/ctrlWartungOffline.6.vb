@@ -244,7 +244,7 @@ Partial Public Class ctrlWartungOffline
 
                 Dim ix As Integer = 0
                 For Each tmpZelle As cls_WartungEbeneHeaderZelle In tmpMDEbene.oZellen
-                    tmpMDatentemp(tmpMDEbene.getRangBySpaltenSortierindex(tmpZelle.ZellenIndex)) = CStr(Grid_Messdaten_Bestehende.GetData(e.Row, tmpZelle.ZellenIndex))
+                    tmpMDatentemp(tmpMDEbene.getRangBySpaltenSortierindex(tmpZelle.ZellenIndex)) = CStr(Grid_Messdaten_Bestehende.GetData(e.Row, ix))
                     'Datum angepasst?
                     If tmpZelle.ZellenInhalt.ToUpper = "[MESSDATUM]" Then
                         ' A Messdatum that cannot be parsed with the current culture falls back to
