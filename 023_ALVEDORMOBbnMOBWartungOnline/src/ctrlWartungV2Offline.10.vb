@@ -354,6 +354,7 @@ Partial Public Class ctrlWartungV2Offline
                             ll_AdrHausverwaltung.ForeColor = Color.Blue
                             ll_AdrHausmeister.ForeColor = Color.Blue
                             ll_AdrPächter.ForeColor = Color.Blue
+                            ll_AdrLeistungsempfaenger.ForeColor = Color.Blue
                             myCtrlAdressframe.SetAdrKrzlFocusAnsprechpartner(sucheAdrKrzl, suchAPId) 'Anzeige der Adresse zur gewählten Zeile
                             AdressFrameAktuell = sucheAdrKrzl
                             AdressAPAktuell = suchAPId
@@ -388,6 +389,7 @@ Partial Public Class ctrlWartungV2Offline
                         ll_AdrHausverwaltung.ForeColor = Color.Blue
                         ll_AdrHausmeister.ForeColor = Color.Blue
                         ll_AdrPächter.ForeColor = Color.Blue
+                        ll_AdrLeistungsempfaenger.ForeColor = Color.Blue
                         myCtrlAdressframe.SetAdrKrzlFocusAnsprechpartner(sucheAdrKrzl, suchAPId) 'Anzeige der Adresse zur gewählten Zeile
                         AdressFrameAktuell = sucheAdrKrzl
                         AdressAPAktuell = suchAPId
