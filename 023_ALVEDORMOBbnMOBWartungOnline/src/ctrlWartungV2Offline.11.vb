@@ -43,6 +43,7 @@ Partial Public Class ctrlWartungV2Offline
                 Me.llbl_OnlineVorgang.Text = "Online Dokumentation zum Regieauftrag " & myAuftrag.VorgangsNr
                 Me.llbl_OnlineVorgang.Visible = True
                 If myAuftrag.WAnlagenNr <> "" Then
+                    Me.onl_WAnlagenNr = myAuftrag.WAnlagenNr
                     Me.llbl_OnlineAnlage.Text = "Online Dokumentation zur Anlage " & myAuftrag.WAnlagenNr
                     Me.llbl_OnlineAnlage.Visible = True
                 End If
