@@ -71,9 +71,13 @@ Partial Public Class ctrlWartungV2Offline
                 ' Only a non-empty box is highlighted, even when the other one carries the hint.
                 If tb_Einsatzinfos.Text <> "" Then
                     tb_Einsatzinfos.BackColor = Color.LightYellow
+                Else
+                    tb_Einsatzinfos.BackColor = Nothing
                 End If
                 If tb_EinsatzinfosArtikel.Text <> "" Then
                     tb_EinsatzinfosArtikel.BackColor = Color.LightYellow
+                Else
+                    tb_EinsatzinfosArtikel.BackColor = Nothing
                 End If
 
             Else
@@ -166,13 +170,12 @@ Partial Public Class ctrlWartungV2Offline
                     Dim gesamterSubstring As String
                     j = 0
                     ' Each pass must move j forward so the loop ends: past the closing brace on
-                    ' success, or past "{@HTML:" when no brace follows it (IndexOf gives -1) or
-                    ' the first "}" found from j lies before the marker.
+                    ' success, or past "{@HTML:" when no brace follows it (IndexOf gives -1).
                     Do While wert.Substring(j).Contains("{@HTML:")
 
                         indexAnfang = wert.IndexOf("{@HTML:", j)
-                        ' The search for "}" starts at j, not at indexAnfang.
-                        indexEnde = wert.IndexOf("}", j)
+                        ' The search for "}" starts at indexAnfang, not at j.
+                        indexEnde = wert.IndexOf("}", indexAnfang)
 
                         If indexEnde > indexAnfang Then
                             gesamterSubstring = wert.Substring(indexAnfang, indexEnde - indexAnfang + 1)
