@@ -509,7 +509,11 @@ Partial Public Class ctrlWartungV2Offline
     Private Sub llbl_AnlagenzusatzinfoLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles llbl_AnlagenzusatzinfoLink.LinkClicked
         ' Opens whatever text the label holds. AfterSelChange only puts an http or ftp value there
         ' and otherwise '-'.
-        Process.Start(lbl_Anlagenzusatzinfo.Text)
+        Try
+            Process.Start(lbl_Anlagenzusatzinfo.Text)
+        Catch ex As Exception
+            MessageBox.Show("Fehler beim Aufruf der Standard-Anwendung für den Link." + vbNewLine + vbNewLine + ex.Message, "Fehler beim Link-Aufruf", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
     End Sub
 
     ''' <summary>
