@@ -79,6 +79,9 @@ Partial Public Class ctrlWartungV2Offline
                 ' The list is reloaded only after a successful save, so the next edit's lookup
                 ' sees the new GUID and order number.
                 myWartungGeräte = clsFunctions.getW2Geräte(Me.AnlagenNr, selGE.Id, selGG.Id)
+            Else
+                gWartung._INSERTGuid = wartungGeGuid
+                gWartung._INSERTMontageauftragsnummer = wartungMontageAufNr
             End If
 
         ElseIf geräteId > -1 And wartungGeGuid <> "" Then
