@@ -111,7 +111,9 @@ Partial Public Class ctrlWartungV2Offline
                     ' Boolean.TryParse accepts only "True" or "False", in any letter case and with
                     ' surrounding blanks. Texts such as "1", "0", "ja" or "yes" do not parse as
                     ' true.
-                    If Boolean.TryParse(sDrucken, updGerät.Drucken) = True Then
+                    Dim bDrucken As Boolean
+                    If Boolean.TryParse(sDrucken, bDrucken) = True Then
+                        updGerät.Drucken = bDrucken
                     Else
                         updGerät.Drucken = updGerät.Drucken
                     End If
@@ -494,7 +496,9 @@ Partial Public Class ctrlWartungV2Offline
                     ' a culture with a comma as decimal separator, "1,5" gives 1.5, but "1.5" is
                     ' read with "." as a group separator and gives 15. A value written by the grid
                     ' in one culture can therefore parse differently on a device set to another.
-                    If Double.TryParse(sA, updGerät.Menge) Then
+                    Dim dMenge As Double
+                    If Double.TryParse(sA, dMenge) Then
+                        updGerät.Menge = dMenge
                     Else
                         updGerät.Menge = updGerät.Menge
                     End If
