@@ -42,12 +42,12 @@ Partial Public Class ctrlWartungV2Offline
                         Select Case Grid_Messdaten_Bestehende.Cols(e.Col).Name
                             Case "Datum"
                                 If Not Grid_Messdaten_Bestehende.GetData(e.Row, e.Col) Is Nothing Then
-                                    ' The TryParse result is not used to branch. For text that is
-                                    ' not a date, TryParse still writes its result, the default
-                                    ' date, into Datum. The text is parsed with the current
-                                    ' culture, so the same typed date can read differently on
-                                    ' machines with other regional settings.
-                                    Date.TryParse(Grid_Messdaten_Bestehende.GetData(e.Row, e.Col).ToString, objW2MD.Datum)
+                                    ' Datum is written only when TryParse succeeds. For text that
+                                    ' is not a date, Datum keeps its previous value. The text is
+                                    ' parsed with the current culture, so the same typed date can
+                                    ' read differently on machines with other regional settings.
+                                    Dim datEingabe As Date
+                                    If Date.TryParse(Grid_Messdaten_Bestehende.GetData(e.Row, e.Col).ToString, datEingabe) Then objW2MD.Datum = datEingabe
                                 Else
                                     ' An empty cell clears the date instead of keeping the
                                     ' previous value.
