@@ -81,11 +81,10 @@ Friend Class frmWartungAuswahl
         'Init Grid Einstellungen
         Me.Grid_Anlagenauswahl.Font = New Font(Me.Grid_Anlagenauswahl.Font.FontFamily, objSettings.GridUebFontSize)
 
-        Me.sAnlagenAdresseAnlagentauschVorher = Me.sAnlagenAdresseAnlagentauschVorher
-
         ' If sAnlagenAdresseAktuell is empty, the empty-term warning from but_Suche_Click appears
         ' during construction.
         If bSuchEinschränkungFix Then
+            Me.sAnlagenAdresseAnlagentauschVorher = sAnlagenAdresseAktuell
             Me.tb_Suche.Text = sAnlagenAdresseAktuell
             ' Index 4 is "Anlagen-Adresskrzl.", which but_Suche_Click maps to SUCHBEGRIFFANLAGE.
             Me.cb_SuchArt.SelectedIndex = 4
@@ -402,8 +401,8 @@ Friend Class frmWartungAuswahl
     End Sub
 
     ''' <summary>
-    ''' Returns Nothing only when the connection test fails. After a service exception the message
-    ''' is shown and the new, empty instance is returned.
+    ''' Returns Nothing when the connection test fails. After a service exception the message
+    ''' is shown and Nothing is returned.
     ''' </summary>
     Private Function WartungsanlageNachladen(ByVal sAnlagenNr As String) As ALVEDOR.MOB.melriTix.de.velvoro.mob.MobWartungsanlage
 
@@ -449,6 +448,7 @@ Friend Class frmWartungAuswahl
             Me.bnStatusProgress = ALVEDOR.MOB.bnMOBForm.bnMOBForm.enuStatusProgress.Off
             System.Windows.Forms.Application.DoEvents()
             MessageBox.Show("Fehler beim Nachladen der Wartungsanlage: " & ex.Message, "Fehler", Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            Return Nothing
         End Try
 
         Return objMobWartungsanlage
@@ -463,7 +463,7 @@ Friend Class frmWartungAuswahl
 
         'Wartungsanlage komplett nachladen
         Dim objMobWartungsanlage As ALVEDOR.MOB.melriTix.de.velvoro.mob.MobWartungsanlage = Me.WartungsanlageNachladen(sAnlagenNr)
-        ' This check catches only a failed connection test, not a service exception.
+        ' This check catches a failed connection test and a service exception.
         If objMobWartungsanlage Is Nothing Then Exit Sub
 
         'Adressen laden
