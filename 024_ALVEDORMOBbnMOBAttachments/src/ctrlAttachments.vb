@@ -169,18 +169,23 @@ Public Class ctrlAttachments
                             Dim NotDeletedItems As String = ""
                             For Each li As ListViewItem In ListView_Dateien.SelectedItems
                                 ' Only Art 3, 4 and 5 are deleted. The names of the other selected
-                                ' rows are collected and reported together. Any exception ends the
-                                ' loop silently, and the list is still rebuilt.
-                                If li.SubItems(7).Text = "5" Or li.SubItems(7).Text = "4" Or li.SubItems(7).Text = "3" Then
-                                    bnMOBBasis.clsFunctions.deleteAuftragBase64Item(Integer.Parse(li.SubItems(6).Text), myAuftrag.MontageauftragsART, Me.iHistoryDaten)
-                                Else
-                                    NotDeletedItems = NotDeletedItems & li.SubItems(0).Text & vbCrLf
-                                End If
+                                ' rows are collected and reported together. An exception for one
+                                ' item is shown, and the loop goes on with the next one.
+                                Try
+                                    If li.SubItems(7).Text = "5" Or li.SubItems(7).Text = "4" Or li.SubItems(7).Text = "3" Then
+                                        bnMOBBasis.clsFunctions.deleteAuftragBase64Item(Integer.Parse(li.SubItems(6).Text), myAuftrag.MontageauftragsART, Me.iHistoryDaten)
+                                    Else
+                                        NotDeletedItems = NotDeletedItems & li.SubItems(0).Text & vbCrLf
+                                    End If
+                                Catch ex As Exception
+                                    MessageBox.Show("Fehler beim Löschen von Anhängen: " & li.SubItems(0).Text & vbCrLf & ex.Message, "Anhänge löschen", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                                End Try
                             Next
                             If NotDeletedItems <> "" Then
                                 MessageBox.Show("Die Anhänge " & vbCrLf & vbCrLf & NotDeletedItems & vbCrLf & "konnten aufgrund Ihrer Art nicht gelöscht werden.", "Bestimmte Dateien nicht gelöscht", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             End If
-                        Catch
+                        Catch ex As Exception
+                            MessageBox.Show("Fehler beim Löschen von Anhängen: " & ex.Message, "Anhänge löschen", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         End Try
                         AktualisiereAttachmentsList()
                     End If
@@ -431,7 +436,7 @@ Public Class ctrlAttachments
                     selitem.ItemDateiname = selitem.ItemDateiname.Replace("'", "").Replace("/", "").Replace("*", "").Replace("<", "").Replace(">", "").Replace("&", "").Replace("$", "").Replace("!", "").Replace(":", "").Replace("?", "").Replace("|", "")
                     selitem.ItemBeschreibung = selitem.ItemBeschreibung.Replace("<", "").Replace(">", "")
 
-                    If selitem.ItemDateiname = "" Then
+                    If selitem.ItemDateiname = "" OrElse selitem.ItemDateiname = lbl_DateiEndung.Text Then
                         MessageBox.Show("Ungültige Zeichen im Dateinamen", "Speichern nicht möglich", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
                         tb_Beschreibung.Text = ""
                         tb_Dateiname.Text = ""
@@ -496,7 +501,7 @@ Public Class ctrlAttachments
             ' Anhang_NichtUeberwachtOeffnen is a pipe-delimited list of upper-case endings, e.g.
             ' "|PDF|JPG|". Wrapping the ending in pipes makes "PDF" match "|PDF|" but not
             ' "|PDFX|". Listed endings bypass the monitored form. Every exception in here is
-            ' swallowed.
+            ' passed on to the caller.
             If objSettings.Anhang_NichtUeberwachtOeffnen.Contains("|" & myBase64Item.ItemEndung.ToUpper & "|") = False Then
                 Dim bÄnderungDurchgeführt As Boolean = False
                 Using frmOeffnung As New frmOeffnenUeberwacht
@@ -509,6 +514,7 @@ Public Class ctrlAttachments
                 openAttachmentInProcess(myBase64Item)
             End If
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
