@@ -166,8 +166,8 @@ Public Class frmOeffnenUeberwacht
             tb_Lieferadresse.Text = strAdresse
             strAdresse = ""
 
-            ' The branch is chosen by AdrNrGes, while the record looked up is RechAdrNrGes.
-            If _objAuftrag.AdrNrGes <> "" Then
+            ' The branch is chosen by RechAdrNrGes, which is also the record looked up.
+            If _objAuftrag.RechAdrNrGes <> "" Then
                 Dim rechnungsadresse As bnMOBBasis.cls_Adresse = bnMOBBasis.clsFunctions.getAdresse(_objAuftrag.RechAdrNrGes)
                 If Not rechnungsadresse Is Nothing Then
                     If rechnungsadresse.Vorname <> "" Then strAdresse &= rechnungsadresse.Vorname & " "
@@ -265,6 +265,7 @@ Public Class frmOeffnenUeberwacht
         Else
             MessageBox.Show("Zugriff nicht möglich - evtl. müssen Sie das Bearbeitungs-Programm erst schliessen! " + Chr(13) + Chr(10) + strTag, "Kein Zugriff auf Datei möglich", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
         End If
+        If Not bÄnderungDurchgeführt Then Timer1.Enabled = True
 
     End Sub
 
