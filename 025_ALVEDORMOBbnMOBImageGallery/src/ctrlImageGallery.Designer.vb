@@ -8,6 +8,9 @@ Partial Class ctrlImageGallery
         Try
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
+            End If
+            ' Only a graph that was built is released; closeinterfaces needs its interfaces.
+            If disposing AndAlso MediaControl IsNot Nothing Then
                 Call closeinterfaces()
             End If
         Finally
