@@ -401,6 +401,7 @@ Public Class ctrlImageGallery
             newItem.CreateUser = objSettings.ALVEDORUserID
             newItem.CreateDate = Date.Now
             newItem.ItemBase64 = ImageToBase64(bmp2)
+            bmp2.Dispose()
             newItem.ItemInkBase64 = ""
             ' This name is computed separately from the temp file name, so the two differ when the
             ' clock passes a second boundary in between.
@@ -520,7 +521,7 @@ Public Class ctrlImageGallery
         MediaControl = DirectCast(GraphBuilder, IMediaControl)
         VideoWindow = DirectCast(GraphBuilder, IVideoWindow)
         MediaEventEx = DirectCast(GraphBuilder, IMediaEventEx)
-        hr = MediaEventEx.SetNotifyWindow(Me.Handle, WM_GRAPHNOTIFY, IntPtr.Zero)
+        hr = MediaEventEx.SetNotifyWindow(MyBase.Handle, WM_GRAPHNOTIFY, IntPtr.Zero)
         DsError.ThrowExceptionForHR(hr)
         Debug.WriteLine("I started Sub Get interfaces , the result is : " & DsError.GetErrorText(hr))
 
@@ -564,6 +565,7 @@ Public Class ctrlImageGallery
             End If
         Else
             If classEnum.Next(moniker.Length, moniker, IntPtr.Zero) = 0 Then
+                Marshal.ReleaseComObject(moniker(0))
                 If classEnum.Next(moniker.Length, moniker, IntPtr.Zero) = 0 Then
                     Dim iid As Guid = GetType(IBaseFilter).GUID
                     moniker(0).BindToObject(Nothing, Nothing, iid, source)
@@ -604,7 +606,7 @@ Public Class ctrlImageGallery
 
     End Sub
 
-    Protected Sub WndProc(ByRef m As System.Windows.Forms.Message)
+    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 
         Select Case m.Msg
             Case Me.WM_GRAPHNOTIFY
