@@ -241,12 +241,21 @@ Public Class KatalogTextLagerTests
         End Try
     End Sub
 
-    ' K5: text blocks downloaded from the server; one inserted into a text.
+    ' K5: text blocks downloaded from the server; one inserted into a text. With the web service out of reach
+    ' the local texts stay, and the LAN data service alone brings them.
     <Fact>
     Public Sub Textbausteine_Laden_und_in_Text_Einfuegen()
         Anmelden()
         Using f = Zeige(New frmTextbausteinpflege(oSettings, oConnector))
             Rufe(f, "but_UebertrageTextbausteine_Click")
+            Dim sUrl As String = oConnector.objService.Url
+            oConnector.objService.Url = "http://127.0.0.1:1/MobService2.asmx"
+            Rufe(f, "but_UebertrageTextbausteine_Click")
+            Assert.NotEmpty(clsFunctions.getTextbausteine)
+            clsFunctions.deleteTextbausteine()
+            Feld(Of RadioButton)(f, "rb_UebertragungLAN").Checked = True
+            Rufe(f, "but_UebertrageTextbausteine_Click")
+            oConnector.objService.Url = sUrl
         End Using
         Assert.Equal("Wartung durchgeführt, Anlage ohne Befund.", clsFunctions.getTextbaustein("TB-0002").TextInhalt)
 
