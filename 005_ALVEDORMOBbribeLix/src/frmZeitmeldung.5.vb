@@ -273,7 +273,7 @@ Partial Public Class frmZeitmeldung
                     If Grid_Arbeitszeit.GetData(e.Row, iColVorgangsNr).ToString <> "" Then
                         Dim VorgangGefunden As Boolean = False
 
-                        Select Case Grid_Arbeitszeit.GetData(e.Row, "VorgangsArt").ToString.ToUpper
+                        Select Case Convert.ToString(Grid_Arbeitszeit.GetData(e.Row, "VorgangsArt")).ToUpper
                             Case "REGIE"
                                 ' ''Zuerst lokale Überprüfung der Existenz:
                                 Dim RegieNr As String = Grid_Arbeitszeit.GetData(e.Row, iColVorgangsNr).ToString
@@ -615,11 +615,11 @@ Partial Public Class frmZeitmeldung
                                     If Not Grid_Arbeitszeit.GetData(e.Row, iColVorgangsNr).ToString = "" Then
                                         Dim tmpAuftragsNr As String = Grid_Arbeitszeit.GetData(e.Row, iColVorgangsNr).ToString
                                         ' In WV2 mode the existing number is checked as a
-                                        ' Regieauftrag and compared by AuftragsNr, while the plant
+                                        ' Regieauftrag and compared by ProjNr, while the plant
                                         ' comes from AnlagenNummer.
                                         Dim tmpAuftrag As cls_Regieauftrag = clsFunctions.getRegieauftrag(tmpAuftragsNr)
                                         If Not tmpAuftrag Is Nothing Then
-                                            If tmpAuftragsNr.ToUpper = tmpAuftrag.AuftragsNr.ToUpper Then
+                                            If tmpAuftragsNr.ToUpper = tmpAuftrag.ProjNr.ToUpper Then
                                                 If tmpAuftrag.AnlagenNummer.ToUpper = strInputAnlagenNr.ToUpper Then
                                                     ' ''passt alles, dann lassen wir den Auftrag stehen...
                                                 Else
@@ -731,9 +731,8 @@ Partial Public Class frmZeitmeldung
                         End If
                     End If
                     If Not Grid_Arbeitszeit.GetData(e.Row, "KA") Is Nothing Then
-                        ' Integer.Parse throws on a non-numeric KA value, unlike the TryParse
-                        ' calls around it.
-                        ZeitErfassung.KoArt = Integer.Parse(Grid_Arbeitszeit.GetData(e.Row, "KA").ToString)
+                        ' KA uses Integer.TryParse, like the calls around it. Non-numeric text stores 0.
+                        Integer.TryParse(Grid_Arbeitszeit.GetData(e.Row, "KA").ToString, ZeitErfassung.KoArt)
                     End If
                     If Not Grid_Arbeitszeit.GetData(e.Row, "VorgangsArt") Is Nothing Then
                         ' These numbers 0 to 3 are the values stored for the kind of work. Any
