@@ -535,11 +535,9 @@ Partial Public Class frmZeitmeldung
 
                         End If
                     Else
-                        ' Clearing the plant number counts as valid only for WARTUNG with an
-                        ' order-number cell that is not Nothing. In that case the order number and
-                        ' any remark starting with "- " are cleared too. In every other case
-                        ' is_valid stays False, so the warning below appears and both numbers are
-                        ' cleared.
+                        ' Clearing the plant number counts as valid on every row. For WARTUNG with
+                        ' an order-number cell that is not Nothing, the order number and any remark
+                        ' starting with "- " are cleared too.
                         If Grid_ArbeitszeitBelege.GetData(e.Row, intColWAnlagenNr).ToString() = "" Then
                             If Grid_ArbeitszeitBelege.GetData(e.Row, "VorgangsArt").ToString().ToUpper = "WARTUNG" And
                                     Not Grid_ArbeitszeitBelege.GetData(e.Row, "VorgangsNr") Is Nothing Then
@@ -552,9 +550,8 @@ Partial Public Class frmZeitmeldung
                                     End If
                                 End If
 
-                                is_valid = True
-
                             End If
+                            is_valid = True
 
                         End If
 
