@@ -548,6 +548,30 @@ Public Class AuftraegeZeitBMTests
         Assert.All(Meldungen, Sub(m) Assert.StartsWith("Die eingegebene Vorgangs-Nummer konnte nicht validiert werden.", m))
     End Sub
 
+    ' Z1: clearing the plant number of a Projekt row, in the time grid and in the Belege grid, keeps the row's
+    ' validated project number and shows no warning.
+    <Fact>
+    Public Sub Zeitmeldung_AnlageGeleert_behaeltProjektNr()
+        Dim oSettings As clsSettings = Angemeldet()
+        Using oZm As New frmZeitmeldung(oSettings, New clsConnector(oSettings), eAufrufart.Personenbezogen)
+            oZm.Show()
+            For Each t In {("Grid_Arbeitszeit", "Cont_Neu_AZt_CommandClick", "Neu_AZt_Manuell"), ("Grid_ArbeitszeitBelege", "Cont_Neu_AZtBelege_CommandClick", "Neu_AZt_ManuellBelege")}
+                Dim oGrid = Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(oZm, t.Item1)
+                Rufe(oZm, t.Item2, Nothing, New Janus.Windows.UI.CommandBars.CommandEventArgs(New Janus.Windows.UI.CommandBars.UICommand(t.Item3)))
+                oGrid.FinishEditing(False)
+                Dim r As Integer = oGrid.Rows.Fixed
+                For Each z In {("VorgangsArt", "Projekt"), ("VorgangsNr", "P-2025-001"), ("WAnlagenNr", "")}
+                    oGrid.StartEditing(r, oGrid.Cols.IndexOf(z.Item1))
+                    oGrid.Editor.Text = z.Item2
+                    oGrid.FinishEditing(False)
+                Next
+                Assert.Equal("P-2025-001", CStr(oGrid.GetData(r, "VorgangsNr")))
+                Assert.Equal("P-2025-001", clsFunctions.getZeitErfassung(CInt(oGrid.GetData(r, "ID"))).VorgangsNr)
+            Next
+        End Using
+        Assert.Empty(Meldungen)
+    End Sub
+
     ' Z1: on a row of Art "Projekt" the "…" beside the Vorgang cell's editor opens the recent projects; the one
     ' picked there lands in the row and in the local record.
     <Fact>
