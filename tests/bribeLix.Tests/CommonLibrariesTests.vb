@@ -141,6 +141,18 @@ Public Class CommonLibrariesTests
             Dim aMonteure() As bnNETMonteurAuswahl.MonteureStruct = Nothing
             ctlMonteure.GetMonteure(aMonteure)
             Assert.Equal({"Beispiel, Erika", "Neu, Nina"}, aMonteure.Select(Function(m) m.Name))
+            ' F3 before any search does nothing; a technician picked by double-click stays picked when the list opens again
+            Dim Ereignis = Sub(c As Control, sWas As String, e As EventArgs) GetType(Control).GetMethod("On" & sWas, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {e})
+            Dim grdPers = Finde(Of C1.Win.C1FlexGrid.C1FlexGrid)(ctlMonteure, "ssGridKombiPers")
+            Dim btnListe = Finde(Of Button)(ctlMonteure, "btnbuttonDropDown")
+            btnListe.PerformClick()
+            Ereignis(grdPers, "KeyDown", New KeyEventArgs(Keys.F3))
+            grdPers.Select(2, 1)
+            Ereignis(grdPers, "DoubleClick", EventArgs.Empty)
+            btnListe.PerformClick()
+            btnListe.PerformClick()
+            ctlMonteure.GetMonteure(aMonteure)
+            Assert.Equal({"Beispiel, Erika", "Muster, Max", "Neu, Nina"}, aMonteure.Select(Function(m) m.Name))
 
             numMenge.bnDisplayFormat = bnNETNumericInput.enuDisplayFormat.Numeric   ' as the designer sets it on a host form
             AddHandler ctlEinheit.bnUnitChanged, Sub(sEinheit, nNk) numMenge.DecimalPlaces = nNk
@@ -154,6 +166,13 @@ Public Class CommonLibrariesTests
             ctlStatus.BNSetStatus(New Vorgangsstatus(AnzeigeArt.Projekt) With {.AStatus = New List(Of Integer) From {1}})
             ' a chosen main status brings its sub-statuses (by the sort order of Grunddaten) and the user's own (PROJEKT.MDB)
             Assert.Equal(" AND (AAuftragStatus IN ( 1 , 12, 11)  OR BAuftragStatus IN ( 9001 )) ", ctlStatus.BNGetStatus().SqlCommand)
+            ' a sub-status ticked and unticked again is no longer in the filter
+            Dim mnuStatus = CType(GetType(ctlVorgangsstatus).GetProperty("menuStatus", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(ctlStatus), ContextMenuStrip)
+            Dim sEingegangen = ctlStatus.BNGetVorgangsname(AnzeigeArt.Projekt, 12, -1)
+            Dim mnuEingegangen = mnuStatus.Items.OfType(Of ToolStripMenuItem).SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)).Single(Function(m) m.Text = sEingegangen)
+            mnuEingegangen.PerformClick()
+            mnuEingegangen.PerformClick()
+            Assert.DoesNotContain(12, ctlStatus.BNGetStatus().AStatus)
 
             Dim bKlick As Boolean = False
             AddHandler txtNotiz.Click, Sub() bKlick = True
