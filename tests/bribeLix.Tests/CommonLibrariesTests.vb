@@ -248,7 +248,8 @@ Public Class CommonLibrariesTests
     End Sub
 
     ' C3 rules: the bar refuses values outside its range and pulls its value down with the
-    ' maximum; with a company the title carries it once.
+    ' maximum, and fills as far as its value lies in the range; with a company the title carries
+    ' it once.
     <Fact>
     Public Sub C3_Basisform_BereichUndFirmaImTitel()
         Umgebung(LOGIN & "A1")
@@ -258,6 +259,22 @@ Public Class CommonLibrariesTests
                 Assert.ThrowsAny(Of Exception)(Sub() f.bnStatusProgressBarValue = 101)
                 f.bnStatusProgressBarMax = 50
                 Assert.Equal(50, f.bnStatusProgressBarValue)
+                ' The bar shows Value itself between Minimum and Maximum, for any step: 20 of
+                ' 0-100 (step 10) and 60 of 50-100 (step 0) both fill 22 of its 120 inner pixels.
+                f.bnStatusProgressBarMax = 100
+                Dim oBar = Finde(Of Control)(f, "bnStatusProgressBar")
+                Dim Fuellung = Function() As Integer
+                                   Using bmp As New Bitmap(oBar.Width, oBar.Height)
+                                       oBar.DrawToBitmap(bmp, New Rectangle(Point.Empty, oBar.Size))
+                                       Return Enumerable.Range(1, bmp.Width - 2).Count(Function(x) bmp.GetPixel(x, 1).ToArgb() <> bmp.GetPixel(bmp.Width - 3, 1).ToArgb())
+                                   End Using
+                               End Function
+                f.bnStatusProgressBarValue = 20
+                Assert.Equal(22, Fuellung())
+                f.bnStatusProgressBarMin = 50
+                f.bnStatusProgressBarStep = 0
+                f.bnStatusProgressBarValue = 60
+                Assert.Equal(22, Fuellung())
                 f.Text = "Aufträge"
                 f.Text = f.Text
                 Assert.Equal("[A1] Aufträge", f.Text)
