@@ -357,7 +357,7 @@ Public Class CommonLibrariesTests
 
     ' C5 SQL rewrite for an SQL server, with its rules: Access SQL stays; a #MM/DD/YYYY# date
     ' becomes 'DD.MM.YYYY' with its time; only a * at a quote becomes %, in every LIKE;
-    ' DATEVALUE is dropped.
+    ' DATEVALUE is dropped; DATEPART('yyyy' becomes DatePart(YYYY.
     <Fact>
     Public Sub C5_SqlUmschreiben_Regeln()
         Dim sSql As String = "SELECT * FROM T WHERE d < #01/02/2024 10:30# AND a LIKE '*x' AND b LIKE 'y*z' AND DATEVALUE(e) > 0"
@@ -367,6 +367,12 @@ Public Class CommonLibrariesTests
         Try
             Assert.Equal("SELECT * FROM T WHERE d < '02.01.2024 10:30' AND a LIKE '%x' AND b LIKE 'y*z' AND (e) > 0",
                          ALVEDOR.Datenbank.bnNETDbConn.CheckSQL(sSql, clsConnDB.enumOpenType.OpenSQL))
+            ' DATEPART loses the quotes of its interval while text values keep their case; a
+            ' time-only literal stays as it is.
+            Assert.Equal("SELECT * FROM T WHERE DatePart(YYYY, d) = 2024 AND n = 'Müller'",
+                         ALVEDOR.Datenbank.bnNETDbConn.CheckSQL("SELECT * FROM T WHERE DATEPART('yyyy', d) = 2024 AND n = 'Müller'", clsConnDB.enumOpenType.OpenSQL))
+            Assert.Equal("SELECT * FROM T WHERE t = #10:30#",
+                         ALVEDOR.Datenbank.bnNETDbConn.CheckSQL("SELECT * FROM T WHERE t = #10:30#", clsConnDB.enumOpenType.OpenSQL))
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = oKultur
         End Try
