@@ -313,7 +313,8 @@ Public Class CommonLibrariesTests
     End Sub
 
     ' C4 rules: a position saved on a second screen comes back onto the one screen and a negative
-    ' one to 0; a single value comes back as written, a missing one as "".
+    ' one to 0; a grid without rows and a column index past the last one are restored; a single
+    ' value comes back as written, a missing one as "".
     <Fact>
     Public Sub C4_Registry_PositionUndEinzelwerte()
         Dim sKey As String = "bribeLixTest_" & Guid.NewGuid().ToString("N")
@@ -323,6 +324,19 @@ Public Class CommonLibrariesTests
                 f.Show()
                 Assert.True(clsBnNETRegistry.FormFromRegistry(f, sKey))
                 Assert.Equal(New Rectangle(120, 0, 500, 400), f.Bounds)
+            End Using
+            ' A grid without rows is restored too, and a column saved at an index past the last one
+            ' goes to the end (an error box would be closed, so a failure does not hang).
+            Assert.True(clsBnNETRegistry.ValueToRegistry("3;80;True", sKey, "grdTest.A"))
+            Using f As New Form With {.Name = "frmTest", .StartPosition = FormStartPosition.Manual},
+                  grd As New C1.Win.C1FlexGrid.C1FlexGrid With {.Name = "grdTest"}
+                grd.ColumnInfo = "3,0,0,0,0,18,Columns:0{Name:""A"";Width:120;}	1{Name:""B"";Width:120;}	2{Name:""C"";Width:120;}	"
+                f.Controls.Add(grd)
+                f.Show()
+                BeiFenster("MessageBoxForm", Sub(m) m.Close())
+                Assert.True(clsBnNETRegistry.FormFromRegistry(f, sKey))
+                Assert.Equal(80, grd.Cols("A").Width)
+                Assert.Equal({"B", "C", "A"}, Enumerable.Range(0, 3).Select(Function(i) grd.Cols(i).Name))
             End Using
             Dim sWert As String = "alt"
             Assert.True(clsBnNETRegistry.ValueToRegistry("Lager 2", sKey, "Lager"))
