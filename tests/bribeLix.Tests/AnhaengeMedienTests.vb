@@ -208,6 +208,15 @@ Public Class AnhaengeMedienTests
         Assert.Equal({"Bericht.txt", "Plan.pdf"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(s) s))
         Assert.All(Items(-1), Sub(i) Assert.Equal(5, i.Art))
 
+        ' a cleared name is refused even when an edited description enabled saving; the attachment keeps its name
+        For Each li As ListViewItem In lv.Items : li.Selected = li.Text = "Plan.pdf" : Next
+        Teil(Of TextBox)(oAnh, "tb_Dateiname").Text = ""
+        Teil(Of TextBox)(oAnh, "tb_Beschreibung").Text = "Grundriss"
+        Teil(Of Button)(oAnh, "but_Speichern").PerformClick()
+        Assert.Equal({"Bericht.txt", "Plan.pdf"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(s) s))
+        Assert.Equal("Ungültige Zeichen im Dateinamen", Assert.Single(Meldungen))
+        Meldungen.TryDequeue(Nothing)
+
         Dim sZiel As String = sDateien & "Ablage"
         IO.Directory.CreateDirectory(sZiel)
         For Each li As ListViewItem In lv.Items : li.Selected = True : Next
@@ -656,6 +665,35 @@ Public Class AnhaengeMedienTests
         Assert.Equal(1, Items(5).Single(Function(i) i.ItemDateiname = "gleich.pdf").UebertragungsArt)
         Assert.Equal(0, Items(5).Single(Function(i) i.ItemDateiname = "anders.pdf").UebertragungsArt)
         Assert.Equal("%PDF-neu", Inhalt(Items(5).Single(Function(i) i.ItemDateiname = "anders.pdf")))
+
+        ' the assistant's billing address follows the billing number: with none, the order's own billing fields
+        Using f As New frmOeffnenUeberwacht
+            f.Init(objSettings, Nothing, New cls_Auftrag With {.AdrNrGes = "K1", .RechName = "Muster GmbH", .RechPLZ = "12345", .RechOrt = "Berlin"}, Items(5)(0), 2, 0)
+            Assert.Equal("Muster GmbH, 12345 Berlin", Teil(Of TextBox)(f, "tb_Rechnungsadresse").Text)
+        End Using
+
+        ' Übernehmen while the file is not there (the editor is just saving it anew) is refused, and the monitoring goes on
+        OeffnenMit("true")
+        Using f As New frmOeffnenUeberwacht
+            f.Init(objSettings, Nothing, oAuftrag, Items(5)(0), 2, 0)
+            AddHandler f.Shown, Sub()
+                                    Dim butUebernehmen = Knopf(f, "but_Uebernehmen")
+                                    Dim sw = Stopwatch.StartNew()
+                                    While Not butUebernehmen.Enabled AndAlso sw.ElapsedMilliseconds < 5000
+                                        Application.DoEvents() : Threading.Thread.Sleep(20)
+                                    End While
+                                    IO.File.Delete(Teil(Of TextBox)(f, "tb_UeberwPfad").Text)
+                                    butUebernehmen.PerformClick()
+                                    sw.Restart()
+                                    While butUebernehmen.Enabled AndAlso sw.ElapsedMilliseconds < 2000
+                                        Application.DoEvents() : Threading.Thread.Sleep(20)
+                                    End While
+                                    f.Close()
+                                End Sub
+            f.ShowDialog()
+            Assert.False(f.bÄnderungDurchgeführt)
+            Assert.Equal("Zugriff nicht möglich", Teil(Of Label)(f, "lbl_UeberwZugriff").Text)
+        End Using
     End Sub
 
     ' E9: for an order of a project the order's context panel names the project, its extra infos and addresses; the
