@@ -401,4 +401,32 @@ Public Class WartungTests
         Assert.Contains(lMeldungen, Function(s) s.StartsWith("Bitte wählen Sie eine Zeile aus, die im Rahmen dieses Auftrags"))
     End Sub
 
+    ' W2 (issue 58): with column numbers in the levels' SpaltenDef that start at 1, the V1 card still stores
+    ' each edited cell of a measurement line and of a device under its own column.
+    <Fact>
+    Public Sub W2_V1Karte_SpaltennummernAbEins_speichertJedeZelleAnIhrerStelle()
+        Dim oSettings As clsSettings = Nothing
+        Dim oCon = Verbinde("monteur1", "geheim1", 101, oSettings)
+        oCon.objService.GetWartungsanlage(oCon.objAuth, Status(), "W-1001", True)   ' the server makes its store on first use
+        oServer.Aendere("UPDATE WartungGridMasken SET SpaltenDef=@p0 WHERE idWartGridMasken=1", "[Bauteil];120;1;[Hersteller/Fabrikat];100;2;[Type];100;3;[Seriennr.];90;4")
+        oServer.Aendere("UPDATE WartungGridMasken SET SpaltenDef=@p0 WHERE idWartGridMasken=2", "[Messdatum];80;1;CO2 %;60;2;CO ppm;60;3;Abgasverlust %;60;4")
+        Dim ow As New clsWartungOnline
+        ow.init(oSettings, oCon)
+        Assert.True(ow.WartungsanlageNachladenEinzeln("W-1001", New ALVEDOR.MOB.bnMOBForm.bnMOBForm()))
+        Dim ctrl = ow.initAndGetCtrlWartungHandle(oSettings, oCon, "W-1001", "MA-1001")
+        Using frm = Karte(ctrl)
+            ZeigeTab(ctrl, "TabPage_Messdaten")
+            Dim gm = Feld(Of C1FlexGrid)(ctrl, "Grid_Messdaten_Bestehende")
+            Rufe(ctrl, "Cont_Messdaten_CommandClick", Nothing, Befehl(ctrl, "Cont_Messdaten", "Messdaten_NeueZeile"))
+            Bearbeite(ctrl, "Grid_Messdaten_Bestehende", gm.Rows.Count - 2, "2", "9,4")   ' CO2 %
+            ZeigeTab(ctrl, "TabPage_Geraetedaten")
+            Bearbeite(ctrl, "Grid_Gerätedaten_Bestehende", 1, "4", "SN-NEU-1")            ' serial of the boiler
+            frm.Close()
+        End Using
+        Assert.Equal(Date.Today.ToString("dd.MM.yyyy") & ";9,4;;;", clsFunctions.getWartMessdatenINSERTsOnly("W-1001", "MA-1001").Single().Messdaten)
+        Dim oGer = clsFunctions.getWartGeräteUPDATEsOnly("W-1001", "MA-1001").Single()
+        Assert.Equal("Kessel;Vaillant;ecoTEC plus 25;SN-NEU-1;", oGer.Geraetedaten)
+        Assert.Equal({"Kessel", "Vaillant", "ecoTEC plus 25", "SN-NEU-1"}, {oGer.Bauteil, oGer.Hersteller, oGer.Type, oGer.SerienNr})
+    End Sub
+
 End Class
