@@ -429,4 +429,54 @@ Public Class WartungTests
         Assert.Equal({"Kessel", "Vaillant", "ecoTEC plus 25", "SN-NEU-1"}, {oGer.Bauteil, oGer.Hersteller, oGer.Type, oGer.SerienNr})
     End Sub
 
+    ' W1: the plant swap of an order in work searches fixed to the plant's address and offers only the plants at
+    ' exactly that address; a local ('~') order opens it free, and a search by name still finds the plant.
+    <Fact>
+    Public Sub W1_Anlagentausch_festeSucheNurAnDerAdresse_freieSucheNachName()
+        Dim oSettings As clsSettings = Nothing
+        Dim ow As New clsWartungOnline
+        ow.init(oSettings, Verbinde("monteur1", "geheim1", 101, oSettings))
+        Assert.True(ow.WartungsanlageNachladenEinzeln("W-1001", New ALVEDOR.MOB.bnMOBForm.bnMOBForm()))
+        oServer.Aendere("INSERT INTO Wartungsanlagen (AnlagenNr, AnlagenAdr, EigentuemerAdr, RechnungsAdr, Bezeichnung) VALUES ('W-1002', 'K100011', 'K100011', 'K100011', 'Heizung Nebengebäude')")
+        Dim Treffer = Function(f As Form) Enumerable.Range(1, Feld(Of C1FlexGrid)(f, "Grid_Anlagenauswahl").Rows.Count - 1).Select(Function(r) CStr(Feld(Of C1FlexGrid)(f, "Grid_Anlagenauswahl").GetData(r, "AnlagenNr"))).ToList()
+        Dim lFest As New List(Of String), lFrei As New List(Of String)
+        Bediene("frmWartungAuswahl", Sub(f) lFest.AddRange(Treffer(f)))
+        ow.ShowWartungsanlagenAuswahl(clsWartungOnline.Auswahlmodus.Normal, True, "K10001", True)
+        Bediene("frmWartungAuswahl", Sub(f)
+                                         Feld(Of TextBox)(f, "tb_Suche").Text = "Müller"
+                                         Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
+                                         lFrei.AddRange(Treffer(f))
+                                     End Sub)
+        ow.ShowWartungsanlagenAuswahl(clsWartungOnline.Auswahlmodus.Normal, True, "K10001", False)
+        Assert.Equal({"W-1001"}, lFest)
+        Assert.Equal({"W-1001"}, lFrei)
+    End Sub
+
+    ' W3: the V2 card shows the link of the plant's remark also after a brace in the text before it, and a
+    ' refresh after the head office cleared the hint text keeps only the extra-article box highlighted.
+    <Fact>
+    Public Sub W3_V2Karte_BemerkungslinkNachKlammer_HinweisfarbeNachAktualisierung()
+        Dim oSettings As clsSettings = Nothing
+        Dim oCon = Verbinde("monteur2", "geheim2", 102, oSettings)
+        Dim ow As New clsWartungOnline
+        ow.init(oSettings, oCon)
+        Assert.True(ow.W2AnlageNachladenEinzeln("W2-2001", New ALVEDOR.MOB.bnMOBForm.bnMOBForm(), 2))
+        oServer.Aendere("UPDATE W2Anlagen SET Bemerkung=@p0 WHERE AnlagenNr='W2-2001'", "Schlüssel {Kasten 3} beim Hausmeister, {@HTML:text=Plan|link=http://127.0.0.1/plan.pdf}")
+        Assert.True(ow.W2AnlageNachladenEinzeln("W2-2001", New ALVEDOR.MOB.bnMOBForm.bnMOBForm(), 2))
+        Dim ctrl = ow.initAndGetCtrlWartungV2Handle(oSettings, oCon, "W2-2001", "MA-X", 2)
+        Using frm = Karte(ctrl)
+            Dim llbl = Feld(Of LinkLabel)(ctrl, "llbl_AnlagenbemerkungLinks")
+            Assert.Equal("Plan", llbl.Text)
+            Assert.Equal("http://127.0.0.1/plan.pdf", Assert.Single(llbl.Links.Cast(Of LinkLabel.Link)).LinkData)
+            Assert.Equal(Color.LightYellow, Feld(Of TextBox)(ctrl, "tb_Einsatzinfos").BackColor)
+
+            oServer.Aendere("UPDATE W2Anlagen SET NaechsterEinsatzInfos='', Zusatzartikel=@p0 WHERE AnlagenNr='W2-2001'", "SHK;4711")
+            Assert.True(ow.W2AnlageNachladenEinzeln("W2-2001", New ALVEDOR.MOB.bnMOBForm.bnMOBForm(), 2))
+            ow.initOrUpdateCtrlWartung2("W2-2001", "MA-X")
+            Assert.NotEqual(Color.LightYellow, Feld(Of TextBox)(ctrl, "tb_Einsatzinfos").BackColor)
+            Assert.Equal(Color.LightYellow, Feld(Of TextBox)(ctrl, "tb_EinsatzinfosArtikel").BackColor)
+            frm.Close()
+        End Using
+    End Sub
+
 End Class
