@@ -150,46 +150,55 @@ Partial Public Class ctrlWartungOffline
     End Sub
 
     ''' <summary>
-    ''' The field's text is passed to the shell unchanged as the target to open.
+    ''' The field's text is passed to the shell unchanged as the target to open; a failure is shown
+    ''' as a warning, as for the remark links.
     ''' </summary>
+    Private Sub BF_LinkAufrufen(ByVal sZiel As String)
+        Try
+            System.Diagnostics.Process.Start(sZiel)
+        Catch ex As Exception
+            MessageBox.Show("Fehler beim Aufruf der Standard-Anwendung für den Link." & vbNewLine & vbNewLine & ex.Message, "Fehler beim Link-Aufruf", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
+    End Sub
+
     Private Sub lbl_BF1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbl_BF1.LinkClicked
-        System.Diagnostics.Process.Start(tb_BF1.Text)
+        BF_LinkAufrufen(tb_BF1.Text)
     End Sub
 
     Private Sub lbl_BF2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbl_BF2.LinkClicked
-        System.Diagnostics.Process.Start(tb_BF2.Text)
+        BF_LinkAufrufen(tb_BF2.Text)
     End Sub
 
     Private Sub lbl_BF3_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbl_BF3.LinkClicked
-        System.Diagnostics.Process.Start(tb_BF3.Text)
+        BF_LinkAufrufen(tb_BF3.Text)
     End Sub
 
     Private Sub lbl_BF4_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbl_BF4.LinkClicked
-        System.Diagnostics.Process.Start(tb_BF4.Text)
+        BF_LinkAufrufen(tb_BF4.Text)
     End Sub
 
     Private Sub lbl_BF5_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbl_BF5.LinkClicked
-        System.Diagnostics.Process.Start(tb_BF5.Text)
+        BF_LinkAufrufen(tb_BF5.Text)
     End Sub
 
     Private Sub lbl_BF6_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbl_BF6.LinkClicked
-        System.Diagnostics.Process.Start(tb_BF6.Text)
+        BF_LinkAufrufen(tb_BF6.Text)
     End Sub
 
     Private Sub lbl_BF7_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbl_BF7.LinkClicked
-        System.Diagnostics.Process.Start(tb_BF7.Text)
+        BF_LinkAufrufen(tb_BF7.Text)
     End Sub
 
     Private Sub lbl_BF8_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbl_BF8.LinkClicked
-        System.Diagnostics.Process.Start(tb_BF8.Text)
+        BF_LinkAufrufen(tb_BF8.Text)
     End Sub
 
     Private Sub lbl_BF9_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbl_BF9.LinkClicked
-        System.Diagnostics.Process.Start(tb_BF9.Text)
+        BF_LinkAufrufen(tb_BF9.Text)
     End Sub
 
     Private Sub lbl_BF10_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lbl_BF10.LinkClicked
-        System.Diagnostics.Process.Start(tb_BF10.Text)
+        BF_LinkAufrufen(tb_BF10.Text)
     End Sub
 
     ''' <summary>
