@@ -409,7 +409,11 @@ Partial Public Class ctrlWartungV2Offline
         ' installation's coordinates for the map search to find the location.
         If Not myWartungsanlage Is Nothing Then
             'Google-Maps mit den Geoinformationen der Anlage aufrufen
-            System.Diagnostics.Process.Start("https://maps.google.de/maps?q=" & Me.llbl_AnlagenGeokordinaten.Text)
+            Try
+                System.Diagnostics.Process.Start("https://maps.google.de/maps?q=" & Me.llbl_AnlagenGeokordinaten.Text)
+            Catch ex As Exception
+                MessageBox.Show("Fehler beim Aufruf der Standard-Anwendung für den Link." + vbNewLine + vbNewLine + ex.Message, "Fehler beim Link-Aufruf", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End Try
         End If
     End Sub
 
