@@ -143,6 +143,8 @@ Public Class frmUnterschriftTouchpad
                 If updateAuftragBase64Item(_Base64ItemUnt.ID, _Base64ItemUnt, _objAuftrag.MontageauftragsART, _iHistoryDaten) Then
                     If _Unterschriftsart = Unterschriftsart.Kunde Then
                         insertAuftragLog(_objAuftrag.ID, MontAuftragLogArt.UnterschriftKundeAufgenommen, _objAuftrag.MOBStatus, _objSettings.ALVEDORUserID, False, _objAuftrag.MontageauftragsART, _iHistoryDaten, "", "")
+                    ElseIf _Unterschriftsart = Unterschriftsart.Monteur Then
+                        insertAuftragLog(_objAuftrag.ID, MontAuftragLogArt.UnterschriftMonteurAufgenommen, _objAuftrag.MOBStatus, _objSettings.ALVEDORUserID, False, _objAuftrag.MontageauftragsART, _iHistoryDaten, "", "")
                     End If
                     Me.Close()
                 End If
