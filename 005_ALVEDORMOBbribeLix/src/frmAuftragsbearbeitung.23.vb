@@ -48,15 +48,18 @@ Partial Public Class frmAuftragsbearbeitung
 
                     ' The display is refreshed and the action logged only when the insert reports
                     ' success.
-                    If insertAuftragBase64Item(objBase64Item, myAuftrag.MontageauftragsART, iHistoryDaten) = True Then
+                    If objBase64Item.ItemBase64 <> "" AndAlso insertAuftragBase64Item(objBase64Item, myAuftrag.MontageauftragsART, iHistoryDaten) = True Then
                         AktualisiereAbschlussUnterschriften()
                         insertAuftragLog(myAuftrag.ID, clsFunctions.MontAuftragLogArt.Montageauftrag_Unterschriftseinholung_Monteur_INK, myAuftrag.MOBStatus, objSettings.ALVEDORUserID, False, myAuftrag.MontageauftragsART, iHistoryDaten, "", "")
                     End If
                 Else
-                    Base64ItemUntMonteur.ItemBase64 = get_UntMont_Base64String()
-                    Base64ItemUntMonteur.ItemInkBase64 = get_UntMont_INKBase64String()
-                    updateAuftragBase64Item(Base64ItemUntMonteur.ID, Base64ItemUntMonteur, myAuftrag.MontageauftragsART, iHistoryDaten)
-                    insertAuftragLog(myAuftrag.ID, clsFunctions.MontAuftragLogArt.Montageauftrag_Unterschriftseinholung_Monteur_INK, myAuftrag.MOBStatus, objSettings.ALVEDORUserID, False, myAuftrag.MontageauftragsART, iHistoryDaten, "", "")
+                    Dim sUntBase64 As String = get_UntMont_Base64String()
+                    If sUntBase64 <> "" Then
+                        Base64ItemUntMonteur.ItemBase64 = sUntBase64
+                        Base64ItemUntMonteur.ItemInkBase64 = get_UntMont_INKBase64String()
+                        updateAuftragBase64Item(Base64ItemUntMonteur.ID, Base64ItemUntMonteur, myAuftrag.MontageauftragsART, iHistoryDaten)
+                        insertAuftragLog(myAuftrag.ID, clsFunctions.MontAuftragLogArt.Montageauftrag_Unterschriftseinholung_Monteur_INK, myAuftrag.MOBStatus, objSettings.ALVEDORUserID, False, myAuftrag.MontageauftragsART, iHistoryDaten, "", "")
+                    End If
                 End If
 
                 ' A failure to stop the tablet is shown but not rethrown, so the field is still
@@ -183,8 +186,7 @@ Partial Public Class frmAuftragsbearbeitung
             Return ImageToBase64(oImage)
         Catch myErr As System.Exception
             MessageBox.Show("Fehler beim speichern des Bildes: " & myErr.ToString())
-            ' After the error message an empty string is returned, so the caller still stores the
-            ' item, with an empty image.
+            ' After the error message an empty string is returned, and the caller stores nothing.
             Return ""
         End Try
 
@@ -248,15 +250,18 @@ Partial Public Class frmAuftragsbearbeitung
                     objBase64Item.ItemBeschreibung = "Kundenunterschrift Montageauftrag " & myAuftrag.Montageauftragsnummer
                     ' As for the technician, the refresh and the log run only when the insert
                     ' reports success.
-                    If insertAuftragBase64Item(objBase64Item, myAuftrag.MontageauftragsART, iHistoryDaten) Then
+                    If objBase64Item.ItemBase64 <> "" AndAlso insertAuftragBase64Item(objBase64Item, myAuftrag.MontageauftragsART, iHistoryDaten) Then
                         AktualisiereAbschlussUnterschriften()
                         insertAuftragLog(myAuftrag.ID, clsFunctions.MontAuftragLogArt.Montageauftrag_Unterschriftseinholung_Kunde_INK, myAuftrag.MOBStatus, objSettings.ALVEDORUserID, False, myAuftrag.MontageauftragsART, iHistoryDaten, "", "")
                     End If
                 Else
-                    Base64ItemUntKunde.ItemBase64 = get_UntKunde_Base64String()
-                    Base64ItemUntKunde.ItemInkBase64 = get_UntKunde_INKBase64String()
-                    updateAuftragBase64Item(Base64ItemUntKunde.ID, Base64ItemUntKunde, myAuftrag.MontageauftragsART, iHistoryDaten)
-                    insertAuftragLog(myAuftrag.ID, clsFunctions.MontAuftragLogArt.Montageauftrag_Unterschriftseinholung_Kunde_INK, myAuftrag.MOBStatus, objSettings.ALVEDORUserID, False, myAuftrag.MontageauftragsART, iHistoryDaten, "", "")
+                    Dim sUntBase64 As String = get_UntKunde_Base64String()
+                    If sUntBase64 <> "" Then
+                        Base64ItemUntKunde.ItemBase64 = sUntBase64
+                        Base64ItemUntKunde.ItemInkBase64 = get_UntKunde_INKBase64String()
+                        updateAuftragBase64Item(Base64ItemUntKunde.ID, Base64ItemUntKunde, myAuftrag.MontageauftragsART, iHistoryDaten)
+                        insertAuftragLog(myAuftrag.ID, clsFunctions.MontAuftragLogArt.Montageauftrag_Unterschriftseinholung_Kunde_INK, myAuftrag.MOBStatus, objSettings.ALVEDORUserID, False, myAuftrag.MontageauftragsART, iHistoryDaten, "", "")
+                    End If
                 End If
 
                 Try
