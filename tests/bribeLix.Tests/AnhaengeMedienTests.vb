@@ -5,7 +5,7 @@ Imports ALVEDOR.MOB.bnMOBImageGallery
 Imports ALVEDOR.MOB.bnMOBNotepad
 Imports Janus.Windows.UI.CommandBars
 
-' An order's photos, handwritten notes, attachments and signatures (issue 9, jobs E6-E8, E11): photos and
+' An order's photos, handwritten notes, attachments and signatures (jobs E6-E8, E11): photos and
 ' signatures from the order window frmAuftragsbearbeitung; the controls of parts 022 and 024 hosted in a panel and
 ' given the order as that window does (Init with settings, connector, order, history flag); fresh App_Data databases.
 <Collection("Datenbanken")>

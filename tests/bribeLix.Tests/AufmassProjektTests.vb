@@ -2,7 +2,7 @@ Imports ALVEDOR.MOB.melriTix
 Imports ALVEDOR.MOB.bribeLix
 Imports System.Reflection
 
-' Issues 10 and 11: measurements (A1-A5) and the project file (P1-P5), through the program's own
+' Measurements (A1-A5) and the project file (P1-P5), through the program's own
 ' windows and controls on fresh local databases and the server stand-in (seed: project P-2025-001
 ' with titles 01/02, positions 01.0010 heaters, 01.0020 copper pipe (24 m offered), 02.0010 heat pump,
 ' a booked measurement no. 1 on 01.0020 and a delivery note LS-900 in the site stock).

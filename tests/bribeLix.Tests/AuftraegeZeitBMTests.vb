@@ -2,7 +2,7 @@ Imports ALVEDOR.MOB.melriTix
 Imports ALVEDOR.MOB.bribeLix
 Imports System.Reflection
 
-' Issues 6, 7, 13, 14: start and sign-in (S1/S2), order overview (O), material requests (B1) and time
+' Start and sign-in (S1/S2), order overview (O), material requests (B1) and time
 ' reports (Z), through the program's own windows on fresh local databases and the server stand-in
 ' (seed: monteur1/geheim1 = PersonalNr 101 with MA-1001 and MA-1002). Message boxes are closed by
 ' TestDatenbanken's watcher (a question counts as "No" unless JaAntworten asks for "Yes").
@@ -752,7 +752,7 @@ Public Class AuftraegeZeitBMTests
         End Try
     End Sub
 
-    ' Z1 (issues 49, 53): MA-1001's timer row, synced with the order kept on the device, comes back in the day's check
+    ' Z1: MA-1001's timer row, synced with the order kept on the device, comes back in the day's check
     ' as a time from head office; Erfassung Zeiten, Übersicht and the day's print list it once (not also from the
     ' order). A further row of the order recorded on the device after the check is listed at once, and after the
     ' next sync and check each row stands once.
@@ -825,7 +825,7 @@ Public Class AuftraegeZeitBMTests
         End Try
     End Sub
 
-    ' Z1 (issue 49): before any sync, a device order's timer row and a work time of an Aufmass on the device for
+    ' Z1: before any sync, a device order's timer row and a work time of an Aufmass on the device for
     ' today are each listed once in the day's grid, and the Übersicht and the print preview sum both.
     <Fact>
     Public Sub Zeitmeldung_AuftragsUndAufmasszeitDesGeraetsEinmal()

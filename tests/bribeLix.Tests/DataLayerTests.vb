@@ -1,6 +1,6 @@
 Imports ALVEDOR.MOB.melriTix
 
-' Part 003's data jobs over the local database files (issue 3), each test on a fresh copy of App_Data.
+' Part 003's data jobs over the local database files, each test on a fresh copy of App_Data.
 <Collection("Datenbanken")>
 Public Class DataLayerTests
     Implements IDisposable

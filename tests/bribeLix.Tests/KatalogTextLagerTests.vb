@@ -3,7 +3,7 @@ Imports ALVEDOR.MOB.bribeLix
 Imports System.Reflection
 Imports C1.Win.C1FlexGrid
 
-' Issues 15, 12, 18: catalogue maintenance (K1), search index (K2), wholesaler basket and stock levels (K4),
+' Catalogue maintenance (K1), search index (K2), wholesaler basket and stock levels (K4),
 ' text blocks (K5), stocktaking (L2), web portal (M2) and the web-service test window (M3), through the windows
 ' as frmMainForm.OpenMdiForm and its menu make them, on fresh local databases and the server stand-in (seed:
 ' catalogues GHND with 3 articles, wholesaler login KD-4711/shop1, and EIGN with 2 flat rates and 2 wage articles; stock CU-15: 320 in the main

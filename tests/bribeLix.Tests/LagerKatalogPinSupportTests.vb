@@ -2,7 +2,7 @@ Imports ALVEDOR.MOB.melriTix
 Imports ALVEDOR.MOB.bribeLix
 Imports System.Reflection
 
-' Issues 12, 15, 16, 18: stock client (L1), devices (L3), catalogue sets (K3), pinboards (PI1) and the
+' Stock client (L1), devices (L3), catalogue sets (K3), pinboards (PI1) and the
 ' support tools (M1), through the windows that the main window opens, on fresh local databases and the
 ' server stand-in (seed: monteur1/geheim1 = PersonalNr 101, KZ MM). Message boxes are closed by
 ' TestDatenbanken's watcher.

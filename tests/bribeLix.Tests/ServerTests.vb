@@ -1,7 +1,7 @@
 Imports ALVEDOR.MOB.melriTix
 Imports ALVEDOR.MOB.melriTix.de.velvoro.mob
 
-' Issue 4: the company-server stand-in through part 003's own proxies and clsConnector, each test on a
+' The company-server stand-in through part 003's own proxies and clsConnector, each test on a
 ' fresh store (seed: monteur1/geheim1 = PersonalNr 101 with MA-1001 and MA-1002, monteur2/geheim2 = 102
 ' with MA-1003 and the maintenance order MA-1004, all new).
 <Collection("MobServer")>

@@ -1,6 +1,6 @@
 Imports ALVEDOR.MOB.melriTix
 
-' Rules of part 003 that the data jobs rest on and that need no database (issue 2).
+' Rules of part 003 that the data jobs rest on and that need no database.
 Public Class SettingsAndRulesTests
 
     ' R1: a position key is the order number padded with blanks to 15 characters plus the position; a longer

@@ -3,7 +3,7 @@ Imports ALVEDOR.MOB.melriTix.de.velvoro.mob
 Imports ALVEDOR.MOB.bnMOBWartungOnline
 Imports C1.Win.C1FlexGrid
 
-' Issue 17, jobs W1-W3: maintenance plants V1/V2 of part 023, driven as frmAuftragsbearbeitung hosts them
+' Jobs W1-W3: maintenance plants V1/V2 of part 023, driven as frmAuftragsbearbeitung hosts them
 ' (clsWartungOnline, its dialogs and plant cards), against the company-server stand-in; the order sync of
 ' part 004 uploads what the cards recorded. Seed: V1 plant W-1001 (order MA-1001 of monteur1), V2 plants
 ' W2-2001 (Regie order MA-1003 and maintenance order MA-1004 of monteur2) and W2-2002.
@@ -401,7 +401,7 @@ Public Class WartungTests
         Assert.Contains(lMeldungen, Function(s) s.StartsWith("Bitte wählen Sie eine Zeile aus, die im Rahmen dieses Auftrags"))
     End Sub
 
-    ' W2 (issue 58): with column numbers in the levels' SpaltenDef that start at 1, the V1 card still stores
+    ' W2: with column numbers in the levels' SpaltenDef that start at 1, the V1 card still stores
     ' each edited cell of a measurement line and of a device under its own column.
     <Fact>
     Public Sub W2_V1Karte_SpaltennummernAbEins_speichertJedeZelleAnIhrerStelle()
