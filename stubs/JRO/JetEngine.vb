@@ -1,6 +1,6 @@
 ' Stand-in for JRO.JetEngine (Jet and Replication Objects, COM, ProgID "JRO.JetEngine"): compacts a database
 ' file into a new file. The databases are SQLite files here (see ../OleDb), so compacting is SQLite's
-' VACUUM INTO the destination. Compiled into each part that compacts (see ../../shared/DESIGN.md).
+' VACUUM INTO the destination. Compiled into each part that compacts.
 Imports System.Runtime.InteropServices
 Imports Mono.Data.Sqlite
 

@@ -1,6 +1,6 @@
 ' Stand-in for System.Data.OleDb.OleDbConnection (Jet 4.0 provider on .mdb files): Mono has no OLE DB
 ' and no Jet, so the connection opens the database file, which is an SQLite file here, through Mono.Data.Sqlite.
-' Compiled into each part that opens a database (see ../../shared/DESIGN.md "Local databases").
+' Compiled into each part that opens a database.
 Imports System.Data.Common
 Imports Mono.Data.Sqlite
 
