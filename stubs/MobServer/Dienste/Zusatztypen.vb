@@ -1,5 +1,5 @@
 ' Stand-in for the company server: wire types the server needs that sit in a proxy file it can't take
-' in (Reference.2.vb also holds part of the proxy class). Same XML names and namespace as there.
+' in (Reference.ZeitCacheUndVerbindungstest.vb also holds part of the proxy class). Same XML names and namespace as there.
 Imports System.Xml.Serialization
 
 Namespace de.velvoro.mob
