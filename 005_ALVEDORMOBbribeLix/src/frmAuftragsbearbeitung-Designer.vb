@@ -1,4 +1,0 @@
-Partial Class frmAuftragsbearbeitung
-    Inherits bnMOBForm.bnMOBForm
-
-End Class
