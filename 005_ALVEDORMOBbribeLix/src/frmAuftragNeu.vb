@@ -154,10 +154,10 @@ Public Class frmAuftragNeu
     End Sub
     Private Sub but_Kopie_Click(sender As System.Object, e As System.EventArgs) Handles but_Kopie.Click
         but_Textbaustein.Enabled = False
-        Dim myWaerscht As New frmAuftragsauswahl(objSettings, objConnector, -1, "")
-        myWaerscht.ShowDialog()
-        If myWaerscht.myAuftragWurdeÜbernommen Then
-            tempObjAuftrag = myWaerscht.myObjAuftrag
+        Dim frmKopieauftrag As New frmAuftragsauswahl(objSettings, objConnector, -1, "")
+        frmKopieauftrag.ShowDialog()
+        If frmKopieauftrag.myAuftragWurdeÜbernommen Then
+            tempObjAuftrag = frmKopieauftrag.myObjAuftrag
             ' The subject gets a header line plus the old subject and a trailing line break. The
             ' remarks are replaced by a copy note and are not taken from the source order.
             tb_Betreff.Text = "Kopie von Auftrag # " & tempObjAuftrag.Montageauftragsnummer & vbNewLine & tempObjAuftrag.Betreff & vbNewLine
@@ -221,9 +221,9 @@ Public Class frmAuftragNeu
         End If
         ' tempObjAuftrag keeps its own reference to the copied order, so clearing the dialog's
         ' field and disposing the dialog leave it intact.
-        myWaerscht.myObjAuftrag = Nothing
-        myWaerscht.Dispose()
-        myWaerscht = Nothing
+        frmKopieauftrag.myObjAuftrag = Nothing
+        frmKopieauftrag.Dispose()
+        frmKopieauftrag = Nothing
     End Sub
     Private Sub but_Anlegen_Click(sender As System.Object, e As System.EventArgs) Handles but_Anlegen.Click
         If tb_Betreff.Text = "" Then

@@ -68,17 +68,17 @@ Public Class frmPauschalartikelInPosition
                     Dim oGridRow As Row = Grid_Artikel.Rows.Add()
 
                     'prüfen ob Pflicht
-                    Dim abgrocikeln As Boolean = False
+                    Dim bAngehakt As Boolean = False
                     Dim iStandardmenge As Integer = 0
 
                     ' Any iAktionBeiFehlen above 0 pre-ticks the row with quantity 1. The values 1
                     ' and 2 also get the notes added below.
                     If myArtikel.iAktionBeiFehlen > 0 Then
-                        abgrocikeln = True
+                        bAngehakt = True
                         iStandardmenge = 1
                     End If
 
-                    Grid_Artikel.SetData(iArtzähler, "OK", abgrocikeln, True)
+                    Grid_Artikel.SetData(iArtzähler, "OK", bAngehakt, True)
                     If iStandardmenge > 0 Then
                         Grid_Artikel.SetData(iArtzähler, "Menge", iStandardmenge, True)
                     End If

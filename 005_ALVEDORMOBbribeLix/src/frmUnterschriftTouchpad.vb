@@ -93,28 +93,28 @@ Public Class frmUnterschriftTouchpad
         End Try
     End Sub
     Private Sub but_Unt_Activate_Click(sender As Object, e As EventArgs) Handles but_Unt_Activate.Click
-        Dim bigakina As Byte() = Nothing
-        Dim bigart_ink As Byte() = Nothing
-        Dim sbigakina, sbigart_ink As String
+        Dim aUnterschriftGif As Byte() = Nothing
+        Dim aUnterschriftInk As Byte() = Nothing
+        Dim sUnterschriftGif, sUnterschriftInk As String
         Dim myenc As New System.Text.UTF8Encoding
 
         ' Without new strokes nothing is saved and the dialog stays open.
         If icUnterschrift.Ink.Dirty Then 'Unterschrift wurde geändert, abspeichern
             ' The GIF gives a viewable image, and the serialized ink keeps the strokes so they can
             ' be loaded again and edited.
-            bigakina = icUnterschrift.Ink.Save(Microsoft.Ink.PersistenceFormat.Gif)
-            bigart_ink = icUnterschrift.Ink.Save(Microsoft.Ink.PersistenceFormat.Base64InkSerializedFormat)
-            sbigakina = Convert.ToBase64String(bigakina, Base64FormattingOptions.None)
+            aUnterschriftGif = icUnterschrift.Ink.Save(Microsoft.Ink.PersistenceFormat.Gif)
+            aUnterschriftInk = icUnterschrift.Ink.Save(Microsoft.Ink.PersistenceFormat.Base64InkSerializedFormat)
+            sUnterschriftGif = Convert.ToBase64String(aUnterschriftGif, Base64FormattingOptions.None)
             ' Base64InkSerializedFormat output is Base64 text, so decoding it as UTF-8 yields the
             ' string to store.
-            sbigart_ink = myenc.GetString(bigart_ink)
+            sUnterschriftInk = myenc.GetString(aUnterschriftInk)
             If _Base64ItemUnt Is Nothing Then
                 Dim objnewItem As New cls_Base64Item
                 objnewItem.fk_MontAuftragID = _objAuftrag.ID
                 objnewItem.CreateUser = _objSettings.ALVEDORUserID
                 objnewItem.CreateDate = Date.Now
-                objnewItem.ItemBase64 = sbigakina
-                objnewItem.ItemInkBase64 = sbigart_ink
+                objnewItem.ItemBase64 = sUnterschriftGif
+                objnewItem.ItemInkBase64 = sUnterschriftInk
                 objnewItem.ItemEndung = "gif"
                 If _Unterschriftsart = Unterschriftsart.Monteur Then
                     objnewItem.Art = 2
@@ -138,8 +138,8 @@ Public Class frmUnterschriftTouchpad
             Else
                 ' Only the image and the ink are replaced. File name, Art and description of the
                 ' existing item are kept.
-                _Base64ItemUnt.ItemBase64 = sbigakina
-                _Base64ItemUnt.ItemInkBase64 = sbigart_ink
+                _Base64ItemUnt.ItemBase64 = sUnterschriftGif
+                _Base64ItemUnt.ItemInkBase64 = sUnterschriftInk
                 If updateAuftragBase64Item(_Base64ItemUnt.ID, _Base64ItemUnt, _objAuftrag.MontageauftragsART, _iHistoryDaten) Then
                     If _Unterschriftsart = Unterschriftsart.Kunde Then
                         insertAuftragLog(_objAuftrag.ID, MontAuftragLogArt.UnterschriftKundeAufgenommen, _objAuftrag.MOBStatus, _objSettings.ALVEDORUserID, False, _objAuftrag.MontageauftragsART, _iHistoryDaten, "", "")
