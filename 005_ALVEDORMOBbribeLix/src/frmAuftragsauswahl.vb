@@ -125,7 +125,6 @@ Public Class frmAuftragsauswahl
             ' For any other MOBStatus, the status column stays without an image.
             Select Case objAuftrag.MOBStatus
                 Case 0
-                    Dim ttt As System.Drawing.Image = My.Resources.clock_1
                     Grid_LokalAufträge.SetCellImage(i, 0, My.Resources.clock_1)
 
                 Case 100
