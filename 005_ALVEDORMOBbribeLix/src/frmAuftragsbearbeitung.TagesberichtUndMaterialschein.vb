@@ -298,12 +298,12 @@ Partial Public Class frmAuftragsbearbeitung
 
             ' Options are cleared first so settings from an earlier export do not carry over.
             Me.ll_DruckAuftrag.ExportOptions.Clear()
-            Me.ll_DruckAuftrag.ExportOptions.Add(CType(3, LlExportOption), "PDF")
+            Me.ll_DruckAuftrag.ExportOptions.Add(LlExportOption.ExportTarget, "PDF")
 
-            Me.ll_DruckAuftrag.ExportOptions.Add(CType(1, LlExportOption), strOutfile)
-            Me.ll_DruckAuftrag.ExportOptions.Add(CType(2, LlExportOption), strOutpath)
-            Me.ll_DruckAuftrag.ExportOptions.Add(CType(4, LlExportOption), "1")
-            Me.ll_DruckAuftrag.ExportOptions.Add(CType(5, LlExportOption), "1")
+            Me.ll_DruckAuftrag.ExportOptions.Add(LlExportOption.ExportFile, strOutfile)
+            Me.ll_DruckAuftrag.ExportOptions.Add(LlExportOption.ExportPath, strOutpath)
+            Me.ll_DruckAuftrag.ExportOptions.Add(LlExportOption.ExportQuiet, "1")
+            Me.ll_DruckAuftrag.ExportOptions.Add(LlExportOption.ExportShowResult, "1")
 
 
             Dim lb_formularTemp As String = ""
@@ -334,7 +334,7 @@ Partial Public Class frmAuftragsbearbeitung
 
                     End Try
 
-                    Me.ll_DruckAuftrag.Print(0, LlProject.List, lb_formularTemp, False, CType(2048, LlPrintMode), CType(6, LlBoxType), MyBase.Handle, "Druck Montageauftrag", False, "")
+                    Me.ll_DruckAuftrag.Print(0, LlProject.List, lb_formularTemp, False, LlPrintMode.Export, LlBoxType.StandardWait, MyBase.Handle, "Druck Montageauftrag", False, "")
                 End If
 
             Catch llex1 As LL_No_TableObject_Exception
