@@ -96,7 +96,7 @@ Public Class Einst_Artikelauswahl
         Me.tb_UGSDefault.Text = myObjSettings.ArtAuswUGSDefaultPath
         ' The enum value is used as an index, so its order must match the three delete-mode
         ' entries: 0 keep, 1 ask, 2 delete automatically.
-        Me.cb_UGSLoeschen.SelectedIndex = CType(myObjSettings.ArtAuswUGSLoeschenNachEinlesen, Integer)
+        Me.cb_UGSLoeschen.SelectedIndex = myObjSettings.ArtAuswUGSLoeschenNachEinlesen
     End Sub
 
     Private Sub but_UGSDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but_UGSDefault.Click

@@ -143,7 +143,7 @@ Partial Friend Class ctrlAufmassErfassung
                 ' every later SetData write into the wrong row.
                 Dim actRow_Alle As C1.Win.C1FlexGrid.Row = Grid_Zeilen.Rows.Add
                 ' Current lines are 1.5 times the default height. All other rows are 1.1 times.
-                actRow_Alle.Height = CInt(1.5 * CType(Grid_Zeilen.Rows, RowColCollection).DefaultSize)
+                actRow_Alle.Height = CInt(1.5 * Grid_Zeilen.Rows.DefaultSize)
                 ' Only current lines carry their real ID and AufmassKey. Every other row,
                 ' including headers and sum rows, gets -1 and "".
                 Grid_Zeilen.SetData(iAnzRows_Alle, "ID", oPosAufmass.ID, False)
@@ -183,7 +183,7 @@ Partial Friend Class ctrlAufmassErfassung
                     ' row is added to both grids, so the right grid shows a header with 0 when
                     ' none of its lines match.
                     Dim actRow_Erl As C1.Win.C1FlexGrid.Row = Grid_ZeilenErl.Rows.Add
-                    actRow_Erl.Height = CInt(1.5 * CType(Grid_ZeilenErl.Rows, RowColCollection).DefaultSize)
+                    actRow_Erl.Height = CInt(1.5 * Grid_ZeilenErl.Rows.DefaultSize)
                     Grid_ZeilenErl.SetData(iAnzRows_Erl, "ID", oPosAufmass.ID, False)
                     Grid_ZeilenErl.SetData(iAnzRows_Erl, "AufmassKey", oPosAufmass.AufmassKey, False)
                     Dim sBlatty_Erl As String = CStr(oPosAufmass.Blatt)
@@ -214,7 +214,7 @@ Partial Friend Class ctrlAufmassErfassung
                 ' The current-measurement sum row follows the current lines only for exactly one
                 ' position.
                 Dim actRow_Alle As C1.Win.C1FlexGrid.Row = Grid_Zeilen.Rows.Add
-                actRow_Alle.Height = CInt(1.1 * CType(Grid_Zeilen.Rows, RowColCollection).DefaultSize)
+                actRow_Alle.Height = CInt(1.1 * Grid_Zeilen.Rows.DefaultSize)
                 actRow_Alle.StyleNew.BackColor = Color.LightGreen
                 Grid_Zeilen.SetData(iAnzRows_Alle, "ID", -1, False)
                 Grid_Zeilen.SetData(iAnzRows_Alle, "AufmassKey", "", False)
@@ -229,7 +229,7 @@ Partial Friend Class ctrlAufmassErfassung
                 iAnzRows_Alle += 1
 
                 Dim actRow_Erl As C1.Win.C1FlexGrid.Row = Grid_ZeilenErl.Rows.Add
-                actRow_Erl.Height = CInt(1.1 * CType(Grid_ZeilenErl.Rows, RowColCollection).DefaultSize)
+                actRow_Erl.Height = CInt(1.1 * Grid_ZeilenErl.Rows.DefaultSize)
                 actRow_Erl.StyleNew.BackColor = Color.LightGreen
                 Grid_ZeilenErl.SetData(iAnzRows_Erl, "ID", -1, False)
                 Grid_ZeilenErl.SetData(iAnzRows_Erl, "AufmassKey", "", False)
@@ -268,7 +268,7 @@ Partial Friend Class ctrlAufmassErfassung
                     ' ==============================
 
                     Dim actRow_Alle As C1.Win.C1FlexGrid.Row = Grid_Zeilen.Rows.Add
-                    actRow_Alle.Height = CInt(1.1 * CType(Grid_Zeilen.Rows, RowColCollection).DefaultSize)
+                    actRow_Alle.Height = CInt(1.1 * Grid_Zeilen.Rows.DefaultSize)
                     actRow_Alle.StyleNew.BackColor = Color.LightYellow
                     Grid_Zeilen.SetData(iAnzRows_Alle, "ID", -1, False)
                     Grid_Zeilen.SetData(iAnzRows_Alle, "AufmassKey", "", False)
@@ -286,7 +286,7 @@ Partial Friend Class ctrlAufmassErfassung
                     iIndexSummeBearbAlle = actRow_Alle.Index
                     iAnzRows_Alle += 1
                     Dim actRow_Erl As C1.Win.C1FlexGrid.Row = Grid_ZeilenErl.Rows.Add
-                    actRow_Erl.Height = CInt(1.1 * CType(Grid_ZeilenErl.Rows, RowColCollection).DefaultSize)
+                    actRow_Erl.Height = CInt(1.1 * Grid_ZeilenErl.Rows.DefaultSize)
                     actRow_Erl.StyleNew.BackColor = Color.LightYellow
                     Grid_ZeilenErl.SetData(iAnzRows_Erl, "ID", -1, False)
                     Grid_ZeilenErl.SetData(iAnzRows_Erl, "AufmassKey", "", False)
@@ -314,7 +314,7 @@ Partial Friend Class ctrlAufmassErfassung
                     ' overall total. Otherwise they would be counted once as current lines and
                     ' again here.
                     Dim actRow_Alle As C1.Win.C1FlexGrid.Row = Grid_Zeilen.Rows.Add
-                    actRow_Alle.Height = CInt(1.1 * CType(Grid_Zeilen.Rows, RowColCollection).DefaultSize)
+                    actRow_Alle.Height = CInt(1.1 * Grid_Zeilen.Rows.DefaultSize)
                     actRow_Alle.StyleNew.BackColor = Color.LightYellow
                     Grid_Zeilen.SetData(iAnzRows_Alle, "ID", -1, False)
                     Grid_Zeilen.SetData(iAnzRows_Alle, "AufmassKey", "", False)
@@ -344,7 +344,7 @@ Partial Friend Class ctrlAufmassErfassung
                     ' Wenn diese Erläuterung aktuell angezeigt ist, wird sie in die rechte Liste übertragen:
                     If oPosAufmass.Erlaeuterung.ToUpper = sErlaeuterung.ToUpper Then
                         Dim actRow_Erl As C1.Win.C1FlexGrid.Row = Grid_ZeilenErl.Rows.Add
-                        actRow_Erl.Height = CInt(1.1 * CType(Grid_ZeilenErl.Rows, RowColCollection).DefaultSize)
+                        actRow_Erl.Height = CInt(1.1 * Grid_ZeilenErl.Rows.DefaultSize)
                         actRow_Erl.StyleNew.BackColor = Color.LightYellow
                         Grid_ZeilenErl.SetData(iAnzRows_Erl, "ID", -1, False)
                         Grid_ZeilenErl.SetData(iAnzRows_Erl, "AufmassKey", "", False)
@@ -391,7 +391,7 @@ Partial Friend Class ctrlAufmassErfassung
                 If lAufmassUeber.Count > 0 Then
 
                     Dim actRow_Alle As C1.Win.C1FlexGrid.Row = Grid_Zeilen.Rows.Add
-                    actRow_Alle.Height = CInt(1.1 * CType(Grid_Zeilen.Rows, RowColCollection).DefaultSize)
+                    actRow_Alle.Height = CInt(1.1 * Grid_Zeilen.Rows.DefaultSize)
                     actRow_Alle.StyleNew.BackColor = Color.LightYellow
                     Grid_Zeilen.SetData(iAnzRows_Alle, "ID", -1, False)
                     Grid_Zeilen.SetData(iAnzRows_Alle, "AufmassKey", "", False)
@@ -406,7 +406,7 @@ Partial Friend Class ctrlAufmassErfassung
                     iIndexSummeUebertrAlle = actRow_Alle.Index
                     iAnzRows_Alle += 1
                     Dim actRow_Erl As C1.Win.C1FlexGrid.Row = Grid_ZeilenErl.Rows.Add
-                    actRow_Erl.Height = CInt(1.1 * CType(Grid_ZeilenErl.Rows, RowColCollection).DefaultSize)
+                    actRow_Erl.Height = CInt(1.1 * Grid_ZeilenErl.Rows.DefaultSize)
                     actRow_Erl.StyleNew.BackColor = Color.LightYellow
                     Grid_ZeilenErl.SetData(iAnzRows_Erl, "ID", -1, False)
                     Grid_ZeilenErl.SetData(iAnzRows_Erl, "AufmassKey", "", False)
@@ -432,7 +432,7 @@ Partial Friend Class ctrlAufmassErfassung
                     End If
 
                     Dim actRow_Alle As C1.Win.C1FlexGrid.Row = Grid_Zeilen.Rows.Add
-                    actRow_Alle.Height = CInt(1.1 * CType(Grid_Zeilen.Rows, RowColCollection).DefaultSize)
+                    actRow_Alle.Height = CInt(1.1 * Grid_Zeilen.Rows.DefaultSize)
                     actRow_Alle.StyleNew.BackColor = Color.LightYellow
                     Grid_Zeilen.SetData(iAnzRows_Alle, "ID", -1, False)
                     Grid_Zeilen.SetData(iAnzRows_Alle, "AufmassKey", "", False)
@@ -460,7 +460,7 @@ Partial Friend Class ctrlAufmassErfassung
                     ' Wenn diese Erläuterung aktuell angezeigt ist, wird sie in die rechte Liste übertragen:
                     If oPosAufmass.Erlaeuterung.ToUpper = sErlaeuterung.ToUpper Then
                         Dim actRow_Erl As C1.Win.C1FlexGrid.Row = Grid_ZeilenErl.Rows.Add
-                        actRow_Erl.Height = CInt(1.1 * CType(Grid_ZeilenErl.Rows, RowColCollection).DefaultSize)
+                        actRow_Erl.Height = CInt(1.1 * Grid_ZeilenErl.Rows.DefaultSize)
                         actRow_Erl.StyleNew.BackColor = Color.LightYellow
                         Grid_ZeilenErl.SetData(iAnzRows_Erl, "ID", -1, False)
                         Grid_ZeilenErl.SetData(iAnzRows_Erl, "AufmassKey", "", False)
@@ -507,7 +507,7 @@ Partial Friend Class ctrlAufmassErfassung
                 ' Frühere, gebuchte Aufmasse:
                 ' ==============================
                 Dim actRow_Alle As C1.Win.C1FlexGrid.Row = Grid_Zeilen.Rows.Add
-                actRow_Alle.Height = CInt(1.1 * CType(Grid_Zeilen.Rows, RowColCollection).DefaultSize)
+                actRow_Alle.Height = CInt(1.1 * Grid_Zeilen.Rows.DefaultSize)
                 actRow_Alle.StyleNew.BackColor = Color.LightYellow
                 Grid_Zeilen.SetData(iAnzRows_Alle, "ID", -1, False)
                 Grid_Zeilen.SetData(iAnzRows_Alle, "AufmassKey", "", False)
@@ -523,7 +523,7 @@ Partial Friend Class ctrlAufmassErfassung
                 iAnzRows_Alle += 1
 
                 Dim actRow_Erl As C1.Win.C1FlexGrid.Row = Grid_ZeilenErl.Rows.Add
-                actRow_Erl.Height = CInt(1.1 * CType(Grid_ZeilenErl.Rows, RowColCollection).DefaultSize)
+                actRow_Erl.Height = CInt(1.1 * Grid_ZeilenErl.Rows.DefaultSize)
                 actRow_Erl.StyleNew.BackColor = Color.LightYellow
                 Grid_ZeilenErl.SetData(iAnzRows_Erl, "ID", -1, False)
                 Grid_ZeilenErl.SetData(iAnzRows_Erl, "AufmassKey", "", False)
@@ -543,7 +543,7 @@ Partial Friend Class ctrlAufmassErfassung
             For Each oPosAufmass In lAufmassGebucht
 
                 Dim actRow_Alle As C1.Win.C1FlexGrid.Row = Grid_Zeilen.Rows.Add
-                actRow_Alle.Height = CInt(1.1 * CType(Grid_Zeilen.Rows, RowColCollection).DefaultSize)
+                actRow_Alle.Height = CInt(1.1 * Grid_Zeilen.Rows.DefaultSize)
                 actRow_Alle.StyleNew.BackColor = Color.LightYellow
                 Grid_Zeilen.SetData(iAnzRows_Alle, "ID", -1, False)
                 Grid_Zeilen.SetData(iAnzRows_Alle, "AufmassKey", "", False)
@@ -571,7 +571,7 @@ Partial Friend Class ctrlAufmassErfassung
                 ' Wenn diese Erläuterung aktuell angezeigt ist, wird sie in die rechte Liste übertragen:
                 If oPosAufmass.Erlaeuterung.ToUpper = sErlaeuterung.ToUpper Then
                     Dim actRow_Erl As C1.Win.C1FlexGrid.Row = Grid_ZeilenErl.Rows.Add
-                    actRow_Erl.Height = CInt(1.1 * CType(Grid_ZeilenErl.Rows, RowColCollection).DefaultSize)
+                    actRow_Erl.Height = CInt(1.1 * Grid_ZeilenErl.Rows.DefaultSize)
                     actRow_Erl.StyleNew.BackColor = Color.LightYellow
                     Grid_ZeilenErl.SetData(iAnzRows_Erl, "ID", -1, False)
                     Grid_ZeilenErl.SetData(iAnzRows_Erl, "AufmassKey", "", False)
@@ -615,7 +615,7 @@ Partial Friend Class ctrlAufmassErfassung
             If lPosKeys.Count = 1 Then
                 ' DArauf folgt eine Summenzeile
                 Dim actRow_Alle As C1.Win.C1FlexGrid.Row = Grid_Zeilen.Rows.Add
-                actRow_Alle.Height = CInt(1.1 * CType(Grid_Zeilen.Rows, RowColCollection).DefaultSize)
+                actRow_Alle.Height = CInt(1.1 * Grid_Zeilen.Rows.DefaultSize)
                 actRow_Alle.StyleNew.BackColor = Color.LightGreen
                 Grid_Zeilen.SetData(iAnzRows_Alle, "ID", -1, False)
                 Grid_Zeilen.SetData(iAnzRows_Alle, "AufmassKey", "", False)
@@ -638,7 +638,7 @@ Partial Friend Class ctrlAufmassErfassung
                 iAnzRows_Alle += 1
 
                 Dim actRow_Erl As C1.Win.C1FlexGrid.Row = Grid_ZeilenErl.Rows.Add
-                actRow_Erl.Height = CInt(1.1 * CType(Grid_ZeilenErl.Rows, RowColCollection).DefaultSize)
+                actRow_Erl.Height = CInt(1.1 * Grid_ZeilenErl.Rows.DefaultSize)
                 actRow_Erl.StyleNew.BackColor = Color.LightGreen
                 Grid_ZeilenErl.SetData(iAnzRows_Erl, "ID", -1, False)
                 Grid_ZeilenErl.SetData(iAnzRows_Erl, "AufmassKey", "", False)

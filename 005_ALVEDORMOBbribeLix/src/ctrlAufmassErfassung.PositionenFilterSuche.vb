@@ -27,15 +27,15 @@ Partial Friend Class ctrlAufmassErfassung
                 ' rows italic.
                 Select Case oPos.PosSaKZ
                     Case "T"
-                        CType(THISROW, C1.Win.C1FlexGrid.Row).StyleNew.Font = New Font("Microsoft Sans Serif", 9, FontStyle.Bold)
+                        THISROW.StyleNew.Font = New Font("Microsoft Sans Serif", 9, FontStyle.Bold)
                     Case "B"
-                        CType(THISROW, C1.Win.C1FlexGrid.Row).StyleNew.BackColor = Color.LightYellow
+                        THISROW.StyleNew.BackColor = Color.LightYellow
                     Case "P"
                         If Not oPos.PosUNr = "" Then
-                            CType(THISROW, C1.Win.C1FlexGrid.Row).StyleNew.BackColor = Color.LightGray
+                            THISROW.StyleNew.BackColor = Color.LightGray
                         End If
                     Case "Z"
-                        CType(THISROW, C1.Win.C1FlexGrid.Row).StyleNew.Font = New Font("Microsoft Sans Serif", 9, FontStyle.Italic)
+                        THISROW.StyleNew.Font = New Font("Microsoft Sans Serif", 9, FontStyle.Italic)
                 End Select
 
                 Grid_Positionen.SetData(iRowPos, "PosKey", oPos.PosKey)

@@ -15,11 +15,11 @@ Public Class frmAufmassTabletEingabehilfe
     Private Sub frmAufmassTabletEingabehilfe_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' The registry name must match the one used in FormClosed, or the saved position is never
         ' read back.
-        clsRegistry.FormFromRegistry(CType(Me, System.Windows.Forms.Form), "bribeLix_frmAufmassTabletEingabehilfe", True)
+        clsRegistry.FormFromRegistry(Me, "bribeLix_frmAufmassTabletEingabehilfe", True)
     End Sub
 
     Private Sub frmAufmassTabletEingabehilfe_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        clsRegistry.FormToRegistry(CType(Me, System.Windows.Forms.Form), "bribeLix_frmAufmassTabletEingabehilfe", True)
+        clsRegistry.FormToRegistry(Me, "bribeLix_frmAufmassTabletEingabehilfe", True)
     End Sub
 
     Private Sub but_0_Click(sender As Object, e As EventArgs) Handles but_0.Click

@@ -487,7 +487,7 @@ Partial Public Class frmAuftragsuebersicht
                             ' appointment 08:00–10:30 started at 09:15 becomes 09:15–11:45. If the
                             ' stored end lies before the start, the length is negative and the end
                             ' is set equal to the new start.
-                            Dim tsSpanne As TimeSpan = CType(objTermin.TerminBis - objTermin.TerminVon, TimeSpan)
+                            Dim tsSpanne As TimeSpan = objTermin.TerminBis - objTermin.TerminVon
                             objTermin.TerminVon = Date.Now
                             objTermin.TerminBis = objTermin.TerminVon.Add(tsSpanne)
                             If objTermin.TerminVon > objTermin.TerminBis Then objTermin.TerminBis = objTermin.TerminVon
@@ -504,7 +504,7 @@ Partial Public Class frmAuftragsuebersicht
                         ' Same shift for an order without an appointment record, using the order's
                         ' own dates. Example: order 13:00–14:00 started at 13:40 becomes
                         ' 13:40–14:40.
-                        Dim tsSpanne As TimeSpan = CType(dTerminBisAlt - dTerminAbAlt, TimeSpan)
+                        Dim tsSpanne As TimeSpan = dTerminBisAlt - dTerminAbAlt
                         Dim dTerminAbNeu As DateTime = DateTime.Now
                         Dim dTerminBisNeu As DateTime = dTerminAbNeu.Add(tsSpanne)
                         If (dTerminAbNeu > dTerminBisNeu) Then dTerminBisNeu = dTerminAbNeu

@@ -39,8 +39,8 @@ Partial Public Class frmAuftragsuebersicht
                 If Me.GridComplete Then
 
                     ' Row 0 is the grid's header row, so only a value above 0 is a selected order.
-                    If CType(Me.Grid_LokalAufträge, C1.Win.C1FlexGrid.C1FlexGridBase).RowSel > 0 Then
-                        Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1.Win.C1FlexGrid.C1FlexGridBase).GetData(CType(Me.Grid_LokalAufträge, C1.Win.C1FlexGrid.C1FlexGridBase).RowSel, "ID").ToString)
+                    If Me.Grid_LokalAufträge.RowSel > 0 Then
+                        Dim idauftrag As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
                         ' The ID is kept in iIDAuftragMarkierung, the same field every save
                         ' handler here sets before refreshing the list.
                         iIDAuftragMarkierung = idauftrag
@@ -78,8 +78,8 @@ Partial Public Class frmAuftragsuebersicht
 
             Case "AUFTRAG_LOESCHEN" 'Auftrag löschen
                 ' Unlike editing, deleting does not wait for GridComplete.
-                If CType(Me.Grid_LokalAufträge, C1.Win.C1FlexGrid.C1FlexGridBase).RowSel > 0 Then
-                    Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1.Win.C1FlexGrid.C1FlexGridBase).GetData(CType(Me.Grid_LokalAufträge, C1.Win.C1FlexGrid.C1FlexGridBase).RowSel, "ID").ToString)
+                If Me.Grid_LokalAufträge.RowSel > 0 Then
+                    Dim idauftrag As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
                     Dim auftrag As cls_Auftrag = getAuftrag(idauftrag, Me.iMontageauftragsART, Me.iHistoryDaten)
 
                     ' If the order cannot be loaded, nothing happens and no message is shown.
@@ -127,7 +127,7 @@ Partial Public Class frmAuftragsuebersicht
     'neu: Änderungen Auftragsdetails übertragen
     Private Sub but_AuftragsdetailsSpeichern_Click(sender As System.Object, e As System.EventArgs) Handles but_AuftragsdetailsSpeichern.Click
         If Me.Grid_LokalAufträge.RowSel > 0 Then
-            Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1FlexGrid).GetData(CType(Me.Grid_LokalAufträge, C1FlexGrid).RowSel, "ID").ToString)
+            Dim idauftrag As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
             If clsFunctions.updateAuftragDetails(idauftrag,
                                                  Me.tb_AuftrGeber.Text,
                                                  Me.tb_ExtAuftragsnr.Text,
@@ -143,7 +143,7 @@ Partial Public Class frmAuftragsuebersicht
     'neu: Auftragsadresse in der Karte anzeigen
     Private Sub but_AdresseKarte_Click(sender As System.Object, e As System.EventArgs) Handles but_AdresseKarte.Click
         If Me.Grid_LokalAufträge.RowSel > 0 Then
-            Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1FlexGrid).GetData(CType(Me.Grid_LokalAufträge, C1FlexGrid).RowSel, "ID").ToString)
+            Dim idauftrag As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
             Dim auftrag As cls_Auftrag = getAuftrag(idauftrag, Me.iMontageauftragsART, Me.iHistoryDaten)
             Dim objBrowser As New bnMOBBrowser.clsBrowser
             If objBrowser.init(Me.objSettings, Me.objConnector) Then
@@ -163,7 +163,7 @@ Partial Public Class frmAuftragsuebersicht
     'neu: Änderungen Adressdaten übertragen
     Private Sub but_AdresseSpeichern_Click(sender As System.Object, e As System.EventArgs) Handles but_AdresseSpeichern.Click
         If Me.Grid_LokalAufträge.RowSel > 0 Then
-            Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1FlexGrid).GetData(CType(Me.Grid_LokalAufträge, C1FlexGrid).RowSel, "ID").ToString)
+            Dim idauftrag As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
             ' Index 0 saves the site address including the three contact fields, index 1 the
             ' billing address without them; any other index saves nothing.
             If Me.cb_AdresseArt.SelectedIndex = 0 Then
@@ -201,8 +201,8 @@ Partial Public Class frmAuftragsuebersicht
     'neu: Anzeige Änderung Auftragsadresse vs. Rechnungsadresse
     Private Sub cb_AdresseArt_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cb_AdresseArt.SelectedIndexChanged
         ' Skipped until GridComplete is set and the grid holds at least one row below the header.
-        If Me.GridComplete And CType(Me.Grid_LokalAufträge, C1FlexGrid).Rows.Count > 1 Then
-            Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1FlexGrid).GetData(CType(Me.Grid_LokalAufträge, C1FlexGrid).RowSel, "ID").ToString)
+        If Me.GridComplete And Me.Grid_LokalAufträge.Rows.Count > 1 Then
+            Dim idauftrag As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
             Dim auftrag As cls_Auftrag = getAuftrag(idauftrag, Me.iMontageauftragsART, Me.iHistoryDaten)
             aktAdressdetails(Me.cb_AdresseArt.SelectedIndex, auftrag)
         End If
@@ -212,7 +212,7 @@ Partial Public Class frmAuftragsuebersicht
     'neu: Änderungen Termininfos übertragen
     Private Sub but_TerminSpeichern_Click(sender As System.Object, e As System.EventArgs) Handles but_TerminSpeichern.Click
         If Me.Grid_LokalAufträge.RowSel > 0 Then
-            Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1FlexGrid).GetData(CType(Me.Grid_LokalAufträge, C1FlexGrid).RowSel, "ID").ToString)
+            Dim idauftrag As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
             Dim auftrag As cls_Auftrag = getAuftrag(idauftrag, Me.iMontageauftragsART, Me.iHistoryDaten)
             If Not auftrag Is Nothing Then
                 ' A TerminId above 0 means the times live in a separate appointment record;
@@ -274,7 +274,7 @@ Partial Public Class frmAuftragsuebersicht
     'neu: Änderungen Auftragsbemerkung übertragen
     Private Sub but_BemerkungSpeichern_Click(sender As System.Object, e As System.EventArgs) Handles but_BemerkungSpeichern.Click
         If Me.Grid_LokalAufträge.RowSel > 0 Then
-            Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1FlexGrid).GetData(CType(Me.Grid_LokalAufträge, C1FlexGrid).RowSel, "ID").ToString)
+            Dim idauftrag As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
             Dim sBemerkung As String = Me.tb_Bemerkung.Text
             If Not BemerkungOnlineUebernehmen(idauftrag, sBemerkung) Then Exit Sub
             If clsFunctions.updateAuftragBemerkung(idauftrag, sBemerkung, Me.iMontageauftragsART, Me.iHistoryDaten) Then
@@ -289,7 +289,7 @@ Partial Public Class frmAuftragsuebersicht
     ''' </summary>
     Private Sub but_AmpelkennzeichenBestätigen_Click(sender As System.Object, e As System.EventArgs) Handles but_AmpelkennzeichenBestätigen.Click
         If Me.Grid_LokalAufträge.RowSel > 0 Then
-            Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1FlexGrid).GetData(CType(Me.Grid_LokalAufträge, C1FlexGrid).RowSel, "ID").ToString)
+            Dim idauftrag As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
             If clsFunctions.updateAuftragAmpelkennzeichen(idauftrag, False, Me.iMontageauftragsART, Me.iHistoryDaten) Then
                 iIDAuftragMarkierung = idauftrag
                 AktualisiereLokaleAufträge()
@@ -298,7 +298,7 @@ Partial Public Class frmAuftragsuebersicht
     End Sub
 
     Private Sub but_ArbeitBeginnen_Click(sender As System.Object, e As System.EventArgs) Handles but_ArbeitBeginnen.Click
-        Dim idauftrag_int As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1FlexGrid).GetData(CType(Me.Grid_LokalAufträge, C1FlexGrid).RowSel, "ID").ToString)
+        Dim idauftrag_int As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
         Dim auftrag As cls_Auftrag = getAuftrag(idauftrag_int, Me.iMontageauftragsART, Me.iHistoryDaten)
 
         If Me.objSettings.ArbZtNurEineLaufend = 1 Then
@@ -427,7 +427,7 @@ Partial Public Class frmAuftragsuebersicht
 
     Private Sub but_ArbeitPausieren_Click(sender As System.Object, e As System.EventArgs) Handles but_ArbeitPausieren.Click
         Dim runpaused As Boolean = True
-        Dim idauftrag As Integer = Integer.Parse(CType(Me.Grid_LokalAufträge, C1FlexGrid).GetData(CType(Me.Grid_LokalAufträge, C1FlexGrid).RowSel, "ID").ToString)
+        Dim idauftrag As Integer = Integer.Parse(Me.Grid_LokalAufträge.GetData(Me.Grid_LokalAufträge.RowSel, "ID").ToString)
         Dim auftrag As cls_Auftrag = getAuftrag(idauftrag, Me.iMontageauftragsART, Me.iHistoryDaten)
 
         ' Only a running order (status 100) is paused; for any other status nothing is written and

@@ -245,7 +245,7 @@ Partial Public Class frmKatalogspflege
             ' not selected. Boolean.Parse throws on any text other than True or False.
             For i As Integer = 1 To Me.Grid_OnlineKataloge.Rows.Count - 1
 
-                If Not CType(Me.Grid_OnlineKataloge.GetData(i, "Auswahl"), Object) Is Nothing _
+                If Not Me.Grid_OnlineKataloge.GetData(i, "Auswahl") Is Nothing _
                     AndAlso Boolean.Parse(CType(Me.Grid_OnlineKataloge.GetData(i, "Auswahl"), String)) = True Then
 
                     Dim sAusgewaehlterKatalog As String = Me.Grid_OnlineKataloge.GetData(i, "KatZ")

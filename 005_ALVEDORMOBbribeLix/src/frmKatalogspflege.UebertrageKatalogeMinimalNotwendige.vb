@@ -176,12 +176,12 @@ Partial Public Class frmKatalogspflege
                         Application.DoEvents()
                         Dim sLastIdent As String = ""
                         Dim iAnzahlGeladen As Integer = 0
-                        Dim iPaketgroesse As Integer = CType(objSettings.KatUeb_Paketgroesse_HTTPWAN, Integer)
+                        Dim iPaketgroesse As Integer = objSettings.KatUeb_Paketgroesse_HTTPWAN
                         If iUebertragungsart = 2 Then
-                            iPaketgroesse = CType(objSettings.KatUeb_Paketgroesse_HTTPLAN, Integer)
+                            iPaketgroesse = objSettings.KatUeb_Paketgroesse_HTTPLAN
                         End If
                         If iUebertragungsart = 3 Then
-                            iPaketgroesse = CType(objSettings.KatUeb_Paketgroesse_SQLLAN, Integer)
+                            iPaketgroesse = objSettings.KatUeb_Paketgroesse_SQLLAN
                         End If
                         Dim sSelectArtikelSettings As String = ""
                         Dim sSelectParamsSettings As String = ""
@@ -304,12 +304,12 @@ Partial Public Class frmKatalogspflege
                         Application.DoEvents()
                         Dim sLastIdent As String = ""
                         Dim iAnzahlGeladen As Integer = 0
-                        Dim iPaketgroesse As Integer = CType(objSettings.KatUeb_Paketgroesse_HTTPWAN, Integer)
+                        Dim iPaketgroesse As Integer = objSettings.KatUeb_Paketgroesse_HTTPWAN
                         If iUebertragungsart = 2 Then
-                            iPaketgroesse = CType(objSettings.KatUeb_Paketgroesse_HTTPLAN, Integer)
+                            iPaketgroesse = objSettings.KatUeb_Paketgroesse_HTTPLAN
                         End If
                         If iUebertragungsart = 3 Then
-                            iPaketgroesse = CType(objSettings.KatUeb_Paketgroesse_SQLLAN, Integer)
+                            iPaketgroesse = objSettings.KatUeb_Paketgroesse_SQLLAN
                         End If
                         Dim sSelectLangtext As String = ""
                         Dim bfillDicLangtextFinished As Boolean = False

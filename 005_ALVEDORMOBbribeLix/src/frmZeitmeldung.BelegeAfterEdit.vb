@@ -70,7 +70,7 @@ Partial Public Class frmZeitmeldung
                 Dim strLohnartExtract As String = ""
                 If Not (Grid_ArbeitszeitBelege.GetData(e.Row, "Lohnart") Is Nothing) Then
                     Dim strLohnartFromGrid As String = Grid_ArbeitszeitBelege.GetData(e.Row, "Lohnart").ToString()
-                    If strLohnartFromGrid.Contains(CType(vbTab, String)) Then
+                    If strLohnartFromGrid.Contains(vbTab) Then
                         'ich muss das array ersten eintrag nehmen !!!
                         strLohnartExtract = strLohnartFromGrid.Split(CType(vbTab, Char))(0).Trim()
                     Else
@@ -103,7 +103,7 @@ Partial Public Class frmZeitmeldung
                 Dim strLohnartExtract As String = ""
                 If Not (Grid_ArbeitszeitBelege.GetData(e.Row, "Lohnart") Is Nothing) Then
                     Dim strLohnartFromGrid As String = Grid_ArbeitszeitBelege.GetData(e.Row, "Lohnart").ToString()
-                    If strLohnartFromGrid.Contains(CType(vbTab, String)) Then
+                    If strLohnartFromGrid.Contains(vbTab) Then
                         'ich muss das array ersten eintrag nehmen !!!
                         strLohnartExtract = strLohnartFromGrid.Split(CType(vbTab, Char))(0).Trim()
                     Else
@@ -598,7 +598,7 @@ Partial Public Class frmZeitmeldung
                     If Not Grid_ArbeitszeitBelege.GetData(e.Row, "Lohnart") Is Nothing Then
                         Dim strLohnart As String = Grid_ArbeitszeitBelege.GetData(e.Row, "Lohnart").ToString()
                         Dim strLohnartExtract As String = ""
-                        If strLohnart.Contains(CType(vbTab, String)) Then
+                        If strLohnart.Contains(vbTab) Then
                             'ich muss das array ersten eintrag nehmen !!!
                             strLohnartExtract = strLohnart.Split(CType(vbTab, Char))(0).Trim()
                         Else

@@ -23,14 +23,14 @@ Public Class PersoenlichePausenSettings
   ''' </summary>
   Private Sub SetGridSettings()
       If Not IsNothing(cfgPausenSettings.Cols("Von")) Then
-          CType(cfgPausenSettings.Cols("Von"), RowCol).Format = "t"
+          cfgPausenSettings.Cols("Von").Format = "t"
       End If
     If Not IsNothing(cfgPausenSettings.Cols("Bis")) Then
-      CType(cfgPausenSettings.Cols("Bis"), RowCol).Format = "t"
+      cfgPausenSettings.Cols("Bis").Format = "t"
     End If
       If Not IsNothing(cfgPausenSettings.Cols("Dauer")) Then
-          CType(cfgPausenSettings.Cols("Dauer"), RowCol).Format = "t"
-          CType(cfgPausenSettings.Cols("Dauer"), RowCol).AllowEditing = False
+          cfgPausenSettings.Cols("Dauer").Format = "t"
+          cfgPausenSettings.Cols("Dauer").AllowEditing = False
       End If
     End Sub
 
@@ -103,7 +103,7 @@ Public Class PersoenlichePausenSettings
     If cfgPausenSettings.Cols(e.Col).DataType Is Nothing Then Return
     ' Only DateTime columns get a DateTimePicker editor; hiding its checkbox stops a time being
     ' left unset.
-    If CType(cfgPausenSettings.Cols(e.Col), RowCol).DataType.Name <> "DateTime" Then Exit Sub
+    If cfgPausenSettings.Cols(e.Col).DataType.Name <> "DateTime" Then Exit Sub
     Try
       Dim ed As DateTimePicker = cfgPausenSettings.Editor
       ed.ShowCheckBox = False
