@@ -18,7 +18,7 @@ Friend Enum eZeilenTyp
 End Enum
 
 ''' <summary>
-''' VorgangsArt einer Zeiterfassung/eines Zeitcaches (Codes wie in frmZeitmeldung.7: Regie 0,
+''' VorgangsArt einer Zeiterfassung/eines Zeitcaches (Codes wie in frmZeitmeldung.BelegeAfterEdit: Regie 0,
 ''' Projekt 1, Wartung 2, Sonstiges 3); Fremdauftrag kommt nur vom Hauptsystem. Als iMontageauftragsART
 ''' von getAuftragAZten wählen REGIE, SONSTIGES und ENTWICKLUNG die Dateien der Aufträge (0), Tagesberichte (3)
 ''' und Aufmaße (4).
