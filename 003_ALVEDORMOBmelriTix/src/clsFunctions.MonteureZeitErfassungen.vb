@@ -259,7 +259,7 @@ Partial Public Class clsFunctions
                         ' AbwWO is read as a Double and converted to Integer, which rounds to the
                         ' nearest even number on halves: 2.5 becomes 2 and 3.5 becomes 4.
                         If Not (myReader.Item("AbwWO") Is DBNull.Value) Then oZeitErfassung.AbwWO = CType(Double.Parse(myReader.Item("AbwWO").ToString()), Integer)
-                        If Not (myReader.Item("LohnMerker") Is DBNull.Value) Then oZeitErfassung.LohnMerker = CType(myReader.Item("LohnMerker").ToString(), String)
+                        If Not (myReader.Item("LohnMerker") Is DBNull.Value) Then oZeitErfassung.LohnMerker = myReader.Item("LohnMerker").ToString()
                         If Not (myReader.Item("FixBetrag") Is DBNull.Value) Then oZeitErfassung.FixBetrag = CDec(Double.Parse(myReader.Item("FixBetrag").ToString()))
                         If Not (myReader.Item("Lohn") Is DBNull.Value) Then oZeitErfassung.Lohn = CDec(Double.Parse(myReader.Item("Lohn").ToString()))
                         If Not (myReader.Item("BewertLohn") Is DBNull.Value) Then oZeitErfassung.BewertLohn = CDec(Double.Parse(myReader.Item("BewertLohn").ToString()))

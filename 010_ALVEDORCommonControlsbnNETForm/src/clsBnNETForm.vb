@@ -32,7 +32,7 @@ Partial Public Class clsBnNETForm
             ' why the offsets are larger than the gap inside the client area.
             .Left = Me.Width - .Width - 9
             .Top = Me.Height - .Height - 33
-            .Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+            .Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right
         End With
 
         ' For Solteria the status bar uses the neutral control colours; otherwise it keeps the
@@ -166,7 +166,7 @@ Partial Public Class clsBnNETForm
                             ' edge.
                             .Size = New Size(lblStatus.Height + 4, lblStatus.Height - 2)
                             .Location = New Point(lblStatus.Width - .Width - 2, lblStatus.Top + 1)
-                            .Anchor = CType(System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
+                            .Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right
                             ' This matches the status label colour so the indicator blends into
                             ' the bar.
                             .BackColor = lblStatus.BackColor
@@ -347,20 +347,20 @@ Partial Public Class clsBnNETForm
             ' label height of 22 and a bar height of 17, the top is 281 - 11 - 8 = 262, because
             ' CInt rounds 8.5 to the even 8.
             .Top = Me.DisplayRectangle.Height - CInt(lblStatus.Height / 2) - CInt(.Height / 2)
-            .Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+            .Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right
         End With
 
         If bnStatusSpinningProgress Is Nothing = False Then
             With bnStatusSpinningProgress
                 .Left = Me.Width - .Width - 10
                 .Top = Me.DisplayRectangle.Height - CInt(lblStatus.Height / 2) - CInt(.Height / 2)
-                .Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+                .Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right
             End With
         End If
 
         With lblProgressStatus
             .Top = Me.DisplayRectangle.Height - CInt(lblStatus.Height / 2) - CInt(.Height / 2) + 2
-            .Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+            .Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right
         End With
     End Sub
 

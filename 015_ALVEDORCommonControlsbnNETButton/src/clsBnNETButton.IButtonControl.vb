@@ -82,24 +82,23 @@ Partial Public Class clsBnNETButton
 
     Public Property DialogResult() As System.Windows.Forms.DialogResult Implements System.Windows.Forms.IButtonControl.DialogResult
         Get
-            ' The inner button must derive from Button, or this cast throws InvalidCastException.
-            Return CType(ALVEDORCommandButtonNET, Button).DialogResult
+            Return ALVEDORCommandButtonNET.DialogResult
         End Get
         Set(ByVal Value As System.Windows.Forms.DialogResult)
             ' Values not defined in DialogResult, such as CType(99, DialogResult), are ignored
             ' without an error.
             If [Enum].IsDefined(GetType(System.Windows.Forms.DialogResult), Value) = True Then
-                CType(ALVEDORCommandButtonNET, Button).DialogResult = Value
+                ALVEDORCommandButtonNET.DialogResult = Value
             End If
         End Set
     End Property
 
     Public Sub NotifyDefault(ByVal value As Boolean) Implements System.Windows.Forms.IButtonControl.NotifyDefault
-        CType(ALVEDORCommandButtonNET, Button).NotifyDefault(value)
+        ALVEDORCommandButtonNET.NotifyDefault(value)
     End Sub
 
     Public Sub PerformClick() Implements System.Windows.Forms.IButtonControl.PerformClick
-        CType(ALVEDORCommandButtonNET, Button).PerformClick()
+        ALVEDORCommandButtonNET.PerformClick()
     End Sub
 
 #End Region

@@ -188,7 +188,7 @@ Partial Public Class ctrlWartungV2Offline
                                 Dim teile As String()
                                 ' Only the first two parts are used; anything after a second "|"
                                 ' is ignored.
-                                teile = trimmedSubstring.Split(CType("|", Char))
+                                teile = trimmedSubstring.Split("|"c)
                                 Dim l1 As String
                                 l1 = teile(0)
                                 Dim l2 As String
