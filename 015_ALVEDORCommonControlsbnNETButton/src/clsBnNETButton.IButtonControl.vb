@@ -12,11 +12,11 @@ Partial Public Class clsBnNETButton
 #Region "Konstanten"
 
     ' Buttongröße
-    Private nButtonWidth As Integer = 113
+    Private nButtonWidth As Integer = BUTTONWIDTH_ALVEDOR
     ''' <summary>
     ''' Used as the height for every style and standard button. No shown code changes it.
     ''' </summary>
-    Private nButtonHeight As Integer = 29
+    Private nButtonHeight As Integer = BUTTONHEIGHT_ALVEDOR
     Private Const BUTTONWIDTH_ALVEDOR As Integer = 113
     Private Const BUTTONHEIGHT_ALVEDOR As Integer = 29
     Private Const BUTTONWIDTHSMALL_ALVEDOR As Integer = 29   ' Für die '...'-Buttons in den Eingabefelder

@@ -349,9 +349,9 @@ Partial Public Class clsBnNETButton
                 ' nButtonHeight in every case, which the shown code keeps at 29.
                 Case Else
                     If m_IxviLinStyle = enuIxviLinStyle.ALVEDOR Then
-                        nButtonWidth = 113
+                        nButtonWidth = BUTTONWIDTH_ALVEDOR
                     Else
-                        nButtonWidth = 94
+                        nButtonWidth = BUTTONWIDTH_SOLTERIA
                     End If
                     Me.MaximumSize = New System.Drawing.Size(nButtonWidth, nButtonHeight)
                     Me.Size = Me.MaximumSize
