@@ -141,7 +141,7 @@ Partial Public Class clsMontJournOnline
                     'Base64-Items
                     For Each oBase64Item As bnMOBBasis.cls_Base64Item In clsFunctions.getAuftragBase64Item(oAuftragContainer.myAuftrag.MobileID, -1, iMontageauftragsART, 0)
                         ' Base64 items with Art 1 or 2 are never uploaded.
-                        If (Not oBase64Item.Art = 1 And Not oBase64Item.Art = 2) Then
+                        If (Not oBase64Item.Art = cls_Base64Item.Base64ItemArt.UnterschriftKunde And Not oBase64Item.Art = cls_Base64Item.Base64ItemArt.Unterschrift) Then
                             If (Not oAuftragContainer.Base64ItemsContainer Is Nothing) Then
                                 Dim intNewSize As Integer = oAuftragContainer.Base64ItemsContainer.Length + 1
                                 Array.Resize(oAuftragContainer.Base64ItemsContainer, intNewSize)

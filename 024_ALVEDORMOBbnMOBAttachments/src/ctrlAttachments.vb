@@ -126,7 +126,7 @@ Public Class ctrlAttachments
             newItem.SubItems.Add(att.Art.ToString)
             ' Rows with Art 1 and 2 (signatures) are built but never added, so signatures cannot
             ' be selected here.
-            If att.Art <> 1 And att.Art <> 2 Then ListView_Dateien.Items.Add(newItem)
+            If att.Art <> cls_Base64Item.Base64ItemArt.UnterschriftKunde And att.Art <> cls_Base64Item.Base64ItemArt.Unterschrift Then ListView_Dateien.Items.Add(newItem)
         Next
     End Sub
 
