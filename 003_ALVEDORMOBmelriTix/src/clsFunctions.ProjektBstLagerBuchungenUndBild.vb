@@ -571,7 +571,7 @@ Partial Public Class clsFunctions
         ' The picture is always looked up under the .jpeg extension. setProjektBild copies the
         ' chosen file byte for byte without converting it, so the stored content can be in another
         ' format.
-        Dim sBildPath As String = Path2App_Data + sProjNr + ".jpeg"
+        Dim sBildPath As String = Path2App_Data + ReplaceStringFileSafe(sProjNr) + ".jpeg"
         If System.IO.File.Exists(sBildPath) Then
             ' The copy lets the source Bitmap be disposed at once. A Bitmap opened from a file
             ' keeps that file locked until it is disposed, which would stop setProjektBild and
@@ -593,7 +593,7 @@ Partial Public Class clsFunctions
         Try
             ' A missing source file changes nothing and still returns True.
             If System.IO.File.Exists(sDateiPfad) Then
-                Dim sBildPath As String = Path2App_Data + sProjNr + ".jpeg"
+                Dim sBildPath As String = Path2App_Data + ReplaceStringFileSafe(sProjNr) + ".jpeg"
                 ' The copy overwrites the old picture, so if the copy fails the old picture
                 ' stays. If sDateiPfad is the stored picture itself, nothing is copied.
                 If Not String.Equals(System.IO.Path.GetFullPath(sDateiPfad), System.IO.Path.GetFullPath(sBildPath), StringComparison.OrdinalIgnoreCase) Then
@@ -614,7 +614,7 @@ Partial Public Class clsFunctions
     Public Shared Function deleteProjektBild(ByVal sProjNr As String) As Boolean
         Dim tmpReturn As Boolean = True
         Try
-            Dim sBildPath As String = Path2App_Data + sProjNr + ".jpeg"
+            Dim sBildPath As String = Path2App_Data + ReplaceStringFileSafe(sProjNr) + ".jpeg"
             ' File.Delete does not fail when the file is absent, so True is also returned when the
             ' project had no picture.
             System.IO.File.Delete(sBildPath)

@@ -678,4 +678,15 @@ Public Class AufmassProjektTests
         End Try
     End Sub
 
+    ' P: the picture of a project whose number holds a slash is stored in the data folder under the file-safe
+    ' number, as the project's database is, and is found there again.
+    <Fact>
+    Public Sub Projektbild_NummerMitSchraegstrich()
+        Dim sQuelle As String = clsFunctions.Path2App_Data & "Foto.png"
+        Using b As New Bitmap(7, 5) : b.Save(sQuelle) : End Using
+        Assert.True(clsFunctions.setProjektBild("2025/017", sQuelle))
+        Assert.True(IO.File.Exists(clsFunctions.Path2App_Data & "2025-017.jpeg"))
+        Assert.Equal(7, clsFunctions.getProjektBild("2025/017").Width)
+    End Sub
+
 End Class
