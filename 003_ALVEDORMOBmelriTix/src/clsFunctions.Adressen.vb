@@ -151,8 +151,8 @@ Partial Public Class clsFunctions
     End Function
 
     ''' <summary>
-    ''' Returns False if deleting, a lookup update or writing the address fails. Errors are shown in
-    ''' a message box, not thrown.
+    ''' Returns False if deleting, a lookup update or writing the address, a contact or a contact
+    ''' person fails. Errors are shown in a message box, not thrown.
     ''' </summary>
     Public Shared Function insertAdresse(oAdresse As cls_Adresse) As Boolean
 
@@ -257,10 +257,10 @@ Partial Public Class clsFunctions
             If Not oAdresse.KontakteItemsContainer Is Nothing Then
                 For Each oKontakt As cls_AdressKontakt In oAdresse.KontakteItemsContainer
                     ' The contact is also removed by its own id, which clears a row with that id
-                    ' even under another address. The results of both calls are ignored, so a
-                    ' failed contact shows a message but leaves result True.
+                    ' even under another address. A failed delete only shows a message; a failed
+                    ' insert shows one and makes the save return False.
                     deleteAdressKontakt(oKontakt.KontaktId)
-                    insertAdressKontakt(oKontakt)
+                    If Not insertAdressKontakt(oKontakt) Then result = False
                 Next
             End If
 
@@ -268,7 +268,7 @@ Partial Public Class clsFunctions
             If Not oAdresse.AnsprechpartnerItemsContainer Is Nothing Then
                 For Each oAP As cls_AdressAnsprechpartner In oAdresse.AnsprechpartnerItemsContainer
                     deleteAdressAnsprechpartner(oAP.AnsprechpartnerID)
-                    insertAdressAnsprechpartner(oAP)
+                    If Not insertAdressAnsprechpartner(oAP) Then result = False
                 Next
             End If
 
