@@ -242,6 +242,8 @@ Public Class frmGumv
     Application.DoEvents()
 
     Catch ex As Exception
+      ' Half-built device lists are dropped, so the grids do not look up groups that were never loaded.
+      _lGeräteAlle = Nothing : _lGerätePrüfungen = Nothing
       Me.Cursor = System.Windows.Forms.Cursors.Arrow
       bnStatusProgress = enuStatusProgress.none
       Application.DoEvents()

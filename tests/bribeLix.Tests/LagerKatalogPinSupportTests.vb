@@ -343,4 +343,21 @@ Public Class LagerKatalogPinSupportTests
         End Using
     End Sub
 
+    ' L3: a device number that the server sends twice ends in the load's error box; the window still opens, and
+    ' ticking the groups afterwards refreshes the (empty) device list without a crash.
+    <Fact>
+    Public Sub Geraeteverwaltung_doppelte_Geraetenummer()
+        Dim oCon = oServer.Connector("monteur1", "geheim1")
+        Assert.True(oCon.testZugriff(""))
+        oServer.Aendere("CREATE TABLE G2 AS SELECT * FROM GumvGeraete; INSERT INTO G2 SELECT * FROM GumvGeraete WHERE Geraetenummer='G-001'; " &
+                        "DROP TABLE GumvGeraete; ALTER TABLE G2 RENAME TO GumvGeraete")
+        Using f As New frmGumv(Einstellungen(), oCon, True)
+            f.Show()
+            Application.DoEvents()
+            Assert.Contains(Meldungen, Function(s) s.StartsWith("Fehler beim Online-Zugriff auf die Gerätedaten"))
+            Rufe(f, "llbl_Gruppenauswahl_LinkClicked", Nothing, Nothing)
+            Assert.Empty(Zeilen(Feld(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, "Grid_Geräte"), "Geraetenummer"))
+        End Using
+    End Sub
+
 End Class
