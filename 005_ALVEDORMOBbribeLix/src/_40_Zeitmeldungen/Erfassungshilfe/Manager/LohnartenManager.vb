@@ -127,15 +127,14 @@ Public Class LohnartenManager
 
     Private Function GetLohnartSplitByArbeitszeit(arbeitszeit As Arbeitszeit) As HashSet(Of LohnartenSplit)
         Dim hash As Object = New HashSet(Of LohnartenSplit)
-        ' This finds a split lying wholly inside the period, e.g. split 06:00-18:00 within work
-        ' 05:00-19:00.
-        Dim lohnartensplitVon = _lohnartensplits.FirstOrDefault(Function(l) l.Von.TimeOfDay >= arbeitszeit.Von.TimeOfDay AndAlso l.Bis.TimeOfDay <= arbeitszeit.Bis.TimeOfDay)
+        ' This finds the split holding the start, e.g. split 06:00-18:00 for work from 17:00.
+        Dim lohnartensplitVon = _lohnartensplits.FirstOrDefault(Function(l) l.Von.TimeOfDay <= arbeitszeit.Von.TimeOfDay AndAlso l.Bis.TimeOfDay > arbeitszeit.Von.TimeOfDay)
         If Not IsNothing(lohnartensplitVon) Then
             hash.add(lohnartensplitVon)
         End If
-        ' This finds a split enclosing the period, e.g. split 06:00-18:00 around work 07:00-17:00.
+        ' This finds the split holding the end, e.g. split 18:00-22:00 for work until 19:00.
         ' If both lookups return the same split, the set holds it once.
-        Dim lohnartensplitBis = _lohnartensplits.FirstOrDefault(Function(l) l.Von.TimeOfDay < arbeitszeit.Von.TimeOfDay AndAlso l.Bis.TimeOfDay >= arbeitszeit.Bis.TimeOfDay)
+        Dim lohnartensplitBis = _lohnartensplits.FirstOrDefault(Function(l) l.Von.TimeOfDay < arbeitszeit.Bis.TimeOfDay AndAlso l.Bis.TimeOfDay >= arbeitszeit.Bis.TimeOfDay)
         If Not IsNothing(lohnartensplitBis) Then
             hash.add(lohnartensplitBis)
         End If
