@@ -1211,4 +1211,18 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal(("W2-2003", "EB"), (oAufServer.WAnlagenNr, oAufServer.EditUser))
     End Sub
 
+    ' Z: the entry helper with the company wage-type split cuts a period that crosses the boundary of two
+    ' adjacent splits into two entries, each with its own split's wage type and hours on the work day.
+    <Fact>
+    Public Sub Erfassungshilfe_LohnartensplitTeiltArbeitszeit()
+        Dim oSettings As New clsSettings
+        oSettings.LohnartensplitSettings.LohnartenSplits.Add(New Klassen_Objekte.LohnartenSplit With {.Von = #1/1/2000 6:00:00 AM#, .Bis = #1/1/2000 6:00:00 PM#, .WochentagLohnart = "1"})
+        oSettings.LohnartensplitSettings.LohnartenSplits.Add(New Klassen_Objekte.LohnartenSplit With {.Von = #1/1/2000 6:00:00 PM#, .Bis = #1/1/2000 10:00:00 PM#, .WochentagLohnart = "2"})
+        Dim oArgs As New _40_Zeitmeldungen.Erfassungshilfe.ArbeitszeitenArgs With {.ArbeitszeitVon = #3/2/2026 4:00:00 PM#, .ArbeitszeitBis = #3/2/2026 8:00:00 PM#, .LohnartenSplitFirmeneinstellungAktiv = True}
+        oArgs.Monteure.Add(New cls_Monteur With {.PersonalNr = 101, .Name = "Test"})
+        Dim oZeiten = New _40_Zeitmeldungen.Erfassungshilfe.Manager.ArbeitszeitManager(New cls_Auftrag, oSettings).GetArbeitszeiten(oArgs)
+        Assert.Equal({(#3/2/2026 4:00:00 PM#, #3/2/2026 6:00:00 PM#, 2D, 1), (#3/2/2026 6:00:00 PM#, #3/2/2026 8:00:00 PM#, 2D, 2)},
+                     oZeiten.Select(Function(a) (a.Von, a.Bis, a.StdBzwAnzahl, a.Lohnart)).ToArray())
+    End Sub
+
 End Class

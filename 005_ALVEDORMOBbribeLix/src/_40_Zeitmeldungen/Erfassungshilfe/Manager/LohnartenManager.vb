@@ -102,15 +102,18 @@ Public Class LohnartenManager
             ElseIf lohnartSplits.Count = 2 Then
                 ' Startzeit und Endzeit liegen in zwei Arbeitszeitsplits
                 Dim bis = item.Bis
-                ' The period is cut at the end of the first split, and the original end is kept in
-                ' bis.
-                item.Bis = lohnartSplits.First().Bis
+                ' The period is cut at the end time of the first split on its own day, and the
+                ' original end is kept in bis. Each piece gets its own hours.
+                item.Bis = item.Von.Date.Add(lohnartSplits.First().Bis.TimeOfDay)
+                item.StdBzwAnzahl = CDec(item.Bis.Subtract(item.Von).TotalMinutes / 60)
                 item.Lohnart = GetLohnartByLohnartenSplit(daytype, lohnartSplits.First())
                 result.Add(item)
 
-                item.Von = lohnartSplits.First().Bis
+                ' The second piece is a new entry, so the first keeps its times and wage type.
+                item = New Arbeitszeit With {.Datum = item.Datum, .PersonalNr = item.PersonalNr, .Name = item.Name, .Bemerkung = item.Bemerkung, .Art = item.Art, .Von = item.Bis}
                 item.Bis = bis
-                item.Lohnart = GetLohnartByLohnartenSplit(daytype, lohnartSplits.First())
+                item.StdBzwAnzahl = CDec(item.Bis.Subtract(item.Von).TotalMinutes / 60)
+                item.Lohnart = GetLohnartByLohnartenSplit(daytype, lohnartSplits.Last())
                 result.Add(item)
             End If
         Next
