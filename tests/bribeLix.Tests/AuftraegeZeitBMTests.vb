@@ -1225,4 +1225,15 @@ Public Class AuftraegeZeitBMTests
                      oZeiten.Select(Function(a) (a.Von, a.Bis, a.StdBzwAnzahl, a.Lohnart)).ToArray())
     End Sub
 
+    ' Z: a period outside every wage-type split stays in the entry helper's list.
+    <Fact>
+    Public Sub Erfassungshilfe_ArbeitszeitAusserhalbDerSplitsBleibt()
+        Dim oSettings As New clsSettings
+        oSettings.LohnartensplitSettings.LohnartenSplits.Add(New Klassen_Objekte.LohnartenSplit With {.Von = #1/1/2000 6:00:00 PM#, .Bis = #1/1/2000 10:00:00 PM#, .WochentagLohnart = "2"})
+        Dim oArgs As New _40_Zeitmeldungen.Erfassungshilfe.ArbeitszeitenArgs With {.ArbeitszeitVon = #3/2/2026 8:00:00 AM#, .ArbeitszeitBis = #3/2/2026 4:00:00 PM#, .LohnartenSplitFirmeneinstellungAktiv = True}
+        oArgs.Monteure.Add(New cls_Monteur With {.PersonalNr = 101, .Name = "Test"})
+        Dim oZeit = Assert.Single(New _40_Zeitmeldungen.Erfassungshilfe.Manager.ArbeitszeitManager(New cls_Auftrag, oSettings).GetArbeitszeiten(oArgs))
+        Assert.Equal((#3/2/2026 8:00:00 AM#, #3/2/2026 4:00:00 PM#, 8D), (oZeit.Von, oZeit.Bis, oZeit.StdBzwAnzahl))
+    End Sub
+
 End Class

@@ -88,8 +88,8 @@ Public Class LohnartenManager
                 Continue For
             End If
 
-            ' Only time of day is compared, so the date is ignored. Items that match no split are
-            ' not added to the result.
+            ' Only time of day is compared, so the date is ignored. Items that match no split keep
+            ' their wage type.
             Dim lohnartSplits = GetLohnartSplitByArbeitszeit(item).ToList()
             ' The day type comes from the start time, so a period crossing midnight keeps the day
             ' it began on.
@@ -114,6 +114,8 @@ Public Class LohnartenManager
                 item.Bis = bis
                 item.StdBzwAnzahl = CDec(item.Bis.Subtract(item.Von).TotalMinutes / 60)
                 item.Lohnart = GetLohnartByLohnartenSplit(daytype, lohnartSplits.Last())
+                result.Add(item)
+            Else
                 result.Add(item)
             End If
         Next
