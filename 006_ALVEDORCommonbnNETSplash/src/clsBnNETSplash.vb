@@ -39,9 +39,12 @@
     End Sub
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Public Sub CloseSplashScreen()
-        ' The thread is no longer running once the dialog has closed, so there is nothing left to
-        ' close.
-        If oThread.ThreadState <> Threading.ThreadState.Running Then
+        ' BeginInvoke needs the form's window handle, so wait, as SetInfoText does, until the thread
+        ' has shown the form. Once the dialog has closed (bClosing) or the thread has ended, there is
+        ' nothing left to close.
+        While Not bClosing AndAlso (oThread.ThreadState And Threading.ThreadState.Stopped) = 0 AndAlso Not (oSplashScreen.Visible AndAlso oSplashScreen.IsHandleCreated)
+        End While
+        If bClosing OrElse (oThread.ThreadState And Threading.ThreadState.Stopped) <> 0 Then
             Return
         End If
         If Not oSplashScreen Is Nothing Then

@@ -48,8 +48,11 @@ Public Class clsBnMOBSplash
     End Sub
 
     Public Sub CloseSplashScreen()
-        ' Does nothing unless the splash thread reports Running.
-        If oThread.ThreadState <> System.Threading.ThreadState.Running Then Return
+        ' BeginInvoke needs the handle, so wait, as SetInfoText does, until the form is shown. Does
+        ' nothing once the form has closed or the splash thread has ended.
+        While Not bClosing AndAlso (oThread.ThreadState And System.Threading.ThreadState.Stopped) = 0 AndAlso Not (oSplashScreen.Visible AndAlso oSplashScreen.IsHandleCreated)
+        End While
+        If bClosing OrElse (oThread.ThreadState And System.Threading.ThreadState.Stopped) <> 0 Then Return
 
         If Not oSplashScreen Is Nothing Then
             ' Close is queued to the thread that owns the form rather than called directly.

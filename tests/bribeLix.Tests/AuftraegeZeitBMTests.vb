@@ -1236,4 +1236,17 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal((#3/2/2026 8:00:00 AM#, #3/2/2026 4:00:00 PM#, 8D), (oZeit.Von, oZeit.Bis, oZeit.StdBzwAnzahl))
     End Sub
 
+    ' S1: the program's splash closes also when the close comes right after the show, before its window exists
+    ' (a race, so tried a few times).
+    <Fact>
+    Public Sub Splash_SchliesstGleichNachDemZeigen()
+        For i As Integer = 1 To 5
+            Dim oSplash As New ALVEDOR.MOB.bnMOBSplash.clsBnMOBSplash
+            oSplash.ShowSplashScreen("Test")
+            oSplash.CloseSplashScreen()
+            Threading.Thread.Sleep(1500)
+            Assert.False(Application.OpenForms.Cast(Of Form).Any(Function(x) x.GetType().Name = "frmSplashScreen"))
+        Next
+    End Sub
+
 End Class

@@ -502,4 +502,17 @@ Public Class CommonLibrariesTests
         End Using
     End Sub
 
+    ' C1: a close right after the show, before the splash thread has made the window, still closes it
+    ' (a race, so tried a few times).
+    <Fact>
+    Public Sub Splash_SchliesstGleichNachDemZeigen()
+        For i As Integer = 1 To 5
+            Dim oSplash As New clsBnNETSplash()
+            oSplash.ShowSplashScreen("Test")
+            oSplash.CloseSplashScreen()
+            Threading.Thread.Sleep(1500)
+            Assert.False(Application.OpenForms.Cast(Of Form).Any(Function(x) x.GetType().Name = "frmSplashScreen"))
+        Next
+    End Sub
+
 End Class
