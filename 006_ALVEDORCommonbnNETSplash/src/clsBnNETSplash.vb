@@ -104,11 +104,13 @@
     Protected Sub SetVisibleCallBack()
         If Not oSplashScreen Is Nothing Then
             If m_bVisible Then
-                oSplashScreen.Left = m_nLeft
+                ' Only a hidden form goes back to the Left kept when it was hidden.
+                If oSplashScreen.Left = -2 * oSplashScreen.Width() Then oSplashScreen.Left = m_nLeft
             Else
-                ' Keep the current Left so that showing again can restore it. With a width of 400,
-                ' Left becomes -800, fully off screen.
-                m_nLeft = oSplashScreen.Left
+                ' Keep the current Left so that showing again can restore it; a form that is hidden
+                ' already keeps the Left kept before. With a width of 400, Left becomes -800, fully off
+                ' screen.
+                If oSplashScreen.Left <> -2 * oSplashScreen.Width() Then m_nLeft = oSplashScreen.Left
                 oSplashScreen.Left = -2 * oSplashScreen.Width()
             End If
         End If

@@ -109,12 +109,13 @@ Public Class clsBnMOBSplash
     Protected Sub SetVisibleCallBack()
         If Not oSplashScreen Is Nothing Then
             If m_bVisible Then
-                oSplashScreen.Left = m_nLeft
+                If oSplashScreen.Left = -2 * oSplashScreen.Width Then oSplashScreen.Left = m_nLeft
             Else
-                m_nLeft = oSplashScreen.Left
+                If oSplashScreen.Left <> -2 * oSplashScreen.Width Then m_nLeft = oSplashScreen.Left
                 ' Hiding moves the form two widths off screen instead of clearing Visible, so
                 ' SetInfoText's wait for Visible still passes. A 400 wide form goes to Left
-                ' -800, and the old Left is restored on show.
+                ' -800, and the old Left is restored on show; a form already hidden keeps the
+                ' Left kept before, and a form not hidden stays where it is.
                 oSplashScreen.Left = -2 * oSplashScreen.Width
             End If
 

@@ -515,4 +515,26 @@ Public Class CommonLibrariesTests
         Next
     End Sub
 
+    ' C1: a splash hidden twice comes back where it stood when shown again.
+    <Fact>
+    Public Sub Splash_ZweimalVerstecktKommtZurueck()
+        Dim oSplash As New clsBnNETSplash()
+        oSplash.ShowSplashScreen("Test")
+        oSplash.SetInfoText("Test")
+        Dim Splash = Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "frmSplashScreen")
+        Dim dtEnde As DateTime = DateTime.Now.AddSeconds(10)
+        While Splash() Is Nothing AndAlso DateTime.Now < dtEnde
+            Threading.Thread.Sleep(50)
+        End While
+        Dim f As Form = Splash()
+        Dim nLeft As Integer = CInt(f.Invoke(Function() f.Left))
+        oSplash.SetVisible(False) : oSplash.SetVisible(False) : oSplash.SetVisible(True)
+        Dim nNachher As Integer = CInt(f.Invoke(Function() f.Left))
+        oSplash.CloseSplashScreen()
+        While Splash() IsNot Nothing AndAlso DateTime.Now < dtEnde.AddSeconds(10)
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.Equal(nLeft, nNachher)
+    End Sub
+
 End Class
