@@ -70,11 +70,11 @@ Public Class ctrlNotepad
 
             ' Ink is stored as base64 ISF text, so its UTF-8 bytes are what Ink.Load reads back.
             ms.Load(enc.GetBytes(myBase64Item.ItemInkBase64))
-            ' The collector must be disabled while its Ink is replaced, and is re-enabled only if
-            ' it was created successfully in Init.
-            icMain.Enabled = False
-            icMain.Ink = ms
+            ' The collector must be disabled while its Ink is replaced. It exists and is re-enabled
+            ' only if it was created successfully in Init.
             If InkColEnabled = True Then
+                icMain.Enabled = False
+                icMain.Ink = ms
                 icMain.Enabled = True
             End If
 

@@ -761,4 +761,24 @@ Public Class AnhaengeMedienTests
         Next
     End Sub
 
+    ' E7: when the pen collector cannot be created on the sheet, a note is still opened from its thumbnail with
+    ' its details, so that it can be renamed.
+    <Fact>
+    Public Sub E7_Notiz_OhneStifterfassung_Oeffnen()
+        Dim oNotiz = Gehostet(Of ctrlNotepad)()
+        oNotiz.Init(objSettings, Nothing, oAuftrag, 0)
+        Dim pnlBlatt = Teil(Of Panel)(oNotiz, "Panel_NotizContainer")
+        Ereignis(pnlBlatt, "MouseDown", 5, 5) : Ereignis(pnlBlatt, "MouseUp", 30, 30)
+        Teil(Of Button)(oNotiz, "but_Speichern").PerformClick()
+        oNotiz.DisposeItems() : oNotiz.Dispose()
+
+        oNotiz = Gehostet(Of ctrlNotepad)()
+        Teil(Of Panel)(oNotiz, "Panel_NotizContainer").Dispose()
+        oNotiz.Init(objSettings, Nothing, oAuftrag, 0)
+        Assert.False(Teil(Of Button)(oNotiz, "but_Speichern").Enabled)
+        Ereignis(Teil(Of FlowLayoutPanel)(oNotiz, "FlowPanel_VorhandeneNotizen").Controls(0).Controls(0), "Click")
+        Assert.Equal(IO.Path.GetFileNameWithoutExtension(Assert.Single(Items(4)).ItemDateiname), Teil(Of TextBox)(oNotiz, "tb_Dateiname").Text)
+        oNotiz.DisposeItems()
+    End Sub
+
 End Class
