@@ -79,6 +79,8 @@ Public Class frmArtLagerbestandsabfrage
         ' Index starts at 1, the first row below the header. It matches each newly added row only
         ' while the grid held just the header.
         For Each Artikel As cls_ArtikelAuswahl In Me.myArtikelauswahl.ArtikelAuswahl
+            ' Entries without an article are skipped, as in the search-ID loop.
+            If Artikel.Artikel Is Nothing Then Continue For
 
             With Artikel.Artikel
                 Dim MyRow As C1.Win.C1FlexGrid.Row = Me.Grid_Artikel.Rows.Add() : ' An Folgezeilenposition, für Folgezeile, einfügen

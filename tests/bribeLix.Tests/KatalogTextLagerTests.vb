@@ -352,4 +352,32 @@ Public Class KatalogTextLagerTests
         End Try
     End Sub
 
+    ' K4: an entry of the choice without an article is left out of the stock query; the articles of the choice
+    ' still get their stock.
+    <Fact>
+    Public Sub Lagerbestand_Auswahl_mit_Eintrag_ohne_Artikel()
+        Anmelden()
+        Dim oAuswahl As New ALVEDOR.MOB.bnMOBArtAuswahl.ArtAuswahlEventArgs
+        oAuswahl.ArtikelAuswahl.Add(New cls_ArtikelAuswahl)
+        oAuswahl.ArtikelAuswahl.Add(New cls_ArtikelAuswahl With {.Artikel = New cls_Artikel With {.Bereich = "GHND", .Artikelnummer = "CU-15", .Schluessel = "GHNDCU-15"}, .Menge = 1})
+        Dim dMenge As Object = Nothing
+        MitDialog(Of ALVEDOR.MOB.bnMOBArtAuswahl.frmArtLagerbestandsabfrage)(
+            Sub()
+                Using d As New ALVEDOR.MOB.bnMOBArtAuswahl.frmArtLagerbestandsabfrage(oSettings, oConnector, oAuswahl)
+                    d.ShowDialog()
+                End Using
+            End Sub,
+            Sub(d)
+                Dim g = Feld(Of C1FlexGrid)(d, "Grid_Artikel")
+                Dim dtEnde = Date.Now.AddSeconds(15)
+                While g.Rows.Count < 2 AndAlso Meldungen.IsEmpty AndAlso Date.Now < dtEnde
+                    Threading.Thread.Sleep(50)
+                    Application.DoEvents()
+                End While
+                If g.Rows.Count > 1 Then dMenge = g.GetData(1, "Lagermenge")
+                d.Close()
+            End Sub)
+        Assert.Equal(340.0, CDbl(dMenge))
+    End Sub
+
 End Class
