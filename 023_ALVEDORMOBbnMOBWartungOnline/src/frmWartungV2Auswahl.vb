@@ -472,6 +472,9 @@ Friend Class frmWartungV2Auswahl
         Dim sAnlagenNr As String = Grid_Anlagenauswahl.GetData(Grid_Anlagenauswahl.RowSel, "AnlagenNr").ToString
         ' The 2 is passed through as iAnlagenArt.
         Dim objMobWartungsanlagenDetail As MobW2Anlage = WartungsanlageNachladen(sAnlagenNr, 2)
+        ' Nothing means the access test failed and WartungsanlageNachladen has already shown the
+        ' message; the form stays open.
+        If objMobWartungsanlagenDetail Is Nothing Then Exit Sub
 
         ' Lade die hinterlegten Adressen online nach 
         Dim clsAdressOnline As New clsAdressOnline

@@ -479,4 +479,25 @@ Public Class WartungTests
         End Using
     End Sub
 
+    ' Taking over a V2 plant while the access test fails shows the message and takes nothing over.
+    <Fact>
+    Public Sub V2Uebernahme_OhneZugriff_meldetUndUebernimmtNichts()
+        Dim oSettings As clsSettings = Nothing
+        Dim oCon = Verbinde("monteur1", "geheim1", 101, oSettings)
+        Dim ow As New clsWartungOnline
+        ow.init(oSettings, oCon)
+        Dim lUebernommen As New List(Of String)
+        AddHandler ow.OnWartungsanlageUebernommen, Sub(e) lUebernommen.Add(e.AnlagenNr)
+        Bediene("frmWartungV2Auswahl", Sub(f)
+                                           Feld(Of TextBox)(f, "tb_Suche").Text = "Markt"
+                                           Rufe(f, "but_Suche_Click", Nothing, EventArgs.Empty)
+                                           Feld(Of C1FlexGrid)(f, "Grid_Anlagenauswahl").Select(1, 0)
+                                           oCon.objAuth.Password = "falsch"
+                                           Rufe(f, "but_Uebernahme_Click", Nothing, EventArgs.Empty)
+                                       End Sub)
+        ow.ShowWartungsanlagenV2Auswahl(clsWartungOnline.Auswahlmodus.Normal, True, "", False, "")
+        Assert.Empty(lUebernommen)
+        Assert.Contains(TestDatenbanken.Meldungen, Function(s) s.StartsWith("Der Zugriff auf den Webservice"))
+    End Sub
+
 End Class
