@@ -107,9 +107,12 @@ Partial Public Class clsMontJournOnline
                                     RaiseEvent OnMontJournAbgleichSilentProgress(True, "Auftrag '" & myAuftrag.Montageauftragsnummer & "' enthält keinen gedruckten Montagebericht !", "")
                                 End If
                                 ' Within this method, this is the only place that clears
-                                ' myState.state. It makes the final summary report failure, and
-                                ' the order is neither sent nor deleted locally.
+                                ' myState.state; the next ReturnAuftrag call hands myState back
+                                ' as the server set it, so bAlleUebertragen makes the final
+                                ' summary report failure. The order is neither sent nor deleted
+                                ' locally.
                                 myState.state = False
+                                bAlleUebertragen = False
 
                                 myState.Message &= vbNewLine & "Auftrag '" & myAuftrag.Montageauftragsnummer & "' enthält keinen PDF Arbeitsbericht und wurde daher nicht zurückübertragen."
                                 Continue For

@@ -759,4 +759,23 @@ Public Class AuftragsbearbeitungTests
         Assert.True(Meldungen.IsEmpty, String.Join(vbLf, Meldungen))
     End Sub
 
+    ' Upload with a printed report required: an order closed without one stays on the device, and the sync
+    ' reports that not all orders went back, also when a later order was transferred.
+    <Fact>
+    Public Sub Upload_OhneBerichtZurueckgehalten_MeldetNichtAlle()
+        objSettings.AutoDruckAuchOhneKdUnterschrift = 1
+        Dim iOhne = NeuerAuftrag("MA-U1", iMOBStatus:=400)
+        Dim iMit = NeuerAuftrag("MA-U2", iMOBStatus:=400)
+        Assert.True(clsFunctions.insertAuftragBase64Item(New cls_Base64Item With {.fk_MontAuftragID = iMit, .Art = 6, .ItemBeschreibung = "Arbeitsbericht",
+            .ItemBase64 = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("%PDF")), .ItemDateiname = "MA-U2.pdf", .ItemEndung = "pdf", .CreateDate = Date.Now}, 0, 0))
+        Dim oJou As New ALVEDOR.MOB.bnMOBMontJournOnline.clsMontJournOnline
+        Assert.True(oJou.init(objSettings, objConnector))
+        oJou.initForm(New ALVEDOR.MOB.bnMOBForm.bnMOBForm())
+        Dim lFehler As New List(Of String)
+        AddHandler oJou.OnMontJournAbgleichSilentError, Sub(b, s, l) lFehler.Add(s)
+        Assert.True(oJou.doNurAuftragsUpload(True, 0))
+        Assert.Equal({"MA-U1"}, clsFunctions.getAuftraege(0, 400).Select(Function(a) a.Montageauftragsnummer))
+        Assert.Contains("Es konnten nicht alle Aufträge erfolgreich zurückübertragen werden.", lFehler)
+    End Sub
+
 End Class
