@@ -20,7 +20,8 @@ Partial Class frmMainForm
         If objSettings.AutoAbgl_MA_Status = 1 Then bOK = objJou.doNurAuftragsStatusUpdate(True, 0) And bOK
         If objSettings.AutoAbgl_MA_AbgeschlosseneZurueck = 1 Then bOK = objJou.doNurAuftragsUpload(True, 0) And bOK
         If objSettings.AutoAbgl_MA_NeueAuftraege = 1 Then bOK = objJou.doNurAuftragsDownload(True, 0) And bOK
-        sStatus = If(bOK, "erfolgreich", "nicht erfolgreich" & If(sAutoAbglFehler <> "", ": " & sAutoAbglFehler, ""))
+        ' Ein zurückgehaltener oder abgelehnter Auftrag meldet nur einen Fehler, der Rückgabewert bleibt True.
+        sStatus = If(bOK AndAlso sAutoAbglFehler = "", "erfolgreich", "nicht erfolgreich" & If(sAutoAbglFehler <> "", ": " & sAutoAbglFehler, ""))
     End Sub
 
     Private Sub AutoAbgleich_Fehler(bState As Boolean, sShortMessage As String, sLongMessage As String)
