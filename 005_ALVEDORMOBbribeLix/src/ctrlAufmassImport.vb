@@ -554,6 +554,8 @@ Public Class ctrlAufmassImport
         Dim curInd As Integer
         Dim row As C1.Win.C1FlexGrid.Row
 
+        ' each header names its own columns: none of an earlier file's may remain
+        indTitel = -1 : indPosition = -1 : indErläuterung = -1 : indRechenansatz = -1 : indErgebnis = -1 : indZeilentextNr = -1 : indZeilentext = -1 : indZeilenNr = -1 : indZZMaximum = -1
         If currentRow IsNot Nothing Then
             curInd = 0
             For Each myString In currentRow

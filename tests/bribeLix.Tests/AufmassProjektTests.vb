@@ -443,8 +443,9 @@ Public Class AufmassProjektTests
     End Sub
 
     ' A3: in the measurement window's CSV view the sheet goes to a folder chosen in its dialog; after a file
-    ' with a row on a position the LV lacks, the file button takes the corrected file, whose lines keep their
-    ' line texts (a line with a multiplier passes the import's check of formula against result).
+    ' with a row on a position the LV lacks, a file without the Rechenansatz column is refused, and the file
+    ' button takes the corrected file, whose lines keep their line texts (a line with a multiplier passes the
+    ' import's check of formula against result).
     <Fact>
     Public Sub A3_CSV_Export_und_Reimport()
         Assert.True(ProjektHolen())
@@ -475,10 +476,11 @@ Public Class AufmassProjektTests
             IO.File.WriteAllLines(sDatei, lZeilen)
             sFelder(3) = "0099"
             IO.File.WriteAllLines(sDatei & ".fehler.csv", lZeilen.Concat({String.Join(";", sFelder)}))
+            IO.File.WriteAllLines(sDatei & ".ohneansatz.csv", lZeilen.Select(Function(s) String.Join(";", s.Split(";"c).Where(Function(x, k) k <> 5))))
 
             Feld(Of TabControl)(ci, "tab_CSVFunktion").SelectedTab = Feld(Of TabPage)(ci, "tab_CSVImport")
             Dim ofd = Feld(Of OpenFileDialog)(ci, "ofd_CSVImport")
-            For Each sImport In {sDatei & ".fehler.csv", sDatei}
+            For Each sImport In {sDatei & ".fehler.csv", sDatei & ".ohneansatz.csv", sDatei}
                 TestDatenbanken.BeiFenster("DialogForm", Sub(d)
                                               Feld(Of ComboBox)(ofd, "fileNameComboBox").Text = sImport
                                               Feld(Of Button)(ofd, "openSaveButton").PerformClick()
@@ -486,6 +488,7 @@ Public Class AufmassProjektTests
                 Feld(Of Button)(ci, "but_CSVImportFile").PerformClick()
             Next
             Assert.Contains("existiert nicht im LV", Feld(Of TextBox)(ci, "tb_CSVImportValidierungsdetails").Text)
+            Assert.Contains("keine Spalte für den Rechenansatz", Feld(Of TextBox)(ci, "tb_CSVImportValidierungsdetails").Text)
             Feld(Of Button)(ci, "but_CSVImportStart").PerformClick()
         Finally
             oMain.Close()
