@@ -94,6 +94,7 @@
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Public Sub SetVisible(ByVal bVisible As Boolean)
 
+        If bClosing Then Return
         If Not oSplashScreen Is Nothing Then
             m_bVisible = bVisible
             oSplashScreen.BeginInvoke(New System.Threading.ThreadStart(AddressOf Me.SetVisibleCallBack))

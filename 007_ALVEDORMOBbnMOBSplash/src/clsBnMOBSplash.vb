@@ -100,6 +100,7 @@ Public Class clsBnMOBSplash
     End Sub
 
     Public Sub SetVisible(ByVal bVisible As Boolean)
+        If bClosing Then Return
         If Not oSplashScreen Is Nothing Then
             m_bVisible = bVisible
             oSplashScreen.BeginInvoke(New System.Threading.ThreadStart(AddressOf SetVisibleCallBack))

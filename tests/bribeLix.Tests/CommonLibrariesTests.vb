@@ -537,4 +537,25 @@ Public Class CommonLibrariesTests
         Assert.Equal(nLeft, nNachher)
     End Sub
 
+    ' C1: a splash that the user has clicked closed takes SetVisible from the host without an error.
+    <Fact>
+    Public Sub Splash_VomBenutzerGeschlossenNimmtSetVisible()
+        Dim oSplash As New clsBnNETSplash()
+        oSplash.ShowSplashScreen("Test")
+        oSplash.SetInfoText("Test")
+        Dim Splash = Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "frmSplashScreen")
+        Dim dtEnde As DateTime = DateTime.Now.AddSeconds(10)
+        While Splash() Is Nothing AndAlso DateTime.Now < dtEnde
+            Threading.Thread.Sleep(50)
+        End While
+        Dim f As Form = Splash()
+        f.Invoke(Sub() f.Close())
+        While Splash() IsNot Nothing AndAlso DateTime.Now < dtEnde.AddSeconds(10)
+            Threading.Thread.Sleep(50)
+        End While
+        Threading.Thread.Sleep(500)
+        oSplash.SetVisible(False)
+        oSplash.SetVisible(True)
+    End Sub
+
 End Class
