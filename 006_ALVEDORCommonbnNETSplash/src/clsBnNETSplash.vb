@@ -96,6 +96,12 @@
 
         If bClosing Then Return
         If Not oSplashScreen Is Nothing Then
+            ' BeginInvoke needs the form's window handle, so wait for it as SetInfoText does.
+            While Not (oSplashScreen.Visible AndAlso oSplashScreen.IsHandleCreated)
+                If bClosing Then
+                    Return
+                End If
+            End While
             m_bVisible = bVisible
             oSplashScreen.BeginInvoke(New System.Threading.ThreadStart(AddressOf Me.SetVisibleCallBack))
         End If
@@ -119,7 +125,7 @@
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Private Sub oSplashScreen_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles oSplashScreen.Closing
         ' This also fires when the user clicks the form closed, which stops the waits in
-        ' SetInfoText.
+        ' SetInfoText and SetVisible.
         bClosing = True
     End Sub
 

@@ -102,6 +102,10 @@ Public Class clsBnMOBSplash
     Public Sub SetVisible(ByVal bVisible As Boolean)
         If bClosing Then Return
         If Not oSplashScreen Is Nothing Then
+            ' Waits, as SetInfoText does, for the handle that BeginInvoke needs.
+            While Not (oSplashScreen.Visible AndAlso oSplashScreen.IsHandleCreated)
+                If bClosing Then Return
+            End While
             m_bVisible = bVisible
             oSplashScreen.BeginInvoke(New System.Threading.ThreadStart(AddressOf SetVisibleCallBack))
         End If

@@ -537,6 +537,16 @@ Public Class CommonLibrariesTests
         Assert.Equal(nLeft, nNachher)
     End Sub
 
+    ' C1: a splash hidden right after the show, before its window exists, hides without an error.
+    <Fact>
+    Public Sub Splash_GleichNachDemZeigenVersteckt()
+        Dim oSplash As New clsBnNETSplash()
+        oSplash.ShowSplashScreen("Test")
+        oSplash.SetVisible(False)
+        oSplash.CloseSplashScreen()
+        Threading.Thread.Sleep(1500)
+    End Sub
+
     ' C1: a splash that the user has clicked closed takes SetVisible from the host without an error.
     <Fact>
     Public Sub Splash_VomBenutzerGeschlossenNimmtSetVisible()
