@@ -1236,6 +1236,17 @@ Public Class AuftraegeZeitBMTests
         Assert.Equal((#3/2/2026 8:00:00 AM#, #3/2/2026 4:00:00 PM#, 8D), (oZeit.Von, oZeit.Bis, oZeit.StdBzwAnzahl))
     End Sub
 
+    ' Z: over several days (Friday to Sunday) each day's entry has its own date and the wage type of its own day type.
+    <Fact>
+    Public Sub Erfassungshilfe_MehrereTage_LohnartJeTag()
+        Dim oSettings As New clsSettings
+        oSettings.LohnartensplitSettings.LohnartenSplits.Add(New Klassen_Objekte.LohnartenSplit With {.Von = #3/6/2026 8:00:00 AM#, .Bis = #3/6/2026 4:00:00 PM#, .WochentagLohnart = "1", .SamstagLohnart = "2", .SonnFeiertagLohnart = "3"})
+        Dim oArgs As New _40_Zeitmeldungen.Erfassungshilfe.ArbeitszeitenArgs With {.ArbeitszeitVon = #3/6/2026 8:00:00 AM#, .ArbeitszeitBis = #3/8/2026 4:00:00 PM#}
+        oArgs.Monteure.Add(New cls_Monteur With {.PersonalNr = 101, .Name = "Test"})
+        Dim oZeiten = New _40_Zeitmeldungen.Erfassungshilfe.Manager.ArbeitszeitManager(New cls_Auftrag, oSettings).GetArbeitszeiten(oArgs)
+        Assert.Equal({(#3/6/2026#, 1), (#3/7/2026#, 2), (#3/8/2026#, 3)}, oZeiten.Select(Function(a) (a.Datum, a.Lohnart)).ToArray())
+    End Sub
+
     ' S1: the program's splash closes also when the close comes right after the show, before its window exists
     ' (a race, so tried a few times).
     <Fact>

@@ -65,7 +65,7 @@ Public Class ArbeitszeitManager
 
         If updatedPausen.Count = 0 Then
             ' nur eine Arbeitszeit
-            Dim ae As Arbeitszeit = GetDefaultArbeitszeit(args, monteur)
+            Dim ae As Arbeitszeit = GetDefaultArbeitszeit(args, monteur, arbeitstag)
             ae.Datum = arbeitstag.Date
             ae.Von = arbeitstag
             ae.Bis = tagesende
@@ -83,7 +83,7 @@ Public Class ArbeitszeitManager
         For Each pause As Pause In updatedPausen
 
             If vn < pause.Von Then
-                Dim ae As Arbeitszeit = GetDefaultArbeitszeit(args, monteur)
+                Dim ae As Arbeitszeit = GetDefaultArbeitszeit(args, monteur, arbeitstag)
 
                 ae.Datum = arbeitstag.Date
                 ae.Von = vn
@@ -100,7 +100,7 @@ Public Class ArbeitszeitManager
 
         ' The last segment ends at the end time of ArbeitszeitBis on this day.
         If vn < tagesende Then
-            Dim ae As Arbeitszeit = GetDefaultArbeitszeit(args, monteur)
+            Dim ae As Arbeitszeit = GetDefaultArbeitszeit(args, monteur, arbeitstag)
 
             ae.Datum = arbeitstag.Date
             ae.Von = vn
@@ -135,7 +135,7 @@ Public Class ArbeitszeitManager
         Return list
     End Function
 
-    Private Function GetDefaultArbeitszeit(args As ArbeitszeitenArgs, monteur As ALVEDOR.MOB.melriTix.cls_Monteur) As Arbeitszeit
+    Private Function GetDefaultArbeitszeit(args As ArbeitszeitenArgs, monteur As ALVEDOR.MOB.melriTix.cls_Monteur, arbeitstag As Date) As Arbeitszeit
         Return New Arbeitszeit With {
             .Von = args.ArbeitszeitVon,
             .Bis = args.ArbeitszeitBis,
@@ -143,7 +143,7 @@ Public Class ArbeitszeitManager
             .PersonalNr = monteur.PersonalNr,
             .Name = monteur.Name,
             .Datum = args.ArbeitszeitVon.Date,
-            .Lohnart = _lohnartenManager.GetLohnart(args),
+            .Lohnart = _lohnartenManager.GetLohnart(args, arbeitstag),
             .Art = ArbeitszeitArt.Arbeitszeit
         }
     End Function

@@ -30,9 +30,9 @@ Public Class LohnartenManager
     End Sub
 
 
-    Function GetLohnart(args As ArbeitszeitenArgs) As Integer
+    Function GetLohnart(args As ArbeitszeitenArgs, tag As Date) As Integer
         Dim lohnartenSplit = GetSplitSetting(args)
-        Dim dayType = GetDayType(args.ArbeitszeitVon)
+        Dim dayType = GetDayType(tag)
         Return GetLohnartByLohnartenSplit(dayType, lohnartenSplit)
     End Function
 
