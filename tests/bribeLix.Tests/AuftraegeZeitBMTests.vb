@@ -1260,25 +1260,4 @@ Public Class AuftraegeZeitBMTests
         Next
     End Sub
 
-    ' S1: the program's splash, clicked closed by the user, takes SetVisible from the host without an error.
-    <Fact>
-    Public Sub Splash_VomBenutzerGeschlossenNimmtSetVisible()
-        Dim oSplash As New ALVEDOR.MOB.bnMOBSplash.clsBnMOBSplash
-        oSplash.ShowSplashScreen("Test")
-        oSplash.SetInfoText("Test")
-        Dim Splash = Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "frmSplashScreen")
-        Dim dtEnde As DateTime = DateTime.Now.AddSeconds(10)
-        While Splash() Is Nothing AndAlso DateTime.Now < dtEnde
-            Threading.Thread.Sleep(50)
-        End While
-        Dim f As Form = Splash()
-        f.Invoke(Sub() f.Close())
-        While Splash() IsNot Nothing AndAlso DateTime.Now < dtEnde.AddSeconds(10)
-            Threading.Thread.Sleep(50)
-        End While
-        Threading.Thread.Sleep(500)
-        oSplash.SetVisible(False)
-        oSplash.SetVisible(True)
-    End Sub
-
 End Class

@@ -547,25 +547,27 @@ Public Class CommonLibrariesTests
         Threading.Thread.Sleep(1500)
     End Sub
 
-    ' C1: a splash that the user has clicked closed takes SetVisible from the host without an error.
+    ' C1 and S1: a splash that the user has clicked closed takes SetVisible from the host without an error
+    ' (the common library's splash and the program's).
     <Fact>
     Public Sub Splash_VomBenutzerGeschlossenNimmtSetVisible()
-        Dim oSplash As New clsBnNETSplash()
-        oSplash.ShowSplashScreen("Test")
-        oSplash.SetInfoText("Test")
-        Dim Splash = Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "frmSplashScreen")
-        Dim dtEnde As DateTime = DateTime.Now.AddSeconds(10)
-        While Splash() Is Nothing AndAlso DateTime.Now < dtEnde
-            Threading.Thread.Sleep(50)
-        End While
-        Dim f As Form = Splash()
-        f.Invoke(Sub() f.Close())
-        While Splash() IsNot Nothing AndAlso DateTime.Now < dtEnde.AddSeconds(10)
-            Threading.Thread.Sleep(50)
-        End While
-        Threading.Thread.Sleep(500)
-        oSplash.SetVisible(False)
-        oSplash.SetVisible(True)
+        For Each oSplash As Object In {New clsBnNETSplash(), New ALVEDOR.MOB.bnMOBSplash.clsBnMOBSplash}
+            oSplash.ShowSplashScreen("Test")
+            oSplash.SetInfoText("Test")
+            Dim Splash = Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "frmSplashScreen")
+            Dim dtEnde As DateTime = DateTime.Now.AddSeconds(10)
+            While Splash() Is Nothing AndAlso DateTime.Now < dtEnde
+                Threading.Thread.Sleep(50)
+            End While
+            Dim f As Form = Splash()
+            f.Invoke(Sub() f.Close())
+            While Splash() IsNot Nothing AndAlso DateTime.Now < dtEnde.AddSeconds(10)
+                Threading.Thread.Sleep(50)
+            End While
+            Threading.Thread.Sleep(500)
+            oSplash.SetVisible(False)
+            oSplash.SetVisible(True)
+        Next
     End Sub
 
 End Class
